@@ -1,0 +1,65 @@
+Partial Friend NotInheritable Class ChartForm3
+
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LayoutPanel As TableLayoutPanel
+    Friend WithEvents ResultsGrid As DataGridView
+    Public WithEvents SearchButton As Button
+    Public WithEvents ClearButton As Button
+    Public WithEvents FilterGroup As GroupBox
+    Public WithEvents OptionsGroup As GroupBox
+    Public WithEvents FormatBox As ComboBox
+    Public WithEvents SearchBox As TextBox
+    Friend WithEvents HintToolTip As ToolTip
+    Friend WithEvents DetailPanel As Panel
+    Public WithEvents SortBox As ComboBox
+    Friend WithEvents RowMenu As ContextMenuStrip
+    Friend WithEvents CopyMenuItem As ToolStripMenuItem
+    Friend WithEvents PasteMenuItem As ToolStripMenuItem
+    Friend WithEvents HeaderMenu As ContextMenuStrip
+    Friend WithEvents ShowMenuItem As ToolStripMenuItem
+    Friend WithEvents RowEditMenuItem As ToolStripMenuItem
+    Friend WithEvents ImportMenuItem As ToolStripMenuItem
+    Friend WithEvents PrintMenuItem As ToolStripMenuItem
+    Friend WithEvents RowOpenMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As ToolStripMenuItem
+    Friend WithEvents SaveDialog As SaveFileDialog
+    Public WithEvents SaveButton As Button
+    Public WithEvents CancelButton2 As Button
+    Friend WithEvents LogoPicture2 As PictureBox
+    Public WithEvents StatusLabel As Label
+    Public WithEvents TitleLabel As Label
+    Public WithEvents NextButton2 As Button
+    Public WithEvents PreviousButton As Button
+    Friend WithEvents ToolbarPanel As Panel
+    Public WithEvents SortGroup As GroupBox
+    Public WithEvents ZoomBox As ComboBox
+    Public WithEvents PageSizeBox As ComboBox
+    Public WithEvents ColumnBox As ComboBox
+    Public WithEvents CountLabel As Label
+    Public WithEvents PageLabel As Label
+    Public WithEvents TotalLabel As Label
+    Public WithEvents LegendGroup As GroupBox
+    Public WithEvents LanguageBox As ComboBox
+    Public WithEvents ApplyButton2 As Button
+    Public WithEvents ActionGroup As GroupBox
+    Public WithEvents ThemeBox As ComboBox
+    Friend WithEvents StatusPanel As Panel
+    Public WithEvents HelpButton As Button
+    Public WithEvents DragButton As Button
+    Friend WithEvents FooterPanel As Panel
+    Friend WithEvents MarginPanel As Panel
+    Friend WithEvents HeaderPanel As Panel
+    Public WithEvents ApplyButton As Button
+    Public WithEvents LastPageButton As Button
+    Public WithEvents ResetButton As Button
+    Public WithEvents RefreshButton2 As Button
+    Friend WithEvents StatusPanel2 As Panel
+    Public WithEvents ZoomInButton As Button
+    Public WithEvents DeleteButton As Button
+    Public WithEvents ButtonGroup As GroupBox
+    Public WithEvents FontBox As ComboBox
+    Public WithEvents EditButton As Button
+    Public WithEvents InsertButton As Button
+
+End Class

@@ -1,0 +1,53 @@
+Partial Friend NotInheritable Class MainForm5
+    Inherits Form
+
+    Public WithEvents toolTip As ToolTip
+    Public WithEvents buttonOpen As Button
+    Public WithEvents buttonSave As Button
+    Public WithEvents buttonPrint As Button
+    Public WithEvents itemListBox As ListBox
+    Public WithEvents buttonClose As Button
+    Public WithEvents saveFileDialog As SaveFileDialog
+    Public WithEvents fontDialog As FontDialog
+    Public WithEvents colorDialog As ColorDialog
+    Public WithEvents openFileDialog As OpenFileDialog
+    Public WithEvents printDialog As PrintDialog
+    Public WithEvents itemListView As ListView
+    Public WithEvents labelTitle As Label
+    Public WithEvents labelSize As Label
+    Public WithEvents labelColor As Label
+    Public WithEvents hintLabel As Label
+    Public WithEvents labelStatus As Label
+    Public WithEvents captionLabel As Label
+    Public WithEvents firstRadioButton As RadioButton
+    Public WithEvents radioOptionB As RadioButton
+    Public WithEvents addButton As Button
+    Public WithEvents buttonReset As Button
+    Public WithEvents browseButton As Button
+    Public WithEvents radioOptionC As RadioButton
+    Public WithEvents groupBoxMode As GroupBox
+    Public WithEvents fourthRadioButton As RadioButton
+    Public WithEvents fifthRadioButton As RadioButton
+    Public WithEvents firstLabel As Label
+    Public WithEvents labelModeTwo As Label
+    Public WithEvents labelModeThree As Label
+    Public WithEvents fourthLabel As Label
+    Public WithEvents fifthLabel As Label
+    Friend WithEvents firstPictureBox As PictureBox
+    Friend WithEvents pictureBoxTwo As PictureBox
+    Friend WithEvents pictureBoxThree As PictureBox
+    Friend WithEvents fourthPictureBox As PictureBox
+    Friend WithEvents fifthPictureBox As PictureBox
+    Friend WithEvents pictureBoxSix As PictureBox
+    Friend WithEvents groupBoxPreview As GroupBox
+    Public WithEvents labelPreview As Label
+    Public WithEvents applyButton As Button
+    Friend WithEvents opacityTrackBar As TrackBar
+    Public WithEvents opacityLabel As Label
+    Public WithEvents labelZoomTitle As Label
+    Friend WithEvents logoPictureBox As PictureBox
+    Friend WithEvents iconPictureBox As PictureBox
+    Friend WithEvents pictureBoxBanner As PictureBox
+    Public WithEvents footerLabel As Label
+    Public WithEvents defaultRadioButton As RadioButton
+End Class

@@ -1,0 +1,11 @@
+<Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
+ Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+Friend Module SettingsAccessor
+
+    <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+    Friend ReadOnly Property Settings() As Global.My.MySettings
+        Get
+            Return Global.My.MySettings.GetInstance()
+        End Get
+    End Property
+End Module
