@@ -1,7 +1,5 @@
 Partial Friend Module AppUtilities
 
-    Private Declare Auto Function GetDiskFreeSpace Lib "kernel32.dll" (ByVal rootPathName As String, ByRef sectorsPerCluster As UInt32, ByRef bytesPerSector As UInt32, ByRef numberOfFreeClusters As UInt32, ByRef totalNumberOfClusters As UInt32) As Boolean
-
 #Region "Entropy, VAL and STR"
     '--------------------------------------------------------------------------------------------
     ' Calculates the entropy of a string; returns the entropy in bits for an average string element

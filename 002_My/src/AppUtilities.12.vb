@@ -1,11 +1,11 @@
-Friend Module AppUtilities
-    Partial Public Class ArrayComparer(Of T0)
-        Implements IEqualityComparer(Of T0())
+Partial Friend Module AppUtilities
+    Partial Public Class ArrayComparer(Of T)
+        Implements IEqualityComparer(Of T())
 
         Public Overloads Function Equals(
-        ByVal first As T0(),
-        ByVal second As T0()) As Boolean _
-        Implements IEqualityComparer(Of T0()).Equals
+        ByVal first As T(),
+        ByVal second As T()) As Boolean _
+        Implements IEqualityComparer(Of T()).Equals
 
             ' Callers must pass arrays of equal length; this check runs only in Debug builds.
             Debug.Assert(first.Length = second.Length)

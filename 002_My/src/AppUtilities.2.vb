@@ -5,14 +5,6 @@ Imports System.Text.RegularExpressions
 Imports System.Data.SqlClient
 
 Partial Module AppUtilities
-    <System.Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint:="GetDiskFreeSpace", CharSet:=System.Runtime.InteropServices.CharSet.Auto, SetLastError:=True)>
-    Private Function GetDiskFreeSpace(ByVal Drive As [String],
-ByRef SectorsPerCluster As UInt32,
-ByRef BytesPerSector As UInt32,
-ByRef FreeClusters As UInt32,
-ByRef TotalClusters As UInt32) As [Boolean]
-    End Function
-    Public FileSizeBytes As Long
 
     ''' <summary>
     ''' Each path is checked in turn, and End stops the process at the first missing file, so any

@@ -4,11 +4,6 @@ Imports Syncfusion.XlsIO
 Partial Module AppUtilities
 
     ''' <summary>
-    ''' Auto marshals the string as Unicode on current Windows and binds to GetDiskFreeSpaceW.
-    ''' </summary>
-    Private Declare Auto Function GetDiskFreeSpace Lib "kernel32.dll" (ByVal rootPathName As String, ByRef sectorsPerCluster As UInteger, ByRef bytesPerSector As UInteger, ByRef numberOfFreeClusters As UInteger, ByRef totalNumberOfClusters As UInteger) As Boolean
-
-    ''' <summary>
     ''' Writes a header line and then one line per grid row as UTF-8 text, and shows the completion
     ''' message whether or not the write succeeded.
     ''' </summary>

@@ -1,7 +1,5 @@
 Partial Friend Module AppUtilities
 
-    Private Declare Auto Function GetDiskFreeSpace Lib "kernel32.dll" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As UInteger, ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, ByRef lpTotalNumberOfClusters As UInteger) As Boolean
-
     Public Function LoadCsvTable(ByVal fileName As String, ByVal delimiter As String) As DataTable
         ' Create an empty DataTable and populate it with the data read from the CSV file.
         ' The first line is expected to contain the name of the columns

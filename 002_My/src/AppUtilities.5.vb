@@ -5,19 +5,6 @@ Imports System.Data.SqlClient
 Partial Module AppUtilities
 
    ''' <summary>
-   ''' With SetLastError, Marshal.GetLastWin32Error gives the reason after a False result. Free
-   ''' bytes equal sectors × bytes × free clusters, for example 8 × 512 × 1000 = 4,096,000.
-   ''' </summary>
-   <DllImport("kernel32.dll", EntryPoint:="GetDiskFreeSpace", CharSet:=CharSet.Auto, SetLastError:=True)>
-   Private Function GetDiskFreeSpace(ByVal lpRootPathName As String,
-                                 ByRef lpSectorsPerCluster As UInteger,
-                                 ByRef lpBytesPerSector As UInteger,
-                                 ByRef lpNumberOfFreeClusters As UInteger,
-                                 ByRef lpTotalNumberOfClusters As UInteger) _
-                                 As Boolean
-   End Function
-
-   ''' <summary>
    ''' Checks the chosen file, then reads it again to load each line containing cd(8) into a single
    ''' column. Returns False on cancel, wrong suffix, empty file, more than 5000 marked lines or a
    ''' rejected line.

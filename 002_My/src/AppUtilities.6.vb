@@ -5,11 +5,6 @@ Imports Microsoft.Win32
 
 Partial Module AppUtilities
 
-  Private Declare Auto Function GetDiskFreeSpace Lib "kernel32.dll" Alias "GetDiskFreeSpace" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As UInt32, ByRef lpBytesPerSector As UInt32, ByRef lpNumberOfFreeClusters As UInt32, ByRef lpTotalNumberOfClusters As UInt32) As Boolean
-
-  Public IsAdminMode As Boolean
-  Public IsOfflineMode As Boolean
-
 
   Public Sub QueryFirstColumn(ByRef query As String, ByRef result As String)
 

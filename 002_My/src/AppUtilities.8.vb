@@ -4,15 +4,6 @@ Imports System.Web.Script.Serialization
 
 Partial Module AppUtilities
 
-#Region " KERNEL32 "
-    Private Declare Auto Function GetDiskFreeSpace Lib "kernel32.dll" (
-       ByVal lpRootPathName As String,
-       ByRef lpSectorsPerCluster As UInteger,
-       ByRef lpBytesPerSector As UInteger,
-       ByRef lpNumberOfFreeClusters As UInteger,
-       ByRef lpTotalNumberOfClusters As UInteger) As Boolean
-#End Region
-
 #Region " CHECK_EXTENSION_&_DIMENSIONS files_TXT_&_JSON "
 
     ''' <summary>

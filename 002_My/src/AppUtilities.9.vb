@@ -7,10 +7,6 @@ Imports Newtonsoft.Json.Linq
 
 Partial Module AppUtilities
 
-    <DllImport("kernel32.dll", EntryPoint:="GetDiskFreeSpace", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Private Function GetDiskFreeSpace(lpRootPathName As String, ByRef lpSectorsPerCluster As UInteger, ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, ByRef lpTotalNumberOfClusters As UInteger) As Boolean
-    End Function
-
 #Region "XmlToDataTable"
 
     Public Function XmlToDataTable(TraceOfServerResponse As String) As System.Data.DataTable

@@ -20,7 +20,6 @@ Partial Friend NotInheritable Class ChartForm2
     Public WithEvents _buttonColor As System.Windows.Forms.Button
     Public WithEvents _buttonAddRow As System.Windows.Forms.Button
     Public WithEvents PrimaryButton As System.Windows.Forms.Button
-    Friend WithEvents _chartControl As Gigasoft.ProEssentials.Pego
     Friend WithEvents _chartControl3D As Gigasoft.ProEssentials.Pe3do
     Friend WithEvents _chartSurface As Gigasoft.ProEssentials.Pesgo
     Public WithEvents _buttonClear As System.Windows.Forms.Button

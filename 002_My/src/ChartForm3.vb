@@ -11,42 +11,25 @@ Partial Friend NotInheritable Class ChartForm3
     ''' </summary>
     Friend WithEvents _tableLayout As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _primaryGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents _refreshButton As System.Windows.Forms.Button
-    Friend WithEvents _cancelButton As System.Windows.Forms.Button
     Friend WithEvents _headerGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents _filterGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _filterCombo As System.Windows.Forms.ComboBox
-    Friend WithEvents _searchTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
     Friend WithEvents _topPanel As System.Windows.Forms.Panel
     Friend WithEvents _sortCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _mainContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _copyMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _pasteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _rowContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents _rowDeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _rowEditMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _rowInsertMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _rowMoveMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _rowOpenMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _rowRenameMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _saveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents _exportButton As System.Windows.Forms.Button
-    Friend WithEvents _printButton As System.Windows.Forms.Button
-    Friend WithEvents _logoPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents _titleLabel As System.Windows.Forms.Label
-    Friend WithEvents _subtitleLabel As System.Windows.Forms.Label
-    Friend WithEvents _browseButton As System.Windows.Forms.Button
-    Friend WithEvents _resetButton As System.Windows.Forms.Button
     Friend WithEvents _bottomPanel As System.Windows.Forms.Panel
-    Friend WithEvents _optionsGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _unitCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _scaleCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _colorCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _unitLabel As System.Windows.Forms.Label
     Friend WithEvents _scaleLabel As System.Windows.Forms.Label
     Friend WithEvents _colorLabel As System.Windows.Forms.Label
-    Friend WithEvents _legendGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _legendCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _legendButton As System.Windows.Forms.Button
     Friend WithEvents _axisGroup As System.Windows.Forms.GroupBox
@@ -57,18 +40,11 @@ Partial Friend NotInheritable Class ChartForm3
     Friend WithEvents _middlePanel As System.Windows.Forms.Panel
     Friend WithEvents _rightPanel As System.Windows.Forms.Panel
     Friend WithEvents _leftPanel As System.Windows.Forms.Panel
-    Friend WithEvents _applyButton As System.Windows.Forms.Button
-    Friend WithEvents _saveButton As System.Windows.Forms.Button
     Friend WithEvents _loadButton As System.Windows.Forms.Button
-    Friend WithEvents _closeButton As System.Windows.Forms.Button
-    Friend WithEvents _statusPanel As System.Windows.Forms.Panel
-    Friend WithEvents _zoomInButton As System.Windows.Forms.Button
     Friend WithEvents _zoomOutButton As System.Windows.Forms.Button
     Friend WithEvents _rangeGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _rangeCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _rangeButton As System.Windows.Forms.Button
-    Friend WithEvents _nextButton As System.Windows.Forms.Button
-    Friend WithEvents _previousButton As System.Windows.Forms.Button
     Friend WithEvents _seriesGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _seriesCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _seriesContextMenu As System.Windows.Forms.ContextMenuStrip
@@ -90,10 +66,8 @@ Partial Friend NotInheritable Class ChartForm3
     Friend WithEvents _toolStripHelpMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _toolStripSearchBox As System.Windows.Forms.ToolStripTextBox
     Friend WithEvents _toolStripRefreshButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents _helpButton As System.Windows.Forms.Button
     Friend WithEvents _previewPanel As System.Windows.Forms.Panel
     Friend WithEvents _previewButton As System.Windows.Forms.Button
-    Friend WithEvents _chartGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _chartTypeCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _chartPrevButton As System.Windows.Forms.Button
     Friend WithEvents _chartNextButton As System.Windows.Forms.Button
@@ -108,11 +82,8 @@ Partial Friend NotInheritable Class ChartForm3
     Friend WithEvents _radioModeBar As System.Windows.Forms.RadioButton
     Friend WithEvents _radioModePie As System.Windows.Forms.RadioButton
     Friend WithEvents _radioModeArea As System.Windows.Forms.RadioButton
-    Friend WithEvents _previewPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents _refreshTimer As System.Windows.Forms.Timer
     Friend WithEvents _radioModeScatter As System.Windows.Forms.RadioButton
     Friend WithEvents _thumbnailPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
     Friend WithEvents _hintLabel As System.Windows.Forms.Label
     ''' <summary>
     ''' _chartControl is a Pesgo and _secondChartControl is a Pego. They are separate ProEssentials
@@ -120,65 +91,12 @@ Partial Friend NotInheritable Class ChartForm3
     ''' </summary>
     Friend WithEvents _chartControl As Gigasoft.ProEssentials.Pesgo
     Friend WithEvents _secondChartControl As Gigasoft.ProEssentials.Pego
-    Friend WithEvents _iconList As System.Windows.Forms.ImageList
     Friend WithEvents _footerLabel As System.Windows.Forms.Label
     Friend WithEvents _bannerPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents _galleryPanel As System.Windows.Forms.Panel
     Friend WithEvents _galleryItem1 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem2 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem3 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem4 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem5 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem6 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem7 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem8 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem9 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem10 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem11 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem12 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem13 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem14 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem15 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem16 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem17 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem18 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem19 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem20 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem21 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem22 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem23 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem24 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem25 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem26 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem27 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem28 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem29 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem30 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem31 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem32 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem33 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem34 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem35 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem36 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem37 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem38 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem39 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem40 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem41 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem42 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem43 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem44 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem45 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryMainPanel As Nevron.UI.WinForm.Controls.NGalleryPanel
-    Friend WithEvents _galleryItem46 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem47 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem48 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem49 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem50 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _galleryItem51 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem52 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem53 As Nevron.UI.WinForm.Controls.NGalleryItem
 
     Private _chartOptions As ChartOptions
     Private _labelNames() As String

@@ -11,7 +11,6 @@ Partial Friend NotInheritable Class ChartForm4
     Public WithEvents _stopButton As Button
     Public WithEvents _browseButton As Button
     Public WithEvents _iconImageList As ImageList
-    Public WithEvents _statusLabel As Label
     Public WithEvents _printDialog As PrintDialog
     Public WithEvents _colorDialog As ColorDialog
     Public WithEvents _refreshTimer As Timer
@@ -27,7 +26,6 @@ Partial Friend NotInheritable Class ChartForm4
     Public WithEvents _paletteGroupBox As GroupBox
     Public WithEvents _captionLabel As Label
     Public WithEvents _valueLabel As Label
-    Public WithEvents _applyButton As Button
     Public WithEvents _resetButton As Button
     Public WithEvents _notesRichTextBox As RichTextBox
     Public WithEvents _descriptionLabel As Label

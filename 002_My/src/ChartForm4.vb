@@ -25,16 +25,6 @@ Partial Friend NotInheritable Class ChartForm4
     Friend WithEvents _printMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _toolStripRefreshButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _galleryPanel As System.Windows.Forms.Panel
-    Friend WithEvents _galleryItem1 As NGalleryItem
-    Friend WithEvents _galleryItem2 As NGalleryItem
-    Friend WithEvents _galleryItem3 As NGalleryItem
-    Friend WithEvents _galleryItem4 As NGalleryItem
-    Friend WithEvents _galleryItem5 As NGalleryItem
-    Friend WithEvents _galleryItem6 As NGalleryItem
-    Friend WithEvents _galleryItem7 As NGalleryItem
-    Friend WithEvents _galleryItem8 As NGalleryItem
-    Friend WithEvents _galleryItem9 As NGalleryItem
-    Friend WithEvents _galleryItem10 As NGalleryItem
     Friend WithEvents GalleryItem1 As NGalleryItem
     Friend WithEvents GalleryItem2 As NGalleryItem
     Friend WithEvents GalleryItem3 As NGalleryItem
@@ -73,8 +63,7 @@ Partial Friend NotInheritable Class ChartForm4
     Friend WithEvents IconList As System.Windows.Forms.ImageList
     Friend WithEvents PreviewBox As System.Windows.Forms.PictureBox
     ''' <summary>
-    ''' VB identifiers ignore case, and this name differs from _statusLabel only by the underscore.
-    ''' A new field named statusLabel would clash with this one.
+    ''' VB identifiers ignore case, so a new field named statusLabel would clash with this one.
     ''' </summary>
     Friend WithEvents StatusLabel As System.Windows.Forms.Label
     Friend WithEvents ThumbnailBox As System.Windows.Forms.PictureBox

@@ -29,7 +29,6 @@ Partial Public NotInheritable Class MainForm3
     Private WithEvents _browseButton As System.Windows.Forms.Button
     Private WithEvents _pathBox As System.Windows.Forms.TextBox
     Private WithEvents _pathPanel As System.Windows.Forms.Panel
-    Private WithEvents _refreshButton As System.Windows.Forms.Button
     Private WithEvents _statusLabel As System.Windows.Forms.Label
     Private WithEvents _panelSplitter As System.Windows.Forms.Splitter
     Private WithEvents _actionPanel As System.Windows.Forms.Panel
@@ -50,19 +49,14 @@ Partial Public NotInheritable Class MainForm3
     Private WithEvents _overwriteCheck As System.Windows.Forms.CheckBox
     Private WithEvents _sizeLabel As System.Windows.Forms.Label
     Private WithEvents _dateLabel As System.Windows.Forms.Label
-    Private WithEvents _exportButton As System.Windows.Forms.Button
-    Private WithEvents _importButton As System.Windows.Forms.Button
     Private WithEvents _formatLabel As System.Windows.Forms.Label
     Private WithEvents _formatCombo As System.Windows.Forms.ComboBox
-    Private WithEvents _saveButton As System.Windows.Forms.Button
     Public WithEvents _loadButton As System.Windows.Forms.Button
-    Private WithEvents _resetButton As System.Windows.Forms.Button
     Private WithEvents _openProjectDialog As System.Windows.Forms.OpenFileDialog
     Private WithEvents _saveProjectDialog As System.Windows.Forms.SaveFileDialog
     Private WithEvents _openImageDialog As System.Windows.Forms.OpenFileDialog
     Private WithEvents _openFolderDialog As System.Windows.Forms.OpenFileDialog
     Private WithEvents _previewButton As System.Windows.Forms.Button
-    Private WithEvents _closeButton As System.Windows.Forms.Button
     Private WithEvents _toolPanel As System.Windows.Forms.Panel
     Private WithEvents _bottomPanel As System.Windows.Forms.Panel
     Private WithEvents _sidePanel As System.Windows.Forms.Panel

@@ -25,36 +25,24 @@ Partial Friend NotInheritable Class MainForm7
     Public FontDialog As System.Windows.Forms.FontDialog
     Public ColorDialog As System.Windows.Forms.ColorDialog
     Public PrintDialog As System.Windows.Forms.PrintDialog
-    Friend WithEvents _mainContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _openMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _saveMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _printMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _exitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _resultsGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _itemsListBox As System.Windows.Forms.ListBox
     Friend WithEvents _itemsCaptionLabel As System.Windows.Forms.Label
-    Friend WithEvents _pathTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _pathLabel As System.Windows.Forms.Label
     Friend WithEvents _ascendingRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents _descendingRadioButton As System.Windows.Forms.RadioButton
-    Friend WithEvents _resetButton As System.Windows.Forms.Button
     Friend WithEvents _sortOrderLabel As System.Windows.Forms.Label
     Friend WithEvents _sortGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _sortFieldComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _filterGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _filterMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _optionsGroupBox As System.Windows.Forms.GroupBox
-    Friend WithEvents _applyButton As System.Windows.Forms.Button
     Friend WithEvents _minValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _maxValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _rangeSetButton As System.Windows.Forms.Button
-    Friend WithEvents _notesTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _addButton As System.Windows.Forms.Button
     Friend WithEvents _removeButton As System.Windows.Forms.Button
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
-    Friend WithEvents _gridContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _copyMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _pasteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _refreshButton As System.Windows.Forms.Button
     Friend WithEvents _countNumericUpDown As System.Windows.Forms.NumericUpDown
     Friend WithEvents _titleTextBox As System.Windows.Forms.TextBox
@@ -68,8 +56,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _previewPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents _previewButton As System.Windows.Forms.Button
     Friend WithEvents _previewLabel As System.Windows.Forms.Label
-    Friend WithEvents _submitButton As System.Windows.Forms.Button
-    Friend WithEvents _closeButton As System.Windows.Forms.Button
     Friend WithEvents _mainTabControl As System.Windows.Forms.TabControl
     Friend WithEvents _dataTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _dataGridView As System.Windows.Forms.DataGridView
@@ -85,7 +71,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _settingsDataGridView As System.Windows.Forms.DataGridView
     Friend WithEvents _leftPanel As System.Windows.Forms.Panel
     Friend WithEvents _rightPanel As System.Windows.Forms.Panel
-    Friend WithEvents _defaultsButton As System.Windows.Forms.Button
     Friend WithEvents _accountGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _userTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _roleComboBox As System.Windows.Forms.ComboBox
@@ -118,7 +103,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _skipButton As System.Windows.Forms.Button
     Friend WithEvents _yesRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents _noRadioButton As System.Windows.Forms.RadioButton
-    Friend WithEvents _footerLabel As System.Windows.Forms.Label
     Friend WithEvents KeyColumn As DataGridViewTextBoxColumn
     Friend WithEvents ValueColumn As DataGridViewTextBoxColumn
     Friend WithEvents _keysDataGridView As System.Windows.Forms.DataGridView
@@ -128,7 +112,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _keyValueLabel As System.Windows.Forms.Label
     Friend WithEvents _keyValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _noteLabel As System.Windows.Forms.Label
-    Friend WithEvents _hintLabel As System.Windows.Forms.Label
     Friend WithEvents _hintTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _remarkTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _saveKeysButton As System.Windows.Forms.Button
@@ -141,7 +124,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _refreshToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _helpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _aboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _helpButton As System.Windows.Forms.Button
     Friend WithEvents _aboutButton As System.Windows.Forms.Button
 
 #Region "Variables"

@@ -5,8 +5,6 @@ Partial Friend NotInheritable Class MainForm9
 
 #Region "New Format 10.5"
 
-    Private AbortRequested As Boolean   ' MsgBox selection
-
     Private Sub LoadReport()
 
         Dim sourceTable As DataTable

@@ -3,8 +3,6 @@ Partial Friend NotInheritable Class MainForm9
 
     Friend WithEvents DetailChart As Gigasoft.ProEssentials.Pego
 
-    Private AutoRefreshed As Boolean
-
 
     ''' <summary>
     ''' Checks the two chosen columns, reads one labelled point per row, may load percentage shares,

@@ -44,7 +44,6 @@ Partial Friend NotInheritable Class MainForm9
     ''' to a field moves its handlers to that object, and setting it to Nothing detaches them.
     ''' Friend makes the controls reachable from any code in the same assembly.
     ''' </summary>
-    Friend WithEvents _optionsGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _inputTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
     Friend WithEvents _firstButton As System.Windows.Forms.Button
@@ -60,11 +59,6 @@ Partial Friend NotInheritable Class MainForm9
     Friend WithEvents _imageList As System.Windows.Forms.ImageList
     Friend WithEvents _printDialog As System.Windows.Forms.PrintDialog
     Friend WithEvents _colorDialog As System.Windows.Forms.ColorDialog
-    ''' <summary>
-    ''' A Windows Forms timer raises Tick on the UI thread, so its handler can touch controls
-    ''' directly. A long handler freezes the window.
-    ''' </summary>
-    Friend WithEvents _refreshTimer As System.Windows.Forms.Timer
     Friend WithEvents _firstComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _openFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents _saveFileDialog As System.Windows.Forms.SaveFileDialog

@@ -6,7 +6,7 @@ Imports System.IO
 ''' Builds a text export of the rows stored for the current label, wrapped in a fixed template, and
 ''' opens the written file.
 ''' </summary>
-Module ReportExporter2
+Partial Module ReportExporter2
 
 
 #Region "DESCR_TEXTO"

@@ -687,8 +687,4 @@ Partial Module ReportExporter2
 
     End Sub
 
-    Private Function ApplyStringFunction(ByVal value As Object) As Object
-        Return NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {value}, Nothing, Nothing, New Boolean() {True})
-    End Function
-
 End Module
