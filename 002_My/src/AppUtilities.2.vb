@@ -162,11 +162,10 @@ Partial Module AppUtilities
         Dim languagePrefix As String = "/Language_"
         Dim op As String = System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\GALLEFEN 10\VocFAO.xml"
 
-        ' End stops the whole process here, before any text is loaded.
+        ' Without the language file Messages is left as it was, and the program goes on.
         If System.IO.File.Exists(op) = False Then
             MsgBox("Language file " & op & " does not exist." & vbNewLine &
             "Never mind, you could still use GALLEFEN.")
-            End
         Else
             ' Language_temp.xml is looked for only after this call, and it is deleted once it has
             ' been read.

@@ -33,7 +33,9 @@ Partial Module AppUtilities
     Public PrimaryCode As Short
     Public SecondaryCode As Short
     Public IsInitialized As Boolean
-    Public Messages() As String
+    ' The texts come from the language file. Until LoadLocalizedTexts has read it, every text
+    ' up to the highest number the forms read (2427) is empty rather than missing.
+    Public Messages() As String = Enumerable.Repeat(String.Empty, 2428).ToArray()
     Public StatusText As String
     Public FileTypeCode As Short
     Public ColumnMode As Short

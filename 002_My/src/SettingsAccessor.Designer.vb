@@ -1,3 +1,4 @@
+Namespace My
 <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
 Friend Module SettingsAccessor
@@ -9,3 +10,4 @@ Friend Module SettingsAccessor
         End Get
     End Property
 End Module
+End Namespace
