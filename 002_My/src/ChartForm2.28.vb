@@ -482,8 +482,8 @@ Partial Friend NotInheritable Class ChartForm2
     ''' </summary>
     Private Sub ShowRegistrationDialog(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
-        AppServices.Forms.MethodDialog.Text = EnvironmentProbe.GetString(-354136880)
-        AppServices.Forms.MethodDialog.ShowDialog()
+        AppServices.Forms.frmSelect.Text = EnvironmentProbe.GetString(-354136880)
+        AppServices.Forms.frmSelect.ShowDialog()
         If AppUtilities.LastErrorCode = 3 Then
             AppUtilities.LastErrorCode = 0
 

@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.VersionLabel = New System.Windows.Forms.Label()
         Me.IconPicture = New System.Windows.Forms.PictureBox()
         Me.LogoPicture = New System.Windows.Forms.PictureBox()
-        Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.ViewTitle = New System.Windows.Forms.Label()
         Me.SubtitleLabel = New System.Windows.Forms.Label()
         Me.CaptionLabel = New System.Windows.Forms.Label()
         Me.HintLabel = New System.Windows.Forms.Label()
@@ -116,8 +116,73 @@ Partial Friend NotInheritable Class ChartForm2
         Me.InsertSplitButton = New System.Windows.Forms.ToolStripSplitButton()
         Me.AlignMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StyleMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripTextBox1 = New System.Windows.Forms.ToolStripTextBox()
+        Me.SearchTextBox = New System.Windows.Forms.ToolStripTextBox()
         Me.FooterLabel = New System.Windows.Forms.Label()
+        Me.ActionButton = New System.Windows.Forms.Button()
+        Me.Button20 = New System.Windows.Forms.Button()
+        Me.ChartGeneratorButton = New System.Windows.Forms.Button()
+        Me.DataDialogButton = New System.Windows.Forms.Button()
+        Me.ExportMatrixButton = New System.Windows.Forms.Button()
+        Me.FilteredTextsButton = New System.Windows.Forms.Button()
+        Me.hue = New System.Windows.Forms.Button()
+        Me.LanguageAnalysisButton = New System.Windows.Forms.Button()
+        Me.LanguageButton = New System.Windows.Forms.Button()
+        Me.LemmaButton = New System.Windows.Forms.Button()
+        Me.PrintButton = New System.Windows.Forms.Button()
+        Me.ProfileButton = New System.Windows.Forms.Button()
+        Me.ReportButton = New System.Windows.Forms.Button()
+        Me.RunButton = New System.Windows.Forms.Button()
+        Me.SearchButton = New System.Windows.Forms.Button()
+        Me.SelectButton = New System.Windows.Forms.Button()
+        Me.StepButton = New System.Windows.Forms.Button()
+        Me.StopButton = New System.Windows.Forms.Button()
+        Me.TableButton = New System.Windows.Forms.Button()
+        Me.ToolCommandButton = New System.Windows.Forms.Button()
+        Me.ViewButton = New System.Windows.Forms.Button()
+        Me.AnalysisCombo = New System.Windows.Forms.ComboBox()
+        Me.AnalysisUnitCombo = New System.Windows.Forms.ComboBox()
+        Me.AxisYCombo = New System.Windows.Forms.ComboBox()
+        Me.cboSelection = New System.Windows.Forms.ComboBox()
+        Me.ComboBox9 = New System.Windows.Forms.ComboBox()
+        Me.CommandComboBox = New System.Windows.Forms.ComboBox()
+        Me.DefaultComboBox = New System.Windows.Forms.ComboBox()
+        Me.ExportCombo = New System.Windows.Forms.ComboBox()
+        Me.FilterCombo1 = New System.Windows.Forms.ComboBox()
+        Me.FilterCombo2 = New System.Windows.Forms.ComboBox()
+        Me.GroupCombo = New System.Windows.Forms.ComboBox()
+        Me.LevelComboBox = New System.Windows.Forms.ComboBox()
+        Me.OutputComboBox = New System.Windows.Forms.ComboBox()
+        Me.ReferenceTypeComboBox = New System.Windows.Forms.ComboBox()
+        Me.ViewComboBox = New System.Windows.Forms.ComboBox()
+        Me.ViewModeComboBox = New System.Windows.Forms.ComboBox()
+        Me.YComboBox = New System.Windows.Forms.ComboBox()
+        Me.LimitBox = New System.Windows.Forms.TextBox()
+        Me.TextBox2 = New System.Windows.Forms.TextBox()
+        Me.txtOutVr_Al = New System.Windows.Forms.TextBox()
+        Me.VariableBox = New System.Windows.Forms.TextBox()
+        Me.ChartViewRadio = New System.Windows.Forms.RadioButton()
+        Me.DocumentsRadio = New System.Windows.Forms.RadioButton()
+        Me.TableViewRadio = New System.Windows.Forms.RadioButton()
+        Me.UnitRadio = New System.Windows.Forms.RadioButton()
+        Me.VariablesRadio = New System.Windows.Forms.RadioButton()
+        Me.CagesCheckBox = New System.Windows.Forms.CheckBox()
+        Me.ColumnNamesCheckBox = New System.Windows.Forms.CheckBox()
+        Me.OptionCheckBox = New System.Windows.Forms.CheckBox()
+        Me.InfoLabel = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.NotesLabel = New System.Windows.Forms.Label()
+        Me.WaitLabel = New System.Windows.Forms.Label()
+        Me.InfoPanel = New System.Windows.Forms.Panel()
+        Me.MainPanel = New System.Windows.Forms.Panel()
+        Me.OptionsPanel = New System.Windows.Forms.Panel()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.Panel3 = New System.Windows.Forms.Panel()
+        Me.pnlParameters = New System.Windows.Forms.Panel()
+        Me.ResultsPanel = New System.Windows.Forms.Panel()
+        Me.WaitPanel = New System.Windows.Forms.Panel()
+        Me.TabPage37 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.MainContextMenu.SuspendLayout()
@@ -501,7 +566,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.GalleryPanel.Cursor = System.Windows.Forms.Cursors.Hand
         Me.GalleryPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GalleryPanel.ItemLayout = Nevron.UI.WinForm.Controls.GalleryPanelLayout.SingleColumn
-        Me.GalleryPanel.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.StyleGalleryItem, Me.SizeGalleryItem, Me.ColorGalleryItem, Me.RecentGalleryItem, Me.DefaultGalleryItem, Me.FontGalleryItem, Me.SpacingGalleryItem, Me.LayoutGalleryItem, Me.ShadingGalleryItem, Me.AlignGalleryItem, Me.BorderGalleryItem, Me.PreviewGalleryItem, Me.EffectGalleryItem, Me.ThemeGalleryItem, Me.TemplateGalleryItem})
+        Me.GalleryPanel.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.StyleGalleryItem, Me.SizeGalleryItem, Me.ColorGalleryItem, Me.RecentGalleryItem, Me.DefaultGalleryItem, Me.FontGalleryItem, Me.SpacingGalleryItem, Me.LayoutGalleryItem, Me.ShadingGalleryItem, Me.AlignGalleryItem, Me.BorderGalleryItem, Me.PreviewGalleryItem, Me.EffectGalleryItem, Me.ThemeGalleryItem, Me.TemplateGalleryItem, Me.TabPage37})
         Me.GalleryPanel.ItemSize = New Nevron.GraphicsCore.NSize(90.0!, 90.0!)
         Me.GalleryPanel.Location = New System.Drawing.Point(0, 0)
         Me.GalleryPanel.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
@@ -1195,7 +1260,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.OptionsGroup.Controls.Add(Me.VersionLabel)
         Me.OptionsGroup.Controls.Add(Me.IconPicture)
         Me.OptionsGroup.Controls.Add(Me.LogoPicture)
-        Me.OptionsGroup.Controls.Add(Me.TitleLabel)
+        Me.OptionsGroup.Controls.Add(Me.ViewTitle)
         Me.OptionsGroup.Controls.Add(Me.SubtitleLabel)
         Me.OptionsGroup.Controls.Add(Me.CaptionLabel)
         Me.OptionsGroup.Controls.Add(Me.HintLabel)
@@ -1243,20 +1308,20 @@ Partial Friend NotInheritable Class ChartForm2
         Me.LogoPicture.TabIndex = 88
         Me.LogoPicture.TabStop = False
         '
-        'TitleLabel
+        'ViewTitle
         '
-        Me.TitleLabel.BackColor = System.Drawing.Color.Transparent
-        Me.TitleLabel.Cursor = System.Windows.Forms.Cursors.Default
-        Me.TitleLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TitleLabel.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.TitleLabel.Location = New System.Drawing.Point(420, 76)
-        Me.TitleLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.TitleLabel.Name = "TitleLabel"
-        Me.TitleLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.TitleLabel.Size = New System.Drawing.Size(215, 21)
-        Me.TitleLabel.TabIndex = 93
-        Me.TitleLabel.Text = "Maintain Current Language"
-        Me.TitleLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ViewTitle.BackColor = System.Drawing.Color.Transparent
+        Me.ViewTitle.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ViewTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ViewTitle.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.ViewTitle.Location = New System.Drawing.Point(420, 76)
+        Me.ViewTitle.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.ViewTitle.Name = "ViewTitle"
+        Me.ViewTitle.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.ViewTitle.Size = New System.Drawing.Size(215, 21)
+        Me.ViewTitle.TabIndex = 93
+        Me.ViewTitle.Text = "Maintain Current Language"
+        Me.ViewTitle.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'SubtitleLabel
         '
@@ -1346,7 +1411,7 @@ Partial Friend NotInheritable Class ChartForm2
         '
         Me.MainToolStrip.BackColor = System.Drawing.Color.White
         Me.MainToolStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BoldButton, Me.RefreshButton, Me.InsertSplitButton, Me.ToolStripTextBox1})
+        Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BoldButton, Me.RefreshButton, Me.InsertSplitButton, Me.SearchTextBox})
         Me.MainToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.MainToolStrip.Name = "MainToolStrip"
         Me.MainToolStrip.Size = New System.Drawing.Size(1604, 63)
@@ -1392,15 +1457,15 @@ Partial Friend NotInheritable Class ChartForm2
         Me.StyleMenuItem.Size = New System.Drawing.Size(142, 26)
         Me.StyleMenuItem.Text = "Send it"
         '
-        'ToolStripTextBox1
+        'SearchTextBox
         '
-        Me.ToolStripTextBox1.BackColor = System.Drawing.Color.White
-        Me.ToolStripTextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.ToolStripTextBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Bold)
-        Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
-        Me.ToolStripTextBox1.ReadOnly = True
-        Me.ToolStripTextBox1.Size = New System.Drawing.Size(1350, 63)
-        Me.ToolStripTextBox1.Text = "Pro2TextBoxRichText1"
+        Me.SearchTextBox.BackColor = System.Drawing.Color.White
+        Me.SearchTextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.SearchTextBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.2!, System.Drawing.FontStyle.Bold)
+        Me.SearchTextBox.Name = "SearchTextBox"
+        Me.SearchTextBox.ReadOnly = True
+        Me.SearchTextBox.Size = New System.Drawing.Size(1350, 63)
+        Me.SearchTextBox.Text = "Pro2TextBoxRichText1"
         '
         'FooterLabel
         '
@@ -1412,6 +1477,518 @@ Partial Friend NotInheritable Class ChartForm2
         Me.FooterLabel.TabIndex = 126
         Me.FooterLabel.Text = ""
         Me.FooterLabel.Visible = False
+        '
+        'ActionButton
+        '
+        Me.ActionButton.Location = New System.Drawing.Point(1245, 68)
+        Me.ActionButton.Name = "ActionButton"
+        Me.ActionButton.Size = New System.Drawing.Size(112, 22)
+        Me.ActionButton.TabIndex = 128
+        Me.ActionButton.Text = "ActionButton"
+        Me.ActionButton.UseVisualStyleBackColor = True
+        '
+        'Button20
+        '
+        Me.Button20.Location = New System.Drawing.Point(1245, 94)
+        Me.Button20.Name = "Button20"
+        Me.Button20.Size = New System.Drawing.Size(112, 22)
+        Me.Button20.TabIndex = 129
+        Me.Button20.Text = ""
+        Me.Button20.UseVisualStyleBackColor = True
+        '
+        'ChartGeneratorButton
+        '
+        Me.ChartGeneratorButton.Location = New System.Drawing.Point(1245, 120)
+        Me.ChartGeneratorButton.Name = "ChartGeneratorButton"
+        Me.ChartGeneratorButton.Size = New System.Drawing.Size(112, 22)
+        Me.ChartGeneratorButton.TabIndex = 130
+        Me.ChartGeneratorButton.Text = "ChartGeneratorButton"
+        Me.ChartGeneratorButton.UseVisualStyleBackColor = True
+        '
+        'DataDialogButton
+        '
+        Me.DataDialogButton.Location = New System.Drawing.Point(1245, 146)
+        Me.DataDialogButton.Name = "DataDialogButton"
+        Me.DataDialogButton.Size = New System.Drawing.Size(112, 22)
+        Me.DataDialogButton.TabIndex = 131
+        Me.DataDialogButton.Text = "DataDialogButton"
+        Me.DataDialogButton.UseVisualStyleBackColor = True
+        '
+        'ExportMatrixButton
+        '
+        Me.ExportMatrixButton.Location = New System.Drawing.Point(1245, 172)
+        Me.ExportMatrixButton.Name = "ExportMatrixButton"
+        Me.ExportMatrixButton.Size = New System.Drawing.Size(112, 22)
+        Me.ExportMatrixButton.TabIndex = 132
+        Me.ExportMatrixButton.Text = "ExportMatrixButton"
+        Me.ExportMatrixButton.UseVisualStyleBackColor = True
+        '
+        'FilteredTextsButton
+        '
+        Me.FilteredTextsButton.Location = New System.Drawing.Point(1245, 198)
+        Me.FilteredTextsButton.Name = "FilteredTextsButton"
+        Me.FilteredTextsButton.Size = New System.Drawing.Size(112, 22)
+        Me.FilteredTextsButton.TabIndex = 133
+        Me.FilteredTextsButton.Text = ""
+        Me.FilteredTextsButton.UseVisualStyleBackColor = True
+        '
+        'hue
+        '
+        Me.hue.Location = New System.Drawing.Point(1245, 224)
+        Me.hue.Name = "hue"
+        Me.hue.Size = New System.Drawing.Size(112, 22)
+        Me.hue.TabIndex = 134
+        Me.hue.Text = "hue"
+        Me.hue.UseVisualStyleBackColor = True
+        '
+        'LanguageAnalysisButton
+        '
+        Me.LanguageAnalysisButton.Location = New System.Drawing.Point(1245, 250)
+        Me.LanguageAnalysisButton.Name = "LanguageAnalysisButton"
+        Me.LanguageAnalysisButton.Size = New System.Drawing.Size(112, 22)
+        Me.LanguageAnalysisButton.TabIndex = 135
+        Me.LanguageAnalysisButton.Text = "LanguageAnalysisButton"
+        Me.LanguageAnalysisButton.UseVisualStyleBackColor = True
+        '
+        'LanguageButton
+        '
+        Me.LanguageButton.Location = New System.Drawing.Point(1245, 328)
+        Me.LanguageButton.Name = "LanguageButton"
+        Me.LanguageButton.Size = New System.Drawing.Size(112, 22)
+        Me.LanguageButton.TabIndex = 136
+        Me.LanguageButton.Text = "LanguageButton"
+        Me.LanguageButton.UseVisualStyleBackColor = True
+        '
+        'LemmaButton
+        '
+        Me.LemmaButton.Location = New System.Drawing.Point(1245, 354)
+        Me.LemmaButton.Name = "LemmaButton"
+        Me.LemmaButton.Size = New System.Drawing.Size(112, 22)
+        Me.LemmaButton.TabIndex = 137
+        Me.LemmaButton.Text = ""
+        Me.LemmaButton.UseVisualStyleBackColor = True
+        '
+        'PrintButton
+        '
+        Me.PrintButton.Location = New System.Drawing.Point(1245, 380)
+        Me.PrintButton.Name = "PrintButton"
+        Me.PrintButton.Size = New System.Drawing.Size(112, 22)
+        Me.PrintButton.TabIndex = 138
+        Me.PrintButton.Text = "PrintButton"
+        Me.PrintButton.UseVisualStyleBackColor = True
+        '
+        'ProfileButton
+        '
+        Me.ProfileButton.Location = New System.Drawing.Point(1245, 406)
+        Me.ProfileButton.Name = "ProfileButton"
+        Me.ProfileButton.Size = New System.Drawing.Size(112, 22)
+        Me.ProfileButton.TabIndex = 139
+        Me.ProfileButton.Text = ""
+        Me.ProfileButton.UseVisualStyleBackColor = True
+        '
+        'ReportButton
+        '
+        Me.ReportButton.Location = New System.Drawing.Point(1245, 432)
+        Me.ReportButton.Name = "ReportButton"
+        Me.ReportButton.Size = New System.Drawing.Size(112, 22)
+        Me.ReportButton.TabIndex = 140
+        Me.ReportButton.Text = "ReportButton"
+        Me.ReportButton.UseVisualStyleBackColor = True
+        '
+        'RunButton
+        '
+        Me.RunButton.Location = New System.Drawing.Point(1245, 458)
+        Me.RunButton.Name = "RunButton"
+        Me.RunButton.Size = New System.Drawing.Size(112, 22)
+        Me.RunButton.TabIndex = 141
+        Me.RunButton.Text = "RunButton"
+        Me.RunButton.UseVisualStyleBackColor = True
+        '
+        'SearchButton
+        '
+        Me.SearchButton.Location = New System.Drawing.Point(1245, 484)
+        Me.SearchButton.Name = "SearchButton"
+        Me.SearchButton.Size = New System.Drawing.Size(112, 22)
+        Me.SearchButton.TabIndex = 142
+        Me.SearchButton.Text = ""
+        Me.SearchButton.UseVisualStyleBackColor = True
+        '
+        'SelectButton
+        '
+        Me.SelectButton.Location = New System.Drawing.Point(1245, 510)
+        Me.SelectButton.Name = "SelectButton"
+        Me.SelectButton.Size = New System.Drawing.Size(112, 22)
+        Me.SelectButton.TabIndex = 143
+        Me.SelectButton.Text = "SelectButton"
+        Me.SelectButton.UseVisualStyleBackColor = True
+        '
+        'StepButton
+        '
+        Me.StepButton.Location = New System.Drawing.Point(1245, 536)
+        Me.StepButton.Name = "StepButton"
+        Me.StepButton.Size = New System.Drawing.Size(112, 22)
+        Me.StepButton.TabIndex = 144
+        Me.StepButton.Text = ""
+        Me.StepButton.UseVisualStyleBackColor = True
+        '
+        'StopButton
+        '
+        Me.StopButton.Location = New System.Drawing.Point(1245, 562)
+        Me.StopButton.Name = "StopButton"
+        Me.StopButton.Size = New System.Drawing.Size(112, 22)
+        Me.StopButton.TabIndex = 145
+        Me.StopButton.Text = "StopButton"
+        Me.StopButton.UseVisualStyleBackColor = True
+        '
+        'TableButton
+        '
+        Me.TableButton.Location = New System.Drawing.Point(1245, 588)
+        Me.TableButton.Name = "TableButton"
+        Me.TableButton.Size = New System.Drawing.Size(112, 22)
+        Me.TableButton.TabIndex = 146
+        Me.TableButton.Text = "TableButton"
+        Me.TableButton.UseVisualStyleBackColor = True
+        '
+        'ToolCommandButton
+        '
+        Me.ToolCommandButton.Location = New System.Drawing.Point(1245, 614)
+        Me.ToolCommandButton.Name = "ToolCommandButton"
+        Me.ToolCommandButton.Size = New System.Drawing.Size(112, 22)
+        Me.ToolCommandButton.TabIndex = 147
+        Me.ToolCommandButton.Text = ""
+        Me.ToolCommandButton.UseVisualStyleBackColor = True
+        '
+        'ViewButton
+        '
+        Me.ViewButton.Location = New System.Drawing.Point(1245, 640)
+        Me.ViewButton.Name = "ViewButton"
+        Me.ViewButton.Size = New System.Drawing.Size(112, 22)
+        Me.ViewButton.TabIndex = 148
+        Me.ViewButton.Text = "ViewButton"
+        Me.ViewButton.UseVisualStyleBackColor = True
+        '
+        'AnalysisCombo
+        '
+        Me.AnalysisCombo.Location = New System.Drawing.Point(1245, 666)
+        Me.AnalysisCombo.Name = "AnalysisCombo"
+        Me.AnalysisCombo.Size = New System.Drawing.Size(112, 22)
+        Me.AnalysisCombo.TabIndex = 149
+        '
+        'AnalysisUnitCombo
+        '
+        Me.AnalysisUnitCombo.Location = New System.Drawing.Point(1365, 68)
+        Me.AnalysisUnitCombo.Name = "AnalysisUnitCombo"
+        Me.AnalysisUnitCombo.Size = New System.Drawing.Size(112, 22)
+        Me.AnalysisUnitCombo.TabIndex = 150
+        '
+        'AxisYCombo
+        '
+        Me.AxisYCombo.Location = New System.Drawing.Point(1365, 94)
+        Me.AxisYCombo.Name = "AxisYCombo"
+        Me.AxisYCombo.Size = New System.Drawing.Size(112, 22)
+        Me.AxisYCombo.TabIndex = 151
+        '
+        'cboSelection
+        '
+        Me.cboSelection.Location = New System.Drawing.Point(1365, 120)
+        Me.cboSelection.Name = "cboSelection"
+        Me.cboSelection.Size = New System.Drawing.Size(112, 22)
+        Me.cboSelection.TabIndex = 152
+        '
+        'ComboBox9
+        '
+        Me.ComboBox9.Location = New System.Drawing.Point(1365, 146)
+        Me.ComboBox9.Name = "ComboBox9"
+        Me.ComboBox9.Size = New System.Drawing.Size(112, 22)
+        Me.ComboBox9.TabIndex = 153
+        '
+        'CommandComboBox
+        '
+        Me.CommandComboBox.Location = New System.Drawing.Point(1365, 172)
+        Me.CommandComboBox.Name = "CommandComboBox"
+        Me.CommandComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.CommandComboBox.TabIndex = 154
+        '
+        'DefaultComboBox
+        '
+        Me.DefaultComboBox.Location = New System.Drawing.Point(1365, 198)
+        Me.DefaultComboBox.Name = "DefaultComboBox"
+        Me.DefaultComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.DefaultComboBox.TabIndex = 155
+        '
+        'ExportCombo
+        '
+        Me.ExportCombo.Location = New System.Drawing.Point(1365, 224)
+        Me.ExportCombo.Name = "ExportCombo"
+        Me.ExportCombo.Size = New System.Drawing.Size(112, 22)
+        Me.ExportCombo.TabIndex = 156
+        '
+        'FilterCombo1
+        '
+        Me.FilterCombo1.Location = New System.Drawing.Point(1365, 250)
+        Me.FilterCombo1.Name = "FilterCombo1"
+        Me.FilterCombo1.Size = New System.Drawing.Size(112, 22)
+        Me.FilterCombo1.TabIndex = 157
+        '
+        'FilterCombo2
+        '
+        Me.FilterCombo2.Location = New System.Drawing.Point(1365, 276)
+        Me.FilterCombo2.Name = "FilterCombo2"
+        Me.FilterCombo2.Size = New System.Drawing.Size(112, 22)
+        Me.FilterCombo2.TabIndex = 158
+        '
+        'GroupCombo
+        '
+        Me.GroupCombo.Location = New System.Drawing.Point(1365, 302)
+        Me.GroupCombo.Name = "GroupCombo"
+        Me.GroupCombo.Size = New System.Drawing.Size(112, 22)
+        Me.GroupCombo.TabIndex = 159
+        '
+        'LevelComboBox
+        '
+        Me.LevelComboBox.Location = New System.Drawing.Point(1365, 328)
+        Me.LevelComboBox.Name = "LevelComboBox"
+        Me.LevelComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.LevelComboBox.TabIndex = 160
+        '
+        'OutputComboBox
+        '
+        Me.OutputComboBox.Location = New System.Drawing.Point(1365, 354)
+        Me.OutputComboBox.Name = "OutputComboBox"
+        Me.OutputComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.OutputComboBox.TabIndex = 161
+        '
+        'ReferenceTypeComboBox
+        '
+        Me.ReferenceTypeComboBox.Location = New System.Drawing.Point(1365, 380)
+        Me.ReferenceTypeComboBox.Name = "ReferenceTypeComboBox"
+        Me.ReferenceTypeComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.ReferenceTypeComboBox.TabIndex = 162
+        '
+        'ViewComboBox
+        '
+        Me.ViewComboBox.Location = New System.Drawing.Point(1365, 406)
+        Me.ViewComboBox.Name = "ViewComboBox"
+        Me.ViewComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.ViewComboBox.TabIndex = 163
+        '
+        'ViewModeComboBox
+        '
+        Me.ViewModeComboBox.Location = New System.Drawing.Point(1365, 432)
+        Me.ViewModeComboBox.Name = "ViewModeComboBox"
+        Me.ViewModeComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.ViewModeComboBox.TabIndex = 164
+        '
+        'YComboBox
+        '
+        Me.YComboBox.Location = New System.Drawing.Point(1365, 458)
+        Me.YComboBox.Name = "YComboBox"
+        Me.YComboBox.Size = New System.Drawing.Size(112, 22)
+        Me.YComboBox.TabIndex = 165
+        '
+        'LimitBox
+        '
+        Me.LimitBox.Location = New System.Drawing.Point(1365, 484)
+        Me.LimitBox.Name = "LimitBox"
+        Me.LimitBox.Size = New System.Drawing.Size(112, 22)
+        Me.LimitBox.TabIndex = 166
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(1365, 510)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(112, 22)
+        Me.TextBox2.TabIndex = 167
+        '
+        'txtOutVr_Al
+        '
+        Me.txtOutVr_Al.Location = New System.Drawing.Point(1365, 536)
+        Me.txtOutVr_Al.Name = "txtOutVr_Al"
+        Me.txtOutVr_Al.Size = New System.Drawing.Size(112, 22)
+        Me.txtOutVr_Al.TabIndex = 168
+        '
+        'VariableBox
+        '
+        Me.VariableBox.Location = New System.Drawing.Point(1365, 562)
+        Me.VariableBox.Name = "VariableBox"
+        Me.VariableBox.Size = New System.Drawing.Size(112, 22)
+        Me.VariableBox.TabIndex = 169
+        '
+        'ChartViewRadio
+        '
+        Me.ChartViewRadio.Location = New System.Drawing.Point(1365, 588)
+        Me.ChartViewRadio.Name = "ChartViewRadio"
+        Me.ChartViewRadio.Size = New System.Drawing.Size(112, 22)
+        Me.ChartViewRadio.TabIndex = 170
+        Me.ChartViewRadio.Text = "ChartViewRadio"
+        '
+        'DocumentsRadio
+        '
+        Me.DocumentsRadio.Location = New System.Drawing.Point(1365, 614)
+        Me.DocumentsRadio.Name = "DocumentsRadio"
+        Me.DocumentsRadio.Size = New System.Drawing.Size(112, 22)
+        Me.DocumentsRadio.TabIndex = 171
+        Me.DocumentsRadio.Text = ""
+        '
+        'TableViewRadio
+        '
+        Me.TableViewRadio.Location = New System.Drawing.Point(1365, 640)
+        Me.TableViewRadio.Name = "TableViewRadio"
+        Me.TableViewRadio.Size = New System.Drawing.Size(112, 22)
+        Me.TableViewRadio.TabIndex = 172
+        Me.TableViewRadio.Text = "TableViewRadio"
+        '
+        'UnitRadio
+        '
+        Me.UnitRadio.Location = New System.Drawing.Point(1365, 666)
+        Me.UnitRadio.Name = "UnitRadio"
+        Me.UnitRadio.Size = New System.Drawing.Size(112, 22)
+        Me.UnitRadio.TabIndex = 173
+        Me.UnitRadio.Text = ""
+        '
+        'VariablesRadio
+        '
+        Me.VariablesRadio.Location = New System.Drawing.Point(1485, 68)
+        Me.VariablesRadio.Name = "VariablesRadio"
+        Me.VariablesRadio.Size = New System.Drawing.Size(112, 22)
+        Me.VariablesRadio.TabIndex = 174
+        Me.VariablesRadio.Text = "VariablesRadio"
+        '
+        'CagesCheckBox
+        '
+        Me.CagesCheckBox.Location = New System.Drawing.Point(1485, 94)
+        Me.CagesCheckBox.Name = "CagesCheckBox"
+        Me.CagesCheckBox.Size = New System.Drawing.Size(112, 22)
+        Me.CagesCheckBox.TabIndex = 175
+        Me.CagesCheckBox.Text = "CagesCheckBox"
+        '
+        'ColumnNamesCheckBox
+        '
+        Me.ColumnNamesCheckBox.Location = New System.Drawing.Point(1485, 120)
+        Me.ColumnNamesCheckBox.Name = "ColumnNamesCheckBox"
+        Me.ColumnNamesCheckBox.Size = New System.Drawing.Size(112, 22)
+        Me.ColumnNamesCheckBox.TabIndex = 176
+        Me.ColumnNamesCheckBox.Text = "ColumnNamesCheckBox"
+        '
+        'OptionCheckBox
+        '
+        Me.OptionCheckBox.Location = New System.Drawing.Point(1485, 146)
+        Me.OptionCheckBox.Name = "OptionCheckBox"
+        Me.OptionCheckBox.Size = New System.Drawing.Size(112, 22)
+        Me.OptionCheckBox.TabIndex = 177
+        Me.OptionCheckBox.Text = "OptionCheckBox"
+        '
+        'InfoLabel
+        '
+        Me.InfoLabel.Location = New System.Drawing.Point(1485, 172)
+        Me.InfoLabel.Name = "InfoLabel"
+        Me.InfoLabel.Size = New System.Drawing.Size(112, 22)
+        Me.InfoLabel.TabIndex = 178
+        Me.InfoLabel.Text = ""
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(1485, 198)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(112, 22)
+        Me.Label1.TabIndex = 179
+        Me.Label1.Text = ""
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(1485, 224)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(112, 22)
+        Me.Label2.TabIndex = 180
+        Me.Label2.Text = "Label2"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(1485, 250)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(112, 22)
+        Me.Label3.TabIndex = 181
+        Me.Label3.Text = "Label3"
+        '
+        'NotesLabel
+        '
+        Me.NotesLabel.Location = New System.Drawing.Point(1485, 276)
+        Me.NotesLabel.Name = "NotesLabel"
+        Me.NotesLabel.Size = New System.Drawing.Size(112, 22)
+        Me.NotesLabel.TabIndex = 182
+        Me.NotesLabel.Text = ""
+        '
+        'WaitLabel
+        '
+        Me.WaitLabel.Location = New System.Drawing.Point(1485, 302)
+        Me.WaitLabel.Name = "WaitLabel"
+        Me.WaitLabel.Size = New System.Drawing.Size(112, 22)
+        Me.WaitLabel.TabIndex = 183
+        Me.WaitLabel.Text = "WaitLabel"
+        '
+        'InfoPanel
+        '
+        Me.InfoPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.InfoPanel.Location = New System.Drawing.Point(1485, 328)
+        Me.InfoPanel.Name = "InfoPanel"
+        Me.InfoPanel.Size = New System.Drawing.Size(112, 22)
+        Me.InfoPanel.TabIndex = 184
+        '
+        'MainPanel
+        '
+        Me.MainPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.MainPanel.Location = New System.Drawing.Point(1485, 354)
+        Me.MainPanel.Name = "MainPanel"
+        Me.MainPanel.Size = New System.Drawing.Size(112, 22)
+        Me.MainPanel.TabIndex = 185
+        '
+        'OptionsPanel
+        '
+        Me.OptionsPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.OptionsPanel.Location = New System.Drawing.Point(1485, 380)
+        Me.OptionsPanel.Name = "OptionsPanel"
+        Me.OptionsPanel.Size = New System.Drawing.Size(112, 22)
+        Me.OptionsPanel.TabIndex = 186
+        '
+        'Panel2
+        '
+        Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel2.Location = New System.Drawing.Point(1485, 406)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(112, 22)
+        Me.Panel2.TabIndex = 187
+        '
+        'Panel3
+        '
+        Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel3.Location = New System.Drawing.Point(1485, 432)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(112, 22)
+        Me.Panel3.TabIndex = 188
+        '
+        'pnlParameters
+        '
+        Me.pnlParameters.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlParameters.Location = New System.Drawing.Point(1485, 458)
+        Me.pnlParameters.Name = "pnlParameters"
+        Me.pnlParameters.Size = New System.Drawing.Size(112, 22)
+        Me.pnlParameters.TabIndex = 189
+        '
+        'ResultsPanel
+        '
+        Me.ResultsPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.ResultsPanel.Location = New System.Drawing.Point(1485, 484)
+        Me.ResultsPanel.Name = "ResultsPanel"
+        Me.ResultsPanel.Size = New System.Drawing.Size(112, 22)
+        Me.ResultsPanel.TabIndex = 190
+        '
+        'WaitPanel
+        '
+        Me.WaitPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.WaitPanel.Location = New System.Drawing.Point(1485, 510)
+        Me.WaitPanel.Name = "WaitPanel"
+        Me.WaitPanel.Size = New System.Drawing.Size(112, 22)
+        Me.WaitPanel.TabIndex = 191
         '
         'ChartForm2
         '
@@ -1432,6 +2009,70 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Controls.Add(Me.ComboBox2)
         Me.Controls.Add(Me.GroupBox3)
         Me.Controls.Add(Me.ContentPanel)
+        Me.Controls.Add(Me.ActionButton)
+        Me.Controls.Add(Me.Button20)
+        Me.Controls.Add(Me.ChartGeneratorButton)
+        Me.Controls.Add(Me.DataDialogButton)
+        Me.Controls.Add(Me.ExportMatrixButton)
+        Me.Controls.Add(Me.FilteredTextsButton)
+        Me.Controls.Add(Me.hue)
+        Me.Controls.Add(Me.LanguageAnalysisButton)
+        Me.Controls.Add(Me.LanguageButton)
+        Me.Controls.Add(Me.LemmaButton)
+        Me.Controls.Add(Me.PrintButton)
+        Me.Controls.Add(Me.ProfileButton)
+        Me.Controls.Add(Me.ReportButton)
+        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.SearchButton)
+        Me.Controls.Add(Me.SelectButton)
+        Me.Controls.Add(Me.StepButton)
+        Me.Controls.Add(Me.StopButton)
+        Me.Controls.Add(Me.TableButton)
+        Me.Controls.Add(Me.ToolCommandButton)
+        Me.Controls.Add(Me.ViewButton)
+        Me.Controls.Add(Me.AnalysisCombo)
+        Me.Controls.Add(Me.AnalysisUnitCombo)
+        Me.Controls.Add(Me.AxisYCombo)
+        Me.Controls.Add(Me.cboSelection)
+        Me.Controls.Add(Me.ComboBox9)
+        Me.Controls.Add(Me.CommandComboBox)
+        Me.Controls.Add(Me.DefaultComboBox)
+        Me.Controls.Add(Me.ExportCombo)
+        Me.Controls.Add(Me.FilterCombo1)
+        Me.Controls.Add(Me.FilterCombo2)
+        Me.Controls.Add(Me.GroupCombo)
+        Me.Controls.Add(Me.LevelComboBox)
+        Me.Controls.Add(Me.OutputComboBox)
+        Me.Controls.Add(Me.ReferenceTypeComboBox)
+        Me.Controls.Add(Me.ViewComboBox)
+        Me.Controls.Add(Me.ViewModeComboBox)
+        Me.Controls.Add(Me.YComboBox)
+        Me.Controls.Add(Me.LimitBox)
+        Me.Controls.Add(Me.TextBox2)
+        Me.Controls.Add(Me.txtOutVr_Al)
+        Me.Controls.Add(Me.VariableBox)
+        Me.Controls.Add(Me.ChartViewRadio)
+        Me.Controls.Add(Me.DocumentsRadio)
+        Me.Controls.Add(Me.TableViewRadio)
+        Me.Controls.Add(Me.UnitRadio)
+        Me.Controls.Add(Me.VariablesRadio)
+        Me.Controls.Add(Me.CagesCheckBox)
+        Me.Controls.Add(Me.ColumnNamesCheckBox)
+        Me.Controls.Add(Me.OptionCheckBox)
+        Me.Controls.Add(Me.InfoLabel)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.NotesLabel)
+        Me.Controls.Add(Me.WaitLabel)
+        Me.Controls.Add(Me.InfoPanel)
+        Me.Controls.Add(Me.MainPanel)
+        Me.Controls.Add(Me.OptionsPanel)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.pnlParameters)
+        Me.Controls.Add(Me.ResultsPanel)
+        Me.Controls.Add(Me.WaitPanel)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = "ChartForm2"

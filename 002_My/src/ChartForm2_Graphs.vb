@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' vetsecpar, or when its lead over the runner-up is under half the row sum.
                 ' Example: shares 0.7 and 0.2 give a gap of 0.5, which is not below porcent, so
                 ' the second marker is set. vetsecpar must hold at least r1 rows.
-                If (Vmaxelem(_rowIndex) <> vetsecpar(_rowIndex - 1)(0)) Or (tfreq(_rowIndex, Vmaxelem(_rowIndex)) / rapportoelem(_rowIndex) - tfreq(_rowIndex, imaxelem(_rowIndex)) / rapportoelem(_rowIndex) < porcent) Then
+                If (Vmaxelem(_rowIndex) <> vetsecpar.Rows(_rowIndex - 1)(0)) Or (tfreq(_rowIndex, Vmaxelem(_rowIndex)) / rapportoelem(_rowIndex) - tfreq(_rowIndex, imaxelem(_rowIndex)) / rapportoelem(_rowIndex) < porcent) Then
                     testi(_rowIndex) = EnvironmentProbe.DecodeString(-354030486)
                 Else
                     testi(_rowIndex) = EnvironmentProbe.DecodeString(-354026392)

@@ -75,11 +75,11 @@ Partial Friend Class ChartForm3
         AppUtilities.Labels(5) = NextButton2.Text
         AppUtilities.Labels(6) = PreviousButton.Text
         '
-        AppServices.Forms.GroupDetailsForm.Height = 250
-        AppServices.Forms.GroupDetailsForm.DetailsPanel.Height = 200
-        AppServices.Forms.GroupDetailsForm.ShowDialog()
-        AppServices.Forms.GroupDetailsForm.Close()
-        AppServices.Forms.GroupDetailsForm.Dispose()
+        AppServices.Forms.SimilarityForm.Height = 250
+        AppServices.Forms.SimilarityForm.DetailsPanel.Height = 200
+        AppServices.Forms.SimilarityForm.ShowDialog()
+        AppServices.Forms.SimilarityForm.Close()
+        AppServices.Forms.SimilarityForm.Dispose()
         '
         If AppUtilities.Labels(8) = EnvironmentProbe.GetString(-354080532) Then
             ShowNewEntryDialog()

@@ -253,10 +253,10 @@ Partial Friend NotInheritable Class ChartForm3
                 ' Labels(8) is kept in Labels(11) during the dialog and restored afterwards.
                 Labels(11) = Labels(8)
                 Labels(8) = EnvironmentProbe.dgh(-354098484)
-                AppServices.Forms.icd().Height = 250
-                AppServices.Forms.icd().GetResultList().Height = 200
-                AppServices.Forms.icd().ShowDialog()
-                AppServices.Forms.icd().Close()
+                AppServices.Forms.SimilarityForm().Height = 250
+                AppServices.Forms.SimilarityForm().GetResultList().Height = 200
+                AppServices.Forms.SimilarityForm().ShowDialog()
+                AppServices.Forms.SimilarityForm().Close()
                 Labels(8) = Labels(11)
                 Labels(11) = String.Empty
                 Cursor.Current = Cursors.Default

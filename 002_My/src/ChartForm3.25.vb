@@ -59,8 +59,8 @@ Partial Friend NotInheritable Class ChartForm3
 
             If (AppUtilities.IsLoggedIn) Then
                 AppUtilities.LastErrorCode = 0
-                Call AppServices.Forms.ConfirmDialog.ShowDialog()
-                Call AppServices.Forms.ConfirmDialog.Close()
+                Call AppServices.Forms.SettingsDialog2.ShowDialog()
+                Call AppServices.Forms.SettingsDialog2.Close()
                 ' Code 3 from the confirm dialog cancels the run. The code is reset to 0 so that
                 ' later checks of LastErrorCode do not see it again.
                 If (AppUtilities.LastErrorCode = 3) Then

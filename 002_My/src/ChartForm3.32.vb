@@ -282,7 +282,7 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.StateCounts(16) = CInt(Val(ZoomBox.Text))
         AppUtilities.Labels(12) = EnvironmentProbe.GetString(-354041685)
         AppUtilities.Labels(20) = EnvironmentProbe.GetString(-354086554)
-        AppServices.Forms.ImageExportDialog.ShowDialog()
+        AppServices.Forms.ExportForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
 

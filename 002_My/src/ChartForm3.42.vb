@@ -12,8 +12,8 @@ Partial Friend NotInheritable Class ChartForm3
 
 #Region "  Form routines - Do the work   "
     Private Sub OnConfigureClick(sender As Object, e As EventArgs)
-        Form_MultipleTextEditor.Text = EnvironmentProbe.GetString(-354136880)
-        Form_MultipleTextEditor.ShowDialog()
+        frmSelect.Text = EnvironmentProbe.GetString(-354136880)
+        frmSelect.ShowDialog()
         Dim exportKind As Integer
         ' Code 3 after the dialog means nothing is done; it is reset so the next call starts
         ' clean.

@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class ChartForm4
             AppUtilities.Labels(12) = EnvironmentProbe.GetText(-354041685)
             ' ShowDialog blocks until the dialog closes, so the next two lines run only after it
             ' is dismissed.
-            AppServices.Forms.CalculationDialog.ShowDialog()
+            AppServices.Forms.ExportForm.ShowDialog()
             AppUtilities.EndIndex = 3
             AppUtilities.Labels(12) = String.Empty
         End If

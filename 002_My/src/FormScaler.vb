@@ -2,7 +2,7 @@
 ''' Fits a form designed for one screen resolution to the primary display by scaling its bounds and
 ''' every control's font.
 ''' </summary>
-Public NotInheritable Class FormScaler
+Partial Public NotInheritable Class FormScaler
 
     Private f_sca_Y As Single = 0
     Private f_sca_X As Single = 0

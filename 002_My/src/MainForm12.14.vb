@@ -461,8 +461,8 @@ usciTasto:
     End Sub
 
     Private Sub OnSettingsClick(sender As Object, e As EventArgs)
-        My.Forms.frmKeyTerms.Text = EnvironmentProbe.DecodeText(-354136880)
-        My.Forms.frmKeyTerms.ShowDialog()
+        My.Forms.frmSelect.Text = EnvironmentProbe.DecodeText(-354136880)
+        My.Forms.frmSelect.ShowDialog()
         ' A 3 left by the dialog stops here and is reset to 0, so the next check does not see it.
         If AppUtilities.LastErrorCode = 3 Then
             AppUtilities.LastErrorCode = 0

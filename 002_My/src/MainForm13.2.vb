@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class MainForm13
         BuildTemplate(GetWords11, myInFile11, SearchKeyword)
         ContentBox.TextBox.Text = UCase(myInFile11)
         IsTrialMode = False
-        Me.Icon = AppServices.Forms.HostForm.Icon
+        Me.Icon = AppServices.Forms.ibl.Icon
         VerifyLicenseState()
         If Not IsAdvanced Then
             Me.Text = Messages(1033) & Space(5) & UCase(Messages(324)) & " " & Space(5) & UCase(DomainName) & Space(5)
@@ -168,9 +168,9 @@ Partial Friend NotInheritable Class MainForm13
             ' The host window is minimized and taken off the taskbar, so only this window is
             ' shown. Layout runs both before and after the second maximize so that the sizes come
             ' out right.
-            AppServices.Forms.HostForm.WindowState = FormWindowState.Minimized
+            AppServices.Forms.ibl.WindowState = FormWindowState.Minimized
             Me.WindowState = FormWindowState.Maximized
-            AppServices.Forms.HostForm.ShowInTaskbar = False
+            AppServices.Forms.ibl.ShowInTaskbar = False
             Me.Visible = True
             Me.ShowInTaskbar = True
             LayoutOnResize(Me, New EventArgs)
@@ -235,9 +235,9 @@ Partial Friend NotInheritable Class MainForm13
             End If
             DeleteButton.Text = Messages(1264)
             If ExportBuffer <> String.Empty Then LoadDocumentAndCountWords(Me, New EventArgs)
-            AppServices.Forms.HostForm.WindowState = FormWindowState.Minimized
+            AppServices.Forms.ibl.WindowState = FormWindowState.Minimized
             Me.WindowState = FormWindowState.Maximized
-            AppServices.Forms.HostForm.ShowInTaskbar = False
+            AppServices.Forms.ibl.ShowInTaskbar = False
             Me.Visible = True
             Me.ShowInTaskbar = True
             LayoutOnResize(Me, New EventArgs)
@@ -270,8 +270,8 @@ Partial Friend NotInheritable Class MainForm13
         ContextMenu.Items(1).Text = Messages(1736)
         ContextMenuCells.Items(0).Text = Messages(1735)
         ContextMenuCells.Items(1).Text = Messages(1734)
-        AppServices.Forms.HostForm.WindowState = FormWindowState.Minimized
-        AppServices.Forms.HostForm.ShowInTaskbar = True
+        AppServices.Forms.ibl.WindowState = FormWindowState.Minimized
+        AppServices.Forms.ibl.ShowInTaskbar = True
     End Sub
 
     Private Sub ApplyCaptions()
@@ -336,14 +336,14 @@ Partial Friend NotInheritable Class MainForm13
         Cursor.Current = Cursors.Default
         MyBase.Dispose()
         If IsAdvanced Then
-            AppServices.Forms.HostForm.Visible = True
-            AppServices.Forms.HostForm.ShowInTaskbar = True
+            AppServices.Forms.ibl.Visible = True
+            AppServices.Forms.ibl.ShowInTaskbar = True
         End If
-        If Not IsUpdateAvailable Then AppServices.Forms.HostForm.ShowInTaskbar = True
-        If AppServices.Forms.HostForm.Visible Then
+        If Not IsUpdateAvailable Then AppServices.Forms.ibl.ShowInTaskbar = True
+        If AppServices.Forms.ibl.Visible Then
             IsTrialMode = True
-            AppServices.Forms.HostForm.Visible = True
-            AppServices.Forms.HostForm.Show()
+            AppServices.Forms.ibl.Visible = True
+            AppServices.Forms.ibl.Show()
         End If
     End Sub
 

@@ -205,7 +205,7 @@ Partial Class MainForm15
 
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         MyBase.Dispose()
-        Form_SPLASH_SCREEN.Visible = True
+        ibl.Visible = True
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -235,7 +235,7 @@ Partial Class MainForm15
         UpDown_MINFRE.Enabled = False
         bt_SAVE.Enabled = False
         AppUtilities.IsTrialMode = False
-        Me.Icon = Form_SPLASH_SCREEN.Icon
+        Me.Icon = ibl.Icon
         AppUtilities.IsVisible = True
         Me.Opacity = 0
         Call AppUtilities.VerifyLicenseState()
@@ -446,9 +446,9 @@ Partial Class MainForm15
             cmd_X_COL.Enabled = True
             cmd_page_1.Enabled = True
         End If
-        Form_WAIT.Close()
+        WaitForm.Close()
         AppUtilities.IsTrialMode = True
-        Form_SPLASH_SCREEN.WindowState = FormWindowState.Minimized
+        ibl.WindowState = FormWindowState.Minimized
         Me.Visible = True
         Me.Opacity = 100
         Call OnResizeLayout(Me, New EventArgs())

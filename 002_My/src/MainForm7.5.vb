@@ -460,7 +460,7 @@ Partial Class MainForm7
 
         UpdateControlStates()
         Cursor.Current = Cursors.Default
-        AppServices.Forms.WAIT.Close()    ' closes the WAIT window
+        AppServices.Forms.WaitForm.Close()    ' closes the WAIT window
 
     End Sub
 

@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 ''' <summary>
 ''' Types only; nothing in this module trains a tree or a forest or makes a prediction.
 ''' </summary>
-Friend Module ForestUtils
+Partial Friend Module ForestUtils
 #Region "Classes"
     ''' <summary>
     ''' Node in a decision tree.

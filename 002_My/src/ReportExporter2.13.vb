@@ -408,8 +408,8 @@ Partial Module ReportExporter2
                             AppUtilities.StepSize = CShort(nIterations)
                             AppUtilities.IterationCount = nTopics
                             AppUtilities.LastErrorCode = 0
-                            My.Forms.SamplerSettingsForm.ShowDialog()
-                            My.Forms.SamplerSettingsForm.Close()
+                            My.Forms.SettingsDialog2.ShowDialog()
+                            My.Forms.SettingsDialog2.Close()
                             ' LastErrorCode 3 on return asks whether to cancel. Only Yes aborts.
                             ' With No, the dialog's values are still read back below.
                             If AppUtilities.LastErrorCode = 3 Then

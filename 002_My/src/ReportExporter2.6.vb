@@ -370,7 +370,7 @@ Partial Module ReportExporter2
                     ' setting LastErrorCode.
                     If AppUtilities.LastErrorCode = 2 Then
                         AppUtilities.Labels(1) = EnvironmentProbe.DecodeString(-354341835)
-                        AppServices.Forms.VariableSelectionForm.ShowDialog()
+                        AppServices.Forms.MainForm17.ShowDialog()
                         If AppUtilities.Labels(1) = "" Then
                             Exit Sub
                         End If

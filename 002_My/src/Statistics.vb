@@ -1,4 +1,4 @@
-Module Statistics
+Partial Module Statistics
 
     Private activeChartOptions As ChartOptions
     Private itemLabels() As String

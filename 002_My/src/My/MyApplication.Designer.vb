@@ -17,7 +17,7 @@ Namespace My
 		
 		<Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
 		Protected Overrides Sub OnCreateMainForm()
-			Me.MainForm = My.Forms.MainForm
+			Me.MainForm = My.Forms.ibl
 		End Sub
 	End Class
 End Namespace
