@@ -1,0 +1,184 @@
+''' <summary>
+''' The program's main window and start form. AppUtilities.UpdateStatusDisplay switches its
+''' sections, the tool windows minimise it while they are open and restore it when they close,
+''' and its Forms menu opens every tool form.
+''' </summary>
+Friend NotInheritable Class ibl
+
+    ''' <summary>
+    ''' The start. EnforceRegistrationTrial sets the language code (asking for it on the first
+    ''' run), which LoadLocalizedTexts needs to read the texts; the licence check comes next, as
+    ''' its AboutDialog shows texts in that language, and VerifyLicenseState reads what it set.
+    ''' RestoreModeSelection sets DisplayMode, which UpdateStatusDisplay reads when it opens the
+    ''' home section.
+    ''' </summary>
+    Private Sub ibl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Dim code As String = String.Empty
+        Dim home As Byte = 1
+
+        AppUtilities.EnforceRegistrationTrial()
+        AppUtilities.LoadLocalizedTexts()
+        AppUtilities.InitializeConfiguration(code)
+        AppUtilities.VerifyLicenseState()
+        AppUtilities.RestoreModeSelection()
+        AppUtilities.UpdateStatusDisplay(home)
+    End Sub
+
+    ''' <summary>
+    ''' Called once a new archive is open: the window goes back to its home section.
+    ''' </summary>
+    Public Sub ResetWorkspace()
+        Dim home As Byte = 1
+        AppUtilities.UpdateStatusDisplay(home)
+    End Sub
+
+    ''' <summary>
+    ''' Redraws the menu bar after a caller has changed its items.
+    ''' </summary>
+    Public Sub RefreshMenus(ByVal sender As Object, ByVal e As EventArgs)
+        MainMenu.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' Once enabled by a long job, the timer moves the progress bar of the progress window.
+    ''' </summary>
+    Private Sub ProgressTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ProgressTimer.Tick
+        AppUtilities.AdvanceProgressBar()
+    End Sub
+
+#Region " Forms menu "
+
+    ' A dialog, which hands its result back through AppUtilities before it closes, is shown
+    ' modally; a window that stays open beside this one is shown modeless.
+
+    Private Sub ActivationFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ActivationFormMenuItem.Click
+        AppServices.Forms.ActivationForm.ShowDialog()
+    End Sub
+
+    Private Sub ChartForm3MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm3MenuItem.Click
+        AppServices.Forms.ChartForm3.Show()
+    End Sub
+
+    Private Sub ChartForm4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm4MenuItem.Click
+        AppServices.Forms.ChartForm4.Show()
+    End Sub
+
+    Private Sub ChartForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm5MenuItem.Click
+        AppServices.Forms.ChartForm5.Show()
+    End Sub
+
+    Private Sub ChoiceDialog2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChoiceDialog2MenuItem.Click
+        AppServices.Forms.ChoiceDialog2.ShowDialog()
+    End Sub
+
+    Private Sub ChoiceFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChoiceFormMenuItem.Click
+        AppServices.Forms.ChoiceForm.ShowDialog()
+    End Sub
+
+    Private Sub DocumentFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DocumentFormMenuItem.Click
+        AppServices.Forms.DocumentForm.ShowDialog()
+    End Sub
+
+    Private Sub EntryListFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EntryListFormMenuItem.Click
+        AppServices.Forms.EntryListForm.ShowDialog()
+    End Sub
+
+    Private Sub GaugeFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GaugeFormMenuItem.Click
+        AppServices.Forms.GaugeForm.Show()
+    End Sub
+
+    Private Sub InfoFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoFormMenuItem.Click
+        AppServices.Forms.InfoForm.ShowDialog()
+    End Sub
+
+    Private Sub IntervalSettingsFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IntervalSettingsFormMenuItem.Click
+        AppServices.Forms.IntervalSettingsForm.ShowDialog()
+    End Sub
+
+    Private Sub ItemManagerFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemManagerFormMenuItem.Click
+        AppServices.Forms.ItemManagerForm.ShowDialog()
+    End Sub
+
+    Private Sub ItemSelectionFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemSelectionFormMenuItem.Click
+        AppServices.Forms.ItemSelectionForm.ShowDialog()
+    End Sub
+
+    Private Sub MainFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainFormMenuItem.Click
+        AppServices.Forms.MainForm.Show()
+    End Sub
+
+    Private Sub MainForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm5MenuItem.Click
+        AppServices.Forms.MainForm5.ShowDialog()
+    End Sub
+
+    Private Sub MainForm7MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm7MenuItem.Click
+        AppServices.Forms.MainForm7.Show()
+    End Sub
+
+    Private Sub MainForm8MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm8MenuItem.Click
+        AppServices.Forms.MainForm8.Show()
+    End Sub
+
+    Private Sub MainForm10MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm10MenuItem.Click
+        AppServices.Forms.MainForm10.Show()
+    End Sub
+
+    Private Sub MainForm12MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm12MenuItem.Click
+        AppServices.Forms.MainForm12.Show()
+    End Sub
+
+    Private Sub MainForm15MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm15MenuItem.Click
+        AppServices.Forms.MainForm15.Show()
+    End Sub
+
+    Private Sub MainForm16MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm16MenuItem.Click
+        AppServices.Forms.MainForm16.ShowDialog()
+    End Sub
+
+    Private Sub ModeSelectDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ModeSelectDialogMenuItem.Click
+        AppServices.Forms.ModeSelectDialog.ShowDialog()
+    End Sub
+
+    Private Sub OptionsDialog4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsDialog4MenuItem.Click
+        AppServices.Forms.OptionsDialog4.ShowDialog()
+    End Sub
+
+    Private Sub OptionsForm2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm2MenuItem.Click
+        AppServices.Forms.OptionsForm2.ShowDialog()
+    End Sub
+
+    Private Sub OptionsForm3MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm3MenuItem.Click
+        AppServices.Forms.OptionsForm3.ShowDialog()
+    End Sub
+
+    Private Sub OptionsForm4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm4MenuItem.Click
+        AppServices.Forms.OptionsForm4.ShowDialog()
+    End Sub
+
+    Private Sub OptionsForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm5MenuItem.Click
+        AppServices.Forms.OptionsForm5.ShowDialog()
+    End Sub
+
+    Private Sub PictureSelectionFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureSelectionFormMenuItem.Click
+        AppServices.Forms.PictureSelectionForm.ShowDialog()
+    End Sub
+
+    Private Sub RecordExportFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecordExportFormMenuItem.Click
+        AppServices.Forms.RecordExportForm.ShowDialog()
+    End Sub
+
+    Private Sub SettingsDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialogMenuItem.Click
+        AppServices.Forms.SettingsDialog.ShowDialog()
+    End Sub
+
+    Private Sub SettingsDialog2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialog2MenuItem.Click
+        AppServices.Forms.SettingsDialog2.ShowDialog()
+    End Sub
+
+    Private Sub TableExportFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TableExportFormMenuItem.Click
+        AppServices.Forms.TableExportForm.ShowDialog()
+    End Sub
+
+#End Region
+
+End Class
