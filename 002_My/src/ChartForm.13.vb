@@ -229,7 +229,7 @@ Partial Public NotInheritable Class ChartForm
         ' call.
         chartObject = Me.TitledChart
         AppUtilities.ApplyStyleSetting(chartObject)
-        TitledChart(CType(chartObject, Pego))
+        TitledChart = CType(chartObject, Pego)
         ChartHelpers.ApplyChartDefaults(Me.TitledChart)
 
         ' Settings from here on are applied after the shared style and defaults, so they override

@@ -392,6 +392,10 @@ Partial Friend NotInheritable Class MainForm5
         CloseForm()
     End Sub
 
+    Private Sub OnClusterClick(ByVal mittente As Object, ByVal e As EventArgs)
+        RefreshList()
+    End Sub
+
     ''' <summary>
     ''' Work tables are emptied on close, so a later window starts without leftover filters,
     ''' selections or clusters.

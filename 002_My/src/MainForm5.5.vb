@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Friend NotInheritable Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+    Private Sub HandleItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles ListView1.ItemCheck
         Dim word As String, itemText As String, index As Integer
         Dim xItemsList As ListViewItem, queryText As String
         Dim found As Short

@@ -16,55 +16,55 @@ Partial Friend NotInheritable Class MainForm5
     ''' Because these fields are declared WithEvents, Handles clauses bind to them, and assigning a
     ''' new control to one moves its handlers onto that control.
     ''' </summary>
-    Friend WithEvents _toolTip As ToolTip
-    Friend WithEvents _buttonOpen As Button
-    Friend WithEvents _buttonSave As Button
-    Friend WithEvents _buttonPrint As Button
-    Friend WithEvents _itemListBox As ListBox
-    Friend WithEvents _buttonClose As Button
-    Friend WithEvents _saveFileDialog As SaveFileDialog
-    Friend WithEvents _fontDialog As FontDialog
-    Friend WithEvents _colorDialog As ColorDialog
-    Friend WithEvents _openFileDialog As OpenFileDialog
-    Friend WithEvents _printDialog As PrintDialog
-    Friend WithEvents _itemListView As ListView
-    Friend WithEvents _labelTitle As Label
-    Friend WithEvents _labelSize As Label
-    Friend WithEvents _labelColor As Label
-    Friend WithEvents _hintLabel As Label
-    Friend WithEvents _labelStatus As Label
-    Friend WithEvents _captionLabel As Label
-    Friend WithEvents _firstRadioButton As RadioButton
-    Friend WithEvents _radioOptionB As RadioButton
-    Friend WithEvents _addButton As Button
-    Friend WithEvents _buttonReset As Button
-    Friend WithEvents _browseButton As Button
-    Friend WithEvents _radioOptionC As RadioButton
-    Friend WithEvents _groupBoxMode As GroupBox
-    Friend WithEvents _fourthRadioButton As RadioButton
-    Friend WithEvents _fifthRadioButton As RadioButton
-    Friend WithEvents _firstLabel As Label
-    Friend WithEvents _labelModeTwo As Label
-    Friend WithEvents _labelModeThree As Label
-    Friend WithEvents _fourthLabel As Label
-    Friend WithEvents _fifthLabel As Label
-    Friend WithEvents _firstPictureBox As PictureBox
-    Friend WithEvents _pictureBoxTwo As PictureBox
-    Friend WithEvents _pictureBoxThree As PictureBox
-    Friend WithEvents _fourthPictureBox As PictureBox
-    Friend WithEvents _fifthPictureBox As PictureBox
-    Friend WithEvents _pictureBoxSix As PictureBox
-    Friend WithEvents _groupBoxPreview As GroupBox
-    Friend WithEvents _labelPreview As Label
-    Friend WithEvents _applyButton As Button
-    Friend WithEvents _opacityTrackBar As TrackBar
-    Friend WithEvents _labelOpacity As Label
-    Friend WithEvents _labelZoomTitle As Label
-    Friend WithEvents _logoPictureBox As PictureBox
-    Friend WithEvents _iconPictureBox As PictureBox
-    Friend WithEvents _pictureBoxBanner As PictureBox
-    Friend WithEvents _footerLabel As Label
-    Friend WithEvents _defaultRadioButton As RadioButton
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents cmd_OpenFolderLanguages_2 As Button
+    Friend WithEvents cmd_new As Button
+    Friend WithEvents cmd_delete As Button
+    Friend WithEvents lst_Dictionaries As ListBox
+    Friend WithEvents cmd_SaveAndClose As Button
+    Friend WithEvents dlg_SaveFileDialog As SaveFileDialog
+    Friend WithEvents fontDialog1 As FontDialog
+    Friend WithEvents colorDialog1 As ColorDialog
+    Friend WithEvents dlg_OpenFileDialog As OpenFileDialog
+    Friend WithEvents dlg_PrintDialog As PrintDialog
+    Friend WithEvents ListView1 As ListView
+    Friend WithEvents lblHelp As Label
+    Friend WithEvents lblInfo1 As Label
+    Friend WithEvents lblInfo2 As Label
+    Friend WithEvents lblInfo3 As Label
+    Friend WithEvents lblInfo4 As Label
+    Friend WithEvents lbl6 As Label
+    Friend WithEvents rdo_Place2 As RadioButton
+    Friend WithEvents rdo_Place1 As RadioButton
+    Friend WithEvents cmd_LoadExcel As Button
+    Friend WithEvents cmd_ExportExcel As Button
+    Friend WithEvents lbl9 As Button
+    Friend WithEvents lbl8 As RadioButton
+    Friend WithEvents lbl7 As GroupBox
+    Friend WithEvents chk_Doc As RadioButton
+    Friend WithEvents cmd_reset As RadioButton
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents cmd_min As Label
+    Friend WithEvents cmd_max As Label
+    Friend WithEvents PicBox_Tab_Doc2 As PictureBox
+    Friend WithEvents PicBox_Tab_Doc1 As PictureBox
+    Friend WithEvents PicBox_Tab_Skl As PictureBox
+    Friend WithEvents PicBox_Tab_Str As PictureBox
+    Friend WithEvents poctangle1 As PictureBox
+    Friend WithEvents poctangle2 As PictureBox
+    Friend WithEvents pic_Map As GroupBox
+    Friend WithEvents rdo_DocSmaller As Label
+    Friend WithEvents cmd_help As Button
+    Friend WithEvents trackBar1 As TrackBar
+    Friend WithEvents rdo_DocLager As Label
+    Friend WithEvents grp_Doc As Label
+    Friend WithEvents poctangle3 As PictureBox
+    Friend WithEvents poctangle4 As PictureBox
+    Friend WithEvents pic_Files As PictureBox
+    Friend WithEvents lblLabels As Label
+    Friend WithEvents cmd_info As RadioButton
 
     Private _rowIndex As Integer
     Private _zoomLevel As Short
@@ -99,6 +99,43 @@ Partial Friend NotInheritable Class MainForm5
             ' Runs last, so base cleanup comes after the owned components have been released.
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    Friend Function GetItemListBox() As ListBox
+        Return lst_Dictionaries
+    End Function
+    Friend Function GetItemListView() As ListView
+        Return ListView1
+    End Function
+    Friend Function GetTitleLabel() As Label
+        Return lblHelp
+    End Function
+    Friend Function GetOpacityTrackBar() As TrackBar
+        Return trackBar1
+    End Function
+    Friend Function GetSaveButton() As Button
+        Return cmd_new
+    End Function
+    Friend Function GetFirstRadioButton() As RadioButton
+        Return rdo_Place2
+    End Function
+    Friend Function GetSecondRadioButton() As RadioButton
+        Return rdo_Place1
+    End Function
+    Friend Function GetThirdRadioButton() As RadioButton
+        Return lbl8
+    End Function
+    Friend Function GetFourthRadioButton() As RadioButton
+        Return chk_Doc
+    End Function
+    Friend Function GetFifthRadioButton() As RadioButton
+        Return cmd_reset
+    End Function
+    Friend Function GetDefaultRadioButton() As RadioButton
+        Return cmd_info
+    End Function
+    Friend Sub SetItemListView(ByVal value As ListView)
+        ListView1 = value
     End Sub
 
 End Class
