@@ -330,7 +330,7 @@ usciTasto:
         AppUtilities.FileSizeBytes = 0
         AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
         COLTOT = AppUtilities.FileSizeBytes
-        ' RebuildListView also clears Labels(6) and closes FormStato.
+        ' RebuildListView also clears Labels(6) and closes StatusForm.
         RebuildListView()
         ListView1.Enabled = False
 
@@ -444,8 +444,8 @@ usciTasto:
 
         AppUtilities.Labels(6) = String.Empty
 
-        ' This closes FormStato.
-        My.Forms.FormStato.Close()
+        ' This closes StatusForm.
+        My.Forms.StatusForm.Close()
     End Sub
 
     Private Sub OnHelpClick(sender As Object, e As EventArgs)
