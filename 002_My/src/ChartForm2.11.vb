@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class ChartForm2
         End If
     End Sub
 
-    Private Sub OpenDataDialog(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenDataDialog(ByVal sender As Object, ByVal e As EventArgs) Handles DataDialogButton.Click
 
         Dim dialog As New ChoiceDialog4
         dialog.ShowDialog()
@@ -146,9 +146,9 @@ Partial Friend NotInheritable Class ChartForm2
         If AppUtilities.Labels(7) <> EnvironmentProbe.GetString(-354354299) Then
             If e.MenuIndex = 0 Then
                 If e.SubmenuIndex = 1 Then
-                    AppUtilities.Labels(7) = EnvironmentProbe.GetString(-354030486) : Call DrawChart()
+                    AppUtilities.Labels(7) = EnvironmentProbe.GetString(-354030486) : Call RenderChart()
                 Else
-                    AppUtilities.Labels(7) = EnvironmentProbe.GetString(-353999804) : Call DrawChart()
+                    AppUtilities.Labels(7) = EnvironmentProbe.GetString(-353999804) : Call RenderChart()
                 End If
             End If
         Else
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class ChartForm2
             End If
         End If
     End Sub
-    Private Sub OnPanelVisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPanelVisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Panel1.VisibleChanged
         ' The panel is refreshed only when it becomes visible, not when it is hidden.
         If Me.Panel1.Visible = True Then
             Call UpdatePanel()
@@ -239,10 +239,10 @@ Partial Friend NotInheritable Class ChartForm2
             If ViewTitle.Text <> AppUtilities.Messages(672) Then
                 If e.SubmenuIndex = 1 Then
                     AppUtilities.Labels(7) = EnvironmentProbe.GetString(-353999804)
-                    Call DrawChart()
+                    Call RenderChart()
                 Else
                     AppUtilities.Labels(7) = EnvironmentProbe.GetString(-354030486)
-                    Call DrawChart()
+                    Call RenderChart()
                     Exit Sub
                 End If
             Else
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class ChartForm2
             Else
                 AppUtilities.Labels(7) = EnvironmentProbe.GetString(-354030486)
             End If
-            Call DrawChart()
+            Call RenderChart()
         End If
     End Sub
 End Class

@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class ChartForm2
 
     ''' <summary>
     ''' Works like RunAnalysis2, except the query depends on IsLocked, on whether a table exists and
-    ''' on the cboSelection choice. The chosen values pick columns, not rows, and MaximumValues
+    ''' on the SelectionCombo choice. The chosen values pick columns, not rows, and MaximumValues
     ''' comes from a second query built on FileIndex.
     ''' </summary>
     Public Sub RunAnalysisWithOptions()
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class ChartForm2
         If AppUtilities.TableExists(EnvironmentProbe.dgh(-354041154)) Then optionFlag = 1
         If AppUtilities.IsLocked Then
             If optionFlag <> 1 Then
-                If cboSelection.Text = AppUtilities.Messages(1223) Then
+                If SelectionCombo.Text = AppUtilities.Messages(1223) Then
                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354406295)
                 Else
                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354405423)
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class ChartForm2
             End If
         Else
             If optionFlag <> 1 Then
-                If cboSelection.Text = AppUtilities.Messages(1223) Then
+                If SelectionCombo.Text = AppUtilities.Messages(1223) Then
                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354405674)
                 Else
                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354405817)

@@ -56,7 +56,6 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Public WithEvents ComboBox8 As System.Windows.Forms.ComboBox
-    Friend WithEvents TabPage37 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents ActionButton As System.Windows.Forms.Button
     Friend WithEvents Button20 As System.Windows.Forms.Button
     Friend WithEvents ChartGeneratorButton As System.Windows.Forms.Button
@@ -81,24 +80,18 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents AnalysisCombo As System.Windows.Forms.ComboBox
     Friend WithEvents AnalysisUnitCombo As System.Windows.Forms.ComboBox
     Friend WithEvents AxisYCombo As System.Windows.Forms.ComboBox
-    Friend WithEvents cboSelection As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBox9 As System.Windows.Forms.ComboBox
-    Friend WithEvents CommandComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents DefaultComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents ExportCombo As System.Windows.Forms.ComboBox
     Friend WithEvents FilterCombo1 As System.Windows.Forms.ComboBox
     Friend WithEvents FilterCombo2 As System.Windows.Forms.ComboBox
     Friend WithEvents GroupCombo As System.Windows.Forms.ComboBox
     Friend WithEvents LevelComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents OutputComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents ReferenceTypeComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents ViewComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents ViewModeComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents YComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents LimitBox As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents txtOutVr_Al As System.Windows.Forms.TextBox
-    Friend WithEvents VariableBox As System.Windows.Forms.TextBox
     Friend WithEvents ChartViewRadio As System.Windows.Forms.RadioButton
     Friend WithEvents DocumentsRadio As System.Windows.Forms.RadioButton
     Friend WithEvents TableViewRadio As System.Windows.Forms.RadioButton
@@ -111,6 +104,7 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents NotesLabel As System.Windows.Forms.Label
+    Friend WithEvents ViewTitle As System.Windows.Forms.Label
     Friend WithEvents WaitLabel As System.Windows.Forms.Label
     Friend WithEvents InfoPanel As System.Windows.Forms.Panel
     Friend WithEvents MainPanel As System.Windows.Forms.Panel
@@ -156,7 +150,7 @@ Partial Friend NotInheritable Class ChartForm2
         Return SearchTextBox
     End Function
     Friend Function GetTabPage37() As Nevron.UI.WinForm.Controls.NGalleryItem
-        Return TabPage37
+        Return StyleGalleryItem
     End Function
     Friend Function GetButton1() As System.Windows.Forms.Button
         Return Button1
@@ -287,6 +281,12 @@ Partial Friend NotInheritable Class ChartForm2
     Friend Function GetComboBox9() As System.Windows.Forms.ComboBox
         Return ComboBox9
     End Function
+    Friend Function GetCommandComboBox() As System.Windows.Forms.ComboBox
+        Return SelectionCombo
+    End Function
+    Friend Function GetReferenceTypeComboBox() As System.Windows.Forms.ComboBox
+        Return SelectionCombo
+    End Function
     Friend Function GetAnalysisCombo() As System.Windows.Forms.ComboBox
         Return AnalysisCombo
     End Function
@@ -295,12 +295,6 @@ Partial Friend NotInheritable Class ChartForm2
     End Function
     Friend Function GetAxisYCombo() As System.Windows.Forms.ComboBox
         Return AxisYCombo
-    End Function
-    Friend Function GetCommandComboBox() As System.Windows.Forms.ComboBox
-        Return CommandComboBox
-    End Function
-    Friend Function GetDefaultComboBox() As System.Windows.Forms.ComboBox
-        Return DefaultComboBox
     End Function
     Friend Function GetFilterCombo1() As System.Windows.Forms.ComboBox
         Return FilterCombo1
@@ -314,9 +308,6 @@ Partial Friend NotInheritable Class ChartForm2
     Friend Function GetOutputComboBox() As System.Windows.Forms.ComboBox
         Return OutputComboBox
     End Function
-    Friend Function GetReferenceTypeComboBox() As System.Windows.Forms.ComboBox
-        Return ReferenceTypeComboBox
-    End Function
     Friend Function GetViewComboBox() As System.Windows.Forms.ComboBox
         Return ViewComboBox
     End Function
@@ -326,14 +317,17 @@ Partial Friend NotInheritable Class ChartForm2
     Friend Function GetYComboBox() As System.Windows.Forms.ComboBox
         Return YComboBox
     End Function
+    Friend Function GetVariableBox() As System.Windows.Forms.ComboBox
+        Return ExportCombo
+    End Function
+    Friend Function GetDefaultComboBox() As System.Windows.Forms.Button
+        Return ToolCommandButton
+    End Function
+    Friend Function GetTextBox2() As System.Windows.Forms.Button
+        Return ToolCommandButton
+    End Function
     Friend Function GetTextBox1() As System.Windows.Forms.TextBox
         Return TextBox1
-    End Function
-    Friend Function GetTextBox2() As System.Windows.Forms.TextBox
-        Return TextBox2
-    End Function
-    Friend Function GetVariableBox() As System.Windows.Forms.TextBox
-        Return VariableBox
     End Function
     Friend Function GetLimitBox() As System.Windows.Forms.TextBox
         Return LimitBox
@@ -411,7 +405,7 @@ Partial Friend NotInheritable Class ChartForm2
         Return ResultsPanel
     End Function
     Friend Function GetTitleLabel() As System.Windows.Forms.Label
-        Return ViewTitle
+        Return TitleLabel
     End Function
     Friend Function GetSubtitleLabel() As System.Windows.Forms.Label
         Return SubtitleLabel

@@ -279,7 +279,7 @@ Partial Class ChartForm2
             ' 3 marks the selection as accepted, and OnMainActionClick refuses to start again
             ' while it holds 3. Every other exit from this branch sets 0.
             AppUtilities.TimestampBuffer(13) = 3
-            ResetResultViews()
+            PrepareResultsView()
 
             PrimaryButton2.Enabled = False
             GetGraphControl().Visible = False
@@ -288,7 +288,7 @@ Partial Class ChartForm2
             GetChartControl().Visible = False
 
             ' IsTrialMode stays False while the combo box is cleared, refilled and given its Text,
-            ' and is set True again just before ShowCurrentView.
+            ' and is set True again just before ShowResultsView.
             AppUtilities.IsTrialMode = False
             GetViewComboBox().Items.Clear()
             GetViewComboBox().Items.Add(AppUtilities.Messages(266))
@@ -322,7 +322,7 @@ Partial Class ChartForm2
             GetGridViewRadio().ForeColor = Color.Yellow
             GetGridViewRadio().Checked = True
             AppUtilities.IsTrialMode = True
-            ShowCurrentView()
+            ShowResultsView()
         End If
 
         Cursor.Current = Cursors.Default

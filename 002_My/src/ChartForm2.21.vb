@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' Builds the report: asks for a variant, fills scoring tables, selects segments per group in
     ''' proportion to each group's share, writes them to a chosen file and opens it.
     ''' </summary>
-    Private Sub ExportReport(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
 
         If AppUtilities.IsDirty Then
 

@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class ChartForm2
                 Case AppUtilities.Messages(266)
                 Case Else
                     GetViewModeComboBox().Text = AppUtilities.Messages(266)
-                    RebuildGraph()
+                    RenderChart()
             End Select
 
             For _rowIndex = 0 To AppUtilities.FileIndex - 1

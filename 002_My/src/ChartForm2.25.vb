@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class ChartForm2
 
                     AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 End If
-                ReloadImportedData()
+                RenderChart()
 
             Case AppUtilities.Messages(1223)
                 AppUtilities.IsEnabled = False
@@ -83,11 +83,11 @@ Partial Friend NotInheritable Class ChartForm2
 
                     AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 End If
-                ReloadImportedData()
+                RenderChart()
 
             Case AppUtilities.Messages(1248)
                 AppUtilities.IsChecked = False
-                ImportFormatting()
+                BuildChart()
 
             Case AppUtilities.Messages(672)
                 AppUtilities.IsChecked = False
@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class ChartForm2
         If GetGraphSheet().Visible = True Then
             tableName = EnvironmentProbe.GetString(-354041672)
             AppUtilities.RunConditionalUpdate(tableName)
-            OnGraphCommandClicked(GetComboBox4(), New System.EventArgs())
+            ComboBox4Changed(GetComboBox4(), New System.EventArgs())
         End If
     End Sub
 
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class ChartForm2
         If GetGraphSheet().Visible = True Then
             tableName = EnvironmentProbe.GetString(-354041672)
             AppUtilities.RunConditionalUpdate(tableName)
-            OnGraphCommandClicked(GetComboBox4(), New System.EventArgs())
+            ComboBox4Changed(GetComboBox4(), New System.EventArgs())
         End If
     End Sub
 

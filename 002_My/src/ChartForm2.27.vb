@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class ChartForm2
     End Sub
 
 
-    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Dim row, col, col0, RR As Integer : Dim lab As String
         Dim addr, doc, par As String : Dim arr As String
 
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class ChartForm2
         GetMainContextMenu().Show(Me, Me.PointToClient(Control.MousePosition))
     End Sub
 
-    Private Sub HandleContextMenuClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub HandleContextMenuClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MainContextMenu.ItemClicked
         Dim VoMn As String : VoMn = e.ClickedItem.ToString : GetMainContextMenu().Hide()
 
         Dim CsvD As String

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' block. The dialog result, carried in AppUtilities.LastErrorCode, picks one of three paths: 3
     ''' returns, 1 opens an existing file, and any other value writes a new report.
     ''' </summary>
-    Private Sub ExportReport2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ExportReport2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button9.Click
         Dim cf As Integer
         Dim FileN As System.IO.StreamWriter
         Dim i As Integer
@@ -528,7 +528,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' The first case compares against the current text of item 0, which the code itself toggles,
     ''' so the match follows whichever label item 0 shows now.
     ''' </summary>
-    Private Sub HandleMenuItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub HandleMenuItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles GalleryContextMenu.ItemClicked
 
         Dim by As DataGridView = Nothing
 

@@ -466,7 +466,7 @@ Partial Friend NotInheritable Class ChartForm2
         BoldButton.Visible = False
         OnFormResize(Me, New System.EventArgs())
     End Sub
-    Private Sub TogglePanel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TogglePanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         ' The height marks the state: 20 is collapsed and 60 is expanded. Any value below 30
         ' counts as collapsed.
         If BoldButton.Height < 30 Then
@@ -477,18 +477,18 @@ Partial Friend NotInheritable Class ChartForm2
             RefreshButton.Image = Resources2.ResourceBitmap61()
         End If
     End Sub
-    Private Sub OnAnnotationHotSpot(ByVal sender As System.Object, ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotHotSpotEventArgs)
+    Private Sub OnAnnotationHotSpot(ByVal sender As System.Object, ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotHotSpotEventArgs) Handles GraphSheet.PeGraphAnnotHotSpot
         ' Concordance opens only when the title starts with the compared text, the combo shows
         ' Messages(266), and RefreshTimer is not running.
         If Microsoft.VisualBasic.Left(GraphSheet.PeString.MainTitle, 2) = EnvironmentProbe.GetString(-354025749) And SelectionCombo.Text = Messages(266) Then
             If RefreshTimer.Enabled = False Then
                 GraphSheet.PeAnnotation.Graph.Moveable = False
-                ShowConcordance()
+                ReportExporter2.ExportReport(4)
             End If
         End If
     End Sub
 
-    Private Sub RefreshModeSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshModeSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NavigateButton.Click
         If SelectionCombo.Text = Messages(672) Then
             Labels(7) = EnvironmentProbe.GetString(-354354299)
             RunAnalysis2()
@@ -497,7 +497,7 @@ Partial Friend NotInheritable Class ChartForm2
             RunAnalysisWithOptions()
         End If
     End Sub
-    Private Sub OnGalleryItemSelected(ByVal sender As System.Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs)
+    Private Sub OnGalleryItemSelected(ByVal sender As System.Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs) Handles GalleryPanel.ItemSelectionChanged
         Dim reportTitle As String
         Cursor.Current = Cursors.WaitCursor
         ' Only Change = 0 is handled; any other change just sets the cursor back.
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class ChartForm2
                 Else
                     LastError = EnvironmentProbe.GetString(-354029760) & UCase(DomainName) & EnvironmentProbe.GetString(-354029097) & Labels(3) & EnvironmentProbe.GetString(-354156950)
                 End If
-                ShowConcordance()
+                ReportExporter2.ExportReport(4)
             ElseIf e.Item.Index = 2 Then
                 RefreshModeSelection(NavigateButton, New System.EventArgs())
             ElseIf e.Item.Index = 3 Then
@@ -531,7 +531,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ExportMetrics()
                 Return
             ElseIf e.Item.Index = 5 Then
-                ShowContingencyTable(Button9, New System.EventArgs())
+                ExportReport2(Button9, New System.EventArgs())
             ElseIf e.Item.Index = 6 Then
                 ExportCombo.Text = ExportCombo.Items(0).ToString
                 OnExportClick(ExportCombo, New System.EventArgs())
@@ -573,7 +573,7 @@ Partial Friend NotInheritable Class ChartForm2
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToggleIconState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToggleIconState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewPicture.Click
         ' Each call flips _autoUpdate and swaps the icon to match, then lays the form out again.
         If _autoUpdate = True Then
 

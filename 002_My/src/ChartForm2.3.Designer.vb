@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents FooterPanel As Panel
     Friend WithEvents OptionsGroup As GroupBox
     Public WithEvents VersionLabel As Label
-    Public WithEvents ViewTitle As Label
+    Public WithEvents TitleLabel As Label
     Public WithEvents SubtitleLabel As Label
     Public WithEvents CaptionLabel As Label
     Public WithEvents HintLabel As Label

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class ChartForm2
     '**************************************************************************************************************************
     'ANALISI DI CORRISPONDENZE
 
-    Private Sub OnOptionsClick(sender As Object, e As EventArgs)
+    Private Sub OnOptionsClick(sender As Object, e As EventArgs) Handles Button6.Click
 
         AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-354061025) ' AC
 
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class ChartForm2
         ' The level is changed and statistics refreshed only when the level is not already themes.
         If GetLevelComboBox().Text <> AppUtilities.Messages(266) Then
             GetLevelComboBox().Text = AppUtilities.Messages(266) 'temi
-            RefreshStatistics()
+            RenderChart()
         End If
 
         UpdateChartData()

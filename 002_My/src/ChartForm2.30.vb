@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class ChartForm2
             MsgBox("Procedure un peu lente...", MsgBoxStyle.OkOnly)
         End If
     End Sub
-    Private Sub OnContextMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnContextMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles GalleryContextMenu.Opening
         ' Each pass overwrites the flag, so only the last column's header decides it.
         For Each column As DataGridViewColumn In GetDataGridView1().Columns
             Dim t As Boolean = column.HeaderText.StartsWith(" ( ")

@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.VersionLabel = New System.Windows.Forms.Label()
         Me.IconPicture = New System.Windows.Forms.PictureBox()
         Me.LogoPicture = New System.Windows.Forms.PictureBox()
-        Me.ViewTitle = New System.Windows.Forms.Label()
+        Me.TitleLabel = New System.Windows.Forms.Label()
         Me.SubtitleLabel = New System.Windows.Forms.Label()
         Me.CaptionLabel = New System.Windows.Forms.Label()
         Me.HintLabel = New System.Windows.Forms.Label()
@@ -142,24 +142,18 @@ Partial Friend NotInheritable Class ChartForm2
         Me.AnalysisCombo = New System.Windows.Forms.ComboBox()
         Me.AnalysisUnitCombo = New System.Windows.Forms.ComboBox()
         Me.AxisYCombo = New System.Windows.Forms.ComboBox()
-        Me.cboSelection = New System.Windows.Forms.ComboBox()
         Me.ComboBox9 = New System.Windows.Forms.ComboBox()
-        Me.CommandComboBox = New System.Windows.Forms.ComboBox()
-        Me.DefaultComboBox = New System.Windows.Forms.ComboBox()
         Me.ExportCombo = New System.Windows.Forms.ComboBox()
         Me.FilterCombo1 = New System.Windows.Forms.ComboBox()
         Me.FilterCombo2 = New System.Windows.Forms.ComboBox()
         Me.GroupCombo = New System.Windows.Forms.ComboBox()
         Me.LevelComboBox = New System.Windows.Forms.ComboBox()
         Me.OutputComboBox = New System.Windows.Forms.ComboBox()
-        Me.ReferenceTypeComboBox = New System.Windows.Forms.ComboBox()
         Me.ViewComboBox = New System.Windows.Forms.ComboBox()
         Me.ViewModeComboBox = New System.Windows.Forms.ComboBox()
         Me.YComboBox = New System.Windows.Forms.ComboBox()
         Me.LimitBox = New System.Windows.Forms.TextBox()
-        Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.txtOutVr_Al = New System.Windows.Forms.TextBox()
-        Me.VariableBox = New System.Windows.Forms.TextBox()
         Me.ChartViewRadio = New System.Windows.Forms.RadioButton()
         Me.DocumentsRadio = New System.Windows.Forms.RadioButton()
         Me.TableViewRadio = New System.Windows.Forms.RadioButton()
@@ -173,6 +167,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.NotesLabel = New System.Windows.Forms.Label()
+        Me.ViewTitle = New System.Windows.Forms.Label()
         Me.WaitLabel = New System.Windows.Forms.Label()
         Me.InfoPanel = New System.Windows.Forms.Panel()
         Me.MainPanel = New System.Windows.Forms.Panel()
@@ -182,7 +177,6 @@ Partial Friend NotInheritable Class ChartForm2
         Me.pnlParameters = New System.Windows.Forms.Panel()
         Me.ResultsPanel = New System.Windows.Forms.Panel()
         Me.WaitPanel = New System.Windows.Forms.Panel()
-        Me.TabPage37 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.MainContextMenu.SuspendLayout()
@@ -566,7 +560,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.GalleryPanel.Cursor = System.Windows.Forms.Cursors.Hand
         Me.GalleryPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GalleryPanel.ItemLayout = Nevron.UI.WinForm.Controls.GalleryPanelLayout.SingleColumn
-        Me.GalleryPanel.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.StyleGalleryItem, Me.SizeGalleryItem, Me.ColorGalleryItem, Me.RecentGalleryItem, Me.DefaultGalleryItem, Me.FontGalleryItem, Me.SpacingGalleryItem, Me.LayoutGalleryItem, Me.ShadingGalleryItem, Me.AlignGalleryItem, Me.BorderGalleryItem, Me.PreviewGalleryItem, Me.EffectGalleryItem, Me.ThemeGalleryItem, Me.TemplateGalleryItem, Me.TabPage37})
+        Me.GalleryPanel.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.StyleGalleryItem, Me.SizeGalleryItem, Me.ColorGalleryItem, Me.RecentGalleryItem, Me.DefaultGalleryItem, Me.FontGalleryItem, Me.SpacingGalleryItem, Me.LayoutGalleryItem, Me.ShadingGalleryItem, Me.AlignGalleryItem, Me.BorderGalleryItem, Me.PreviewGalleryItem, Me.EffectGalleryItem, Me.ThemeGalleryItem, Me.TemplateGalleryItem})
         Me.GalleryPanel.ItemSize = New Nevron.GraphicsCore.NSize(90.0!, 90.0!)
         Me.GalleryPanel.Location = New System.Drawing.Point(0, 0)
         Me.GalleryPanel.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
@@ -1260,7 +1254,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.OptionsGroup.Controls.Add(Me.VersionLabel)
         Me.OptionsGroup.Controls.Add(Me.IconPicture)
         Me.OptionsGroup.Controls.Add(Me.LogoPicture)
-        Me.OptionsGroup.Controls.Add(Me.ViewTitle)
+        Me.OptionsGroup.Controls.Add(Me.TitleLabel)
         Me.OptionsGroup.Controls.Add(Me.SubtitleLabel)
         Me.OptionsGroup.Controls.Add(Me.CaptionLabel)
         Me.OptionsGroup.Controls.Add(Me.HintLabel)
@@ -1308,20 +1302,20 @@ Partial Friend NotInheritable Class ChartForm2
         Me.LogoPicture.TabIndex = 88
         Me.LogoPicture.TabStop = False
         '
-        'ViewTitle
+        'TitleLabel
         '
-        Me.ViewTitle.BackColor = System.Drawing.Color.Transparent
-        Me.ViewTitle.Cursor = System.Windows.Forms.Cursors.Default
-        Me.ViewTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ViewTitle.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ViewTitle.Location = New System.Drawing.Point(420, 76)
-        Me.ViewTitle.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.ViewTitle.Name = "ViewTitle"
-        Me.ViewTitle.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.ViewTitle.Size = New System.Drawing.Size(215, 21)
-        Me.ViewTitle.TabIndex = 93
-        Me.ViewTitle.Text = "Maintain Current Language"
-        Me.ViewTitle.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.TitleLabel.BackColor = System.Drawing.Color.Transparent
+        Me.TitleLabel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.TitleLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TitleLabel.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TitleLabel.Location = New System.Drawing.Point(420, 76)
+        Me.TitleLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.TitleLabel.Name = "TitleLabel"
+        Me.TitleLabel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.TitleLabel.Size = New System.Drawing.Size(215, 21)
+        Me.TitleLabel.TabIndex = 93
+        Me.TitleLabel.Text = "Maintain Current Language"
+        Me.TitleLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'SubtitleLabel
         '
@@ -1688,307 +1682,273 @@ Partial Friend NotInheritable Class ChartForm2
         Me.AxisYCombo.Size = New System.Drawing.Size(112, 22)
         Me.AxisYCombo.TabIndex = 151
         '
-        'cboSelection
-        '
-        Me.cboSelection.Location = New System.Drawing.Point(1365, 120)
-        Me.cboSelection.Name = "cboSelection"
-        Me.cboSelection.Size = New System.Drawing.Size(112, 22)
-        Me.cboSelection.TabIndex = 152
-        '
         'ComboBox9
         '
-        Me.ComboBox9.Location = New System.Drawing.Point(1365, 146)
+        Me.ComboBox9.Location = New System.Drawing.Point(1365, 120)
         Me.ComboBox9.Name = "ComboBox9"
         Me.ComboBox9.Size = New System.Drawing.Size(112, 22)
-        Me.ComboBox9.TabIndex = 153
-        '
-        'CommandComboBox
-        '
-        Me.CommandComboBox.Location = New System.Drawing.Point(1365, 172)
-        Me.CommandComboBox.Name = "CommandComboBox"
-        Me.CommandComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.CommandComboBox.TabIndex = 154
-        '
-        'DefaultComboBox
-        '
-        Me.DefaultComboBox.Location = New System.Drawing.Point(1365, 198)
-        Me.DefaultComboBox.Name = "DefaultComboBox"
-        Me.DefaultComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.DefaultComboBox.TabIndex = 155
+        Me.ComboBox9.TabIndex = 152
         '
         'ExportCombo
         '
-        Me.ExportCombo.Location = New System.Drawing.Point(1365, 224)
+        Me.ExportCombo.Location = New System.Drawing.Point(1365, 146)
         Me.ExportCombo.Name = "ExportCombo"
         Me.ExportCombo.Size = New System.Drawing.Size(112, 22)
-        Me.ExportCombo.TabIndex = 156
+        Me.ExportCombo.TabIndex = 153
         '
         'FilterCombo1
         '
-        Me.FilterCombo1.Location = New System.Drawing.Point(1365, 250)
+        Me.FilterCombo1.Location = New System.Drawing.Point(1365, 172)
         Me.FilterCombo1.Name = "FilterCombo1"
         Me.FilterCombo1.Size = New System.Drawing.Size(112, 22)
-        Me.FilterCombo1.TabIndex = 157
+        Me.FilterCombo1.TabIndex = 154
         '
         'FilterCombo2
         '
-        Me.FilterCombo2.Location = New System.Drawing.Point(1365, 276)
+        Me.FilterCombo2.Location = New System.Drawing.Point(1365, 198)
         Me.FilterCombo2.Name = "FilterCombo2"
         Me.FilterCombo2.Size = New System.Drawing.Size(112, 22)
-        Me.FilterCombo2.TabIndex = 158
+        Me.FilterCombo2.TabIndex = 155
         '
         'GroupCombo
         '
-        Me.GroupCombo.Location = New System.Drawing.Point(1365, 302)
+        Me.GroupCombo.Location = New System.Drawing.Point(1365, 224)
         Me.GroupCombo.Name = "GroupCombo"
         Me.GroupCombo.Size = New System.Drawing.Size(112, 22)
-        Me.GroupCombo.TabIndex = 159
+        Me.GroupCombo.TabIndex = 156
         '
         'LevelComboBox
         '
-        Me.LevelComboBox.Location = New System.Drawing.Point(1365, 328)
+        Me.LevelComboBox.Location = New System.Drawing.Point(1365, 250)
         Me.LevelComboBox.Name = "LevelComboBox"
         Me.LevelComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.LevelComboBox.TabIndex = 160
+        Me.LevelComboBox.TabIndex = 157
         '
         'OutputComboBox
         '
-        Me.OutputComboBox.Location = New System.Drawing.Point(1365, 354)
+        Me.OutputComboBox.Location = New System.Drawing.Point(1365, 276)
         Me.OutputComboBox.Name = "OutputComboBox"
         Me.OutputComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.OutputComboBox.TabIndex = 161
-        '
-        'ReferenceTypeComboBox
-        '
-        Me.ReferenceTypeComboBox.Location = New System.Drawing.Point(1365, 380)
-        Me.ReferenceTypeComboBox.Name = "ReferenceTypeComboBox"
-        Me.ReferenceTypeComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.ReferenceTypeComboBox.TabIndex = 162
+        Me.OutputComboBox.TabIndex = 158
         '
         'ViewComboBox
         '
-        Me.ViewComboBox.Location = New System.Drawing.Point(1365, 406)
+        Me.ViewComboBox.Location = New System.Drawing.Point(1365, 302)
         Me.ViewComboBox.Name = "ViewComboBox"
         Me.ViewComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.ViewComboBox.TabIndex = 163
+        Me.ViewComboBox.TabIndex = 159
         '
         'ViewModeComboBox
         '
-        Me.ViewModeComboBox.Location = New System.Drawing.Point(1365, 432)
+        Me.ViewModeComboBox.Location = New System.Drawing.Point(1365, 328)
         Me.ViewModeComboBox.Name = "ViewModeComboBox"
         Me.ViewModeComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.ViewModeComboBox.TabIndex = 164
+        Me.ViewModeComboBox.TabIndex = 160
         '
         'YComboBox
         '
-        Me.YComboBox.Location = New System.Drawing.Point(1365, 458)
+        Me.YComboBox.Location = New System.Drawing.Point(1365, 354)
         Me.YComboBox.Name = "YComboBox"
         Me.YComboBox.Size = New System.Drawing.Size(112, 22)
-        Me.YComboBox.TabIndex = 165
+        Me.YComboBox.TabIndex = 161
         '
         'LimitBox
         '
-        Me.LimitBox.Location = New System.Drawing.Point(1365, 484)
+        Me.LimitBox.Location = New System.Drawing.Point(1365, 380)
         Me.LimitBox.Name = "LimitBox"
         Me.LimitBox.Size = New System.Drawing.Size(112, 22)
-        Me.LimitBox.TabIndex = 166
-        '
-        'TextBox2
-        '
-        Me.TextBox2.Location = New System.Drawing.Point(1365, 510)
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(112, 22)
-        Me.TextBox2.TabIndex = 167
+        Me.LimitBox.TabIndex = 162
         '
         'txtOutVr_Al
         '
-        Me.txtOutVr_Al.Location = New System.Drawing.Point(1365, 536)
+        Me.txtOutVr_Al.Location = New System.Drawing.Point(1365, 406)
         Me.txtOutVr_Al.Name = "txtOutVr_Al"
         Me.txtOutVr_Al.Size = New System.Drawing.Size(112, 22)
-        Me.txtOutVr_Al.TabIndex = 168
-        '
-        'VariableBox
-        '
-        Me.VariableBox.Location = New System.Drawing.Point(1365, 562)
-        Me.VariableBox.Name = "VariableBox"
-        Me.VariableBox.Size = New System.Drawing.Size(112, 22)
-        Me.VariableBox.TabIndex = 169
+        Me.txtOutVr_Al.TabIndex = 163
         '
         'ChartViewRadio
         '
-        Me.ChartViewRadio.Location = New System.Drawing.Point(1365, 588)
+        Me.ChartViewRadio.Location = New System.Drawing.Point(1365, 432)
         Me.ChartViewRadio.Name = "ChartViewRadio"
         Me.ChartViewRadio.Size = New System.Drawing.Size(112, 22)
-        Me.ChartViewRadio.TabIndex = 170
+        Me.ChartViewRadio.TabIndex = 164
         Me.ChartViewRadio.Text = "ChartViewRadio"
         '
         'DocumentsRadio
         '
-        Me.DocumentsRadio.Location = New System.Drawing.Point(1365, 614)
+        Me.DocumentsRadio.Location = New System.Drawing.Point(1365, 458)
         Me.DocumentsRadio.Name = "DocumentsRadio"
         Me.DocumentsRadio.Size = New System.Drawing.Size(112, 22)
-        Me.DocumentsRadio.TabIndex = 171
+        Me.DocumentsRadio.TabIndex = 165
         Me.DocumentsRadio.Text = ""
         '
         'TableViewRadio
         '
-        Me.TableViewRadio.Location = New System.Drawing.Point(1365, 640)
+        Me.TableViewRadio.Location = New System.Drawing.Point(1365, 484)
         Me.TableViewRadio.Name = "TableViewRadio"
         Me.TableViewRadio.Size = New System.Drawing.Size(112, 22)
-        Me.TableViewRadio.TabIndex = 172
+        Me.TableViewRadio.TabIndex = 166
         Me.TableViewRadio.Text = "TableViewRadio"
         '
         'UnitRadio
         '
-        Me.UnitRadio.Location = New System.Drawing.Point(1365, 666)
+        Me.UnitRadio.Location = New System.Drawing.Point(1365, 510)
         Me.UnitRadio.Name = "UnitRadio"
         Me.UnitRadio.Size = New System.Drawing.Size(112, 22)
-        Me.UnitRadio.TabIndex = 173
+        Me.UnitRadio.TabIndex = 167
         Me.UnitRadio.Text = ""
         '
         'VariablesRadio
         '
-        Me.VariablesRadio.Location = New System.Drawing.Point(1485, 68)
+        Me.VariablesRadio.Location = New System.Drawing.Point(1365, 536)
         Me.VariablesRadio.Name = "VariablesRadio"
         Me.VariablesRadio.Size = New System.Drawing.Size(112, 22)
-        Me.VariablesRadio.TabIndex = 174
+        Me.VariablesRadio.TabIndex = 168
         Me.VariablesRadio.Text = "VariablesRadio"
         '
         'CagesCheckBox
         '
-        Me.CagesCheckBox.Location = New System.Drawing.Point(1485, 94)
+        Me.CagesCheckBox.Location = New System.Drawing.Point(1365, 562)
         Me.CagesCheckBox.Name = "CagesCheckBox"
         Me.CagesCheckBox.Size = New System.Drawing.Size(112, 22)
-        Me.CagesCheckBox.TabIndex = 175
+        Me.CagesCheckBox.TabIndex = 169
         Me.CagesCheckBox.Text = "CagesCheckBox"
         '
         'ColumnNamesCheckBox
         '
-        Me.ColumnNamesCheckBox.Location = New System.Drawing.Point(1485, 120)
+        Me.ColumnNamesCheckBox.Location = New System.Drawing.Point(1365, 588)
         Me.ColumnNamesCheckBox.Name = "ColumnNamesCheckBox"
         Me.ColumnNamesCheckBox.Size = New System.Drawing.Size(112, 22)
-        Me.ColumnNamesCheckBox.TabIndex = 176
+        Me.ColumnNamesCheckBox.TabIndex = 170
         Me.ColumnNamesCheckBox.Text = "ColumnNamesCheckBox"
         '
         'OptionCheckBox
         '
-        Me.OptionCheckBox.Location = New System.Drawing.Point(1485, 146)
+        Me.OptionCheckBox.Location = New System.Drawing.Point(1365, 614)
         Me.OptionCheckBox.Name = "OptionCheckBox"
         Me.OptionCheckBox.Size = New System.Drawing.Size(112, 22)
-        Me.OptionCheckBox.TabIndex = 177
+        Me.OptionCheckBox.TabIndex = 171
         Me.OptionCheckBox.Text = "OptionCheckBox"
         '
         'InfoLabel
         '
-        Me.InfoLabel.Location = New System.Drawing.Point(1485, 172)
+        Me.InfoLabel.Location = New System.Drawing.Point(1365, 640)
         Me.InfoLabel.Name = "InfoLabel"
         Me.InfoLabel.Size = New System.Drawing.Size(112, 22)
-        Me.InfoLabel.TabIndex = 178
+        Me.InfoLabel.TabIndex = 172
         Me.InfoLabel.Text = ""
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(1485, 198)
+        Me.Label1.Location = New System.Drawing.Point(1365, 666)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(112, 22)
-        Me.Label1.TabIndex = 179
+        Me.Label1.TabIndex = 173
         Me.Label1.Text = ""
         '
         'Label2
         '
-        Me.Label2.Location = New System.Drawing.Point(1485, 224)
+        Me.Label2.Location = New System.Drawing.Point(1485, 68)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(112, 22)
-        Me.Label2.TabIndex = 180
+        Me.Label2.TabIndex = 174
         Me.Label2.Text = "Label2"
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(1485, 250)
+        Me.Label3.Location = New System.Drawing.Point(1485, 94)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(112, 22)
-        Me.Label3.TabIndex = 181
+        Me.Label3.TabIndex = 175
         Me.Label3.Text = "Label3"
         '
         'NotesLabel
         '
-        Me.NotesLabel.Location = New System.Drawing.Point(1485, 276)
+        Me.NotesLabel.Location = New System.Drawing.Point(1485, 120)
         Me.NotesLabel.Name = "NotesLabel"
         Me.NotesLabel.Size = New System.Drawing.Size(112, 22)
-        Me.NotesLabel.TabIndex = 182
+        Me.NotesLabel.TabIndex = 176
         Me.NotesLabel.Text = ""
+        '
+        'ViewTitle
+        '
+        Me.ViewTitle.Location = New System.Drawing.Point(1485, 146)
+        Me.ViewTitle.Name = "ViewTitle"
+        Me.ViewTitle.Size = New System.Drawing.Size(112, 22)
+        Me.ViewTitle.TabIndex = 177
+        Me.ViewTitle.Text = "ViewTitle"
         '
         'WaitLabel
         '
-        Me.WaitLabel.Location = New System.Drawing.Point(1485, 302)
+        Me.WaitLabel.Location = New System.Drawing.Point(1485, 172)
         Me.WaitLabel.Name = "WaitLabel"
         Me.WaitLabel.Size = New System.Drawing.Size(112, 22)
-        Me.WaitLabel.TabIndex = 183
+        Me.WaitLabel.TabIndex = 178
         Me.WaitLabel.Text = "WaitLabel"
         '
         'InfoPanel
         '
         Me.InfoPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.InfoPanel.Location = New System.Drawing.Point(1485, 328)
+        Me.InfoPanel.Location = New System.Drawing.Point(1485, 198)
         Me.InfoPanel.Name = "InfoPanel"
         Me.InfoPanel.Size = New System.Drawing.Size(112, 22)
-        Me.InfoPanel.TabIndex = 184
+        Me.InfoPanel.TabIndex = 179
         '
         'MainPanel
         '
         Me.MainPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.MainPanel.Location = New System.Drawing.Point(1485, 354)
+        Me.MainPanel.Location = New System.Drawing.Point(1485, 224)
         Me.MainPanel.Name = "MainPanel"
         Me.MainPanel.Size = New System.Drawing.Size(112, 22)
-        Me.MainPanel.TabIndex = 185
+        Me.MainPanel.TabIndex = 180
         '
         'OptionsPanel
         '
         Me.OptionsPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.OptionsPanel.Location = New System.Drawing.Point(1485, 380)
+        Me.OptionsPanel.Location = New System.Drawing.Point(1485, 250)
         Me.OptionsPanel.Name = "OptionsPanel"
         Me.OptionsPanel.Size = New System.Drawing.Size(112, 22)
-        Me.OptionsPanel.TabIndex = 186
+        Me.OptionsPanel.TabIndex = 181
         '
         'Panel2
         '
         Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel2.Location = New System.Drawing.Point(1485, 406)
+        Me.Panel2.Location = New System.Drawing.Point(1485, 276)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(112, 22)
-        Me.Panel2.TabIndex = 187
+        Me.Panel2.TabIndex = 182
         '
         'Panel3
         '
         Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel3.Location = New System.Drawing.Point(1485, 432)
+        Me.Panel3.Location = New System.Drawing.Point(1485, 302)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(112, 22)
-        Me.Panel3.TabIndex = 188
+        Me.Panel3.TabIndex = 183
         '
         'pnlParameters
         '
         Me.pnlParameters.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pnlParameters.Location = New System.Drawing.Point(1485, 458)
+        Me.pnlParameters.Location = New System.Drawing.Point(1485, 328)
         Me.pnlParameters.Name = "pnlParameters"
         Me.pnlParameters.Size = New System.Drawing.Size(112, 22)
-        Me.pnlParameters.TabIndex = 189
+        Me.pnlParameters.TabIndex = 184
         '
         'ResultsPanel
         '
         Me.ResultsPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.ResultsPanel.Location = New System.Drawing.Point(1485, 484)
+        Me.ResultsPanel.Location = New System.Drawing.Point(1485, 354)
         Me.ResultsPanel.Name = "ResultsPanel"
         Me.ResultsPanel.Size = New System.Drawing.Size(112, 22)
-        Me.ResultsPanel.TabIndex = 190
+        Me.ResultsPanel.TabIndex = 185
         '
         'WaitPanel
         '
         Me.WaitPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.WaitPanel.Location = New System.Drawing.Point(1485, 510)
+        Me.WaitPanel.Location = New System.Drawing.Point(1485, 380)
         Me.WaitPanel.Name = "WaitPanel"
         Me.WaitPanel.Size = New System.Drawing.Size(112, 22)
-        Me.WaitPanel.TabIndex = 191
+        Me.WaitPanel.TabIndex = 186
         '
         'ChartForm2
         '
@@ -2033,24 +1993,18 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Controls.Add(Me.AnalysisCombo)
         Me.Controls.Add(Me.AnalysisUnitCombo)
         Me.Controls.Add(Me.AxisYCombo)
-        Me.Controls.Add(Me.cboSelection)
         Me.Controls.Add(Me.ComboBox9)
-        Me.Controls.Add(Me.CommandComboBox)
-        Me.Controls.Add(Me.DefaultComboBox)
         Me.Controls.Add(Me.ExportCombo)
         Me.Controls.Add(Me.FilterCombo1)
         Me.Controls.Add(Me.FilterCombo2)
         Me.Controls.Add(Me.GroupCombo)
         Me.Controls.Add(Me.LevelComboBox)
         Me.Controls.Add(Me.OutputComboBox)
-        Me.Controls.Add(Me.ReferenceTypeComboBox)
         Me.Controls.Add(Me.ViewComboBox)
         Me.Controls.Add(Me.ViewModeComboBox)
         Me.Controls.Add(Me.YComboBox)
         Me.Controls.Add(Me.LimitBox)
-        Me.Controls.Add(Me.TextBox2)
         Me.Controls.Add(Me.txtOutVr_Al)
-        Me.Controls.Add(Me.VariableBox)
         Me.Controls.Add(Me.ChartViewRadio)
         Me.Controls.Add(Me.DocumentsRadio)
         Me.Controls.Add(Me.TableViewRadio)
@@ -2064,6 +2018,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.NotesLabel)
+        Me.Controls.Add(Me.ViewTitle)
         Me.Controls.Add(Me.WaitLabel)
         Me.Controls.Add(Me.InfoPanel)
         Me.Controls.Add(Me.MainPanel)

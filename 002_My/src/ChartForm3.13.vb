@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class ChartForm3
 
                 Dim notPaused3 As Boolean = (AppUtilities.IsPaused = False)
                 If notPaused3 Then
-                    Dim isModeMatch As Boolean = (ModeComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.DecodeText(-354060868))
+                    Dim isModeMatch As Boolean = (MeasureComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.DecodeText(-354060868))
                     If isModeMatch Then
                         LoadChartData3()
                     Else

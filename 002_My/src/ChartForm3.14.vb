@@ -249,7 +249,7 @@ Partial Friend NotInheritable Class ChartForm3
                 End If
 
                 If SortBox.Text = ButtonCaptions(1) Then
-                    ShowContextAnalysis(Me, New System.EventArgs)
+                    LoadSummaryGrid()
                 ElseIf SortBox.Text = ButtonCaptions(12) Then
                     ShowProgressReport()
                     Exit Sub

@@ -299,17 +299,17 @@ Partial Friend NotInheritable Class ChartForm3
         If e.MenuIndex = 0 And AppUtilities.LevelIndex = 3 And FormatBox.Text = AppUtilities.Messages(1309) Then
             If e.SubmenuIndex = 1 Then
                 AppUtilities.IsEnabled = True
-                ' ConnectFailureCode = 88 is held only for the duration of UpdateChartView and is
+                ' ConnectFailureCode = 88 is held only for the duration of ShowKeywordMap and is
                 ' set back to 0 straight after. Code reached during the call can tell a
                 ' menu-driven update apart by it.
                 AppUtilities.ConnectFailureCode = 88
-                UpdateChartView()
+                ShowKeywordMap()
                 AppUtilities.ConnectFailureCode = 0
 
             Else
                 AppUtilities.IsEnabled = False
                 AppUtilities.ConnectFailureCode = 88
-                UpdateChartView()
+                ShowKeywordMap()
                 AppUtilities.ConnectFailureCode = 0
             End If
 
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If AppUtilities.LastErrorCode = 622 Then
                     AppUtilities.ConnectFailureCode = 88
                     AppUtilities.LastErrorCode = 0
-                    UpdateChartView()
+                    ShowKeywordMap()
                 Else
                     Exit Sub
                 End If
@@ -347,14 +347,14 @@ Partial Friend NotInheritable Class ChartForm3
                 AppUtilities.IsEnabled = False
 
                 AppUtilities.ConnectFailureCode = 88
-                UpdateChartView()
+                ShowKeywordMap()
                 AppUtilities.ConnectFailureCode = 0
 
             Else
                 AppUtilities.Labels(7) = EnvironmentProbe.GetString(-354030486)
                 AppUtilities.ConnectFailureCode = 88
 
-                UpdateChartView()
+                ShowKeywordMap()
 
                 AppUtilities.ConnectFailureCode = 0
             End If
@@ -646,7 +646,7 @@ Partial Friend NotInheritable Class ChartForm3
                     If AppUtilities.LastErrorCode = 622 Then
                         AppUtilities.ConnectFailureCode = 88
                         AppUtilities.LastErrorCode = 0
-                        UpdateChartView()
+                        ShowKeywordMap()
                     Else
                         Exit Sub
                     End If

@@ -249,7 +249,7 @@ Partial Friend Class ChartForm3
                     LoadChartData()
                 End If
             Else
-                If Me.ScaleComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetString(-354060868) Then
+                If Me.MeasureComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetString(-354060868) Then
                     LoadChartData3()
                 Else
                     LoadChartData()

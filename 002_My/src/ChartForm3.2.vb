@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.GalleryItemThree = New Nevron.UI.WinForm.Controls.NGalleryItem
         Me.GalleryItemFour = New Nevron.UI.WinForm.Controls.NGalleryItem
         Me.GalleryItemFive = New Nevron.UI.WinForm.Controls.NGalleryItem
-        Me.GalleryItem02 = New Nevron.UI.WinForm.Controls.NGalleryItem
+        Me.GalleryItemSix = New Nevron.UI.WinForm.Controls.NGalleryItem
         Me.GalleryItem03 = New Nevron.UI.WinForm.Controls.NGalleryItem
         Me.GalleryItem04 = New Nevron.UI.WinForm.Controls.NGalleryItem
         Me.GalleryItem05 = New Nevron.UI.WinForm.Controls.NGalleryItem
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.CloseButton = New System.Windows.Forms.Button
         Me.ResetButton2 = New System.Windows.Forms.Button
         Me.OptionsGroup2 = New System.Windows.Forms.GroupBox
-        Me.ItemComboBox = New System.Windows.Forms.ComboBox
+        Me.MeasureComboBox = New System.Windows.Forms.ComboBox
         Me.ConfirmButton = New System.Windows.Forms.Button
         Me.DeleteButton = New System.Windows.Forms.Button
         Me.ButtonGroup = New System.Windows.Forms.GroupBox
@@ -175,13 +175,17 @@ Partial Friend NotInheritable Class ChartForm3
         Me.SubtitleLabel = New System.Windows.Forms.Label
         Me.StatusPicture = New System.Windows.Forms.PictureBox
         Me.GridRadio = New System.Windows.Forms.RadioButton
-        Me.LinearRadio = New System.Windows.Forms.RadioButton
+        Me.MatrixRadio = New System.Windows.Forms.RadioButton
         Me.LogRadio = New System.Windows.Forms.RadioButton
         Me.PercentRadio = New System.Windows.Forms.RadioButton
         Me.StackedRadio = New System.Windows.Forms.RadioButton
         Me.LogoPicture = New System.Windows.Forms.PictureBox
         Me.RefreshTimer = New System.Windows.Forms.Timer(Me._components)
         Me.CaptionLabel = New System.Windows.Forms.Label
+        Me.ResultsViewButton = New System.Windows.Forms.Button
+        Me.LBL_TAB06_NAME = New System.Windows.Forms.Label
+        Me.DetailsLabel = New System.Windows.Forms.Label
+        Me.KeywordsLabel = New System.Windows.Forms.Label
         Me.LayoutPanel.SuspendLayout()
         CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.HeaderMenu.SuspendLayout()
@@ -530,7 +534,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ImageGallery.Cursor = System.Windows.Forms.Cursors.Hand
         Me.ImageGallery.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ImageGallery.ItemLayout = CType(0, Nevron.UI.WinForm.Controls.GalleryPanelLayout)
-        Me.ImageGallery.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.GalleryItemOne, Me.GalleryItemTwo, Me.GalleryItemThree, Me.GalleryItemFour, Me.GalleryItemFive, Me.GalleryItem02, Me.GalleryItem03, Me.GalleryItem04, Me.GalleryItem05, Me.GalleryItem06, Me.GalleryItem07, Me.GalleryItem08, Me.GalleryItem09, Me.GalleryItem10, Me.GalleryItem11, Me.GalleryItem12, Me.GalleryItem13, Me.GalleryItem14, Me.GalleryItem15, Me.GalleryItem16, Me.GalleryItem17, Me.GalleryItem18, Me.GalleryItem19, Me.GalleryItem20, Me.GalleryItem21, Me.GalleryItem22, Me.GalleryItem23, Me.GalleryItem24, Me.GalleryItem25, Me.GalleryItem26, Me.GalleryItem27, Me.GalleryItem28, Me.GalleryItem29, Me.GalleryItem30, Me.GalleryItem31, Me.GalleryItem32, Me.GalleryItem33, Me.GalleryItem34, Me.GalleryItem35, Me.GalleryItem36, Me.GalleryItem37, Me.GalleryItem38, Me.GalleryItem39, Me.GalleryItem40, Me.GalleryItem41, Me.GalleryItem42, Me.GalleryItem43, Me.GalleryItem44, Me.GalleryItem45, Me.GalleryItem46, Me.GalleryItem47, Me.GalleryItem48, Me.GalleryItem49})
+        Me.ImageGallery.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.GalleryItemOne, Me.GalleryItemTwo, Me.GalleryItemThree, Me.GalleryItemFour, Me.GalleryItemFive, Me.GalleryItemSix, Me.GalleryItem03, Me.GalleryItem04, Me.GalleryItem05, Me.GalleryItem06, Me.GalleryItem07, Me.GalleryItem08, Me.GalleryItem09, Me.GalleryItem10, Me.GalleryItem11, Me.GalleryItem12, Me.GalleryItem13, Me.GalleryItem14, Me.GalleryItem15, Me.GalleryItem16, Me.GalleryItem17, Me.GalleryItem18, Me.GalleryItem19, Me.GalleryItem20, Me.GalleryItem21, Me.GalleryItem22, Me.GalleryItem23, Me.GalleryItem24, Me.GalleryItem25, Me.GalleryItem26, Me.GalleryItem27, Me.GalleryItem28, Me.GalleryItem29, Me.GalleryItem30, Me.GalleryItem31, Me.GalleryItem32, Me.GalleryItem33, Me.GalleryItem34, Me.GalleryItem35, Me.GalleryItem36, Me.GalleryItem37, Me.GalleryItem38, Me.GalleryItem39, Me.GalleryItem40, Me.GalleryItem41, Me.GalleryItem42, Me.GalleryItem43, Me.GalleryItem44, Me.GalleryItem45, Me.GalleryItem46, Me.GalleryItem47, Me.GalleryItem48, Me.GalleryItem49})
         Me.ImageGallery.ItemSize = New Nevron.GraphicsCore.NSize(90.0!, 90.0!)
         Me.ImageGallery.Location = New System.Drawing.Point(0, 0)
         Me.ImageGallery.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
@@ -641,14 +645,14 @@ Partial Friend NotInheritable Class ChartForm3
         Me.GalleryItemFive.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
         Me.GalleryItemFive.Label.Padding = New Nevron.UI.NPadding(4)
         '
-        'GalleryItem02
+        'GalleryItemSix
         '
-        Me.GalleryItem02.Label.ImageIndex = 5
-        Me.GalleryItem02.Label.ImageList = Me.IconList
-        Me.GalleryItem02.Label.ImageSize = New Nevron.GraphicsCore.NSize(90.0!, 90.0!)
-        Me.GalleryItem02.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        Me.GalleryItem02.Label.Padding = New Nevron.UI.NPadding(4)
-        Me.GalleryItem02.Label.TooltipText = ""
+        Me.GalleryItemSix.Label.ImageIndex = 5
+        Me.GalleryItemSix.Label.ImageList = Me.IconList
+        Me.GalleryItemSix.Label.ImageSize = New Nevron.GraphicsCore.NSize(90.0!, 90.0!)
+        Me.GalleryItemSix.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        Me.GalleryItemSix.Label.Padding = New Nevron.UI.NPadding(4)
+        Me.GalleryItemSix.Label.TooltipText = ""
         '
         'GalleryItem03
         '
@@ -1051,6 +1055,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.DetailPanel.Controls.Add(Me.SearchButton)
         Me.DetailPanel.Controls.Add(Me.ClearButton)
         Me.DetailPanel.Controls.Add(Me.OptionsGroup)
+        Me.DetailPanel.Controls.Add(Me.ResultsViewButton)
         Me.DetailPanel.Location = New System.Drawing.Point(16, 486)
         Me.DetailPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.DetailPanel.Name = "frmPanel_01_VISUAL"
@@ -1204,10 +1209,11 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ToolbarPanel.Controls.Add(Me.LanguageGroup)
         Me.ToolbarPanel.Controls.Add(Me.ApplyButton2)
         Me.ToolbarPanel.Controls.Add(Me.ActionGroup)
+        Me.ToolbarPanel.Controls.Add(Me.LBL_TAB06_NAME)
         Me.ToolbarPanel.Location = New System.Drawing.Point(1456, 406)
         Me.ToolbarPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.ToolbarPanel.Name = "Panel_frmPanel_03_Reset"
-        Me.ToolbarPanel.Size = New System.Drawing.Size(309, 254)
+        Me.ToolbarPanel.Size = New System.Drawing.Size(309, 274)
         Me.ToolbarPanel.TabIndex = 37
         Me.ToolbarPanel.Visible = False
         '
@@ -1649,10 +1655,11 @@ Partial Friend NotInheritable Class ChartForm3
         Me.EditPanel.Controls.Add(Me.ButtonGroup)
         Me.EditPanel.Controls.Add(Me.EditButton)
         Me.EditPanel.Controls.Add(Me.InsertButton)
+        Me.EditPanel.Controls.Add(Me.KeywordsLabel)
         Me.EditPanel.Location = New System.Drawing.Point(1456, 667)
         Me.EditPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.EditPanel.Name = "EditPanel"
-        Me.EditPanel.Size = New System.Drawing.Size(309, 281)
+        Me.EditPanel.Size = New System.Drawing.Size(309, 301)
         Me.EditPanel.TabIndex = 95
         Me.EditPanel.Visible = False
         '
@@ -1693,7 +1700,7 @@ Partial Friend NotInheritable Class ChartForm3
         'OptionsGroup2
         '
         Me.OptionsGroup2.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.OptionsGroup2.Controls.Add(Me.ItemComboBox)
+        Me.OptionsGroup2.Controls.Add(Me.MeasureComboBox)
         Me.OptionsGroup2.Font = New System.Drawing.Font("Tahoma", 6.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.OptionsGroup2.ForeColor = System.Drawing.Color.White
         Me.OptionsGroup2.Location = New System.Drawing.Point(4, 82)
@@ -1706,19 +1713,19 @@ Partial Friend NotInheritable Class ChartForm3
         Me.OptionsGroup2.TabStop = False
         Me.OptionsGroup2.Text = "OptionsGroup2"
         '
-        'ItemComboBox
+        'MeasureComboBox
         '
-        Me.ItemComboBox.BackColor = System.Drawing.SystemColors.Window
-        Me.ItemComboBox.Cursor = System.Windows.Forms.Cursors.Default
-        Me.ItemComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ItemComboBox.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ItemComboBox.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.ItemComboBox.Location = New System.Drawing.Point(12, 18)
-        Me.ItemComboBox.Margin = New System.Windows.Forms.Padding(4)
-        Me.ItemComboBox.Name = "ItemComboBox"
-        Me.ItemComboBox.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.ItemComboBox.Size = New System.Drawing.Size(276, 25)
-        Me.ItemComboBox.TabIndex = 12
+        Me.MeasureComboBox.BackColor = System.Drawing.SystemColors.Window
+        Me.MeasureComboBox.Cursor = System.Windows.Forms.Cursors.Default
+        Me.MeasureComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.MeasureComboBox.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.MeasureComboBox.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.MeasureComboBox.Location = New System.Drawing.Point(12, 18)
+        Me.MeasureComboBox.Margin = New System.Windows.Forms.Padding(4)
+        Me.MeasureComboBox.Name = "MeasureComboBox"
+        Me.MeasureComboBox.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.MeasureComboBox.Size = New System.Drawing.Size(276, 25)
+        Me.MeasureComboBox.TabIndex = 12
         '
         'ConfirmButton
         '
@@ -1905,10 +1912,11 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ContentPanel.Controls.Add(Me.SummaryGroup)
         Me.ContentPanel.Controls.Add(Me.CancelButton)
         Me.ContentPanel.Controls.Add(Me.DetailsGroup)
+        Me.ContentPanel.Controls.Add(Me.DetailsLabel)
         Me.ContentPanel.Location = New System.Drawing.Point(1481, 111)
         Me.ContentPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.ContentPanel.Name = "frmPanel_02_TAGS"
-        Me.ContentPanel.Size = New System.Drawing.Size(309, 244)
+        Me.ContentPanel.Size = New System.Drawing.Size(309, 264)
         Me.ContentPanel.TabIndex = 124
         Me.ContentPanel.Visible = False
         '
@@ -2085,7 +2093,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ChartGroup.Controls.Add(Me.SubtitleLabel)
         Me.ChartGroup.Controls.Add(Me.StatusPicture)
         Me.ChartGroup.Controls.Add(Me.GridRadio)
-        Me.ChartGroup.Controls.Add(Me.LinearRadio)
+        Me.ChartGroup.Controls.Add(Me.MatrixRadio)
         Me.ChartGroup.Controls.Add(Me.LogRadio)
         Me.ChartGroup.Controls.Add(Me.PercentRadio)
         Me.ChartGroup.Controls.Add(Me.StackedRadio)
@@ -2144,17 +2152,17 @@ Partial Friend NotInheritable Class ChartForm3
         Me.GridRadio.Text = "FilElimMemo_ChStop"
         Me.GridRadio.UseVisualStyleBackColor = True
         '
-        'LinearRadio
+        'MatrixRadio
         '
-        Me.LinearRadio.AutoSize = True
-        Me.LinearRadio.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LinearRadio.Location = New System.Drawing.Point(773, 31)
-        Me.LinearRadio.Margin = New System.Windows.Forms.Padding(4)
-        Me.LinearRadio.Name = "LinearRadio"
-        Me.LinearRadio.Size = New System.Drawing.Size(170, 21)
-        Me.LinearRadio.TabIndex = 92
-        Me.LinearRadio.Text = "LinearRadio"
-        Me.LinearRadio.UseVisualStyleBackColor = True
+        Me.MatrixRadio.AutoSize = True
+        Me.MatrixRadio.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.MatrixRadio.Location = New System.Drawing.Point(773, 31)
+        Me.MatrixRadio.Margin = New System.Windows.Forms.Padding(4)
+        Me.MatrixRadio.Name = "MatrixRadio"
+        Me.MatrixRadio.Size = New System.Drawing.Size(170, 21)
+        Me.MatrixRadio.TabIndex = 92
+        Me.MatrixRadio.Text = "MatrixRadio"
+        Me.MatrixRadio.UseVisualStyleBackColor = True
         '
         'LogRadio
         '
@@ -2215,6 +2223,35 @@ Partial Friend NotInheritable Class ChartForm3
         Me.CaptionLabel.TabIndex = 130
         Me.CaptionLabel.Text = "FormDefault2"
         Me.CaptionLabel.Visible = False
+        '
+        'ResultsViewButton
+        '
+        Me.ResultsViewButton.Location = New System.Drawing.Point(3, 30)
+        Me.ResultsViewButton.Name = "ResultsViewButton"
+        Me.ResultsViewButton.Size = New System.Drawing.Size(300, 26)
+        Me.ResultsViewButton.TabIndex = 131
+        Me.ResultsViewButton.Visible = False
+        '
+        'LBL_TAB06_NAME
+        '
+        Me.LBL_TAB06_NAME.Location = New System.Drawing.Point(4, 254)
+        Me.LBL_TAB06_NAME.Name = "LBL_TAB06_NAME"
+        Me.LBL_TAB06_NAME.Size = New System.Drawing.Size(297, 16)
+        Me.LBL_TAB06_NAME.TabIndex = 132
+        '
+        'DetailsLabel
+        '
+        Me.DetailsLabel.Location = New System.Drawing.Point(4, 244)
+        Me.DetailsLabel.Name = "DetailsLabel"
+        Me.DetailsLabel.Size = New System.Drawing.Size(297, 16)
+        Me.DetailsLabel.TabIndex = 133
+        '
+        'KeywordsLabel
+        '
+        Me.KeywordsLabel.Location = New System.Drawing.Point(4, 276)
+        Me.KeywordsLabel.Name = "KeywordsLabel"
+        Me.KeywordsLabel.Size = New System.Drawing.Size(297, 16)
+        Me.KeywordsLabel.TabIndex = 134
         '
         'ChartForm3
         '

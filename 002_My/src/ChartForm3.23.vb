@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         ' The resize handler is called directly so the layout fits the maximised window before the
         ' first repaint.
-        Form1_Resize(Me, New System.EventArgs)
+        AdjustLayout(Me, New System.EventArgs)
 
         PrimaryChart.Refresh() : PrimaryChart.Visible = True
         PrimaryChart.PeAnnotation.Graph.Moveable = True

@@ -154,7 +154,7 @@ Partial Friend NotInheritable Class ChartForm3
         wMLC = AppUtilities.FormatDoubleMatrix(wVOCAB_STR, wVOCAB_MATRIX)
 
         If iNr_of_words < 300 Then
-            eji(Me, New System.EventArgs())
+            AdjustLayout(Me, New System.EventArgs())
             ndoc = New DataTable
             ndoc = AppUtilities.ParseDelimitedTable(wMLC)
 

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     Public WithEvents SecondaryButton As Button
     Public WithEvents OptionsGroup2 As GroupBox
-    Public WithEvents ItemComboBox As ComboBox
+    Public WithEvents MeasureComboBox As ComboBox
     Friend WithEvents ContextMenu As ContextMenuStrip
     Friend WithEvents FileMenuItem As ToolStripMenuItem
     Friend WithEvents ViewMenuItem As ToolStripMenuItem
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class ChartForm3
     Public WithEvents UnitComboBox As ComboBox
     Friend WithEvents ChartPanel As Panel
     Friend WithEvents ChartGroup As GroupBox
-    Friend WithEvents LinearRadio As RadioButton
+    Friend WithEvents MatrixRadio As RadioButton
     Friend WithEvents LogRadio As RadioButton
     Friend WithEvents PercentRadio As RadioButton
     Friend WithEvents StackedRadio As RadioButton

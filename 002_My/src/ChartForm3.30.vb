@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Friend NotInheritable Class ChartForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGrid.CellClick
         If AppUtilities.LevelIndex = 4 AndAlso Strings.Left(DataGrid.Columns(2).Name, 5) = EnvironmentProbe.GetString(-354109620) Then
             Exit Sub
         End If

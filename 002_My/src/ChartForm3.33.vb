@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' The buttons are only disabled here, never re-enabled, when the table is missing.
         If AppUtilities.TableExists(logs(9, 15)) = False Then
             DeleteButton.Enabled = False
-            ChangeButton.Enabled = False
+            ConfirmButton.Enabled = False
         End If
         ' Chart data is reloaded only when no grid is showing.
         If DataGrid.Visible = False Then

@@ -608,12 +608,12 @@ Partial Friend NotInheritable Class ChartForm3
             If AppUtilities.TableExists("3") = False Then
 
                 DeleteButton.Enabled = False
-                CorrColonna.Enabled = False
+                ConfirmButton.Enabled = False
 
             Else
 
                 DeleteButton.Enabled = True
-                CorrColonna.Enabled = True
+                ConfirmButton.Enabled = True
 
             End If
 

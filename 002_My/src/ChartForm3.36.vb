@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class ChartForm3
 
 
             DeleteButton.Enabled = False
-            ProgressControl.Enabled = False
+            ConfirmButton.Enabled = False
             ' 98 tells RefreshItems to reload the chart without the hidden dialog. RefreshItems
             ' clears it after use.
             AppUtilities.ConnectFailureCode = 98

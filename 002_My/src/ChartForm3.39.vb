@@ -10,14 +10,14 @@ Partial Friend NotInheritable Class ChartForm3
         If AppUtilities.IsTrialMode = False Then
             Exit Sub
         End If
-        If ModeButton.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetText(-354060896) Then
+        If MeasureComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetText(-354060896) Then
             LoadChartData()
             DataGrid.Visible = False
             MarginPanel.Visible = True
 
             Exit Sub
         End If
-        If ModeButton.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetText(-354060868) Then
+        If MeasureComboBox.Text = AppUtilities.Messages(595) & EnvironmentProbe.GetText(-354060868) Then
             LoadChartData3()
             DataGrid.Visible = False
             MarginPanel.Visible = True
@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class ChartForm3
         cerca = DataGrid.Columns(0).HeaderText.ToString
         'AGGIUNTA 29/4/2014
         If DataGrid.Visible And cerca = EnvironmentProbe.GetText(-354112766) Then
-            If FontBox.Text = ActionCaption And ModeButton.Text <> AppUtilities.Messages(1309) Then
+            If FontBox.Text = ActionCaption And MeasureComboBox.Text <> AppUtilities.Messages(1309) Then
                 result = MsgBox(EnvironmentProbe.GetText(-354135026) & AppUtilities.Labels(2) & EnvironmentProbe.GetText(-354134025), MsgBoxStyle.YesNo, EnvironmentProbe.GetText(-354033533))
                 If result = 7 Then
                     messaggio = True
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class ChartForm3
             End If
         End If
 
-        If FontBox.Text = ActionCaption And ModeButton.Text <> AppUtilities.Messages(1309) And messaggio = False Then
+        If FontBox.Text = ActionCaption And MeasureComboBox.Text <> AppUtilities.Messages(1309) And messaggio = False Then
             Dim savedLabel As String = AppUtilities.Labels(2)
             amc = EnvironmentProbe.GetText(-354068779)
             If AppUtilities.TableExists(amc) = False Then
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class ChartForm3
                 Next _columnIndex
             Next _rowIndex
             ''     TABELLA IMPORTATA 
-            If ModeButton.Text = AppUtilities.Messages(1309) Then
+            If MeasureComboBox.Text = AppUtilities.Messages(1309) Then
                 If _selectedName <> String.Empty Then
                     AppUtilities.Labels(4) = _selectedName
                 End If

@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class ChartForm3
             MarginPanel.Refresh()
 
             DragButton.Enabled = False
-            eji(Me, New System.EventArgs)
+            AdjustLayout(Me, New System.EventArgs)
 
             'shading (background color) for the contextlemma with zero values      
             For _rowIndex = 0 To DataGrid.RowCount - 1

@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class ChartForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub DrawCategoryItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawCategoryItem(sender As Object, e As DrawItemEventArgs) Handles FormatBox.DrawItem
         'DESCRIZIONE: For Semantic Analyzer (Ward's cluster)
         If e.Index < 0 Then Exit Sub
         ' Drawing happens only at level 3. At any other level the handler paints nothing, not even
@@ -57,19 +57,19 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub DrawGroupItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawGroupItem(sender As Object, e As DrawItemEventArgs) Handles MeasureComboBox.DrawItem
         '------------------------------------------------------------------------------------------------------------------------
         'DESCRIZIONE: For Event Analyses
         If e.Index < 0 Then Exit Sub
         ' Drawing happens only at level 5; otherwise the handler paints nothing.
         If AppUtilities.LevelIndex = 5 Then
 
-            Dim Txt As String = CType(EventMarkersBox.Items(e.Index), String)
+            Dim Txt As String = CType(MeasureComboBox.Items(e.Index), String)
             Dim HEADER As String
             Dim clr As Color = Nothing
             Dim FF As FontFamily
             Dim FontSiz As Single
-            HEADER = EventMarkersBox.Items(e.Index).ToString
+            HEADER = MeasureComboBox.Items(e.Index).ToString
 
             ' The two caption pieces are joined before upper-casing, so the entry must hold the
             ' whole joined text.
@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class ChartForm3
     ''' At level 5 this exits before the index check until the gallery is loaded, so no background,
     ''' marker or text is drawn for any entry.
     ''' </summary>
-    Private Sub DrawLockedItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawLockedItem(sender As Object, e As DrawItemEventArgs) Handles FontBox.DrawItem
         '-------------------------------------------------------------------------------------------------------------------------------
         'DESCRIZIONE: For Semantic Analyzer (Progressive)
         If AppUtilities.LevelIndex = 5 And Not _galleryLoaded Then Exit Sub
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub DrawHighlightedItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawHighlightedItem(sender As Object, e As DrawItemEventArgs) Handles SortBox.DrawItem
         '----------------------------------------------------------------------------------------------------------------------------------
         'DESCRIZIONE: For Semantic Analyses and Semantic Networks
         If e.Index < 0 Then Exit Sub

@@ -73,10 +73,10 @@ Partial Class ChartForm3
     Private Sub OnFormLoad2(ByVal sender As Object, _
         ByVal e As EventArgs)
 
-        CollapsiblePanel.Height = 60
-        CollapsiblePanel.Visible = True
+        MainToolStrip.Height = 60
+        MainToolStrip.Visible = True
         Me.WindowState = FormWindowState.Maximized
-        RefreshLayout(Me, New EventArgs)
+        AdjustLayout(Me, New EventArgs)
 
         SearchTextBox.TextBox.Multiline = True
         SearchTextBox.TextBox.Location = New Point(SearchTextBox.TextBox.Location.X, 0)
@@ -92,19 +92,19 @@ Partial Class ChartForm3
     Private Sub HidePanel(ByVal sender As Object, _
         ByVal e As EventArgs)
 
-        CollapsiblePanel.Height = 20
+        MainToolStrip.Height = 20
 
         SearchTextBox.TextBox.Text = String.Empty
 
-        CollapsiblePanel.Visible = False
-        RefreshLayout(Me, New EventArgs)
+        MainToolStrip.Visible = False
+        AdjustLayout(Me, New EventArgs)
 
     End Sub
     Private Sub OnToggleClick(ByVal sender As Object, _
           ByVal e As EventArgs)
 
         ' 30 lies between the open (60) and closed (20) heights.
-        If CollapsiblePanel.Height < 30 Then
+        If MainToolStrip.Height < 30 Then
 
             OnFormLoad2(Me, New EventArgs)
 
@@ -190,7 +190,7 @@ Partial Class ChartForm3
     ''' it True.
     ''' </summary>
     Private Sub OnOptionAChecked(ByVal sender As Object, _
-         ByVal e As EventArgs)
+         ByVal e As EventArgs) Handles StackedRadio.CheckedChanged
 
         If StackedRadio.Checked = True Then
 
@@ -202,7 +202,7 @@ Partial Class ChartForm3
 
 
     Private Sub OnOptionBChecked(ByVal sender As Object, _
-        ByVal e As EventArgs)
+        ByVal e As EventArgs) Handles PercentRadio.CheckedChanged
 
         ' IsPaused must be True before RunSelectedAction, which exits when it is False.
         If PercentRadio.Checked = True Then
@@ -219,7 +219,7 @@ Partial Class ChartForm3
     End Sub
 
     Private Sub OnOptionCChecked(ByVal sender As Object, _
-        ByVal e As EventArgs)
+        ByVal e As EventArgs) Handles LogRadio.CheckedChanged
 
         Dim message As String
 
@@ -255,7 +255,7 @@ Partial Class ChartForm3
     End Sub
 
     Private Sub OnOptionDChecked(ByVal sender As Object, _
-        ByVal e As EventArgs)
+        ByVal e As EventArgs) Handles MatrixRadio.CheckedChanged
 
         If MatrixRadio.Checked = True Then
 
@@ -336,7 +336,7 @@ Partial Class ChartForm3
             LoadResultsView()
             OnFormLoad(Nothing, Nothing)
 
-            RefreshLayout(Nothing, Nothing)
+            AdjustLayout(Nothing, Nothing)
 
         ElseIf MatrixRadio.Checked = True Then
 
@@ -487,7 +487,7 @@ Partial Class ChartForm3
 
             If SortComboBox.Text = ButtonCaptions(1) Then
 
-                OnFirstUnitClick(Me, New EventArgs)
+                LoadSummaryGrid()
 
             ElseIf SortComboBox.Text = ButtonCaptions(2) Then
 

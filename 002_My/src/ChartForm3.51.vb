@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If DataGrid.Visible = True And headerText = EnvironmentProbe.GetString(-354112766) Then
 
                     ' Same matrix?
-                    sameMatrix = FontBox.Text = ActionCaption And TableTypeBox.Text <> AppUtilities.Messages(1309)
+                    sameMatrix = FontBox.Text = ActionCaption And MeasureComboBox.Text <> AppUtilities.Messages(1309)
 
                     If sameMatrix = True Then
 
@@ -589,7 +589,7 @@ Partial Friend NotInheritable Class ChartForm3
     ' PATTERN MATCHING
     ' ///////////////////////////////////////
 
-    Private Sub OnEditOptionsClick(sender As Object, e As EventArgs)
+    Private Sub OnEditOptionsClick(sender As Object, e As EventArgs) Handles GridRadio.CheckedChanged
         Dim optionsDialog As OptionsDialog3
 
         If GridRadio.Checked = True Then

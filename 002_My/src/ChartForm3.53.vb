@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class ChartForm3
     ''' command in each branch: the paused list first, then LevelIndex 1 to 5. The wait cursor is
     ''' set on every call, but only a Selected change runs a command.
     ''' </summary>
-    Private Sub HandleGalleryItemSelection(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs)
+    Private Sub HandleGalleryItemSelection(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs) Handles ImageGallery.ItemSelectionChanged
         Dim sCode As String
         AppUtilities.IsServerReachable = False
         Cursor.Current = Cursors.WaitCursor
@@ -307,8 +307,8 @@ Partial Friend NotInheritable Class ChartForm3
                             FontBox.Text = (AppUtilities.Messages(1009) & EnvironmentProbe.GetString(-354060984))
                             HandleActionClick2(FontBox, New System.EventArgs)
                         ElseIf e.Item.Index = 1 Then
-                            EditLemmaAlphabet.Text = (AppUtilities.Messages(595) & EnvironmentProbe.GetString(-354060868))
-                            RunSelectedAction(EditLemmaAlphabet, New System.EventArgs)
+                            MeasureComboBox.Text = (AppUtilities.Messages(595) & EnvironmentProbe.GetString(-354060868))
+                            RunSelectedAction(MeasureComboBox, New System.EventArgs)
                         ElseIf e.Item.Index = 2 Then
                             FontBox.Text = (AppUtilities.Messages(315))
                             HandleActionClick2(FontBox, New System.EventArgs)
@@ -332,8 +332,8 @@ Partial Friend NotInheritable Class ChartForm3
                         ElseIf e.Item.Index = 5 Then
                             PrepareGrid()
                         ElseIf e.Item.Index = 6 Then
-                            EditLemmaAlphabet.Text = (AppUtilities.Messages(1309))
-                            RunSelectedAction(EditLemmaAlphabet, New System.EventArgs)
+                            MeasureComboBox.Text = (AppUtilities.Messages(1309))
+                            RunSelectedAction(MeasureComboBox, New System.EventArgs)
                         ElseIf e.Item.Index = 7 Then
                             FontBox.Text = EnvironmentProbe.GetString(-353901963)
                             HandleActionClick2(FontBox, New System.EventArgs)

@@ -189,22 +189,22 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub UpdateExportMenuState(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub UpdateExportMenuState(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles GridMenu.Opening
         If AppUtilities.LevelIndex = 5 And Not ChartGroup.Visible Then
 
             Dim column As DataGridViewColumn
             ' Each column overwrites the setting, so only the last column's header decides it.
             For Each column In DataGrid.Columns
                 If column.HeaderText.StartsWith(EnvironmentProbe.dgh(-354118813)) Then
-                    me_right.Items(2).Enabled = False
+                    GridMenu.Items(2).Enabled = False
                 Else
-                    me_right.Items(2).Enabled = True
+                    GridMenu.Items(2).Enabled = True
                 End If
             Next
 
             ' Fewer than 51 rows always disables the item, whatever the headers gave.
             If DataGrid.Rows.Count < 51 Then
-                me_right.Items(2).Enabled = False
+                GridMenu.Items(2).Enabled = False
             End If
 
         End If

@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class ChartForm3
             If Labels(19) <> String.Empty Then RunSammonMapping() : MarginPanel.Visible = True : Exit Sub
 
             FileIndex = 0 : ConnectFailureCode = 0 : IsEnabled = True : Labels(7) = EnvironmentProbe.GetString(-354030486)
-            StartQuestionEntry() : MarginPanel.Visible = True
+            ShowKeywordMap() : MarginPanel.Visible = True
 
         ElseIf LevelIndex = 3 And FormatBox.Text = UCase(ButtonCaptions(7)) Then
 

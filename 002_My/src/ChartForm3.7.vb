@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class ChartForm3
                     Me.NextButton2.Visible = True
                     Me.TitleLabel.Visible = True
                     Me.PreviousButton.Visible = True
-                    Me.ModeButton.Visible = False
+                    Me.MeasureComboBox.Visible = False
                     Me.OptionsGroup.Visible = False
                     Me.PrimaryChart.Visible = False
                     Me.OptionsGroup.Visible = True
@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class ChartForm3
             HintToolTip.SetToolTip(Me.DragButton, AppUtilities.Messages(891))
 
             Me.OptionsGroup.Text = AppUtilities.Messages(485)
-            Me.ModeButton.Text = AppUtilities.Messages(1409)
+            Me.MeasureComboBox.Text = AppUtilities.Messages(1409)
 
             Me.SearchBox.Text = UCase(AppUtilities.OutputPath2)
 
@@ -514,13 +514,13 @@ Partial Friend NotInheritable Class ChartForm3
 
             If AppUtilities.FileSizeBytes > 3000 Then
                 Me.PercentRadio.Enabled = False
-                Me.CountRadio.Enabled = False
+                Me.MatrixRadio.Enabled = False
             End If
         Else
             Me.ChartGroup.Visible = False
             Me.MainToolStrip.Size = New System.Drawing.Size(1600, 63)
-            Me.ToolbarStrip.Height = 60
-            Me.ToolbarStrip.Visible = True
+            Me.MainToolStrip.Height = 60
+            Me.MainToolStrip.Visible = True
 
             Me.WindowState = FormWindowState.Maximized
 
@@ -604,6 +604,34 @@ Partial Friend NotInheritable Class ChartForm3
             Me.WindowState = FormWindowState.Maximized
             AdjustLayout(Me, New EventArgs())
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The form's resize handler, also called directly after the window is maximised or a view
+    ''' is shown. The gallery keeps the right edge, the option panels stand to its left, and the
+    ''' chart and grid area (MarginPanel, with FooterPanel over the same place) fills the width
+    ''' between the left column and the option panels, under the search strip when it is shown.
+    ''' </summary>
+    Private Sub AdjustLayout(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
+
+        Dim topEdge As Integer = 55
+        If MainToolStrip.Visible Then topEdge = MainToolStrip.Bottom + 5
+        Dim areaHeight As Integer = Me.ClientSize.Height - topEdge - 5
+
+        GalleryPanel.Location = New Point(Me.ClientSize.Width - GalleryPanel.Width - 5, topEdge)
+        GalleryPanel.Height = areaHeight
+
+        Dim columnLeft As Integer = GalleryPanel.Left - ToolbarPanel.Width - 5
+        StatusPanel.Left = columnLeft
+        HeaderPanel.Left = columnLeft
+        ToolbarPanel.Left = columnLeft
+        EditPanel.Left = columnLeft
+        ContentPanel.Left = columnLeft
+
+        MarginPanel.Location = New Point(LayoutPanel.Right + 10, topEdge)
+        MarginPanel.Size = New Size(Math.Max(columnLeft - MarginPanel.Left - 10, 100), areaHeight)
+        FooterPanel.Bounds = MarginPanel.Bounds
     End Sub
 
 End Class

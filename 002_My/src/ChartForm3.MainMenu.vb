@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             ' The tab action runs once here, and once more after maximizing unless LevelIndex is
             ' 4.
-            action_for_tab_A(Me, New System.EventArgs())
+            AdjustLayout(Me, New System.EventArgs())
 
             Call InitializeChart2()
             Me.Visible = True
@@ -192,7 +192,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             Me.WindowState = FormWindowState.Maximized
 
-            If AppUtilities.LevelIndex <> 4 Then action_for_tab_A(Me, New System.EventArgs())
+            If AppUtilities.LevelIndex <> 4 Then AdjustLayout(Me, New System.EventArgs())
 
         End If
 

@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class ChartForm2
             SelectionCombo.Text = EnvironmentProbe.dgh(-354036422)
             If GetTitleLabel().Text <> AppUtilities.Messages(266) Then
                 GetTitleLabel().Text = AppUtilities.Messages(266)
-                crk()
+                RenderChart()
             End If
 
             GetGraphSheet().Visible = True
@@ -235,7 +235,7 @@ Partial Friend NotInheritable Class ChartForm2
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             End If
 
-            crk()
+            RenderChart()
 
             GetButton19().Enabled = False
             GetButton18().Enabled = False

@@ -28,6 +28,14 @@ Partial Class SelectionDialog
     Public WithEvents HelpIcon As System.Windows.Forms.PictureBox
     Public WithEvents SubheadingLabel As System.Windows.Forms.Label
     Public WithEvents HeadingLabel As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Text1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text2 As System.Windows.Forms.TextBox
+    Friend WithEvents F_AutoCode As System.Windows.Forms.GroupBox
+    Friend WithEvents F_Lib As System.Windows.Forms.GroupBox
 
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
@@ -46,6 +54,14 @@ Partial Class SelectionDialog
         Me.DetailLabel = New System.Windows.Forms.Label()
         Me.SubheadingLabel = New System.Windows.Forms.Label()
         Me.HeadingLabel = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Text1 = New System.Windows.Forms.TextBox()
+        Me.Text2 = New System.Windows.Forms.TextBox()
+        Me.F_AutoCode = New System.Windows.Forms.GroupBox()
+        Me.F_Lib = New System.Windows.Forms.GroupBox()
         CType(Me.HelpIcon, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MarkerBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -184,6 +200,75 @@ Partial Class SelectionDialog
         Me.HeadingLabel.Text = "Label8"
         Me.HeadingLabel.Visible = False
         '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(12, 114)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(393, 20)
+        Me.Label1.TabIndex = 10
+        Me.Label1.Visible = False
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(12, 138)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(393, 20)
+        Me.Label2.TabIndex = 11
+        Me.Label2.Visible = False
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(12, 162)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(393, 20)
+        Me.Label3.TabIndex = 12
+        Me.Label3.Text = "Label3"
+        Me.Label3.Visible = False
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(12, 186)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(393, 20)
+        Me.Label6.TabIndex = 13
+        Me.Label6.Visible = False
+        '
+        'Text1
+        '
+        Me.Text1.Location = New System.Drawing.Point(12, 210)
+        Me.Text1.Name = "Text1"
+        Me.Text1.Size = New System.Drawing.Size(393, 20)
+        Me.Text1.TabIndex = 14
+        Me.Text1.Visible = False
+        '
+        'Text2
+        '
+        Me.Text2.Location = New System.Drawing.Point(12, 236)
+        Me.Text2.Name = "Text2"
+        Me.Text2.Size = New System.Drawing.Size(393, 20)
+        Me.Text2.TabIndex = 15
+        Me.Text2.Visible = False
+        '
+        'F_AutoCode
+        '
+        Me.F_AutoCode.Location = New System.Drawing.Point(12, 262)
+        Me.F_AutoCode.Name = "F_AutoCode"
+        Me.F_AutoCode.Size = New System.Drawing.Size(393, 40)
+        Me.F_AutoCode.TabIndex = 16
+        Me.F_AutoCode.TabStop = False
+        Me.F_AutoCode.Text = "F_AutoCode"
+        Me.F_AutoCode.Visible = False
+        '
+        'F_Lib
+        '
+        Me.F_Lib.Location = New System.Drawing.Point(12, 308)
+        Me.F_Lib.Name = "F_Lib"
+        Me.F_Lib.Size = New System.Drawing.Size(393, 40)
+        Me.F_Lib.TabIndex = 17
+        Me.F_Lib.TabStop = False
+        Me.F_Lib.Text = "F_Lib"
+        Me.F_Lib.Visible = False
+        '
         'Form4
         '
         Me.AcceptButton = Me.DismissButton
@@ -203,6 +288,14 @@ Partial Class SelectionDialog
         Me.Controls.Add(Me.SubheadingLabel)
         Me.Controls.Add(Me.HeadingLabel)
         Me.Controls.Add(Me.ValueBox)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.Text1)
+        Me.Controls.Add(Me.Text2)
+        Me.Controls.Add(Me.F_AutoCode)
+        Me.Controls.Add(Me.F_Lib)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Location = New System.Drawing.Point(3, 29)

@@ -66,4 +66,40 @@ Partial Friend NotInheritable Class MainForm13
     Friend WithEvents ToolbarSplitButton As ToolStripSplitButton
     Friend WithEvents FileMenuItem As ToolStripMenuItem
     Friend WithEvents EditMenuItem As ToolStripMenuItem
+    Public WithEvents ClearButton As Button
+    Public WithEvents ConfirmButton As Button
+    Friend WithEvents DownButton As Button
+    Public WithEvents HeaderLabel As Label
+    Public WithEvents StatusLabelTwo As Label
+    Friend WithEvents SummaryBox As RichTextBox
+    Friend WithEvents DetailBox As RichTextBox
+    Public WithEvents FilterStringsButton As Button
+    Public WithEvents PurgeButton As Button
+    Friend WithEvents NumbersCheck As CheckBox
+    Friend WithEvents DepthInput As NumericUpDown
+    Friend WithEvents NGramSizeInput As NumericUpDown
+    Friend WithEvents BottomInput As NumericUpDown
+    Friend WithEvents NumericUpDownRows As NumericUpDown
+    Friend WithEvents SecondValueInput As NumericUpDown
+    Public WithEvents CategoryButton As Button
+    Public WithEvents ColumnsButton As Button
+    Public WithEvents NoteLabel As Label
+    Friend WithEvents ToolbarTextBox As ToolStripTextBox
+    Friend WithEvents Elaboration As ToolStripTextBox
+    Friend WithEvents ToolStripLabelReplaceIn As ToolStripLabel
+    Friend WithEvents btn_KE_TEXT_RESIZE As ToolStripButton
+    Friend WithEvents ContextMenu_For_MyList As ContextMenuStrip
+
+    Friend Function GetConfirmButton() As Button
+        Return ConfirmButton
+    End Function
+
+    ' The label that the layout places right under the confirm button.
+    Friend Function GetStatusLabel() As Label
+        Return StatusLabelTwo
+    End Function
+
+    Friend Function GetGridMenu() As ContextMenuStrip
+        Return ContextMenuCells
+    End Function
 End Class

@@ -428,7 +428,7 @@ Partial Friend Class MainForm13
 
     End Sub
 
-    Private Sub OnRowSelected(sender As Object, e As EventArgs)
+    Private Sub OnRowSelected(sender As Object, e As EventArgs) Handles HistoryGrid.Click
 
         If HistoryGrid.Rows.Count < 1 Then Exit Sub
         Dim voces As String
@@ -469,7 +469,7 @@ Partial Friend Class MainForm13
 
     End Sub
 
-    Private Sub OnCellClicked(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnCellClicked(sender As Object, e As DataGridViewCellEventArgs) Handles ResultsGrid.CellClick
 
         NotesBox.Text = String.Empty
         DetailBox.Text = String.Empty

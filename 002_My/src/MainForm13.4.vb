@@ -397,19 +397,19 @@ Partial Friend NotInheritable Class MainForm13
         Cursor.Current = Cursors.Default
         MsgBox(AppUtilities.Messages(1709))
     End Sub
-    Private Sub OnSearchTextChanged(sender As Object, e As EventArgs)
+    Private Sub OnSearchTextChanged(sender As Object, e As EventArgs) Handles SearchBox.TextChanged
         AppUtilities.Labels(10) = SearchBox.Text
     End Sub
     Private Sub OnResultsChanged(sender As Object, e As EventArgs)
         Dim iNumberOfRows As Integer = HistoryGrid.RowCount
     End Sub
-    Private Sub OnEditorSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnEditorSelectionChanged(sender As Object, e As EventArgs) Handles NotesBox.SelectionChanged
         If AppUtilities.IsAdvanced = True And NotesBox.SelectedText <> String.Empty Then
             SearchBox.Text = Trim(NotesBox.SelectedText) : SearchBox.Refresh()
             _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)  '   cerca la prossima parola
         End If
     End Sub
-    Private Sub OnEditorTextChanged(sender As Object, e As EventArgs)
+    Private Sub OnEditorTextChanged(sender As Object, e As EventArgs) Handles NotesBox.TextChanged
         If AppUtilities.IsAdvanced = True Then _isLoaded = True
     End Sub
     Private Sub OnSaveClick(sender As Object, e As EventArgs)

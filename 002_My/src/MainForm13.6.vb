@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class MainForm13
 
     End Sub
 
-    Private Sub ToggleEditor(sender As Object, e As EventArgs)
+    Private Sub ToggleEditor(sender As Object, e As EventArgs) Handles btn_KE_TEXT_RESIZE.Click
         ' A height below 30 means the panel is hidden, since ShowEditor sets 60 and HideEditor
         ' sets 20. The button image is switched to match.
         If ToolbarNewButton.Height < 30 Then
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class MainForm13
 #End Region
 
 #Region "Tools_Clicked"
-    Private Sub OnToolStripItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnToolStripItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenu.ItemClicked
 
         Dim itemClicked As String = e.ClickedItem.ToString
 
@@ -252,7 +252,7 @@ Partial Friend NotInheritable Class MainForm13
 
     End Sub
 
-    Private Sub OnExportMenuClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnExportMenuClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuCells.ItemClicked
 
         GetGridMenu.Hide()
         Dim itemClicked As String = e.ClickedItem.ToString

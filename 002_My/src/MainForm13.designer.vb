@@ -11,10 +11,10 @@ Partial Friend NotInheritable Class MainForm13
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm13))
         Me.MainLayout = New System.Windows.Forms.TableLayoutPanel
         Me.ResultsGrid = New System.Windows.Forms.DataGridView
-        Me.GridMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
+        Me.ContextMenuCells = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.GridItemOne = New System.Windows.Forms.ToolStripMenuItem
         Me.GridItemTwo = New System.Windows.Forms.ToolStripMenuItem
-        Me.HistoryMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
+        Me.ContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.ContextItemOne = New System.Windows.Forms.ToolStripMenuItem
         Me.ContextItemTwo = New System.Windows.Forms.ToolStripMenuItem
         Me.SearchLayout = New System.Windows.Forms.TableLayoutPanel
@@ -84,10 +84,28 @@ Partial Friend NotInheritable Class MainForm13
         Me.EditMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ContentBox = New System.Windows.Forms.ToolStripTextBox
         Me.StatusLabelTwo = New System.Windows.Forms.Label
+        Me.SummaryBox = New System.Windows.Forms.RichTextBox
+        Me.DetailBox = New System.Windows.Forms.RichTextBox
+        Me.FilterStringsButton = New System.Windows.Forms.Button
+        Me.PurgeButton = New System.Windows.Forms.Button
+        Me.NumbersCheck = New System.Windows.Forms.CheckBox
+        Me.DepthInput = New System.Windows.Forms.NumericUpDown
+        Me.NGramSizeInput = New System.Windows.Forms.NumericUpDown
+        Me.BottomInput = New System.Windows.Forms.NumericUpDown
+        Me.NumericUpDownRows = New System.Windows.Forms.NumericUpDown
+        Me.SecondValueInput = New System.Windows.Forms.NumericUpDown
+        Me.CategoryButton = New System.Windows.Forms.Button
+        Me.ColumnsButton = New System.Windows.Forms.Button
+        Me.NoteLabel = New System.Windows.Forms.Label
+        Me.ToolbarTextBox = New System.Windows.Forms.ToolStripTextBox
+        Me.Elaboration = New System.Windows.Forms.ToolStripTextBox
+        Me.ToolStripLabelReplaceIn = New System.Windows.Forms.ToolStripLabel
+        Me.btn_KE_TEXT_RESIZE = New System.Windows.Forms.ToolStripButton
+        Me.ContextMenu_For_MyList = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.MainLayout.SuspendLayout()
         CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.GridMenu.SuspendLayout()
-        Me.HistoryMenu.SuspendLayout()
+        Me.ContextMenuCells.SuspendLayout()
+        Me.ContextMenu.SuspendLayout()
         Me.SearchLayout.SuspendLayout()
         CType(Me.HistoryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.FilterGroup.SuspendLayout()
@@ -104,6 +122,11 @@ Partial Friend NotInheritable Class MainForm13
         Me.RetryGroup.SuspendLayout()
         CType(Me.TimeoutInput, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LimitInput, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DepthInput, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NGramSizeInput, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.BottomInput, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NumericUpDownRows, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SecondValueInput, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.MainToolbar.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -128,7 +151,7 @@ Partial Friend NotInheritable Class MainForm13
         Me.ResultsGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.ResultsGrid.BackgroundColor = System.Drawing.SystemColors.Control
         Me.ResultsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ResultsGrid.ContextMenuStrip = Me.GridMenu
+        Me.ResultsGrid.ContextMenuStrip = Me.ContextMenuCells
         Me.ResultsGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ResultsGrid.Location = New System.Drawing.Point(4, 4)
         Me.ResultsGrid.Margin = New System.Windows.Forms.Padding(4)
@@ -139,12 +162,12 @@ Partial Friend NotInheritable Class MainForm13
         Me.ResultsGrid.TabIndex = 0
         Me.HelpTips.SetToolTip(Me.ResultsGrid, EnvironmentProbe.dgh(-353945127))
         '
-        'GridMenu
+        'ContextMenuCells
         '
-        Me.GridMenu.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GridMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GridItemOne, Me.GridItemTwo})
-        Me.GridMenu.Name = EnvironmentProbe.dgh(-354056855)
-        Me.GridMenu.Size = New System.Drawing.Size(249, 52)
+        Me.ContextMenuCells.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ContextMenuCells.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GridItemOne, Me.GridItemTwo})
+        Me.ContextMenuCells.Name = EnvironmentProbe.dgh(-354056855)
+        Me.ContextMenuCells.Size = New System.Drawing.Size(249, 52)
         '
         'GridItemOne
         '
@@ -158,12 +181,12 @@ Partial Friend NotInheritable Class MainForm13
         Me.GridItemTwo.Size = New System.Drawing.Size(248, 24)
         Me.GridItemTwo.Text = EnvironmentProbe.dgh(-354057186)
         '
-        'HistoryMenu
+        'ContextMenu
         '
-        Me.HistoryMenu.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.HistoryMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContextItemOne, Me.ContextItemTwo})
-        Me.HistoryMenu.Name = EnvironmentProbe.dgh(-354035131)
-        Me.HistoryMenu.Size = New System.Drawing.Size(159, 52)
+        Me.ContextMenu.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContextItemOne, Me.ContextItemTwo})
+        Me.ContextMenu.Name = EnvironmentProbe.dgh(-354035131)
+        Me.ContextMenu.Size = New System.Drawing.Size(159, 52)
         '
         'ContextItemOne
         '
@@ -198,7 +221,7 @@ Partial Friend NotInheritable Class MainForm13
         Me.HistoryGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.HistoryGrid.BackgroundColor = System.Drawing.SystemColors.Control
         Me.HistoryGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.HistoryGrid.ContextMenuStrip = Me.HistoryMenu
+        Me.HistoryGrid.ContextMenuStrip = Me.ContextMenu
         dataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         dataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         dataGridViewCellStyle3.Font = New System.Drawing.Font(EnvironmentProbe.dgh(-354029936), 6.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -222,6 +245,7 @@ Partial Friend NotInheritable Class MainForm13
         Me.FilterGroup.Controls.Add(Me.LogBox)
         Me.FilterGroup.Controls.Add(Me.NotesBox)
         Me.FilterGroup.Controls.Add(Me.TitleLabel)
+        Me.FilterGroup.Controls.Add(Me.DetailBox)
         Me.FilterGroup.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.FilterGroup.Font = New System.Drawing.Font(EnvironmentProbe.dgh(-354029936), 6.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FilterGroup.ForeColor = System.Drawing.Color.White
@@ -553,6 +577,7 @@ Partial Friend NotInheritable Class MainForm13
         Me.ModeGroup.BackColor = System.Drawing.Color.Transparent
         Me.ModeGroup.Controls.Add(Me.ModeRadioThree)
         Me.ModeGroup.Controls.Add(Me.ModeRadioFour)
+        Me.ModeGroup.Controls.Add(Me.NumbersCheck)
         Me.ModeGroup.Font = New System.Drawing.Font(EnvironmentProbe.dgh(-354029936), 6.75!, System.Drawing.FontStyle.Bold)
         Me.ModeGroup.ForeColor = System.Drawing.Color.White
         Me.ModeGroup.Location = New System.Drawing.Point(5, 52)
@@ -765,6 +790,12 @@ Partial Friend NotInheritable Class MainForm13
         Me.ButtonPanel.Controls.Add(Me.CloseButton)
         Me.ButtonPanel.Controls.Add(Me.ClearButton)
         Me.ButtonPanel.Controls.Add(Me.BrowseGroup)
+        Me.ButtonPanel.Controls.Add(Me.PurgeButton)
+        Me.ButtonPanel.Controls.Add(Me.DepthInput)
+        Me.ButtonPanel.Controls.Add(Me.NGramSizeInput)
+        Me.ButtonPanel.Controls.Add(Me.CategoryButton)
+        Me.ButtonPanel.Controls.Add(Me.ColumnsButton)
+        Me.ButtonPanel.Controls.Add(Me.NoteLabel)
         Me.ButtonPanel.Location = New System.Drawing.Point(356, 558)
         Me.ButtonPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.ButtonPanel.Name = EnvironmentProbe.dgh(-353944916)
@@ -1038,7 +1069,7 @@ Partial Friend NotInheritable Class MainForm13
         '
         Me.MainToolbar.BackColor = System.Drawing.Color.White
         Me.MainToolbar.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.MainToolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolbarNewButton, Me.ActionButton, Me.ToolbarSplitButton, Me.ContentBox})
+        Me.MainToolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolbarNewButton, Me.ActionButton, Me.ToolbarSplitButton, Me.ContentBox, Me.ToolbarTextBox, Me.Elaboration, Me.ToolStripLabelReplaceIn, Me.btn_KE_TEXT_RESIZE})
         Me.MainToolbar.Location = New System.Drawing.Point(0, 0)
         Me.MainToolbar.Name = EnvironmentProbe.dgh(-354034067)
         Me.MainToolbar.Size = New System.Drawing.Size(1827, 63)
@@ -1112,6 +1143,143 @@ Partial Friend NotInheritable Class MainForm13
         '
         'MainForm13
         '
+        '
+        'SummaryBox
+        '
+        Me.SummaryBox.Location = New System.Drawing.Point(1030, 27)
+        Me.SummaryBox.Name = "SummaryBox"
+        Me.SummaryBox.Size = New System.Drawing.Size(400, 267)
+        Me.SummaryBox.TabIndex = 140
+        Me.SummaryBox.Text = ""
+        '
+        'DetailBox
+        '
+        Me.DetailBox.Location = New System.Drawing.Point(1, 99)
+        Me.DetailBox.Name = "DetailBox"
+        Me.DetailBox.ReadOnly = True
+        Me.DetailBox.Size = New System.Drawing.Size(554, 33)
+        Me.DetailBox.TabIndex = 141
+        Me.DetailBox.Text = ""
+        '
+        'FilterStringsButton
+        '
+        Me.FilterStringsButton.Location = New System.Drawing.Point(917, 440)
+        Me.FilterStringsButton.Name = "FilterStringsButton"
+        Me.FilterStringsButton.Size = New System.Drawing.Size(100, 26)
+        Me.FilterStringsButton.TabIndex = 142
+        Me.FilterStringsButton.UseVisualStyleBackColor = True
+        '
+        'PurgeButton
+        '
+        Me.PurgeButton.Location = New System.Drawing.Point(187, 150)
+        Me.PurgeButton.Name = "PurgeButton"
+        Me.PurgeButton.Size = New System.Drawing.Size(49, 46)
+        Me.PurgeButton.TabIndex = 143
+        Me.PurgeButton.Text = "PurgeButton"
+        Me.PurgeButton.UseVisualStyleBackColor = True
+        '
+        'NumbersCheck
+        '
+        Me.NumbersCheck.Location = New System.Drawing.Point(215, 17)
+        Me.NumbersCheck.Name = "NumbersCheck"
+        Me.NumbersCheck.Size = New System.Drawing.Size(80, 18)
+        Me.NumbersCheck.TabIndex = 144
+        Me.NumbersCheck.UseVisualStyleBackColor = True
+        '
+        'DepthInput
+        '
+        Me.DepthInput.Location = New System.Drawing.Point(590, 150)
+        Me.DepthInput.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.DepthInput.Name = "DepthInput"
+        Me.DepthInput.Size = New System.Drawing.Size(59, 21)
+        Me.DepthInput.TabIndex = 145
+        Me.DepthInput.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'NGramSizeInput
+        '
+        Me.NGramSizeInput.Location = New System.Drawing.Point(660, 150)
+        Me.NGramSizeInput.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NGramSizeInput.Name = "NGramSizeInput"
+        Me.NGramSizeInput.Size = New System.Drawing.Size(59, 21)
+        Me.NGramSizeInput.TabIndex = 146
+        Me.NGramSizeInput.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'BottomInput
+        '
+        Me.BottomInput.Location = New System.Drawing.Point(917, 475)
+        Me.BottomInput.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.BottomInput.Name = "BottomInput"
+        Me.BottomInput.Size = New System.Drawing.Size(71, 24)
+        Me.BottomInput.TabIndex = 147
+        Me.BottomInput.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'NumericUpDownRows
+        '
+        Me.NumericUpDownRows.Location = New System.Drawing.Point(917, 505)
+        Me.NumericUpDownRows.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NumericUpDownRows.Name = "NumericUpDownRows"
+        Me.NumericUpDownRows.Size = New System.Drawing.Size(71, 24)
+        Me.NumericUpDownRows.TabIndex = 148
+        Me.NumericUpDownRows.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'SecondValueInput
+        '
+        Me.SecondValueInput.Location = New System.Drawing.Point(917, 535)
+        Me.SecondValueInput.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.SecondValueInput.Name = "SecondValueInput"
+        Me.SecondValueInput.Size = New System.Drawing.Size(71, 24)
+        Me.SecondValueInput.TabIndex = 149
+        Me.SecondValueInput.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'CategoryButton
+        '
+        Me.CategoryButton.Location = New System.Drawing.Point(949, 10)
+        Me.CategoryButton.Name = "CategoryButton"
+        Me.CategoryButton.Size = New System.Drawing.Size(200, 26)
+        Me.CategoryButton.TabIndex = 150
+        Me.CategoryButton.UseVisualStyleBackColor = True
+        '
+        'ColumnsButton
+        '
+        Me.ColumnsButton.Location = New System.Drawing.Point(740, 10)
+        Me.ColumnsButton.Name = "ColumnsButton"
+        Me.ColumnsButton.Size = New System.Drawing.Size(200, 26)
+        Me.ColumnsButton.TabIndex = 151
+        Me.ColumnsButton.UseVisualStyleBackColor = True
+        '
+        'NoteLabel
+        '
+        Me.NoteLabel.Location = New System.Drawing.Point(580, 84)
+        Me.NoteLabel.Name = "NoteLabel"
+        Me.NoteLabel.Size = New System.Drawing.Size(105, 17)
+        Me.NoteLabel.TabIndex = 152
+        '
+        'ToolbarTextBox
+        '
+        Me.ToolbarTextBox.Name = "ToolbarTextBox"
+        Me.ToolbarTextBox.Size = New System.Drawing.Size(100, 63)
+        '
+        'Elaboration
+        '
+        Me.Elaboration.Name = "Elaboration"
+        Me.Elaboration.Size = New System.Drawing.Size(100, 63)
+        '
+        'ToolStripLabelReplaceIn
+        '
+        Me.ToolStripLabelReplaceIn.Name = "ToolStripLabelReplaceIn"
+        Me.ToolStripLabelReplaceIn.Size = New System.Drawing.Size(140, 60)
+        Me.ToolStripLabelReplaceIn.Text = "ToolStripLabelReplaceIn"
+        '
+        'btn_KE_TEXT_RESIZE
+        '
+        Me.btn_KE_TEXT_RESIZE.Name = "btn_KE_TEXT_RESIZE"
+        Me.btn_KE_TEXT_RESIZE.Size = New System.Drawing.Size(120, 60)
+        Me.btn_KE_TEXT_RESIZE.Text = "btn_KE_TEXT_RESIZE"
+        '
+        'ContextMenu_For_MyList
+        '
+        Me.ContextMenu_For_MyList.Name = "ContextMenu_For_MyList"
+        Me.ContextMenu_For_MyList.Size = New System.Drawing.Size(61, 4)
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
@@ -1128,6 +1296,11 @@ Partial Friend NotInheritable Class MainForm13
         Me.Controls.Add(Me.FilterGroup)
         Me.Controls.Add(Me.SearchLayout)
         Me.Controls.Add(Me.MainLayout)
+        Me.Controls.Add(Me.SummaryBox)
+        Me.Controls.Add(Me.FilterStringsButton)
+        Me.Controls.Add(Me.BottomInput)
+        Me.Controls.Add(Me.NumericUpDownRows)
+        Me.Controls.Add(Me.SecondValueInput)
         Me.Icon = CType(resources.GetObject(EnvironmentProbe.dgh(-354030273)), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = EnvironmentProbe.dgh(-353944544)
@@ -1135,8 +1308,8 @@ Partial Friend NotInheritable Class MainForm13
         Me.TopMost = True
         Me.MainLayout.ResumeLayout(False)
         CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.GridMenu.ResumeLayout(False)
-        Me.HistoryMenu.ResumeLayout(False)
+        Me.ContextMenuCells.ResumeLayout(False)
+        Me.ContextMenu.ResumeLayout(False)
         Me.SearchLayout.ResumeLayout(False)
         CType(Me.HistoryGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.FilterGroup.ResumeLayout(False)
@@ -1157,6 +1330,11 @@ Partial Friend NotInheritable Class MainForm13
         Me.RetryGroup.ResumeLayout(False)
         CType(Me.TimeoutInput, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LimitInput, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DepthInput, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NGramSizeInput, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.BottomInput, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NumericUpDownRows, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SecondValueInput, System.ComponentModel.ISupportInitialize).EndInit()
         Me.MainToolbar.ResumeLayout(False)
         Me.MainToolbar.PerformLayout()
         Me.ResumeLayout(False)

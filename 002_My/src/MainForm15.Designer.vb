@@ -70,7 +70,112 @@ Partial Friend NotInheritable Class MainForm15
         Me.mnuMoreItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.tstInfo = New System.Windows.Forms.ToolStripTextBox()
         Me.btnFormAction = New System.Windows.Forms.Button()
+        Me.menu_MAIN = New System.Windows.Forms.MenuStrip()
+        Me.tool_SEARCH = New System.Windows.Forms.ToolStrip()
+        Me.pan_OPTIONS = New System.Windows.Forms.Panel()
+        Me.pan_GRID = New System.Windows.Forms.Panel()
+        Me.pan_BUTTONS = New System.Windows.Forms.Panel()
+        Me.SearchPanel = New System.Windows.Forms.Panel()
+        Me.Panel_grid = New System.Windows.Forms.Panel()
+        Me.lab_STATUS = New System.Windows.Forms.Label()
+        Me.exp_DOCUMENT_HTML = New System.Windows.Forms.Label()
+        Me.mnuBags_block = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveContextsItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UseKeywordItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UseLemmasItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tx_AUTHOR_NAME = New System.Windows.Forms.ToolStripTextBox()
+        Me.SearchTextBox = New System.Windows.Forms.ToolStripTextBox()
+        Me.ToggleSearchButton = New System.Windows.Forms.ToolStripButton()
+        Me.TabellaCo = New System.Windows.Forms.DataGridView()
+        Me.dgC = New System.Windows.Forms.DataGridView()
+        Me.DataGridView_1 = New System.Windows.Forms.DataGridView()
+        Me.lbl_search = New System.Windows.Forms.Label()
+        Me.text_search = New System.Windows.Forms.TextBox()
+        Me.lab_SELECT_ROWS_t = New System.Windows.Forms.Label()
+        Me.cmb_COLS_t = New System.Windows.Forms.ComboBox()
+        Me.lab_SELECT_ROWS_c = New System.Windows.Forms.Label()
+        Me.cmb_COLS_r = New System.Windows.Forms.ComboBox()
+        Me.cmb_FROM_c = New System.Windows.Forms.ComboBox()
+        Me._comboBoxB = New System.Windows.Forms.ComboBox()
+        Me.v_AUTHOR_NAMES = New System.Windows.Forms.CheckBox()
+        Me.v_POS_c = New System.Windows.Forms.CheckBox()
+        Me.v_AUTORI = New System.Windows.Forms.CheckBox()
+        Me.remove_PO = New System.Windows.Forms.CheckBox()
+        Me.remove_PA = New System.Windows.Forms.CheckBox()
+        Me.v_WEIGHT = New System.Windows.Forms.CheckBox()
+        Me.txt_WEIGHT = New System.Windows.Forms.TextBox()
+        Me.chk_FRQ = New System.Windows.Forms.CheckBox()
+        Me.ChK3_COLT = New System.Windows.Forms.CheckBox()
+        Me.show_SepXL = New System.Windows.Forms.CheckBox()
+        Me.opt_NO_LABELS = New System.Windows.Forms.RadioButton()
+        Me.radio_L_COLS = New System.Windows.Forms.RadioButton()
+        Me.rb_txtLAB_r = New System.Windows.Forms.RadioButton()
+        Me.rb_txtFAL_r = New System.Windows.Forms.RadioButton()
+        Me.lab_W_MIN = New System.Windows.Forms.Label()
+        Me.UpDown_MINFRE = New System.Windows.Forms.NumericUpDown()
+        Me.lb_ARCH_IO = New System.Windows.Forms.Label()
+        Me.num_coc = New System.Windows.Forms.Label()
+        Me.num_art = New System.Windows.Forms.Label()
+        Me.txt_NTABtotal = New System.Windows.Forms.TextBox()
+        Me._firstButton = New System.Windows.Forms.Button()
+        Me.cmd_X_COL = New System.Windows.Forms.Button()
+        Me.cmd_page_1 = New System.Windows.Forms.Button()
+        Me.OK_o = New System.Windows.Forms.Button()
+        Me.bt_SAVE = New System.Windows.Forms.Button()
+        Me.cmd_selMINI = New System.Windows.Forms.Button()
+        Me.editCHART_TFD = New System.Windows.Forms.Button()
+        Me.OptionCT_WORDS = New System.Windows.Forms.RadioButton()
+        Me.lbl_title = New System.Windows.Forms.Label()
+        Me.lbl_word_type = New System.Windows.Forms.Label()
+        Me.combo_select_word_type = New System.Windows.Forms.ComboBox()
+        Me.lbl_grouping_var = New System.Windows.Forms.Label()
+        Me.combo_select_grouping_var = New System.Windows.Forms.ComboBox()
+        Me.box_standard = New System.Windows.Forms.CheckBox()
+        Me.box_weighting = New System.Windows.Forms.CheckBox()
+        Me.box_row_standard = New System.Windows.Forms.CheckBox()
+        Me.box_row_grouped = New System.Windows.Forms.CheckBox()
+        Me.box_text_rows = New System.Windows.Forms.CheckBox()
+        Me.box_use_row_text = New System.Windows.Forms.CheckBox()
+        Me.box_vocabulary = New System.Windows.Forms.CheckBox()
+        Me.text_max_words = New System.Windows.Forms.TextBox()
+        Me.text_max_text_rows = New System.Windows.Forms.TextBox()
+        Me.btn_data_type = New System.Windows.Forms.Button()
+        Me.btn_frequency_matrix = New System.Windows.Forms.Button()
+        Me.btn_text_type = New System.Windows.Forms.Button()
+        Me.btn_word_type = New System.Windows.Forms.Button()
+        Me.btnTables = New System.Windows.Forms.Button()
+        Me.txtF1 = New System.Windows.Forms.TextBox()
+        Me.txtF2 = New System.Windows.Forms.TextBox()
+        Me.lstKS1 = New System.Windows.Forms.ComboBox()
+        Me.lstKS2 = New System.Windows.Forms.ComboBox()
+        Me.txtC1 = New System.Windows.Forms.TextBox()
+        Me.txtC2 = New System.Windows.Forms.TextBox()
+        Me.rdbCT1 = New System.Windows.Forms.RadioButton()
+        Me.tDOCS_S_VALUE = New System.Windows.Forms.NumericUpDown()
+        Me.KeywordBox = New System.Windows.Forms.TextBox()
+        Me.AlternateKeywordBox = New System.Windows.Forms.TextBox()
+        Me.CheckBox_tb_selected = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_text_indexing = New System.Windows.Forms.CheckBox()
+        Me.TIP_EDIT = New System.Windows.Forms.ToolTip(Me._components)
+        Me.GroupBox_graphs_subdocuments_rows = New System.Windows.Forms.ContextMenuStrip(Me._components)
+        ' The code reaches the grid menu and the button menu under these names as well.
+        Me.page_TFD = Me.ctxGrid
+        Me.ContextMenuStrip1 = Me.ctxGrid
+        Me.page_TRI = Me.ctxButtonMenu
+        Me.ContextMenuStrip2 = Me.ctxButtonMenu
         Me.ctxButtonMenu.SuspendLayout()
+        CType(Me.TabellaCo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgC, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataGridView_1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.UpDown_MINFRE, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.tDOCS_S_VALUE, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.menu_MAIN.SuspendLayout()
+        Me.tool_SEARCH.SuspendLayout()
+        Me.pan_OPTIONS.SuspendLayout()
+        Me.pan_GRID.SuspendLayout()
+        Me.pan_BUTTONS.SuspendLayout()
+        Me.SearchPanel.SuspendLayout()
+        Me.Panel_grid.SuspendLayout()
         CType(Me.gridResults, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ctxGrid.SuspendLayout()
         Me.pnlGrid.SuspendLayout()
@@ -857,12 +962,759 @@ Partial Friend NotInheritable Class MainForm15
         Me.btnFormAction.Text = EnvironmentProbe.GetString(-354056206)
         Me.btnFormAction.UseVisualStyleBackColor = False
         '
+        'menu_MAIN
+        '
+        Me.menu_MAIN.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBags_block, Me.SaveContextsItem, Me.UseKeywordItem, Me.UseLemmasItem})
+        Me.menu_MAIN.Location = New System.Drawing.Point(0, 0)
+        Me.menu_MAIN.Name = "menu_MAIN"
+        Me.menu_MAIN.Size = New System.Drawing.Size(1459, 24)
+        '
+        'tool_SEARCH
+        '
+        Me.tool_SEARCH.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tx_AUTHOR_NAME, Me.SearchTextBox, Me.ToggleSearchButton})
+        Me.tool_SEARCH.Location = New System.Drawing.Point(0, 24)
+        Me.tool_SEARCH.Name = "tool_SEARCH"
+        Me.tool_SEARCH.Size = New System.Drawing.Size(1459, 25)
+        '
+        'pan_OPTIONS
+        '
+        Me.pan_OPTIONS.Controls.Add(Me.lab_SELECT_ROWS_t)
+        Me.pan_OPTIONS.Controls.Add(Me.cmb_COLS_t)
+        Me.pan_OPTIONS.Controls.Add(Me.lab_SELECT_ROWS_c)
+        Me.pan_OPTIONS.Controls.Add(Me.cmb_COLS_r)
+        Me.pan_OPTIONS.Controls.Add(Me.cmb_FROM_c)
+        Me.pan_OPTIONS.Controls.Add(Me._comboBoxB)
+        Me.pan_OPTIONS.Controls.Add(Me.v_AUTHOR_NAMES)
+        Me.pan_OPTIONS.Controls.Add(Me.v_POS_c)
+        Me.pan_OPTIONS.Controls.Add(Me.v_AUTORI)
+        Me.pan_OPTIONS.Controls.Add(Me.remove_PO)
+        Me.pan_OPTIONS.Controls.Add(Me.remove_PA)
+        Me.pan_OPTIONS.Controls.Add(Me.v_WEIGHT)
+        Me.pan_OPTIONS.Controls.Add(Me.txt_WEIGHT)
+        Me.pan_OPTIONS.Controls.Add(Me.chk_FRQ)
+        Me.pan_OPTIONS.Controls.Add(Me.ChK3_COLT)
+        Me.pan_OPTIONS.Controls.Add(Me.show_SepXL)
+        Me.pan_OPTIONS.Controls.Add(Me.opt_NO_LABELS)
+        Me.pan_OPTIONS.Controls.Add(Me.radio_L_COLS)
+        Me.pan_OPTIONS.Controls.Add(Me.rb_txtLAB_r)
+        Me.pan_OPTIONS.Controls.Add(Me.rb_txtFAL_r)
+        Me.pan_OPTIONS.Controls.Add(Me.lab_W_MIN)
+        Me.pan_OPTIONS.Controls.Add(Me.UpDown_MINFRE)
+        Me.pan_OPTIONS.Controls.Add(Me.lb_ARCH_IO)
+        Me.pan_OPTIONS.Controls.Add(Me.num_coc)
+        Me.pan_OPTIONS.Controls.Add(Me.num_art)
+        Me.pan_OPTIONS.Controls.Add(Me.txt_NTABtotal)
+        Me.pan_OPTIONS.Location = New System.Drawing.Point(7, 100)
+        Me.pan_OPTIONS.Name = "pan_OPTIONS"
+        Me.pan_OPTIONS.Size = New System.Drawing.Size(237, 520)
+        Me.pan_OPTIONS.TabIndex = 200
+        Me.pan_OPTIONS.AutoScroll = True
+        '
+        'pan_GRID
+        '
+        Me.pan_GRID.Controls.Add(Me.TabellaCo)
+        Me.pan_GRID.Controls.Add(Me.dgC)
+        Me.pan_GRID.Location = New System.Drawing.Point(248, 100)
+        Me.pan_GRID.Name = "pan_GRID"
+        Me.pan_GRID.Size = New System.Drawing.Size(819, 520)
+        Me.pan_GRID.TabIndex = 201
+        '
+        'pan_BUTTONS
+        '
+        Me.pan_BUTTONS.Controls.Add(Me._firstButton)
+        Me.pan_BUTTONS.Controls.Add(Me.cmd_X_COL)
+        Me.pan_BUTTONS.Controls.Add(Me.cmd_page_1)
+        Me.pan_BUTTONS.Controls.Add(Me.OK_o)
+        Me.pan_BUTTONS.Controls.Add(Me.bt_SAVE)
+        Me.pan_BUTTONS.Controls.Add(Me.cmd_selMINI)
+        Me.pan_BUTTONS.Controls.Add(Me.editCHART_TFD)
+        Me.pan_BUTTONS.Controls.Add(Me.OptionCT_WORDS)
+        Me.pan_BUTTONS.Location = New System.Drawing.Point(1075, 640)
+        Me.pan_BUTTONS.Name = "pan_BUTTONS"
+        Me.pan_BUTTONS.Size = New System.Drawing.Size(380, 40)
+        Me.pan_BUTTONS.TabIndex = 202
+        '
+        'SearchPanel
+        '
+        Me.SearchPanel.Controls.Add(Me.lbl_search)
+        Me.SearchPanel.Controls.Add(Me.text_search)
+        Me.SearchPanel.Location = New System.Drawing.Point(1075, 100)
+        Me.SearchPanel.Name = "SearchPanel"
+        Me.SearchPanel.Size = New System.Drawing.Size(370, 60)
+        Me.SearchPanel.TabIndex = 203
+        '
+        'Panel_grid
+        '
+        Me.Panel_grid.Controls.Add(Me.DataGridView_1)
+        Me.Panel_grid.Location = New System.Drawing.Point(1075, 500)
+        Me.Panel_grid.Name = "Panel_grid"
+        Me.Panel_grid.Size = New System.Drawing.Size(370, 130)
+        Me.Panel_grid.TabIndex = 204
+        '
+        'lab_STATUS
+        '
+        Me.lab_STATUS.Location = New System.Drawing.Point(4, 690)
+        Me.lab_STATUS.Name = "lab_STATUS"
+        Me.lab_STATUS.Size = New System.Drawing.Size(1053, 17)
+        Me.lab_STATUS.TabIndex = 205
+        '
+        'exp_DOCUMENT_HTML
+        '
+        Me.exp_DOCUMENT_HTML.Location = New System.Drawing.Point(7, 625)
+        Me.exp_DOCUMENT_HTML.Name = "exp_DOCUMENT_HTML"
+        Me.exp_DOCUMENT_HTML.Size = New System.Drawing.Size(237, 17)
+        Me.exp_DOCUMENT_HTML.TabIndex = 206
+        '
+        'mnuBags_block
+        '
+        Me.mnuBags_block.Name = "mnuBags_block"
+        Me.mnuBags_block.CheckOnClick = True
+        Me.mnuBags_block.Text = "mnuBags_block"
+        '
+        'SaveContextsItem
+        '
+        Me.SaveContextsItem.Name = "SaveContextsItem"
+        Me.SaveContextsItem.CheckOnClick = True
+        Me.SaveContextsItem.Text = "SaveContextsItem"
+        '
+        'UseKeywordItem
+        '
+        Me.UseKeywordItem.Name = "UseKeywordItem"
+        Me.UseKeywordItem.CheckOnClick = True
+        Me.UseKeywordItem.Text = "UseKeywordItem"
+        '
+        'UseLemmasItem
+        '
+        Me.UseLemmasItem.Name = "UseLemmasItem"
+        Me.UseLemmasItem.CheckOnClick = True
+        Me.UseLemmasItem.Text = "UseLemmasItem"
+        '
+        'tx_AUTHOR_NAME
+        '
+        Me.tx_AUTHOR_NAME.Name = "tx_AUTHOR_NAME"
+        Me.tx_AUTHOR_NAME.Size = New System.Drawing.Size(300, 25)
+        '
+        'SearchTextBox
+        '
+        Me.SearchTextBox.Name = "SearchTextBox"
+        Me.SearchTextBox.Size = New System.Drawing.Size(300, 25)
+        '
+        'ToggleSearchButton
+        '
+        Me.ToggleSearchButton.Name = "ToggleSearchButton"
+        Me.ToggleSearchButton.Size = New System.Drawing.Size(140, 22)
+        Me.ToggleSearchButton.Text = "ToggleSearchButton"
+        '
+        'TabellaCo
+        '
+        Me.TabellaCo.Location = New System.Drawing.Point(0, 0)
+        Me.TabellaCo.Name = "TabellaCo"
+        Me.TabellaCo.Size = New System.Drawing.Size(819, 260)
+        Me.TabellaCo.TabIndex = 207
+        '
+        'dgC
+        '
+        Me.dgC.Location = New System.Drawing.Point(0, 260)
+        Me.dgC.Name = "dgC"
+        Me.dgC.Size = New System.Drawing.Size(819, 260)
+        Me.dgC.TabIndex = 208
+        '
+        'DataGridView_1
+        '
+        Me.DataGridView_1.Location = New System.Drawing.Point(0, 0)
+        Me.DataGridView_1.Name = "DataGridView_1"
+        Me.DataGridView_1.Size = New System.Drawing.Size(370, 130)
+        Me.DataGridView_1.TabIndex = 209
+        '
+        'lbl_search
+        '
+        Me.lbl_search.Location = New System.Drawing.Point(3, 5)
+        Me.lbl_search.Name = "lbl_search"
+        Me.lbl_search.Size = New System.Drawing.Size(120, 17)
+        Me.lbl_search.TabIndex = 210
+        '
+        'text_search
+        '
+        Me.text_search.Location = New System.Drawing.Point(3, 28)
+        Me.text_search.Name = "text_search"
+        Me.text_search.Size = New System.Drawing.Size(360, 23)
+        Me.text_search.TabIndex = 211
+        '
+        'lab_SELECT_ROWS_t
+        '
+        Me.lab_SELECT_ROWS_t.Location = New System.Drawing.Point(3, 3)
+        Me.lab_SELECT_ROWS_t.Name = "lab_SELECT_ROWS_t"
+        Me.lab_SELECT_ROWS_t.Size = New System.Drawing.Size(210, 23)
+        Me.lab_SELECT_ROWS_t.TabIndex = 212
+        '
+        'cmb_COLS_t
+        '
+        Me.cmb_COLS_t.Location = New System.Drawing.Point(3, 29)
+        Me.cmb_COLS_t.Name = "cmb_COLS_t"
+        Me.cmb_COLS_t.Size = New System.Drawing.Size(210, 23)
+        Me.cmb_COLS_t.TabIndex = 213
+        '
+        'lab_SELECT_ROWS_c
+        '
+        Me.lab_SELECT_ROWS_c.Location = New System.Drawing.Point(3, 55)
+        Me.lab_SELECT_ROWS_c.Name = "lab_SELECT_ROWS_c"
+        Me.lab_SELECT_ROWS_c.Size = New System.Drawing.Size(210, 23)
+        Me.lab_SELECT_ROWS_c.TabIndex = 214
+        '
+        'cmb_COLS_r
+        '
+        Me.cmb_COLS_r.Location = New System.Drawing.Point(3, 81)
+        Me.cmb_COLS_r.Name = "cmb_COLS_r"
+        Me.cmb_COLS_r.Size = New System.Drawing.Size(210, 23)
+        Me.cmb_COLS_r.TabIndex = 215
+        '
+        'cmb_FROM_c
+        '
+        Me.cmb_FROM_c.Location = New System.Drawing.Point(3, 107)
+        Me.cmb_FROM_c.Name = "cmb_FROM_c"
+        Me.cmb_FROM_c.Size = New System.Drawing.Size(210, 23)
+        Me.cmb_FROM_c.TabIndex = 216
+        '
+        '_comboBoxB
+        '
+        Me._comboBoxB.Location = New System.Drawing.Point(3, 133)
+        Me._comboBoxB.Name = "_comboBoxB"
+        Me._comboBoxB.Size = New System.Drawing.Size(210, 23)
+        Me._comboBoxB.TabIndex = 217
+        '
+        'v_AUTHOR_NAMES
+        '
+        Me.v_AUTHOR_NAMES.Location = New System.Drawing.Point(3, 159)
+        Me.v_AUTHOR_NAMES.Name = "v_AUTHOR_NAMES"
+        Me.v_AUTHOR_NAMES.Size = New System.Drawing.Size(210, 23)
+        Me.v_AUTHOR_NAMES.TabIndex = 218
+        Me.v_AUTHOR_NAMES.UseVisualStyleBackColor = True
+        '
+        'v_POS_c
+        '
+        Me.v_POS_c.Location = New System.Drawing.Point(3, 185)
+        Me.v_POS_c.Name = "v_POS_c"
+        Me.v_POS_c.Size = New System.Drawing.Size(210, 23)
+        Me.v_POS_c.TabIndex = 219
+        Me.v_POS_c.UseVisualStyleBackColor = True
+        '
+        'v_AUTORI
+        '
+        Me.v_AUTORI.Location = New System.Drawing.Point(3, 211)
+        Me.v_AUTORI.Name = "v_AUTORI"
+        Me.v_AUTORI.Size = New System.Drawing.Size(210, 23)
+        Me.v_AUTORI.TabIndex = 220
+        Me.v_AUTORI.Text = "v_AUTORI"
+        Me.v_AUTORI.UseVisualStyleBackColor = True
+        '
+        'remove_PO
+        '
+        Me.remove_PO.Location = New System.Drawing.Point(3, 237)
+        Me.remove_PO.Name = "remove_PO"
+        Me.remove_PO.Size = New System.Drawing.Size(210, 23)
+        Me.remove_PO.TabIndex = 221
+        Me.remove_PO.UseVisualStyleBackColor = True
+        '
+        'remove_PA
+        '
+        Me.remove_PA.Location = New System.Drawing.Point(3, 263)
+        Me.remove_PA.Name = "remove_PA"
+        Me.remove_PA.Size = New System.Drawing.Size(210, 23)
+        Me.remove_PA.TabIndex = 222
+        Me.remove_PA.UseVisualStyleBackColor = True
+        '
+        'v_WEIGHT
+        '
+        Me.v_WEIGHT.Location = New System.Drawing.Point(3, 289)
+        Me.v_WEIGHT.Name = "v_WEIGHT"
+        Me.v_WEIGHT.Size = New System.Drawing.Size(210, 23)
+        Me.v_WEIGHT.TabIndex = 223
+        Me.v_WEIGHT.UseVisualStyleBackColor = True
+        '
+        'txt_WEIGHT
+        '
+        Me.txt_WEIGHT.Location = New System.Drawing.Point(3, 315)
+        Me.txt_WEIGHT.Name = "txt_WEIGHT"
+        Me.txt_WEIGHT.Size = New System.Drawing.Size(210, 23)
+        Me.txt_WEIGHT.TabIndex = 224
+        '
+        'chk_FRQ
+        '
+        Me.chk_FRQ.Location = New System.Drawing.Point(3, 341)
+        Me.chk_FRQ.Name = "chk_FRQ"
+        Me.chk_FRQ.Size = New System.Drawing.Size(210, 23)
+        Me.chk_FRQ.TabIndex = 225
+        Me.chk_FRQ.UseVisualStyleBackColor = True
+        '
+        'ChK3_COLT
+        '
+        Me.ChK3_COLT.Location = New System.Drawing.Point(3, 367)
+        Me.ChK3_COLT.Name = "ChK3_COLT"
+        Me.ChK3_COLT.Size = New System.Drawing.Size(210, 23)
+        Me.ChK3_COLT.TabIndex = 226
+        Me.ChK3_COLT.Text = "ChK3_COLT"
+        Me.ChK3_COLT.UseVisualStyleBackColor = True
+        '
+        'show_SepXL
+        '
+        Me.show_SepXL.Location = New System.Drawing.Point(3, 393)
+        Me.show_SepXL.Name = "show_SepXL"
+        Me.show_SepXL.Size = New System.Drawing.Size(210, 23)
+        Me.show_SepXL.TabIndex = 227
+        Me.show_SepXL.Text = "show_SepXL"
+        Me.show_SepXL.UseVisualStyleBackColor = True
+        '
+        'opt_NO_LABELS
+        '
+        Me.opt_NO_LABELS.Location = New System.Drawing.Point(3, 419)
+        Me.opt_NO_LABELS.Name = "opt_NO_LABELS"
+        Me.opt_NO_LABELS.Size = New System.Drawing.Size(210, 23)
+        Me.opt_NO_LABELS.TabIndex = 228
+        Me.opt_NO_LABELS.UseVisualStyleBackColor = True
+        '
+        'radio_L_COLS
+        '
+        Me.radio_L_COLS.Location = New System.Drawing.Point(3, 445)
+        Me.radio_L_COLS.Name = "radio_L_COLS"
+        Me.radio_L_COLS.Size = New System.Drawing.Size(210, 23)
+        Me.radio_L_COLS.TabIndex = 229
+        Me.radio_L_COLS.UseVisualStyleBackColor = True
+        '
+        'rb_txtLAB_r
+        '
+        Me.rb_txtLAB_r.Location = New System.Drawing.Point(3, 471)
+        Me.rb_txtLAB_r.Name = "rb_txtLAB_r"
+        Me.rb_txtLAB_r.Size = New System.Drawing.Size(210, 23)
+        Me.rb_txtLAB_r.TabIndex = 230
+        Me.rb_txtLAB_r.UseVisualStyleBackColor = True
+        '
+        'rb_txtFAL_r
+        '
+        Me.rb_txtFAL_r.Location = New System.Drawing.Point(3, 497)
+        Me.rb_txtFAL_r.Name = "rb_txtFAL_r"
+        Me.rb_txtFAL_r.Size = New System.Drawing.Size(210, 23)
+        Me.rb_txtFAL_r.TabIndex = 231
+        Me.rb_txtFAL_r.UseVisualStyleBackColor = True
+        '
+        'lab_W_MIN
+        '
+        Me.lab_W_MIN.Location = New System.Drawing.Point(3, 523)
+        Me.lab_W_MIN.Name = "lab_W_MIN"
+        Me.lab_W_MIN.Size = New System.Drawing.Size(210, 23)
+        Me.lab_W_MIN.TabIndex = 232
+        Me.lab_W_MIN.Text = "lab_W_MIN"
+        '
+        'UpDown_MINFRE
+        '
+        Me.UpDown_MINFRE.Location = New System.Drawing.Point(3, 549)
+        Me.UpDown_MINFRE.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.UpDown_MINFRE.Name = "UpDown_MINFRE"
+        Me.UpDown_MINFRE.Size = New System.Drawing.Size(210, 23)
+        Me.UpDown_MINFRE.TabIndex = 233
+        Me.UpDown_MINFRE.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'lb_ARCH_IO
+        '
+        Me.lb_ARCH_IO.Location = New System.Drawing.Point(3, 575)
+        Me.lb_ARCH_IO.Name = "lb_ARCH_IO"
+        Me.lb_ARCH_IO.Size = New System.Drawing.Size(210, 23)
+        Me.lb_ARCH_IO.TabIndex = 234
+        '
+        'num_coc
+        '
+        Me.num_coc.Location = New System.Drawing.Point(3, 601)
+        Me.num_coc.Name = "num_coc"
+        Me.num_coc.Size = New System.Drawing.Size(210, 23)
+        Me.num_coc.TabIndex = 235
+        '
+        'num_art
+        '
+        Me.num_art.Location = New System.Drawing.Point(3, 627)
+        Me.num_art.Name = "num_art"
+        Me.num_art.Size = New System.Drawing.Size(210, 23)
+        Me.num_art.TabIndex = 236
+        '
+        'txt_NTABtotal
+        '
+        Me.txt_NTABtotal.Location = New System.Drawing.Point(3, 653)
+        Me.txt_NTABtotal.Name = "txt_NTABtotal"
+        Me.txt_NTABtotal.Size = New System.Drawing.Size(210, 23)
+        Me.txt_NTABtotal.TabIndex = 237
+        '
+        '_firstButton
+        '
+        Me._firstButton.Location = New System.Drawing.Point(0, 3)
+        Me._firstButton.Name = "_firstButton"
+        Me._firstButton.Size = New System.Drawing.Size(46, 30)
+        Me._firstButton.TabIndex = 238
+        Me._firstButton.Text = "_firstButton"
+        Me._firstButton.UseVisualStyleBackColor = True
+        '
+        'cmd_X_COL
+        '
+        Me.cmd_X_COL.Location = New System.Drawing.Point(47, 3)
+        Me.cmd_X_COL.Name = "cmd_X_COL"
+        Me.cmd_X_COL.Size = New System.Drawing.Size(46, 30)
+        Me.cmd_X_COL.TabIndex = 239
+        Me.cmd_X_COL.UseVisualStyleBackColor = True
+        '
+        'cmd_page_1
+        '
+        Me.cmd_page_1.Location = New System.Drawing.Point(94, 3)
+        Me.cmd_page_1.Name = "cmd_page_1"
+        Me.cmd_page_1.Size = New System.Drawing.Size(46, 30)
+        Me.cmd_page_1.TabIndex = 240
+        Me.cmd_page_1.Text = "cmd_page_1"
+        Me.cmd_page_1.UseVisualStyleBackColor = True
+        '
+        'OK_o
+        '
+        Me.OK_o.Location = New System.Drawing.Point(141, 3)
+        Me.OK_o.Name = "OK_o"
+        Me.OK_o.Size = New System.Drawing.Size(46, 30)
+        Me.OK_o.TabIndex = 241
+        Me.OK_o.UseVisualStyleBackColor = True
+        '
+        'bt_SAVE
+        '
+        Me.bt_SAVE.Location = New System.Drawing.Point(188, 3)
+        Me.bt_SAVE.Name = "bt_SAVE"
+        Me.bt_SAVE.Size = New System.Drawing.Size(46, 30)
+        Me.bt_SAVE.TabIndex = 242
+        Me.bt_SAVE.Text = "bt_SAVE"
+        Me.bt_SAVE.UseVisualStyleBackColor = True
+        '
+        'cmd_selMINI
+        '
+        Me.cmd_selMINI.Location = New System.Drawing.Point(235, 3)
+        Me.cmd_selMINI.Name = "cmd_selMINI"
+        Me.cmd_selMINI.Size = New System.Drawing.Size(46, 30)
+        Me.cmd_selMINI.TabIndex = 243
+        Me.cmd_selMINI.Text = "cmd_selMINI"
+        Me.cmd_selMINI.UseVisualStyleBackColor = True
+        '
+        'editCHART_TFD
+        '
+        Me.editCHART_TFD.Location = New System.Drawing.Point(282, 3)
+        Me.editCHART_TFD.Name = "editCHART_TFD"
+        Me.editCHART_TFD.Size = New System.Drawing.Size(46, 30)
+        Me.editCHART_TFD.TabIndex = 244
+        Me.editCHART_TFD.Text = "editCHART_TFD"
+        Me.editCHART_TFD.UseVisualStyleBackColor = True
+        '
+        'OptionCT_WORDS
+        '
+        Me.OptionCT_WORDS.Location = New System.Drawing.Point(329, 3)
+        Me.OptionCT_WORDS.Name = "OptionCT_WORDS"
+        Me.OptionCT_WORDS.Size = New System.Drawing.Size(46, 30)
+        Me.OptionCT_WORDS.TabIndex = 245
+        Me.OptionCT_WORDS.Text = "OptionCT_WORDS"
+        Me.OptionCT_WORDS.UseVisualStyleBackColor = True
+        '
+        'lbl_title
+        '
+        Me.lbl_title.Location = New System.Drawing.Point(1075, 170)
+        Me.lbl_title.Name = "lbl_title"
+        Me.lbl_title.Size = New System.Drawing.Size(120, 23)
+        Me.lbl_title.TabIndex = 246
+        Me.lbl_title.Text = "lbl_title"
+        '
+        'lbl_word_type
+        '
+        Me.lbl_word_type.Location = New System.Drawing.Point(1075, 195)
+        Me.lbl_word_type.Name = "lbl_word_type"
+        Me.lbl_word_type.Size = New System.Drawing.Size(120, 23)
+        Me.lbl_word_type.TabIndex = 247
+        '
+        'combo_select_word_type
+        '
+        Me.combo_select_word_type.Location = New System.Drawing.Point(1075, 220)
+        Me.combo_select_word_type.Name = "combo_select_word_type"
+        Me.combo_select_word_type.Size = New System.Drawing.Size(120, 23)
+        Me.combo_select_word_type.TabIndex = 248
+        '
+        'lbl_grouping_var
+        '
+        Me.lbl_grouping_var.Location = New System.Drawing.Point(1075, 245)
+        Me.lbl_grouping_var.Name = "lbl_grouping_var"
+        Me.lbl_grouping_var.Size = New System.Drawing.Size(120, 23)
+        Me.lbl_grouping_var.TabIndex = 249
+        '
+        'combo_select_grouping_var
+        '
+        Me.combo_select_grouping_var.Location = New System.Drawing.Point(1075, 270)
+        Me.combo_select_grouping_var.Name = "combo_select_grouping_var"
+        Me.combo_select_grouping_var.Size = New System.Drawing.Size(120, 23)
+        Me.combo_select_grouping_var.TabIndex = 250
+        '
+        'box_standard
+        '
+        Me.box_standard.Location = New System.Drawing.Point(1075, 295)
+        Me.box_standard.Name = "box_standard"
+        Me.box_standard.Size = New System.Drawing.Size(120, 23)
+        Me.box_standard.TabIndex = 251
+        Me.box_standard.Text = "box_standard"
+        Me.box_standard.UseVisualStyleBackColor = True
+        '
+        'box_weighting
+        '
+        Me.box_weighting.Location = New System.Drawing.Point(1075, 320)
+        Me.box_weighting.Name = "box_weighting"
+        Me.box_weighting.Size = New System.Drawing.Size(120, 23)
+        Me.box_weighting.TabIndex = 252
+        Me.box_weighting.Text = "box_weighting"
+        Me.box_weighting.UseVisualStyleBackColor = True
+        '
+        'box_row_standard
+        '
+        Me.box_row_standard.Location = New System.Drawing.Point(1075, 345)
+        Me.box_row_standard.Name = "box_row_standard"
+        Me.box_row_standard.Size = New System.Drawing.Size(120, 23)
+        Me.box_row_standard.TabIndex = 253
+        Me.box_row_standard.Text = "box_row_standard"
+        Me.box_row_standard.UseVisualStyleBackColor = True
+        '
+        'box_row_grouped
+        '
+        Me.box_row_grouped.Location = New System.Drawing.Point(1075, 370)
+        Me.box_row_grouped.Name = "box_row_grouped"
+        Me.box_row_grouped.Size = New System.Drawing.Size(120, 23)
+        Me.box_row_grouped.TabIndex = 254
+        Me.box_row_grouped.Text = "box_row_grouped"
+        Me.box_row_grouped.UseVisualStyleBackColor = True
+        '
+        'box_text_rows
+        '
+        Me.box_text_rows.Location = New System.Drawing.Point(1075, 395)
+        Me.box_text_rows.Name = "box_text_rows"
+        Me.box_text_rows.Size = New System.Drawing.Size(120, 23)
+        Me.box_text_rows.TabIndex = 255
+        Me.box_text_rows.Text = "box_text_rows"
+        Me.box_text_rows.UseVisualStyleBackColor = True
+        '
+        'box_use_row_text
+        '
+        Me.box_use_row_text.Location = New System.Drawing.Point(1075, 420)
+        Me.box_use_row_text.Name = "box_use_row_text"
+        Me.box_use_row_text.Size = New System.Drawing.Size(120, 23)
+        Me.box_use_row_text.TabIndex = 256
+        Me.box_use_row_text.Text = "box_use_row_text"
+        Me.box_use_row_text.UseVisualStyleBackColor = True
+        '
+        'box_vocabulary
+        '
+        Me.box_vocabulary.Location = New System.Drawing.Point(1075, 445)
+        Me.box_vocabulary.Name = "box_vocabulary"
+        Me.box_vocabulary.Size = New System.Drawing.Size(120, 23)
+        Me.box_vocabulary.TabIndex = 257
+        Me.box_vocabulary.Text = "box_vocabulary"
+        Me.box_vocabulary.UseVisualStyleBackColor = True
+        '
+        'text_max_words
+        '
+        Me.text_max_words.Location = New System.Drawing.Point(1075, 470)
+        Me.text_max_words.Name = "text_max_words"
+        Me.text_max_words.Size = New System.Drawing.Size(120, 23)
+        Me.text_max_words.TabIndex = 258
+        '
+        'text_max_text_rows
+        '
+        Me.text_max_text_rows.Location = New System.Drawing.Point(1200, 170)
+        Me.text_max_text_rows.Name = "text_max_text_rows"
+        Me.text_max_text_rows.Size = New System.Drawing.Size(120, 23)
+        Me.text_max_text_rows.TabIndex = 259
+        '
+        'btn_data_type
+        '
+        Me.btn_data_type.Location = New System.Drawing.Point(1200, 195)
+        Me.btn_data_type.Name = "btn_data_type"
+        Me.btn_data_type.Size = New System.Drawing.Size(120, 23)
+        Me.btn_data_type.TabIndex = 260
+        Me.btn_data_type.Text = "btn_data_type"
+        Me.btn_data_type.UseVisualStyleBackColor = True
+        '
+        'btn_frequency_matrix
+        '
+        Me.btn_frequency_matrix.Location = New System.Drawing.Point(1200, 220)
+        Me.btn_frequency_matrix.Name = "btn_frequency_matrix"
+        Me.btn_frequency_matrix.Size = New System.Drawing.Size(120, 23)
+        Me.btn_frequency_matrix.TabIndex = 261
+        Me.btn_frequency_matrix.Text = "btn_frequency_matrix"
+        Me.btn_frequency_matrix.UseVisualStyleBackColor = True
+        '
+        'btn_text_type
+        '
+        Me.btn_text_type.Location = New System.Drawing.Point(1200, 245)
+        Me.btn_text_type.Name = "btn_text_type"
+        Me.btn_text_type.Size = New System.Drawing.Size(120, 23)
+        Me.btn_text_type.TabIndex = 262
+        Me.btn_text_type.UseVisualStyleBackColor = True
+        '
+        'btn_word_type
+        '
+        Me.btn_word_type.Location = New System.Drawing.Point(1200, 270)
+        Me.btn_word_type.Name = "btn_word_type"
+        Me.btn_word_type.Size = New System.Drawing.Size(120, 23)
+        Me.btn_word_type.TabIndex = 263
+        Me.btn_word_type.Text = "btn_word_type"
+        Me.btn_word_type.UseVisualStyleBackColor = True
+        '
+        'btnTables
+        '
+        Me.btnTables.Location = New System.Drawing.Point(1200, 295)
+        Me.btnTables.Name = "btnTables"
+        Me.btnTables.Size = New System.Drawing.Size(120, 23)
+        Me.btnTables.TabIndex = 264
+        Me.btnTables.Text = "btnTables"
+        Me.btnTables.UseVisualStyleBackColor = True
+        '
+        'txtF1
+        '
+        Me.txtF1.Location = New System.Drawing.Point(1200, 320)
+        Me.txtF1.Name = "txtF1"
+        Me.txtF1.Size = New System.Drawing.Size(120, 23)
+        Me.txtF1.TabIndex = 265
+        '
+        'txtF2
+        '
+        Me.txtF2.Location = New System.Drawing.Point(1200, 345)
+        Me.txtF2.Name = "txtF2"
+        Me.txtF2.Size = New System.Drawing.Size(120, 23)
+        Me.txtF2.TabIndex = 266
+        '
+        'lstKS1
+        '
+        Me.lstKS1.Location = New System.Drawing.Point(1200, 370)
+        Me.lstKS1.Name = "lstKS1"
+        Me.lstKS1.Size = New System.Drawing.Size(120, 23)
+        Me.lstKS1.TabIndex = 267
+        '
+        'lstKS2
+        '
+        Me.lstKS2.Location = New System.Drawing.Point(1200, 395)
+        Me.lstKS2.Name = "lstKS2"
+        Me.lstKS2.Size = New System.Drawing.Size(120, 23)
+        Me.lstKS2.TabIndex = 268
+        '
+        'txtC1
+        '
+        Me.txtC1.Location = New System.Drawing.Point(1200, 420)
+        Me.txtC1.Name = "txtC1"
+        Me.txtC1.Size = New System.Drawing.Size(120, 23)
+        Me.txtC1.TabIndex = 269
+        '
+        'txtC2
+        '
+        Me.txtC2.Location = New System.Drawing.Point(1200, 445)
+        Me.txtC2.Name = "txtC2"
+        Me.txtC2.Size = New System.Drawing.Size(120, 23)
+        Me.txtC2.TabIndex = 270
+        '
+        'rdbCT1
+        '
+        Me.rdbCT1.Location = New System.Drawing.Point(1200, 470)
+        Me.rdbCT1.Name = "rdbCT1"
+        Me.rdbCT1.Size = New System.Drawing.Size(120, 23)
+        Me.rdbCT1.TabIndex = 271
+        Me.rdbCT1.Text = "rdbCT1"
+        Me.rdbCT1.UseVisualStyleBackColor = True
+        '
+        'tDOCS_S_VALUE
+        '
+        Me.tDOCS_S_VALUE.Location = New System.Drawing.Point(1325, 170)
+        Me.tDOCS_S_VALUE.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.tDOCS_S_VALUE.Name = "tDOCS_S_VALUE"
+        Me.tDOCS_S_VALUE.Size = New System.Drawing.Size(120, 23)
+        Me.tDOCS_S_VALUE.TabIndex = 272
+        Me.tDOCS_S_VALUE.Value = New Decimal(New Integer() {1, 0, 0, 0})
+        '
+        'KeywordBox
+        '
+        Me.KeywordBox.Location = New System.Drawing.Point(1325, 195)
+        Me.KeywordBox.Name = "KeywordBox"
+        Me.KeywordBox.Size = New System.Drawing.Size(120, 23)
+        Me.KeywordBox.TabIndex = 273
+        '
+        'AlternateKeywordBox
+        '
+        Me.AlternateKeywordBox.Location = New System.Drawing.Point(1325, 220)
+        Me.AlternateKeywordBox.Name = "AlternateKeywordBox"
+        Me.AlternateKeywordBox.Size = New System.Drawing.Size(120, 23)
+        Me.AlternateKeywordBox.TabIndex = 274
+        '
+        'CheckBox_tb_selected
+        '
+        Me.CheckBox_tb_selected.Location = New System.Drawing.Point(1325, 245)
+        Me.CheckBox_tb_selected.Name = "CheckBox_tb_selected"
+        Me.CheckBox_tb_selected.Size = New System.Drawing.Size(120, 23)
+        Me.CheckBox_tb_selected.TabIndex = 275
+        Me.CheckBox_tb_selected.Text = "CheckBox_tb_selected"
+        Me.CheckBox_tb_selected.UseVisualStyleBackColor = True
+        '
+        'CheckBox_text_indexing
+        '
+        Me.CheckBox_text_indexing.Location = New System.Drawing.Point(1325, 270)
+        Me.CheckBox_text_indexing.Name = "CheckBox_text_indexing"
+        Me.CheckBox_text_indexing.Size = New System.Drawing.Size(120, 23)
+        Me.CheckBox_text_indexing.TabIndex = 276
+        Me.CheckBox_text_indexing.Text = "CheckBox_text_indexing"
+        Me.CheckBox_text_indexing.UseVisualStyleBackColor = True
+        '
+        'GroupBox_graphs_subdocuments_rows
+        '
+        Me.GroupBox_graphs_subdocuments_rows.Name = "GroupBox_graphs_subdocuments_rows"
+        Me.GroupBox_graphs_subdocuments_rows.Size = New System.Drawing.Size(61, 4)
+        '
+        'TabellaCo
+        '
+        Me.TabellaCo.ContextMenuStrip = Me.ContextMenuStrip1
+        '
         'MainForm15
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(1459, 762)
+        Me.Controls.Add(Me.menu_MAIN)
+        Me.Controls.Add(Me.tool_SEARCH)
+        Me.Controls.Add(Me.pan_OPTIONS)
+        Me.Controls.Add(Me.pan_GRID)
+        Me.Controls.Add(Me.pan_BUTTONS)
+        Me.Controls.Add(Me.SearchPanel)
+        Me.Controls.Add(Me.Panel_grid)
+        Me.Controls.Add(Me.lab_STATUS)
+        Me.Controls.Add(Me.exp_DOCUMENT_HTML)
+        Me.Controls.Add(Me.lbl_title)
+        Me.Controls.Add(Me.lbl_word_type)
+        Me.Controls.Add(Me.combo_select_word_type)
+        Me.Controls.Add(Me.lbl_grouping_var)
+        Me.Controls.Add(Me.combo_select_grouping_var)
+        Me.Controls.Add(Me.box_standard)
+        Me.Controls.Add(Me.box_weighting)
+        Me.Controls.Add(Me.box_row_standard)
+        Me.Controls.Add(Me.box_row_grouped)
+        Me.Controls.Add(Me.box_text_rows)
+        Me.Controls.Add(Me.box_use_row_text)
+        Me.Controls.Add(Me.box_vocabulary)
+        Me.Controls.Add(Me.text_max_words)
+        Me.Controls.Add(Me.text_max_text_rows)
+        Me.Controls.Add(Me.btn_data_type)
+        Me.Controls.Add(Me.btn_frequency_matrix)
+        Me.Controls.Add(Me.btn_text_type)
+        Me.Controls.Add(Me.btn_word_type)
+        Me.Controls.Add(Me.btnTables)
+        Me.Controls.Add(Me.txtF1)
+        Me.Controls.Add(Me.txtF2)
+        Me.Controls.Add(Me.lstKS1)
+        Me.Controls.Add(Me.lstKS2)
+        Me.Controls.Add(Me.txtC1)
+        Me.Controls.Add(Me.txtC2)
+        Me.Controls.Add(Me.rdbCT1)
+        Me.Controls.Add(Me.tDOCS_S_VALUE)
+        Me.Controls.Add(Me.KeywordBox)
+        Me.Controls.Add(Me.AlternateKeywordBox)
+        Me.Controls.Add(Me.CheckBox_tb_selected)
+        Me.Controls.Add(Me.CheckBox_text_indexing)
         Me.Controls.Add(Me.btnFormAction)
         Me.Controls.Add(Me.tsMain)
         Me.Controls.Add(Me.txtStatus)
@@ -886,9 +1738,141 @@ Partial Friend NotInheritable Class MainForm15
         Me.pnlTools.ResumeLayout(False)
         Me.tsMain.ResumeLayout(False)
         Me.tsMain.PerformLayout()
+        CType(Me.TabellaCo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgC, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataGridView_1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.UpDown_MINFRE, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.tDOCS_S_VALUE, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.menu_MAIN.ResumeLayout(False)
+        Me.menu_MAIN.PerformLayout()
+        Me.tool_SEARCH.ResumeLayout(False)
+        Me.tool_SEARCH.PerformLayout()
+        Me.pan_OPTIONS.ResumeLayout(False)
+        Me.pan_OPTIONS.PerformLayout()
+        Me.pan_GRID.ResumeLayout(False)
+        Me.pan_BUTTONS.ResumeLayout(False)
+        Me.pan_BUTTONS.PerformLayout()
+        Me.SearchPanel.ResumeLayout(False)
+        Me.SearchPanel.PerformLayout()
+        Me.Panel_grid.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents txtStatus As System.Windows.Forms.TextBox
+    Friend WithEvents toolTipMain As System.Windows.Forms.ToolTip
+    Friend WithEvents btnRightTool As System.Windows.Forms.Button
+    Friend WithEvents btnMiddleTool As System.Windows.Forms.Button
+    Friend WithEvents btnLeftTool As System.Windows.Forms.Button
+    Friend WithEvents ctxButtonMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuButtonOption1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuButtonOption2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents imgList As System.Windows.Forms.ImageList
+    Friend WithEvents dlgPrint As System.Windows.Forms.PrintDialog
+    Friend WithEvents dlgColor As System.Windows.Forms.ColorDialog
+    Friend WithEvents tmrMain As System.Windows.Forms.Timer
+    Friend WithEvents dlgOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dlgSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents dlgFont As System.Windows.Forms.FontDialog
+    Friend WithEvents gridResults As System.Windows.Forms.DataGridView
+    Friend WithEvents ctxGrid As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuGridItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGridItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGridItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGridItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGridItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlGrid As System.Windows.Forms.Panel
+    Friend WithEvents pnlOptions As System.Windows.Forms.Panel
+    Friend WithEvents btnExtra As System.Windows.Forms.Button
+    Friend WithEvents btnPanelAction As System.Windows.Forms.Button
+    Friend WithEvents lblPanelCaption As System.Windows.Forms.Label
+    Friend WithEvents btnRun As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents btnImageHidden As System.Windows.Forms.Button
+    Friend WithEvents grpMeasure As System.Windows.Forms.GroupBox
+    Friend WithEvents txtValue2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtValue1 As System.Windows.Forms.TextBox
+    Friend WithEvents rdoMeasure2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoMeasure1 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblMeasure2 As System.Windows.Forms.Label
+    Friend WithEvents lblMeasure1 As System.Windows.Forms.Label
+    Friend WithEvents grpSelection As System.Windows.Forms.GroupBox
+    Friend WithEvents lblThreshold As System.Windows.Forms.Label
+    Friend WithEvents nudThreshold As System.Windows.Forms.NumericUpDown
+    Friend WithEvents rdoSelection2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoSelection1 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblSelection1 As System.Windows.Forms.Label
+    Friend WithEvents lblSelection2 As System.Windows.Forms.Label
+    Friend WithEvents rdoPanelOption2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoPanelOption1 As System.Windows.Forms.RadioButton
+    Friend WithEvents cboBottom As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMiddle As System.Windows.Forms.ComboBox
+    Friend WithEvents cboTop As System.Windows.Forms.ComboBox
+    Friend WithEvents grpSource As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSource2 As System.Windows.Forms.Label
+    Friend WithEvents lblSource1 As System.Windows.Forms.Label
+    Friend WithEvents lblBottomCaption As System.Windows.Forms.Label
+    Friend WithEvents lblMiddleCaption As System.Windows.Forms.Label
+    Friend WithEvents lblTopCaption As System.Windows.Forms.Label
+    Friend WithEvents pnlTools As System.Windows.Forms.Panel
+    Friend WithEvents tsMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbMain As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSecond As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tssbMore As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuMoreItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMoreItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tstInfo As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btnFormAction As System.Windows.Forms.Button
+    Friend WithEvents AutoScaleDimensions As System.Drawing.SizeF
+    Friend WithEvents ClientSize As System.Drawing.Size
+    Friend WithEvents Margin As System.Windows.Forms.Padding
+    Friend WithEvents SearchPanel As System.Windows.Forms.Panel
+    Friend WithEvents Panel_grid As System.Windows.Forms.Panel
+    Friend WithEvents mnuBags_block As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveContextsItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UseKeywordItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UseLemmasItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToggleSearchButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabellaCo As System.Windows.Forms.DataGridView
+    Friend WithEvents dgC As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView_1 As System.Windows.Forms.DataGridView
+    Friend WithEvents lbl_search As System.Windows.Forms.Label
+    Friend WithEvents text_search As System.Windows.Forms.TextBox
+    Friend WithEvents OptionCT_WORDS As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl_title As System.Windows.Forms.Label
+    Friend WithEvents lbl_word_type As System.Windows.Forms.Label
+    Friend WithEvents combo_select_word_type As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_grouping_var As System.Windows.Forms.Label
+    Friend WithEvents combo_select_grouping_var As System.Windows.Forms.ComboBox
+    Friend WithEvents box_standard As System.Windows.Forms.CheckBox
+    Friend WithEvents box_weighting As System.Windows.Forms.CheckBox
+    Friend WithEvents box_row_standard As System.Windows.Forms.CheckBox
+    Friend WithEvents box_row_grouped As System.Windows.Forms.CheckBox
+    Friend WithEvents box_text_rows As System.Windows.Forms.CheckBox
+    Friend WithEvents box_use_row_text As System.Windows.Forms.CheckBox
+    Friend WithEvents box_vocabulary As System.Windows.Forms.CheckBox
+    Friend WithEvents text_max_words As System.Windows.Forms.TextBox
+    Friend WithEvents text_max_text_rows As System.Windows.Forms.TextBox
+    Friend WithEvents btn_data_type As System.Windows.Forms.Button
+    Friend WithEvents btn_frequency_matrix As System.Windows.Forms.Button
+    Friend WithEvents btn_text_type As System.Windows.Forms.Button
+    Friend WithEvents btn_word_type As System.Windows.Forms.Button
+    Friend WithEvents btnTables As System.Windows.Forms.Button
+    Friend WithEvents txtF1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtF2 As System.Windows.Forms.TextBox
+    Friend WithEvents lstKS1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lstKS2 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtC1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtC2 As System.Windows.Forms.TextBox
+    Friend WithEvents rdbCT1 As System.Windows.Forms.RadioButton
+    Friend WithEvents tDOCS_S_VALUE As System.Windows.Forms.NumericUpDown
+    Friend WithEvents KeywordBox As System.Windows.Forms.TextBox
+    Friend WithEvents AlternateKeywordBox As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox_tb_selected As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_text_indexing As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox_graphs_subdocuments_rows As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
 
 End Class

@@ -30,7 +30,7 @@ Partial Public NotInheritable Class MainForm3
         Me.SaveButton2 = New System.Windows.Forms.Button()
         Me.StatusLabel = New System.Windows.Forms.Label()
         Me.StatusPanel = New System.Windows.Forms.Panel()
-        Me.InfoTextBox = New System.Windows.Forms.RichTextBox()
+        Me.NotesBox = New System.Windows.Forms.RichTextBox()
         Me.LeftSplitter = New System.Windows.Forms.Splitter()
         Me.LeftPanel = New System.Windows.Forms.Panel()
         Me.NextButton = New System.Windows.Forms.Button()
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class MainForm3
         Me.TitleLabel = New System.Windows.Forms.Label()
         Me.PreviewImage = New System.Windows.Forms.PictureBox()
         Me.LogoImage = New System.Windows.Forms.PictureBox()
-        Me.MainToolTip = New System.Windows.Forms.ToolTip(Me._components)
+        Me.HelpToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.GridContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -97,6 +97,8 @@ Partial Public NotInheritable Class MainForm3
         Me.PasteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OptionsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InfoButton = New System.Windows.Forms.Button()
+        Me.SummaryLabel = New System.Windows.Forms.Label()
         Me.ContentPanel.SuspendLayout()
         CType(Me.MainSplit, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.MainSplit.Panel1.SuspendLayout()
@@ -457,7 +459,7 @@ Partial Public NotInheritable Class MainForm3
         '
         'StatusPanel
         '
-        Me.StatusPanel.Controls.Add(Me.InfoTextBox)
+        Me.StatusPanel.Controls.Add(Me.NotesBox)
         Me.StatusPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.StatusPanel.Location = New System.Drawing.Point(0, 0)
         Me.StatusPanel.Margin = New System.Windows.Forms.Padding(4)
@@ -466,19 +468,19 @@ Partial Public NotInheritable Class MainForm3
         Me.StatusPanel.Size = New System.Drawing.Size(1119, 125)
         Me.StatusPanel.TabIndex = 9
         '
-        'InfoTextBox
+        'NotesBox
         '
-        Me.InfoTextBox.BackColor = System.Drawing.Color.White
-        Me.InfoTextBox.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.InfoTextBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.InfoTextBox.Location = New System.Drawing.Point(0, 0)
-        Me.InfoTextBox.Margin = New System.Windows.Forms.Padding(4)
-        Me.InfoTextBox.MinimumSize = New System.Drawing.Size(265, 4)
-        Me.InfoTextBox.Name = EnvironmentProbe.DecodeString(-353907672)
-        Me.InfoTextBox.ReadOnly = True
-        Me.InfoTextBox.Size = New System.Drawing.Size(1119, 125)
-        Me.InfoTextBox.TabIndex = 10
-        Me.InfoTextBox.Text = ""
+        Me.NotesBox.BackColor = System.Drawing.Color.White
+        Me.NotesBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NotesBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NotesBox.Location = New System.Drawing.Point(0, 0)
+        Me.NotesBox.Margin = New System.Windows.Forms.Padding(4)
+        Me.NotesBox.MinimumSize = New System.Drawing.Size(265, 4)
+        Me.NotesBox.Name = EnvironmentProbe.DecodeString(-353907672)
+        Me.NotesBox.ReadOnly = True
+        Me.NotesBox.Size = New System.Drawing.Size(1119, 125)
+        Me.NotesBox.TabIndex = 10
+        Me.NotesBox.Text = ""
         '
         'LeftSplitter
         '
@@ -635,6 +637,7 @@ Partial Public NotInheritable Class MainForm3
         Me.MenuPanel.Controls.Add(Me.HintLabel)
         Me.MenuPanel.Controls.Add(Me.ModeCombo)
         Me.MenuPanel.Controls.Add(Me.VersionLabel)
+        Me.MenuPanel.Controls.Add(Me.SummaryLabel)
         Me.MenuPanel.Dock = System.Windows.Forms.DockStyle.Top
         Me.MenuPanel.Location = New System.Drawing.Point(0, 142)
         Me.MenuPanel.Margin = New System.Windows.Forms.Padding(4)
@@ -883,6 +886,7 @@ Partial Public NotInheritable Class MainForm3
         Me.RightPanel.Controls.Add(Me.CancelButton)
         Me.RightPanel.Controls.Add(Me.HelpButton)
         Me.RightPanel.Controls.Add(Me.ResetButton2)
+        Me.RightPanel.Controls.Add(Me.InfoButton)
         Me.RightPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RightPanel.Location = New System.Drawing.Point(0, 0)
         Me.RightPanel.Margin = New System.Windows.Forms.Padding(4)
@@ -1064,6 +1068,23 @@ Partial Public NotInheritable Class MainForm3
         Me.ResetButton2.Text = "Analytical Interface"
         Me.ResetButton2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.ResetButton2.UseVisualStyleBackColor = True
+        '
+        'InfoButton
+        '
+        Me.InfoButton.Location = New System.Drawing.Point(1545, 10)
+        Me.InfoButton.Margin = New System.Windows.Forms.Padding(4)
+        Me.InfoButton.Name = "InfoButton"
+        Me.InfoButton.Size = New System.Drawing.Size(75, 49)
+        Me.InfoButton.TabIndex = 127
+        Me.InfoButton.UseVisualStyleBackColor = True
+        '
+        'SummaryLabel
+        '
+        Me.SummaryLabel.Location = New System.Drawing.Point(1260, 30)
+        Me.SummaryLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.SummaryLabel.Name = "SummaryLabel"
+        Me.SummaryLabel.Size = New System.Drawing.Size(200, 18)
+        Me.SummaryLabel.TabIndex = 17
         '
         'TopPanel
         '

@@ -7,7 +7,7 @@ Imports System.IO
 
 Partial Public NotInheritable Class MainForm3
     Inherits System.Windows.Forms.Form
-    Private WithEvents OpenFileButton, ImportButton, ExportButton, CloseButton As Button
+    Friend WithEvents OpenFileButton, ImportButton, ExportButton, CloseButton As Button
     Private WithEvents TopPanel As Panel
     Private WithEvents LogoPictureBox As PictureBox
     Private WithEvents HelpToolTip As ToolTip
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class MainForm3
                 comboColumn.Items.AddRange(items)
                 GetDetailGrid.Columns.Add(comboColumn)
                 Dim textColumn As New DataGridViewTextBoxColumn()
-                GetFilterList.Columns.Add(textColumn)
+                GetResultsGrid.Columns.Add(textColumn)
             Next
             MainGrid.TopLeftHeaderCell.Value = ""
             ' Inserting at index 0 shifts every data column right by one, so data column i is grid
@@ -229,9 +229,9 @@ Partial Public NotInheritable Class MainForm3
             cell = New DataGridViewTextBoxCell()
             column.Name = ""
             column.CellTemplate = cell
-            GetFilterList.Columns.Insert(0, column)
+            GetResultsGrid.Columns.Insert(0, column)
             MainGrid.Columns(0).Width = 25
-            GetFilterList.Rows.Add()
+            GetResultsGrid.Rows.Add()
             GetDetailGrid.Rows.Add()
             ' Held True while roles and cells are filled, and reset on both the normal and the
             ' error path.
@@ -262,10 +262,10 @@ Partial Public NotInheritable Class MainForm3
                     GetDetailGrid.Rows(0).Cells(i + 1).Value = ""
                     MainGrid.Columns(i + 1).DefaultCellStyle.BackColor = Color.LightBlue
                 End If
-                GetFilterList.Rows(0).Cells(i + 1).Style.BackColor = Color.LightGreen
-                GetFilterList.Rows(0).Cells(i + 1).Style.SelectionBackColor = Color.Green
-                GetFilterList.Rows(0).Cells(i + 1).Value = MainGrid.Columns(i + 1).HeaderText
-                GetFilterList.Rows(0).Cells(i + 1).ReadOnly = False
+                GetResultsGrid.Rows(0).Cells(i + 1).Style.BackColor = Color.LightGreen
+                GetResultsGrid.Rows(0).Cells(i + 1).Style.SelectionBackColor = Color.Green
+                GetResultsGrid.Rows(0).Cells(i + 1).Value = MainGrid.Columns(i + 1).HeaderText
+                GetResultsGrid.Rows(0).Cells(i + 1).ReadOnly = False
             Next
             For row = 0 To MainGrid.Rows.Count - 1
                 MainGrid(0, row).Value = True

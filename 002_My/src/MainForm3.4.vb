@@ -148,7 +148,7 @@ Partial Public NotInheritable Class MainForm3
         Dim info As New FileInfo(filePath)
         ' A locked file only shows a message. The panels keep their previous state, though
         ' _currentFilePath and the disabled buttons have already changed.
-        If IsFileLocked(info) Then
+        If IsFile_Locked(info) Then
             MessageBox.Show(ReadSettingText(EnvironmentProbe.GetString(-353916199), EnvironmentProbe.GetString(-353916165)))
         Else
             GetDetailLabel().Text = fileName
@@ -495,7 +495,7 @@ Partial Public NotInheritable Class MainForm3
                 End If
                 If columnTable.Rows.Count > 1 Then
                     If maxLength <= 25 Then
-                        If Not IsValidColumnName(columnName) OrElse columnName.Length > 25 Then
+                        If Not IsValidName(columnName) OrElse columnName.Length > 25 Then
                             Return 3
                         End If
                         ' ColumnsTable must already exist here. If it is Nothing, the exception is

@@ -70,7 +70,7 @@ Partial Public NotInheritable Class MainForm3
                                                   ReadSettingText(EnvironmentProbe.dgh(-353915801), EnvironmentProbe.dgh(-353915904)) & EnvironmentProbe.dgh(-354026867)
                     End If
 
-                    If Not Is_Bool_Column(columnName) Then
+                    If Not IsValidName(columnName) Then
                         RichTextBox1_RAWTEXTS.ForeColor = Color.Red
                         RichTextBox1_RAWTEXTS.Text &= ReadSettingText(EnvironmentProbe.dgh(-353915532), EnvironmentProbe.dgh(-353915596)) & EnvironmentProbe.dgh(-354032587) & columnName & EnvironmentProbe.dgh(-354032587) &
                                                   ReadSettingText(EnvironmentProbe.dgh(-353915589), EnvironmentProbe.dgh(-353915675)) & EnvironmentProbe.dgh(-354026867)
@@ -364,6 +364,19 @@ Partial Public NotInheritable Class MainForm3
     End Function
 
     ''' <summary>
+    ''' A method to test a variable name or a value: it is refused when it holds a character that
+    ''' DetectDelimiter reports. Length and emptiness are checked by the callers.
+    ''' </summary>
+    ''' <param name="name"></param>
+    ''' <returns></returns>
+    Friend Function IsValidName(ByVal name As String) As Boolean
+        AppUtilities.IsConnected = False
+        AppUtilities.PendingText = String.Empty
+        AppUtilities.DetectDelimiter(name, AppUtilities.PendingText, AppUtilities.IsConnected)
+        Return Not AppUtilities.IsConnected
+    End Function
+
+    ''' <summary>
     ''' A method to make the panel visible when a value is selected
     ''' </summary>
     ''' <param name="sender"></param>
@@ -398,7 +411,7 @@ Partial Public NotInheritable Class MainForm3
 
             selectedValue = SetFilterList.GetItemText(SetFilterList.SelectedItem).ToString()
 
-            If Not Is_Bool_Column(selectedValue) Then
+            If Not IsValidName(selectedValue) Then
                 MessageBox.Show(EnvironmentProbe.dgh(-353920986) & selectedValue & EnvironmentProbe.dgh(-354083468))
             Else
                 ' Save and Reset are disabled as soon as any value is written.

@@ -307,7 +307,7 @@ Partial Public NotInheritable Class MainForm3
                     End If
                     If GetDetailGrid().Rows(0).Cells(colIndex).Value IsNot Nothing _
                     AndAlso GetDetailGrid().Rows(0).Cells(colIndex).Value.ToString = "Category" Then
-                        If Not IsValidLabel(GetPagesGrid().Columns(colIndex).Name) Then
+                        If Not IsValidName(GetPagesGrid().Columns(colIndex).Name) Then
                             _userName &= ReadSettingText("", "") & "" &
                              GetPagesGrid().Columns(colIndex).Name & "" &
                              ReadSettingText("", "") & "}"
@@ -643,7 +643,7 @@ Partial Public NotInheritable Class MainForm3
                                      ReadSettingText("", "") & GetPagesGrid().Columns(hsx).Name &
                                       "" & ReadSettingText("", "") & ""
                                     hasErrors = True
-                                ElseIf Not IsValidLabel(valNum) Then
+                                ElseIf Not IsValidName(valNum) Then
                                     _userName &= ReadSettingText("", "") & "" & (row.Index + 1).ToString & "" &
                                     ReadSettingText("", "") & GetPagesGrid().Columns(hsx).Name &
                                     "" & ReadSettingText("", "") & ""

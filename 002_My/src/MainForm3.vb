@@ -21,7 +21,7 @@ Partial Public NotInheritable Class MainForm3
     Private _notesPanel As Panel
     Private _firstButton As Button
     Private _previousButton As Button
-    Private _nextButton As Button
+    Friend WithEvents NextButton As System.Windows.Forms.Button
     Private _lastButton As Button
     Private _zoomInButton As Button
     Private _gridPanel As Panel
@@ -93,8 +93,8 @@ Partial Public NotInheritable Class MainForm3
         ' These lines run after InitializeComponent, so MainPanel already has its designed height
         ' when the menu and progress panels are placed from it.
         GetMenuPanel().Top = MainPanel().Height
-        ' Integer.MaxValue removes any practical cap on how much text the detail control accepts.
-        GetDetailGrid().MaxLength = Integer.MaxValue
+        ' Integer.MaxValue removes any practical cap on how much text the record text box accepts.
+        NameTextBox.MaxLength = Integer.MaxValue
         GetProgressPanel().Height = MainPanel().Height
         ApplyLocalizedText()
     End Sub

@@ -43,7 +43,7 @@ Partial Class MainForm6
         Me.SetGalleryItem62(New Nevron.UI.WinForm.Controls.NGalleryItem)
         Me.SetGalleryItem63(New Nevron.UI.WinForm.Controls.NGalleryItem)
         Me.SetGalleryItem64(New Nevron.UI.WinForm.Controls.NGalleryItem)
-        Me.SetGalleryItem01(New Nevron.UI.WinForm.Controls.NGalleryItem)
+        Me.SetGalleryItem65(New Nevron.UI.WinForm.Controls.NGalleryItem)
         Me.SetGalleryItem02(New Nevron.UI.WinForm.Controls.NGalleryItem)
         Me.SetGalleryItem03(New Nevron.UI.WinForm.Controls.NGalleryItem)
         Me.SetGalleryItem04(New Nevron.UI.WinForm.Controls.NGalleryItem)
@@ -114,6 +114,12 @@ Partial Class MainForm6
         Me.SetToolStripMenuItem45(New System.Windows.Forms.ToolStripMenuItem)
         Me.SetToolStripTextBox46(New System.Windows.Forms.ToolStripTextBox)
         Me.SetStatusLabel(New System.Windows.Forms.Label)
+        Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.Label1QB = New System.Windows.Forms.Label()
+        Me.LabelRiepilogoVDQ = New System.Windows.Forms.Label()
+        Me.HeaderLabel = New System.Windows.Forms.Label()
+        Me.SaveTableButton = New System.Windows.Forms.Button()
+        Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GetGroupBox01().SuspendLayout()
         Me.GetGalleryHost().SuspendLayout()
         CType(Me.GetGallery(), System.ComponentModel.ISupportInitialize).BeginInit()
@@ -874,6 +880,7 @@ Partial Class MainForm6
         Me.GetGroupBox25().Controls.Add(Me.GetGroupBox27())
         Me.GetGroupBox25().Controls.Add(Me.GetComboBox28())
         Me.GetGroupBox25().Controls.Add(Me.GetGroupBox29())
+        Me.GetGroupBox25().Controls.Add(Me.Label1QB)
         Me.GetGroupBox25().Font = New System.Drawing.Font(EnvironmentProbe.GetString(-354029936), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GetGroupBox25().ForeColor = System.Drawing.Color.White
         Me.GetGroupBox25().Location = New System.Drawing.Point(7, 196)
@@ -1194,6 +1201,7 @@ Partial Class MainForm6
         'ToolStripSplitButton43
         '
         Me.GetToolStripSplitButton43().DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetToolStripMenuItem44(), Me.GetToolStripMenuItem45()})
+        Me.GetToolStripSplitButton43().DropDownItems.Add(Me.AboutMenuItem)
         Me.GetToolStripSplitButton43().Name = EnvironmentProbe.GetString(-354041472)
         Me.GetToolStripSplitButton43().Size = New System.Drawing.Size(19, 60)
         Me.GetToolStripSplitButton43().Visible = False
@@ -1231,6 +1239,49 @@ Partial Class MainForm6
         Me.GetStatusLabel().Text = EnvironmentProbe.GetString(-354041658)
         Me.GetStatusLabel().Visible = False
         '
+        'TitleLabel
+        '
+        Me.TitleLabel.Location = New System.Drawing.Point(248, 690)
+        Me.TitleLabel.Name = "TitleLabel"
+        Me.TitleLabel.Size = New System.Drawing.Size(400, 17)
+        Me.TitleLabel.TabIndex = 127
+        '
+        'Label1QB
+        '
+        Me.Label1QB.Location = New System.Drawing.Point(96, 110)
+        Me.Label1QB.Name = "Label1QB"
+        Me.Label1QB.Size = New System.Drawing.Size(36, 17)
+        Me.Label1QB.TabIndex = 104
+        '
+        'LabelRiepilogoVDQ
+        '
+        Me.LabelRiepilogoVDQ.Location = New System.Drawing.Point(248, 710)
+        Me.LabelRiepilogoVDQ.Name = "LabelRiepilogoVDQ"
+        Me.LabelRiepilogoVDQ.Size = New System.Drawing.Size(800, 17)
+        Me.LabelRiepilogoVDQ.TabIndex = 128
+        '
+        'HeaderLabel
+        '
+        Me.HeaderLabel.Location = New System.Drawing.Point(0, 790)
+        Me.HeaderLabel.Name = "HeaderLabel"
+        Me.HeaderLabel.Size = New System.Drawing.Size(1604, 17)
+        Me.HeaderLabel.TabIndex = 129
+        '
+        'SaveTableButton
+        '
+        Me.SaveTableButton.Location = New System.Drawing.Point(1250, 750)
+        Me.SaveTableButton.Name = "SaveTableButton"
+        Me.SaveTableButton.Size = New System.Drawing.Size(120, 28)
+        Me.SaveTableButton.TabIndex = 130
+        Me.SaveTableButton.Text = "SaveTableButton"
+        Me.SaveTableButton.UseVisualStyleBackColor = True
+        '
+        'AboutMenuItem
+        '
+        Me.AboutMenuItem.Name = "AboutMenuItem"
+        Me.AboutMenuItem.Size = New System.Drawing.Size(142, 26)
+        Me.AboutMenuItem.Text = "AboutMenuItem"
+        '
         'MainForm6
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
@@ -1247,6 +1298,10 @@ Partial Class MainForm6
         Me.Controls.Add(Me.GetPanel32())
         Me.Controls.Add(Me.GetPanel31())
         Me.Controls.Add(Me.GetComboBox09())
+        Me.Controls.Add(Me.TitleLabel)
+        Me.Controls.Add(Me.LabelRiepilogoVDQ)
+        Me.Controls.Add(Me.HeaderLabel)
+        Me.Controls.Add(Me.SaveTableButton)
         Me.Icon = CType(resources.GetObject(EnvironmentProbe.GetString(-354030273)), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = EnvironmentProbe.GetString(-353928507)
@@ -1269,5 +1324,895 @@ Partial Class MainForm6
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents GroupBox01 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button40 As System.Windows.Forms.Button
+    Friend WithEvents Button02 As System.Windows.Forms.Button
+    Friend WithEvents Button03 As System.Windows.Forms.Button
+    Friend WithEvents Button04 As System.Windows.Forms.Button
+    Friend WithEvents Button05 As System.Windows.Forms.Button
+    Friend WithEvents TextBox06 As System.Windows.Forms.TextBox
+    Friend WithEvents Button07 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip08 As System.Windows.Forms.ToolTip
+    Friend WithEvents ComboBox09 As System.Windows.Forms.ComboBox
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button39 As System.Windows.Forms.Button
+    Friend WithEvents GalleryItem50 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents ImageList49 As System.Windows.Forms.ImageList
+    Friend WithEvents GalleryItem51 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem52 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem53 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem54 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem55 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem56 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem57 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem58 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem59 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem60 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem61 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem62 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem63 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem64 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem65 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents ChartPego13 As Gigasoft.ProEssentials.Pego
+    Friend WithEvents ChartPe3do14 As Gigasoft.ProEssentials.Pe3do
+    Friend WithEvents ChartPesgo15 As Gigasoft.ProEssentials.Pesgo
+    Friend WithEvents ImageList16 As System.Windows.Forms.ImageList
+    Friend WithEvents PrintDialog17 As System.Windows.Forms.PrintDialog
+    Friend WithEvents ColorDialog18 As System.Windows.Forms.ColorDialog
+    Friend WithEvents Timer19 As System.Windows.Forms.Timer
+    Friend WithEvents ComboBox20 As System.Windows.Forms.ComboBox
+    Friend WithEvents OpenFileDialog21 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog22 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents FontDialog23 As System.Windows.Forms.FontDialog
+    Friend WithEvents ComboBox24 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents NButton48 As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents GroupBox36 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox37 As System.Windows.Forms.ComboBox
+    Friend WithEvents Button34 As System.Windows.Forms.Button
+    Friend WithEvents Button35 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox26 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox27 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox28 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox29 As System.Windows.Forms.GroupBox
+    Friend WithEvents ChartPepco30 As Gigasoft.ProEssentials.Pepco
+    Friend WithEvents Panel31 As System.Windows.Forms.Panel
+    Friend WithEvents PagesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents ContextMenuItemOne As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel32 As System.Windows.Forms.Panel
+    Friend WithEvents Panel33 As System.Windows.Forms.Panel
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip41 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton42 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton47 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSplitButton43 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolStripMenuItem44 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem45 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripTextBox46 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents Label1QB As System.Windows.Forms.Label
+    Friend WithEvents LabelRiepilogoVDQ As System.Windows.Forms.Label
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents SaveTableButton As System.Windows.Forms.Button
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+    Friend Function GetGroupBox01() As System.Windows.Forms.GroupBox
+        Return GroupBox01
+    End Function
+
+    Friend Sub SetGroupBox01(ByVal value As System.Windows.Forms.GroupBox)
+        GroupBox01 = value
+    End Sub
+
+    Friend Function GetButton40() As System.Windows.Forms.Button
+        Return Button40
+    End Function
+
+    Friend Sub SetButton40(ByVal value As System.Windows.Forms.Button)
+        Button40 = value
+    End Sub
+
+    Friend Function GetButton02() As System.Windows.Forms.Button
+        Return Button02
+    End Function
+
+    Friend Sub SetButton02(ByVal value As System.Windows.Forms.Button)
+        Button02 = value
+    End Sub
+
+    Friend Function GetButton03() As System.Windows.Forms.Button
+        Return Button03
+    End Function
+
+    Friend Sub SetButton03(ByVal value As System.Windows.Forms.Button)
+        Button03 = value
+    End Sub
+
+    Friend Function GetButton04() As System.Windows.Forms.Button
+        Return Button04
+    End Function
+
+    Friend Sub SetButton04(ByVal value As System.Windows.Forms.Button)
+        Button04 = value
+    End Sub
+
+    Friend Function GetButton05() As System.Windows.Forms.Button
+        Return Button05
+    End Function
+
+    Friend Sub SetButton05(ByVal value As System.Windows.Forms.Button)
+        Button05 = value
+    End Sub
+
+    Friend Function GetTextBox06() As System.Windows.Forms.TextBox
+        Return TextBox06
+    End Function
+
+    Friend Sub SetTextBox06(ByVal value As System.Windows.Forms.TextBox)
+        TextBox06 = value
+    End Sub
+
+    Friend Function GetButton07() As System.Windows.Forms.Button
+        Return Button07
+    End Function
+
+    Friend Sub SetButton07(ByVal value As System.Windows.Forms.Button)
+        Button07 = value
+    End Sub
+
+    Friend Function GetToolTip08() As System.Windows.Forms.ToolTip
+        Return ToolTip08
+    End Function
+
+    Friend Sub SetToolTip08(ByVal value As System.Windows.Forms.ToolTip)
+        ToolTip08 = value
+    End Sub
+
+    Friend Function GetComboBox09() As System.Windows.Forms.ComboBox
+        Return ComboBox09
+    End Function
+
+    Friend Sub SetComboBox09(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox09 = value
+    End Sub
+
+    Friend Function GetButton10() As System.Windows.Forms.Button
+        Return Button10
+    End Function
+
+    Friend Sub SetButton10(ByVal value As System.Windows.Forms.Button)
+        Button10 = value
+    End Sub
+
+    Friend Function GetButton11() As System.Windows.Forms.Button
+        Return Button11
+    End Function
+
+    Friend Sub SetButton11(ByVal value As System.Windows.Forms.Button)
+        Button11 = value
+    End Sub
+
+    Friend Function GetButton12() As System.Windows.Forms.Button
+        Return Button12
+    End Function
+
+    Friend Sub SetButton12(ByVal value As System.Windows.Forms.Button)
+        Button12 = value
+    End Sub
+
+    Friend Function GetButton39() As System.Windows.Forms.Button
+        Return Button39
+    End Function
+
+    Friend Sub SetButton39(ByVal value As System.Windows.Forms.Button)
+        Button39 = value
+    End Sub
+
+    Friend Function GetGalleryHost() As System.Windows.Forms.Panel
+        Return GalleryHost
+    End Function
+
+    Friend Sub SetGalleryHost(ByVal value As System.Windows.Forms.Panel)
+        GalleryHost = value
+    End Sub
+
+    Friend Function GetGallery() As Nevron.UI.WinForm.Controls.NGalleryPanel
+        Return Gallery
+    End Function
+
+    Friend Sub SetGallery(ByVal value As Nevron.UI.WinForm.Controls.NGalleryPanel)
+        Gallery = value
+    End Sub
+
+    Friend Function GetGalleryItem50() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem50
+    End Function
+
+    Friend Sub SetGalleryItem50(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem50 = value
+    End Sub
+
+    Friend Function GetImageList49() As System.Windows.Forms.ImageList
+        Return ImageList49
+    End Function
+
+    Friend Sub SetImageList49(ByVal value As System.Windows.Forms.ImageList)
+        ImageList49 = value
+    End Sub
+
+    Friend Function GetGalleryItem51() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem51
+    End Function
+
+    Friend Sub SetGalleryItem51(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem51 = value
+    End Sub
+
+    Friend Function GetGalleryItem52() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem52
+    End Function
+
+    Friend Sub SetGalleryItem52(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem52 = value
+    End Sub
+
+    Friend Function GetGalleryItem53() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem53
+    End Function
+
+    Friend Sub SetGalleryItem53(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem53 = value
+    End Sub
+
+    Friend Function GetGalleryItem54() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem54
+    End Function
+
+    Friend Sub SetGalleryItem54(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem54 = value
+    End Sub
+
+    Friend Function GetGalleryItem55() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem55
+    End Function
+
+    Friend Sub SetGalleryItem55(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem55 = value
+    End Sub
+
+    Friend Function GetGalleryItem56() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem56
+    End Function
+
+    Friend Sub SetGalleryItem56(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem56 = value
+    End Sub
+
+    Friend Function GetGalleryItem57() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem57
+    End Function
+
+    Friend Sub SetGalleryItem57(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem57 = value
+    End Sub
+
+    Friend Function GetGalleryItem58() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem58
+    End Function
+
+    Friend Sub SetGalleryItem58(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem58 = value
+    End Sub
+
+    Friend Function GetGalleryItem59() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem59
+    End Function
+
+    Friend Sub SetGalleryItem59(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem59 = value
+    End Sub
+
+    Friend Function GetGalleryItem60() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem60
+    End Function
+
+    Friend Sub SetGalleryItem60(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem60 = value
+    End Sub
+
+    Friend Function GetGalleryItem61() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem61
+    End Function
+
+    Friend Sub SetGalleryItem61(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem61 = value
+    End Sub
+
+    Friend Function GetGalleryItem62() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem62
+    End Function
+
+    Friend Sub SetGalleryItem62(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem62 = value
+    End Sub
+
+    Friend Function GetGalleryItem63() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem63
+    End Function
+
+    Friend Sub SetGalleryItem63(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem63 = value
+    End Sub
+
+    Friend Function GetGalleryItem64() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem64
+    End Function
+
+    Friend Sub SetGalleryItem64(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem64 = value
+    End Sub
+
+    Friend Function GetGalleryItem65() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem65
+    End Function
+
+    Friend Sub SetGalleryItem65(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem65 = value
+    End Sub
+
+    Friend Function GetGalleryItem02() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem02
+    End Function
+
+    Friend Sub SetGalleryItem02(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem02 = value
+    End Sub
+
+    Friend Function GetGalleryItem03() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem03
+    End Function
+
+    Friend Sub SetGalleryItem03(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem03 = value
+    End Sub
+
+    Friend Function GetGalleryItem04() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem04
+    End Function
+
+    Friend Sub SetGalleryItem04(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem04 = value
+    End Sub
+
+    Friend Function GetGalleryItem05() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem05
+    End Function
+
+    Friend Sub SetGalleryItem05(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem05 = value
+    End Sub
+
+    Friend Function GetGalleryItem06() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem06
+    End Function
+
+    Friend Sub SetGalleryItem06(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem06 = value
+    End Sub
+
+    Friend Function GetGalleryItem07() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem07
+    End Function
+
+    Friend Sub SetGalleryItem07(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem07 = value
+    End Sub
+
+    Friend Function GetGalleryItem08() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem08
+    End Function
+
+    Friend Sub SetGalleryItem08(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem08 = value
+    End Sub
+
+    Friend Function GetGalleryItem09() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem09
+    End Function
+
+    Friend Sub SetGalleryItem09(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem09 = value
+    End Sub
+
+    Friend Function GetGalleryItem10() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem10
+    End Function
+
+    Friend Sub SetGalleryItem10(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem10 = value
+    End Sub
+
+    Friend Function GetGalleryItem11() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem11
+    End Function
+
+    Friend Sub SetGalleryItem11(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem11 = value
+    End Sub
+
+    Friend Function GetGalleryItem12() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem12
+    End Function
+
+    Friend Sub SetGalleryItem12(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem12 = value
+    End Sub
+
+    Friend Function GetGalleryItem13() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem13
+    End Function
+
+    Friend Sub SetGalleryItem13(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem13 = value
+    End Sub
+
+    Friend Function GetGalleryItem14() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem14
+    End Function
+
+    Friend Sub SetGalleryItem14(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem14 = value
+    End Sub
+
+    Friend Function GetGalleryItem15() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem15
+    End Function
+
+    Friend Sub SetGalleryItem15(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem15 = value
+    End Sub
+
+    Friend Function GetGalleryItem16() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem16
+    End Function
+
+    Friend Sub SetGalleryItem16(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem16 = value
+    End Sub
+
+    Friend Function GetGalleryItem17() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem17
+    End Function
+
+    Friend Sub SetGalleryItem17(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem17 = value
+    End Sub
+
+    Friend Function GetGalleryItem18() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem18
+    End Function
+
+    Friend Sub SetGalleryItem18(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem18 = value
+    End Sub
+
+    Friend Function GetGalleryItem19() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem19
+    End Function
+
+    Friend Sub SetGalleryItem19(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem19 = value
+    End Sub
+
+    Friend Function GetGalleryItem20() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem20
+    End Function
+
+    Friend Sub SetGalleryItem20(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem20 = value
+    End Sub
+
+    Friend Function GetGalleryItem21() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem21
+    End Function
+
+    Friend Sub SetGalleryItem21(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem21 = value
+    End Sub
+
+    Friend Function GetGalleryItem22() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem22
+    End Function
+
+    Friend Sub SetGalleryItem22(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem22 = value
+    End Sub
+
+    Friend Function GetGalleryItem23() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem23
+    End Function
+
+    Friend Sub SetGalleryItem23(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem23 = value
+    End Sub
+
+    Friend Function GetGalleryItem24() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem24
+    End Function
+
+    Friend Sub SetGalleryItem24(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem24 = value
+    End Sub
+
+    Friend Function GetGalleryItem25() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem25
+    End Function
+
+    Friend Sub SetGalleryItem25(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem25 = value
+    End Sub
+
+    Friend Function GetGalleryItem26() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem26
+    End Function
+
+    Friend Sub SetGalleryItem26(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem26 = value
+    End Sub
+
+    Friend Function GetGalleryItem27() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem27
+    End Function
+
+    Friend Sub SetGalleryItem27(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem27 = value
+    End Sub
+
+    Friend Function GetGalleryItem28() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem28
+    End Function
+
+    Friend Sub SetGalleryItem28(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem28 = value
+    End Sub
+
+    Friend Function GetGalleryItem29() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem29
+    End Function
+
+    Friend Sub SetGalleryItem29(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem29 = value
+    End Sub
+
+    Friend Function GetGalleryItem30() As Nevron.UI.WinForm.Controls.NGalleryItem
+        Return GalleryItem30
+    End Function
+
+    Friend Sub SetGalleryItem30(ByVal value As Nevron.UI.WinForm.Controls.NGalleryItem)
+        GalleryItem30 = value
+    End Sub
+
+    Friend Function GetPreviewPicture() As System.Windows.Forms.PictureBox
+        Return PreviewPicture
+    End Function
+
+    Friend Sub SetPreviewPicture(ByVal value As System.Windows.Forms.PictureBox)
+        PreviewPicture = value
+    End Sub
+
+    Friend Function GetChartPego13() As Gigasoft.ProEssentials.Pego
+        Return ChartPego13
+    End Function
+
+    Friend Sub SetChartPego13(ByVal value As Gigasoft.ProEssentials.Pego)
+        ChartPego13 = value
+    End Sub
+
+    Friend Function GetChartPe3do14() As Gigasoft.ProEssentials.Pe3do
+        Return ChartPe3do14
+    End Function
+
+    Friend Sub SetChartPe3do14(ByVal value As Gigasoft.ProEssentials.Pe3do)
+        ChartPe3do14 = value
+    End Sub
+
+    Friend Function GetChartPesgo15() As Gigasoft.ProEssentials.Pesgo
+        Return ChartPesgo15
+    End Function
+
+    Friend Sub SetChartPesgo15(ByVal value As Gigasoft.ProEssentials.Pesgo)
+        ChartPesgo15 = value
+    End Sub
+
+    Friend Function GetImageList16() As System.Windows.Forms.ImageList
+        Return ImageList16
+    End Function
+
+    Friend Sub SetImageList16(ByVal value As System.Windows.Forms.ImageList)
+        ImageList16 = value
+    End Sub
+
+    Friend Sub SetPrintDialog17(ByVal value As System.Windows.Forms.PrintDialog)
+        PrintDialog17 = value
+    End Sub
+
+    Friend Sub SetColorDialog18(ByVal value As System.Windows.Forms.ColorDialog)
+        ColorDialog18 = value
+    End Sub
+
+    Friend Function GetTimer19() As System.Windows.Forms.Timer
+        Return Timer19
+    End Function
+
+    Friend Sub SetTimer19(ByVal value As System.Windows.Forms.Timer)
+        Timer19 = value
+    End Sub
+
+    Friend Function GetComboBox20() As System.Windows.Forms.ComboBox
+        Return ComboBox20
+    End Function
+
+    Friend Sub SetComboBox20(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox20 = value
+    End Sub
+
+    Friend Sub SetOpenFileDialog21(ByVal value As System.Windows.Forms.OpenFileDialog)
+        OpenFileDialog21 = value
+    End Sub
+
+    Friend Sub SetSaveFileDialog22(ByVal value As System.Windows.Forms.SaveFileDialog)
+        SaveFileDialog22 = value
+    End Sub
+
+    Friend Sub SetFontDialog23(ByVal value As System.Windows.Forms.FontDialog)
+        FontDialog23 = value
+    End Sub
+
+    Friend Function GetComboBox24() As System.Windows.Forms.ComboBox
+        Return ComboBox24
+    End Function
+
+    Friend Sub SetComboBox24(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox24 = value
+    End Sub
+
+    Friend Function GetGroupBox25() As System.Windows.Forms.GroupBox
+        Return GroupBox25
+    End Function
+
+    Friend Sub SetGroupBox25(ByVal value As System.Windows.Forms.GroupBox)
+        GroupBox25 = value
+    End Sub
+
+    Friend Function GetNButton48() As Nevron.UI.WinForm.Controls.NButton
+        Return NButton48
+    End Function
+
+    Friend Sub SetNButton48(ByVal value As Nevron.UI.WinForm.Controls.NButton)
+        NButton48 = value
+    End Sub
+
+    Friend Function GetGroupBox36() As System.Windows.Forms.GroupBox
+        Return GroupBox36
+    End Function
+
+    Friend Sub SetGroupBox36(ByVal value As System.Windows.Forms.GroupBox)
+        GroupBox36 = value
+    End Sub
+
+    Friend Function GetComboBox37() As System.Windows.Forms.ComboBox
+        Return ComboBox37
+    End Function
+
+    Friend Sub SetComboBox37(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox37 = value
+    End Sub
+
+    Friend Function GetButton34() As System.Windows.Forms.Button
+        Return Button34
+    End Function
+
+    Friend Sub SetButton34(ByVal value As System.Windows.Forms.Button)
+        Button34 = value
+    End Sub
+
+    Friend Function GetButton35() As System.Windows.Forms.Button
+        Return Button35
+    End Function
+
+    Friend Sub SetButton35(ByVal value As System.Windows.Forms.Button)
+        Button35 = value
+    End Sub
+
+    Friend Function GetComboBox26() As System.Windows.Forms.ComboBox
+        Return ComboBox26
+    End Function
+
+    Friend Sub SetComboBox26(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox26 = value
+    End Sub
+
+    Friend Function GetGroupBox27() As System.Windows.Forms.GroupBox
+        Return GroupBox27
+    End Function
+
+    Friend Sub SetGroupBox27(ByVal value As System.Windows.Forms.GroupBox)
+        GroupBox27 = value
+    End Sub
+
+    Friend Function GetComboBox28() As System.Windows.Forms.ComboBox
+        Return ComboBox28
+    End Function
+
+    Friend Sub SetComboBox28(ByVal value As System.Windows.Forms.ComboBox)
+        ComboBox28 = value
+    End Sub
+
+    Friend Function GetGroupBox29() As System.Windows.Forms.GroupBox
+        Return GroupBox29
+    End Function
+
+    Friend Sub SetGroupBox29(ByVal value As System.Windows.Forms.GroupBox)
+        GroupBox29 = value
+    End Sub
+
+    Friend Function GetChartPepco30() As Gigasoft.ProEssentials.Pepco
+        Return ChartPepco30
+    End Function
+
+    Friend Sub SetChartPepco30(ByVal value As Gigasoft.ProEssentials.Pepco)
+        ChartPepco30 = value
+    End Sub
+
+    Friend Function GetPanel31() As System.Windows.Forms.Panel
+        Return Panel31
+    End Function
+
+    Friend Sub SetPanel31(ByVal value As System.Windows.Forms.Panel)
+        Panel31 = value
+    End Sub
+
+    Friend Function GetPagesGrid() As System.Windows.Forms.DataGridView
+        Return PagesGrid
+    End Function
+
+    Friend Sub SetPagesGrid(ByVal value As System.Windows.Forms.DataGridView)
+        PagesGrid = value
+    End Sub
+
+    Friend Function GetContextMenu() As System.Windows.Forms.ContextMenuStrip
+        Return ContextMenu
+    End Function
+
+    Friend Sub SetContextMenu(ByVal value As System.Windows.Forms.ContextMenuStrip)
+        ContextMenu = value
+    End Sub
+
+    Friend Function GetContextMenuItemOne() As System.Windows.Forms.ToolStripMenuItem
+        Return ContextMenuItemOne
+    End Function
+
+    Friend Sub SetContextMenuItemOne(ByVal value As System.Windows.Forms.ToolStripMenuItem)
+        ContextMenuItemOne = value
+    End Sub
+
+    Friend Function GetContextMenuItemTwo() As System.Windows.Forms.ToolStripMenuItem
+        Return ContextMenuItemTwo
+    End Function
+
+    Friend Sub SetContextMenuItemTwo(ByVal value As System.Windows.Forms.ToolStripMenuItem)
+        ContextMenuItemTwo = value
+    End Sub
+
+    Friend Function GetPanel32() As System.Windows.Forms.Panel
+        Return Panel32
+    End Function
+
+    Friend Sub SetPanel32(ByVal value As System.Windows.Forms.Panel)
+        Panel32 = value
+    End Sub
+
+    Friend Function GetActionButton() As System.Windows.Forms.Button
+        Return ActionButton
+    End Function
+
+    Friend Sub SetActionButton(ByVal value As System.Windows.Forms.Button)
+        ActionButton = value
+    End Sub
+
+    Friend Function GetPanel33() As System.Windows.Forms.Panel
+        Return Panel33
+    End Function
+
+    Friend Sub SetPanel33(ByVal value As System.Windows.Forms.Panel)
+        Panel33 = value
+    End Sub
+
+    Friend Function GetLabel38() As System.Windows.Forms.Label
+        Return Label38
+    End Function
+
+    Friend Sub SetLabel38(ByVal value As System.Windows.Forms.Label)
+        Label38 = value
+    End Sub
+
+    Friend Function GetToolStrip41() As System.Windows.Forms.ToolStrip
+        Return ToolStrip41
+    End Function
+
+    Friend Sub SetToolStrip41(ByVal value As System.Windows.Forms.ToolStrip)
+        ToolStrip41 = value
+    End Sub
+
+    Friend Function GetToolStripButton42() As System.Windows.Forms.ToolStripButton
+        Return ToolStripButton42
+    End Function
+
+    Friend Sub SetToolStripButton42(ByVal value As System.Windows.Forms.ToolStripButton)
+        ToolStripButton42 = value
+    End Sub
+
+    Friend Function GetToolStripButton47() As System.Windows.Forms.ToolStripButton
+        Return ToolStripButton47
+    End Function
+
+    Friend Sub SetToolStripButton47(ByVal value As System.Windows.Forms.ToolStripButton)
+        ToolStripButton47 = value
+    End Sub
+
+    Friend Function GetToolStripSplitButton43() As System.Windows.Forms.ToolStripSplitButton
+        Return ToolStripSplitButton43
+    End Function
+
+    Friend Sub SetToolStripSplitButton43(ByVal value As System.Windows.Forms.ToolStripSplitButton)
+        ToolStripSplitButton43 = value
+    End Sub
+
+    Friend Function GetToolStripMenuItem44() As System.Windows.Forms.ToolStripMenuItem
+        Return ToolStripMenuItem44
+    End Function
+
+    Friend Sub SetToolStripMenuItem44(ByVal value As System.Windows.Forms.ToolStripMenuItem)
+        ToolStripMenuItem44 = value
+    End Sub
+
+    Friend Function GetToolStripMenuItem45() As System.Windows.Forms.ToolStripMenuItem
+        Return ToolStripMenuItem45
+    End Function
+
+    Friend Sub SetToolStripMenuItem45(ByVal value As System.Windows.Forms.ToolStripMenuItem)
+        ToolStripMenuItem45 = value
+    End Sub
+
+    Friend Function GetToolStripTextBox46() As System.Windows.Forms.ToolStripTextBox
+        Return ToolStripTextBox46
+    End Function
+
+    Friend Sub SetToolStripTextBox46(ByVal value As System.Windows.Forms.ToolStripTextBox)
+        ToolStripTextBox46 = value
+    End Sub
+
+    Friend Function GetStatusLabel() As System.Windows.Forms.Label
+        Return StatusLabel
+    End Function
+
+    Friend Sub SetStatusLabel(ByVal value As System.Windows.Forms.Label)
+        StatusLabel = value
+    End Sub
+
+    Friend Function GetHeaderLabel() As System.Windows.Forms.Label
+        Return HeaderLabel
+    End Function
+
+    Friend Function GetSaveTableButton() As System.Windows.Forms.Button
+        Return SaveTableButton
+    End Function
+
+    Friend Function GetAboutMenuItem() As System.Windows.Forms.ToolStripMenuItem
+        Return AboutMenuItem
+    End Function
 
 End Class

@@ -1,8 +1,8 @@
 Partial Friend NotInheritable Class MainForm6
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents _gallery As Nevron.UI.WinForm.Controls.NGalleryPanel
-    Public WithEvents _actionButton As System.Windows.Forms.Button
+    Public WithEvents Gallery As Nevron.UI.WinForm.Controls.NGalleryPanel
+    Public WithEvents ActionButton As System.Windows.Forms.Button
 
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class MainForm6
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub HandleGallerySelection(sender As Object, e As EventArgs)
+    Private Sub HandleGallerySelection(sender As Object, e As EventArgs) Handles Button35.Click
 
         GetLabel38.Visible = False
 

@@ -10,7 +10,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Friend NotInheritable Class MainForm6
     Inherits Form
 
-    Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox37.SelectedIndexChanged
 
         Dim wCol As Integer
         Dim tempA() As Integer
@@ -297,7 +297,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub RunClustering(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunClustering(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button07.Click
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
@@ -582,7 +582,7 @@ Partial Friend NotInheritable Class MainForm6
 
 #End Region
 
-    Private Sub HandleMenuCommand(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub HandleMenuCommand(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles ChartPesgo15.PeCustomMenu
 
         If e.MenuIndex = 0 Then
 

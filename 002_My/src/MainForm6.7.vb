@@ -334,7 +334,7 @@ Partial Friend NotInheritable Class MainForm6
         ComboBox24.Text = AppUtilities.Messages(266)
     End Sub
 
-    Private Sub OnModeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnModeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox24.SelectedIndexChanged
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
         ' Labels(62) is set only for the length of this call, which lets BuildReport take its
@@ -413,16 +413,16 @@ Partial Friend NotInheritable Class MainForm6
         End If
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
         ' LastErrorCode is read right after the statement: 75 routes to BuildSummary, anything
-        ' else to BuildAnalysis. BuildReport and BuildSummary set it back to 0 once their chart
+        ' else to BuildReport. BuildReport and BuildSummary set it back to 0 once their chart
         ' closes.
-        If AppUtilities.LastErrorCode <> 75 Then Call BuildAnalysis() Else Call BuildSummary()
+        If AppUtilities.LastErrorCode <> 75 Then Call BuildReport() Else Call BuildSummary()
 
         ' This runs after either method returns, including when it stopped on a validation
         ' message.
         Label38.Visible = False : AppUtilities.StartIndex = 2
     End Sub
 
-    Private Sub OnFilterChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFilterChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox20.SelectedIndexChanged
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
         ' Choosing Messages(1495) unlocks and any other choice locks. The mode handler is then
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub OnOpenHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button03.Click
 
         Cursor.Current = Cursors.WaitCursor
         Try
@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button05.Click
 
         If _pendingAction = EnvironmentProbe.GetString(-354041232) Then Exit Sub
 
@@ -518,7 +518,7 @@ Partial Friend NotInheritable Class MainForm6
         If ChartPesgo15.Visible = True Then Call OnFilterChanged(ComboBox20, New System.EventArgs)
     End Sub
 
-    Private Sub OnAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
 
         AppUtilities.Labels(12) = EnvironmentProbe.GetString(-353940222)
         Dim mi As New ChartForm

@@ -30,7 +30,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub ShowInfoForm(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowInfoForm(ByVal sender As Object, ByVal e As EventArgs) Handles Button11.Click
         AppUtilities.ShowHelpTopic("SEARCH HELP", Me)
     End Sub
 
@@ -77,7 +77,7 @@ Partial Friend NotInheritable Class MainForm6
         LayoutControls(Me, New System.EventArgs)
     End Sub
 
-    Private Sub TogglePreviewPanel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TogglePreviewPanel(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton47.Click
 
         ' Height is the panel state: 20 after collapsing and 60 after expanding, so anything under
         ' 30 counts as collapsed.
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class MainForm6
         End If
     End Sub
 
-    Private Sub OnGraphHotSpotClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotHotSpotEventArgs)
+    Private Sub OnGraphHotSpotClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotHotSpotEventArgs) Handles ChartPesgo15.PeGraphAnnotHotSpot
 
         ' Only a chart whose main title starts with "G=" reacts; annotations are locked before the
         ' export and refresh.
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub ApplyModeSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyModeSelection(ByVal sender As Object, ByVal e As EventArgs) Handles NButton48.Click
 
         ' The branch depends on the combo text equaling Messages(672), so that message text and
         ' the combo entries must match.
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub OnGallerySelectionChanged(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs)
+    Private Sub OnGallerySelectionChanged(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs) Handles Gallery.ItemSelectionChanged
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -247,7 +247,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub ToggleViewImage(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleViewImage(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewPicture.Click
 
         If ImageToggled = True Then
             GetPreviewPicture().Image = Resources2.ResourceBitmap14
@@ -265,7 +265,7 @@ Partial Friend NotInheritable Class MainForm6
         GetGalleryItem50().Selected = True
     End Sub
 
-    Private Sub OnExportMenuItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs)
+    Private Sub OnExportMenuItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles ContextMenu.ItemClicked
 
         Dim pc As String = e.ClickedItem.ToString
         GetContextMenu().Hide()

@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class MainForm6
     Friend WithEvents _cancelButton As System.Windows.Forms.Button
     Friend WithEvents _layoutGroup As System.Windows.Forms.GroupBox
     Friend WithEvents _layoutCombo As System.Windows.Forms.ComboBox
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
     Friend WithEvents _undoButton As System.Windows.Forms.Button
     Friend WithEvents _redoButton As System.Windows.Forms.Button
     Friend WithEvents _mainToolStrip As System.Windows.Forms.ToolStrip
@@ -55,20 +55,20 @@ Partial Friend NotInheritable Class MainForm6
     Friend WithEvents _galleryButton As Nevron.UI.WinForm.Controls.NButton
     Friend WithEvents _galleryImages As System.Windows.Forms.ImageList
     Friend WithEvents _galleryItem01 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem02 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem03 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem04 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem05 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem06 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem07 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem08 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem09 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem10 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem11 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem12 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem13 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem14 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem15 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem02 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem03 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem04 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem05 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem06 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem07 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem08 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem09 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem10 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem11 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem12 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem13 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem14 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem15 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem012 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem022 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem032 As Nevron.UI.WinForm.Controls.NGalleryItem
@@ -84,28 +84,28 @@ Partial Friend NotInheritable Class MainForm6
     Friend WithEvents _galleryItem132 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem142 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _galleryItem152 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem16 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem17 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem18 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem19 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem20 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem21 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem22 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem23 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem24 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem25 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem26 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem27 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem28 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryItem29 As Nevron.UI.WinForm.Controls.NGalleryItem
-    Friend WithEvents _galleryHost As System.Windows.Forms.Panel
-    Friend WithEvents _galleryItem30 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem16 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem17 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem18 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem19 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem20 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem21 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem22 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem23 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem24 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem25 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem26 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem27 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem28 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem29 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryHost As System.Windows.Forms.Panel
+    Friend WithEvents GalleryItem30 As Nevron.UI.WinForm.Controls.NGalleryItem
     Friend WithEvents _captionLabel As System.Windows.Forms.Label
-    Friend WithEvents _previewPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents PreviewPicture As System.Windows.Forms.PictureBox
     Friend WithEvents _dataGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents _contextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend Shadows WithEvents ContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents _contextCopyItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _contextMenuItemTwo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuItemTwo As System.Windows.Forms.ToolStripMenuItem
 
     Private _pendingAction As String
     Private MaxRange As Integer

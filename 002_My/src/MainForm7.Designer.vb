@@ -137,6 +137,84 @@ Partial Friend NotInheritable Class MainForm7
         Me.SelectFromCodesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelectFromTextsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusTextBox = New System.Windows.Forms.ToolStripTextBox()
+        Me.DataTab = New System.Windows.Forms.TabPage()
+        Me.OutputTab = New System.Windows.Forms.TabPage()
+        Me.TopMenuStrip = New System.Windows.Forms.MenuStrip()
+        Me.ActionMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SideToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.KeywordTextBox = New System.Windows.Forms.ToolStripTextBox()
+        Me._TextBox_Icon_Expand = New System.Windows.Forms.ToolStripButton()
+        Me.RightPanel = New System.Windows.Forms.Panel()
+        Me.InfoPanel = New System.Windows.Forms.Panel()
+        Me.ListPanel = New System.Windows.Forms.Panel()
+        Me.DataGrid = New System.Windows.Forms.DataGridView()
+        Me.Me_DataGridView_STOPlist = New System.Windows.Forms.DataGridView()
+        Me.CasesGrid = New System.Windows.Forms.DataGridView()
+        Me.ItemsGrid = New System.Windows.Forms.DataGridView()
+        Me.ListModeOption = New System.Windows.Forms.RadioButton()
+        Me.GridModeOption = New System.Windows.Forms.RadioButton()
+        Me.ListModeRadio = New System.Windows.Forms.RadioButton()
+        Me.DetailModeRadio = New System.Windows.Forms.RadioButton()
+        Me.AllCasesRadio = New System.Windows.Forms.RadioButton()
+        Me.DefaultOption = New System.Windows.Forms.RadioButton()
+        Me.Me_RadioButton_LOAD_Yes = New System.Windows.Forms.RadioButton()
+        Me.CheckBox_Collapse = New System.Windows.Forms.CheckBox()
+        Me.CheckChooseContext = New System.Windows.Forms.CheckBox()
+        Me.CB_menu = New System.Windows.Forms.CheckBox()
+        Me.CB_classificador = New System.Windows.Forms.CheckBox()
+        Me.ModeCheckBox = New System.Windows.Forms.CheckBox()
+        Me.Ge_dico = New System.Windows.Forms.CheckBox()
+        Me.ad_dico = New System.Windows.Forms.CheckBox()
+        Me.ExtraOptionControl = New System.Windows.Forms.CheckBox()
+        Me.OptionComboBox = New System.Windows.Forms.ComboBox()
+        Me.CBX_menu = New System.Windows.Forms.ComboBox()
+        Me.FieldComboBox = New System.Windows.Forms.ComboBox()
+        Me.TargetComboBox = New System.Windows.Forms.ComboBox()
+        Me.cb_Method = New System.Windows.Forms.ComboBox()
+        Me.cmbSel = New System.Windows.Forms.ComboBox()
+        Me._ComboBox_Options = New System.Windows.Forms.ComboBox()
+        Me.OpenTextButton = New System.Windows.Forms.Button()
+        Me.NextButton = New System.Windows.Forms.Button()
+        Me.PositiveCaseButton = New System.Windows.Forms.Button()
+        Me.ListButton = New System.Windows.Forms.Button()
+        Me.DetailButton = New System.Windows.Forms.Button()
+        Me.Bsn_dico = New System.Windows.Forms.Button()
+        Me.CollapseControl = New System.Windows.Forms.Button()
+        Me.ModeControl = New System.Windows.Forms.Button()
+        Me.InputControl1 = New System.Windows.Forms.TextBox()
+        Me.InputControl2 = New System.Windows.Forms.TextBox()
+        Me.InputControl3 = New System.Windows.Forms.TextBox()
+        Me.InputControl4 = New System.Windows.Forms.TextBox()
+        Me.StatusControl = New System.Windows.Forms.TextBox()
+        Me.mc_dico = New System.Windows.Forms.TextBox()
+        Me.TXT_tot_cat = New System.Windows.Forms.TextBox()
+        Me.RunIcon = New System.Windows.Forms.PictureBox()
+        Me.CaptionLabel = New System.Windows.Forms.Label()
+        Me.SummaryLabel = New System.Windows.Forms.Label()
+        Me.NoteLabel = New System.Windows.Forms.Label()
+        Me.CountLabel = New System.Windows.Forms.Label()
+        Me.PromptLabel = New System.Windows.Forms.Label()
+        Me.HeaderLabel = New System.Windows.Forms.Label()
+        Me.DescriptionLabel = New System.Windows.Forms.Label()
+        Me.InfoLabel = New System.Windows.Forms.Label()
+        Me.SectionLabel = New System.Windows.Forms.Label()
+        Me.LegendLabel = New System.Windows.Forms.Label()
+        Me.TotalLabel = New System.Windows.Forms.Label()
+        Me.KeyLabel = New System.Windows.Forms.Label()
+        Me.FirstCountLabel = New System.Windows.Forms.Label()
+        Me.SecondCountLabel = New System.Windows.Forms.Label()
+        Me.ThirdCountLabel = New System.Windows.Forms.Label()
+        Me.FourthCountLabel = New System.Windows.Forms.Label()
+        Me.RunHintLabel = New System.Windows.Forms.Label()
+        Me.TypesValue = New System.Windows.Forms.Label()
+        Me.TokensValue = New System.Windows.Forms.Label()
+        Me.TypesValue2 = New System.Windows.Forms.Label()
+        Me.RatioValue = New System.Windows.Forms.Label()
+        Me.GuiraudValue = New System.Windows.Forms.Label()
+        Me.CarrollValue = New System.Windows.Forms.Label()
+        Me.CountValue = New System.Windows.Forms.Label()
+        Me.CountRatioValue = New System.Windows.Forms.Label()
+        Me.HerdanValue = New System.Windows.Forms.Label()
         Me.TreeContextMenu.SuspendLayout()
         Me.MainContextMenu.SuspendLayout()
         Me.OptionsGroup.SuspendLayout()
@@ -1069,6 +1147,8 @@ Partial Friend NotInheritable Class MainForm7
         Me.MainTabs.Controls.Add(Me.GeneralTab)
         Me.MainTabs.Controls.Add(Me.AdvancedTab)
         Me.MainTabs.Controls.Add(Me.LogTab)
+        Me.MainTabs.Controls.Add(Me.DataTab)
+        Me.MainTabs.Controls.Add(Me.OutputTab)
         Me.MainTabs.DrawMode = System.Windows.Forms.TabDrawMode.OwnerDrawFixed
         Me.MainTabs.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MainTabs.ImageList = Me.IconList
@@ -1890,6 +1970,602 @@ Partial Friend NotInheritable Class MainForm7
         Me.StatusTextBox.Size = New System.Drawing.Size(1100, 63)
         Me.StatusTextBox.Text = "Initializing generation of new workspace..."
         '
+        'DataTab
+        '
+        Me.DataTab.Name = "DataTab"
+        Me.DataTab.TabIndex = 130
+        Me.DataTab.Text = ""
+        '
+        'OutputTab
+        '
+        Me.OutputTab.Name = "OutputTab"
+        Me.OutputTab.TabIndex = 131
+        Me.OutputTab.Text = ""
+        '
+        'TopMenuStrip
+        '
+        Me.TopMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ActionMenuItem})
+        Me.TopMenuStrip.Location = New System.Drawing.Point(0, 0)
+        Me.TopMenuStrip.Name = "TopMenuStrip"
+        Me.TopMenuStrip.Size = New System.Drawing.Size(1371, 28)
+        Me.TopMenuStrip.TabIndex = 132
+        Me.TopMenuStrip.Text = ""
+        '
+        'ActionMenuItem
+        '
+        Me.ActionMenuItem.Name = "ActionMenuItem"
+        Me.ActionMenuItem.Size = New System.Drawing.Size(100, 23)
+        Me.ActionMenuItem.Text = ""
+        '
+        'SideToolStrip
+        '
+        Me.SideToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KeywordTextBox, Me._TextBox_Icon_Expand})
+        Me.SideToolStrip.Location = New System.Drawing.Point(0, 0)
+        Me.SideToolStrip.Name = "SideToolStrip"
+        Me.SideToolStrip.Size = New System.Drawing.Size(1371, 25)
+        Me.SideToolStrip.TabIndex = 133
+        Me.SideToolStrip.Text = ""
+        '
+        'KeywordTextBox
+        '
+        Me.KeywordTextBox.Name = "KeywordTextBox"
+        Me.KeywordTextBox.Size = New System.Drawing.Size(300, 23)
+        Me.KeywordTextBox.Text = ""
+        '
+        '_TextBox_Icon_Expand
+        '
+        Me._TextBox_Icon_Expand.Name = "_TextBox_Icon_Expand"
+        Me._TextBox_Icon_Expand.Size = New System.Drawing.Size(23, 22)
+        Me._TextBox_Icon_Expand.Text = ""
+        '
+        'RightPanel
+        '
+        Me.RightPanel.Location = New System.Drawing.Point(300, 900)
+        Me.RightPanel.Name = "RightPanel"
+        Me.RightPanel.Size = New System.Drawing.Size(200, 100)
+        Me.RightPanel.TabIndex = 134
+        '
+        'InfoPanel
+        '
+        Me.InfoPanel.Location = New System.Drawing.Point(508, 900)
+        Me.InfoPanel.Name = "InfoPanel"
+        Me.InfoPanel.Size = New System.Drawing.Size(200, 100)
+        Me.InfoPanel.TabIndex = 135
+        '
+        'ListPanel
+        '
+        Me.ListPanel.Location = New System.Drawing.Point(716, 900)
+        Me.ListPanel.Name = "ListPanel"
+        Me.ListPanel.Size = New System.Drawing.Size(200, 100)
+        Me.ListPanel.TabIndex = 136
+        '
+        'DataGrid
+        '
+        Me.DataGrid.Location = New System.Drawing.Point(924, 900)
+        Me.DataGrid.Name = "DataGrid"
+        Me.DataGrid.Size = New System.Drawing.Size(300, 150)
+        Me.DataGrid.TabIndex = 137
+        Me.DataGrid.ColumnCount = 2
+        '
+        'Me_DataGridView_STOPlist
+        '
+        Me.Me_DataGridView_STOPlist.Location = New System.Drawing.Point(300, 1056)
+        Me.Me_DataGridView_STOPlist.Name = "Me_DataGridView_STOPlist"
+        Me.Me_DataGridView_STOPlist.Size = New System.Drawing.Size(300, 150)
+        Me.Me_DataGridView_STOPlist.TabIndex = 138
+        Me.Me_DataGridView_STOPlist.ColumnCount = 2
+        '
+        'CasesGrid
+        '
+        Me.CasesGrid.Location = New System.Drawing.Point(608, 1056)
+        Me.CasesGrid.Name = "CasesGrid"
+        Me.CasesGrid.Size = New System.Drawing.Size(300, 150)
+        Me.CasesGrid.TabIndex = 139
+        '
+        'ItemsGrid
+        '
+        Me.ItemsGrid.Location = New System.Drawing.Point(916, 1056)
+        Me.ItemsGrid.Name = "ItemsGrid"
+        Me.ItemsGrid.Size = New System.Drawing.Size(300, 150)
+        Me.ItemsGrid.TabIndex = 140
+        '
+        'ListModeOption
+        '
+        Me.ListModeOption.Location = New System.Drawing.Point(300, 1212)
+        Me.ListModeOption.Name = "ListModeOption"
+        Me.ListModeOption.Size = New System.Drawing.Size(150, 22)
+        Me.ListModeOption.TabIndex = 141
+        Me.ListModeOption.Text = ""
+        '
+        'GridModeOption
+        '
+        Me.GridModeOption.Location = New System.Drawing.Point(458, 1212)
+        Me.GridModeOption.Name = "GridModeOption"
+        Me.GridModeOption.Size = New System.Drawing.Size(150, 22)
+        Me.GridModeOption.TabIndex = 142
+        Me.GridModeOption.Text = ""
+        '
+        'ListModeRadio
+        '
+        Me.ListModeRadio.Location = New System.Drawing.Point(616, 1212)
+        Me.ListModeRadio.Name = "ListModeRadio"
+        Me.ListModeRadio.Size = New System.Drawing.Size(150, 22)
+        Me.ListModeRadio.TabIndex = 143
+        Me.ListModeRadio.Text = "ListModeRadio"
+        '
+        'DetailModeRadio
+        '
+        Me.DetailModeRadio.Location = New System.Drawing.Point(774, 1212)
+        Me.DetailModeRadio.Name = "DetailModeRadio"
+        Me.DetailModeRadio.Size = New System.Drawing.Size(150, 22)
+        Me.DetailModeRadio.TabIndex = 144
+        Me.DetailModeRadio.Text = "DetailModeRadio"
+        '
+        'AllCasesRadio
+        '
+        Me.AllCasesRadio.Location = New System.Drawing.Point(932, 1212)
+        Me.AllCasesRadio.Name = "AllCasesRadio"
+        Me.AllCasesRadio.Size = New System.Drawing.Size(150, 22)
+        Me.AllCasesRadio.TabIndex = 145
+        Me.AllCasesRadio.Text = "AllCasesRadio"
+        '
+        'DefaultOption
+        '
+        Me.DefaultOption.Location = New System.Drawing.Point(1090, 1212)
+        Me.DefaultOption.Name = "DefaultOption"
+        Me.DefaultOption.Size = New System.Drawing.Size(150, 22)
+        Me.DefaultOption.TabIndex = 146
+        Me.DefaultOption.Text = "DefaultOption"
+        '
+        'Me_RadioButton_LOAD_Yes
+        '
+        Me.Me_RadioButton_LOAD_Yes.Location = New System.Drawing.Point(300, 1240)
+        Me.Me_RadioButton_LOAD_Yes.Name = "Me_RadioButton_LOAD_Yes"
+        Me.Me_RadioButton_LOAD_Yes.Size = New System.Drawing.Size(150, 22)
+        Me.Me_RadioButton_LOAD_Yes.TabIndex = 147
+        Me.Me_RadioButton_LOAD_Yes.Text = "Me_RadioButton_LOAD_Yes"
+        '
+        'CheckBox_Collapse
+        '
+        Me.CheckBox_Collapse.Location = New System.Drawing.Point(458, 1240)
+        Me.CheckBox_Collapse.Name = "CheckBox_Collapse"
+        Me.CheckBox_Collapse.Size = New System.Drawing.Size(150, 22)
+        Me.CheckBox_Collapse.TabIndex = 148
+        Me.CheckBox_Collapse.Text = "CheckBox_Collapse"
+        '
+        'CheckChooseContext
+        '
+        Me.CheckChooseContext.Location = New System.Drawing.Point(616, 1240)
+        Me.CheckChooseContext.Name = "CheckChooseContext"
+        Me.CheckChooseContext.Size = New System.Drawing.Size(150, 22)
+        Me.CheckChooseContext.TabIndex = 149
+        Me.CheckChooseContext.Text = "CheckChooseContext"
+        '
+        'CB_menu
+        '
+        Me.CB_menu.Location = New System.Drawing.Point(774, 1240)
+        Me.CB_menu.Name = "CB_menu"
+        Me.CB_menu.Size = New System.Drawing.Size(150, 22)
+        Me.CB_menu.TabIndex = 150
+        Me.CB_menu.Text = "CB_menu"
+        '
+        'CB_classificador
+        '
+        Me.CB_classificador.Location = New System.Drawing.Point(932, 1240)
+        Me.CB_classificador.Name = "CB_classificador"
+        Me.CB_classificador.Size = New System.Drawing.Size(150, 22)
+        Me.CB_classificador.TabIndex = 151
+        Me.CB_classificador.Text = "CB_classificador"
+        '
+        'ModeCheckBox
+        '
+        Me.ModeCheckBox.Location = New System.Drawing.Point(1090, 1240)
+        Me.ModeCheckBox.Name = "ModeCheckBox"
+        Me.ModeCheckBox.Size = New System.Drawing.Size(150, 22)
+        Me.ModeCheckBox.TabIndex = 152
+        Me.ModeCheckBox.Text = "ModeCheckBox"
+        '
+        'Ge_dico
+        '
+        Me.Ge_dico.Location = New System.Drawing.Point(300, 1268)
+        Me.Ge_dico.Name = "Ge_dico"
+        Me.Ge_dico.Size = New System.Drawing.Size(150, 22)
+        Me.Ge_dico.TabIndex = 153
+        Me.Ge_dico.Text = "Ge_dico"
+        '
+        'ad_dico
+        '
+        Me.ad_dico.Location = New System.Drawing.Point(458, 1268)
+        Me.ad_dico.Name = "ad_dico"
+        Me.ad_dico.Size = New System.Drawing.Size(150, 22)
+        Me.ad_dico.TabIndex = 154
+        Me.ad_dico.Text = "ad_dico"
+        '
+        'ExtraOptionControl
+        '
+        Me.ExtraOptionControl.Location = New System.Drawing.Point(616, 1268)
+        Me.ExtraOptionControl.Name = "ExtraOptionControl"
+        Me.ExtraOptionControl.Size = New System.Drawing.Size(150, 22)
+        Me.ExtraOptionControl.TabIndex = 155
+        Me.ExtraOptionControl.Text = "ExtraOptionControl"
+        '
+        'OptionComboBox
+        '
+        Me.OptionComboBox.Location = New System.Drawing.Point(774, 1268)
+        Me.OptionComboBox.Name = "OptionComboBox"
+        Me.OptionComboBox.Size = New System.Drawing.Size(150, 24)
+        Me.OptionComboBox.TabIndex = 156
+        '
+        'CBX_menu
+        '
+        Me.CBX_menu.Location = New System.Drawing.Point(932, 1268)
+        Me.CBX_menu.Name = "CBX_menu"
+        Me.CBX_menu.Size = New System.Drawing.Size(150, 24)
+        Me.CBX_menu.TabIndex = 157
+        '
+        'FieldComboBox
+        '
+        Me.FieldComboBox.Location = New System.Drawing.Point(1090, 1268)
+        Me.FieldComboBox.Name = "FieldComboBox"
+        Me.FieldComboBox.Size = New System.Drawing.Size(150, 24)
+        Me.FieldComboBox.TabIndex = 158
+        '
+        'TargetComboBox
+        '
+        Me.TargetComboBox.Location = New System.Drawing.Point(300, 1298)
+        Me.TargetComboBox.Name = "TargetComboBox"
+        Me.TargetComboBox.Size = New System.Drawing.Size(150, 24)
+        Me.TargetComboBox.TabIndex = 159
+        '
+        'cb_Method
+        '
+        Me.cb_Method.Location = New System.Drawing.Point(458, 1298)
+        Me.cb_Method.Name = "cb_Method"
+        Me.cb_Method.Size = New System.Drawing.Size(150, 24)
+        Me.cb_Method.TabIndex = 160
+        '
+        'cmbSel
+        '
+        Me.cmbSel.Location = New System.Drawing.Point(616, 1298)
+        Me.cmbSel.Name = "cmbSel"
+        Me.cmbSel.Size = New System.Drawing.Size(150, 24)
+        Me.cmbSel.TabIndex = 161
+        '
+        '_ComboBox_Options
+        '
+        Me._ComboBox_Options.Location = New System.Drawing.Point(774, 1298)
+        Me._ComboBox_Options.Name = "_ComboBox_Options"
+        Me._ComboBox_Options.Size = New System.Drawing.Size(150, 24)
+        Me._ComboBox_Options.TabIndex = 162
+        '
+        'OpenTextButton
+        '
+        Me.OpenTextButton.Location = New System.Drawing.Point(932, 1298)
+        Me.OpenTextButton.Name = "OpenTextButton"
+        Me.OpenTextButton.Size = New System.Drawing.Size(150, 26)
+        Me.OpenTextButton.TabIndex = 163
+        Me.OpenTextButton.Text = ""
+        '
+        'NextButton
+        '
+        Me.NextButton.Location = New System.Drawing.Point(1090, 1298)
+        Me.NextButton.Name = "NextButton"
+        Me.NextButton.Size = New System.Drawing.Size(150, 26)
+        Me.NextButton.TabIndex = 164
+        Me.NextButton.Text = ""
+        '
+        'PositiveCaseButton
+        '
+        Me.PositiveCaseButton.Location = New System.Drawing.Point(300, 1330)
+        Me.PositiveCaseButton.Name = "PositiveCaseButton"
+        Me.PositiveCaseButton.Size = New System.Drawing.Size(150, 26)
+        Me.PositiveCaseButton.TabIndex = 165
+        Me.PositiveCaseButton.Text = "PositiveCaseButton"
+        '
+        'ListButton
+        '
+        Me.ListButton.Location = New System.Drawing.Point(458, 1330)
+        Me.ListButton.Name = "ListButton"
+        Me.ListButton.Size = New System.Drawing.Size(150, 26)
+        Me.ListButton.TabIndex = 166
+        Me.ListButton.Text = "ListButton"
+        '
+        'DetailButton
+        '
+        Me.DetailButton.Location = New System.Drawing.Point(616, 1330)
+        Me.DetailButton.Name = "DetailButton"
+        Me.DetailButton.Size = New System.Drawing.Size(150, 26)
+        Me.DetailButton.TabIndex = 167
+        Me.DetailButton.Text = "DetailButton"
+        '
+        'Bsn_dico
+        '
+        Me.Bsn_dico.Location = New System.Drawing.Point(774, 1330)
+        Me.Bsn_dico.Name = "Bsn_dico"
+        Me.Bsn_dico.Size = New System.Drawing.Size(150, 26)
+        Me.Bsn_dico.TabIndex = 168
+        Me.Bsn_dico.Text = "Bsn_dico"
+        '
+        'CollapseControl
+        '
+        Me.CollapseControl.Location = New System.Drawing.Point(932, 1330)
+        Me.CollapseControl.Name = "CollapseControl"
+        Me.CollapseControl.Size = New System.Drawing.Size(150, 26)
+        Me.CollapseControl.TabIndex = 169
+        Me.CollapseControl.Text = "CollapseControl"
+        '
+        'ModeControl
+        '
+        Me.ModeControl.Location = New System.Drawing.Point(1090, 1330)
+        Me.ModeControl.Name = "ModeControl"
+        Me.ModeControl.Size = New System.Drawing.Size(150, 26)
+        Me.ModeControl.TabIndex = 170
+        Me.ModeControl.Text = "ModeControl"
+        '
+        'InputControl1
+        '
+        Me.InputControl1.Location = New System.Drawing.Point(300, 1362)
+        Me.InputControl1.Name = "InputControl1"
+        Me.InputControl1.Size = New System.Drawing.Size(150, 22)
+        Me.InputControl1.TabIndex = 171
+        '
+        'InputControl2
+        '
+        Me.InputControl2.Location = New System.Drawing.Point(458, 1362)
+        Me.InputControl2.Name = "InputControl2"
+        Me.InputControl2.Size = New System.Drawing.Size(150, 22)
+        Me.InputControl2.TabIndex = 172
+        '
+        'InputControl3
+        '
+        Me.InputControl3.Location = New System.Drawing.Point(616, 1362)
+        Me.InputControl3.Name = "InputControl3"
+        Me.InputControl3.Size = New System.Drawing.Size(150, 22)
+        Me.InputControl3.TabIndex = 173
+        '
+        'InputControl4
+        '
+        Me.InputControl4.Location = New System.Drawing.Point(774, 1362)
+        Me.InputControl4.Name = "InputControl4"
+        Me.InputControl4.Size = New System.Drawing.Size(150, 22)
+        Me.InputControl4.TabIndex = 174
+        '
+        'StatusControl
+        '
+        Me.StatusControl.Location = New System.Drawing.Point(932, 1362)
+        Me.StatusControl.Name = "StatusControl"
+        Me.StatusControl.Size = New System.Drawing.Size(150, 22)
+        Me.StatusControl.TabIndex = 175
+        '
+        'mc_dico
+        '
+        Me.mc_dico.Location = New System.Drawing.Point(1090, 1362)
+        Me.mc_dico.Name = "mc_dico"
+        Me.mc_dico.Size = New System.Drawing.Size(150, 22)
+        Me.mc_dico.TabIndex = 176
+        '
+        'TXT_tot_cat
+        '
+        Me.TXT_tot_cat.Location = New System.Drawing.Point(300, 1390)
+        Me.TXT_tot_cat.Name = "TXT_tot_cat"
+        Me.TXT_tot_cat.Size = New System.Drawing.Size(150, 22)
+        Me.TXT_tot_cat.TabIndex = 177
+        '
+        'RunIcon
+        '
+        Me.RunIcon.Location = New System.Drawing.Point(458, 1390)
+        Me.RunIcon.Name = "RunIcon"
+        Me.RunIcon.Size = New System.Drawing.Size(32, 32)
+        Me.RunIcon.TabIndex = 178
+        '
+        'CaptionLabel
+        '
+        Me.CaptionLabel.Location = New System.Drawing.Point(498, 1390)
+        Me.CaptionLabel.Name = "CaptionLabel"
+        Me.CaptionLabel.Size = New System.Drawing.Size(150, 20)
+        Me.CaptionLabel.TabIndex = 179
+        Me.CaptionLabel.Text = ""
+        '
+        'SummaryLabel
+        '
+        Me.SummaryLabel.Location = New System.Drawing.Point(656, 1390)
+        Me.SummaryLabel.Name = "SummaryLabel"
+        Me.SummaryLabel.Size = New System.Drawing.Size(150, 20)
+        Me.SummaryLabel.TabIndex = 180
+        Me.SummaryLabel.Text = ""
+        '
+        'NoteLabel
+        '
+        Me.NoteLabel.Location = New System.Drawing.Point(814, 1390)
+        Me.NoteLabel.Name = "NoteLabel"
+        Me.NoteLabel.Size = New System.Drawing.Size(150, 20)
+        Me.NoteLabel.TabIndex = 181
+        Me.NoteLabel.Text = ""
+        '
+        'CountLabel
+        '
+        Me.CountLabel.Location = New System.Drawing.Point(972, 1390)
+        Me.CountLabel.Name = "CountLabel"
+        Me.CountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.CountLabel.TabIndex = 182
+        Me.CountLabel.Text = ""
+        '
+        'PromptLabel
+        '
+        Me.PromptLabel.Location = New System.Drawing.Point(1130, 1390)
+        Me.PromptLabel.Name = "PromptLabel"
+        Me.PromptLabel.Size = New System.Drawing.Size(150, 20)
+        Me.PromptLabel.TabIndex = 183
+        Me.PromptLabel.Text = ""
+        '
+        'HeaderLabel
+        '
+        Me.HeaderLabel.Location = New System.Drawing.Point(300, 1428)
+        Me.HeaderLabel.Name = "HeaderLabel"
+        Me.HeaderLabel.Size = New System.Drawing.Size(150, 20)
+        Me.HeaderLabel.TabIndex = 184
+        Me.HeaderLabel.Text = ""
+        '
+        'DescriptionLabel
+        '
+        Me.DescriptionLabel.Location = New System.Drawing.Point(458, 1428)
+        Me.DescriptionLabel.Name = "DescriptionLabel"
+        Me.DescriptionLabel.Size = New System.Drawing.Size(150, 20)
+        Me.DescriptionLabel.TabIndex = 185
+        Me.DescriptionLabel.Text = ""
+        '
+        'InfoLabel
+        '
+        Me.InfoLabel.Location = New System.Drawing.Point(616, 1428)
+        Me.InfoLabel.Name = "InfoLabel"
+        Me.InfoLabel.Size = New System.Drawing.Size(150, 20)
+        Me.InfoLabel.TabIndex = 186
+        Me.InfoLabel.Text = ""
+        '
+        'SectionLabel
+        '
+        Me.SectionLabel.Location = New System.Drawing.Point(774, 1428)
+        Me.SectionLabel.Name = "SectionLabel"
+        Me.SectionLabel.Size = New System.Drawing.Size(150, 20)
+        Me.SectionLabel.TabIndex = 187
+        Me.SectionLabel.Text = ""
+        '
+        'LegendLabel
+        '
+        Me.LegendLabel.Location = New System.Drawing.Point(932, 1428)
+        Me.LegendLabel.Name = "LegendLabel"
+        Me.LegendLabel.Size = New System.Drawing.Size(150, 20)
+        Me.LegendLabel.TabIndex = 188
+        Me.LegendLabel.Text = ""
+        '
+        'TotalLabel
+        '
+        Me.TotalLabel.Location = New System.Drawing.Point(1090, 1428)
+        Me.TotalLabel.Name = "TotalLabel"
+        Me.TotalLabel.Size = New System.Drawing.Size(150, 20)
+        Me.TotalLabel.TabIndex = 189
+        Me.TotalLabel.Text = ""
+        '
+        'KeyLabel
+        '
+        Me.KeyLabel.Location = New System.Drawing.Point(300, 1454)
+        Me.KeyLabel.Name = "KeyLabel"
+        Me.KeyLabel.Size = New System.Drawing.Size(150, 20)
+        Me.KeyLabel.TabIndex = 190
+        Me.KeyLabel.Text = ""
+        '
+        'FirstCountLabel
+        '
+        Me.FirstCountLabel.Location = New System.Drawing.Point(458, 1454)
+        Me.FirstCountLabel.Name = "FirstCountLabel"
+        Me.FirstCountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.FirstCountLabel.TabIndex = 191
+        Me.FirstCountLabel.Text = ""
+        '
+        'SecondCountLabel
+        '
+        Me.SecondCountLabel.Location = New System.Drawing.Point(616, 1454)
+        Me.SecondCountLabel.Name = "SecondCountLabel"
+        Me.SecondCountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.SecondCountLabel.TabIndex = 192
+        Me.SecondCountLabel.Text = ""
+        '
+        'ThirdCountLabel
+        '
+        Me.ThirdCountLabel.Location = New System.Drawing.Point(774, 1454)
+        Me.ThirdCountLabel.Name = "ThirdCountLabel"
+        Me.ThirdCountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.ThirdCountLabel.TabIndex = 193
+        Me.ThirdCountLabel.Text = ""
+        '
+        'FourthCountLabel
+        '
+        Me.FourthCountLabel.Location = New System.Drawing.Point(932, 1454)
+        Me.FourthCountLabel.Name = "FourthCountLabel"
+        Me.FourthCountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.FourthCountLabel.TabIndex = 194
+        Me.FourthCountLabel.Text = ""
+        '
+        'RunHintLabel
+        '
+        Me.RunHintLabel.Location = New System.Drawing.Point(1090, 1454)
+        Me.RunHintLabel.Name = "RunHintLabel"
+        Me.RunHintLabel.Size = New System.Drawing.Size(150, 20)
+        Me.RunHintLabel.TabIndex = 195
+        Me.RunHintLabel.Text = "RunHintLabel"
+        '
+        'TypesValue
+        '
+        Me.TypesValue.Location = New System.Drawing.Point(300, 1480)
+        Me.TypesValue.Name = "TypesValue"
+        Me.TypesValue.Size = New System.Drawing.Size(150, 20)
+        Me.TypesValue.TabIndex = 196
+        Me.TypesValue.Text = ""
+        '
+        'TokensValue
+        '
+        Me.TokensValue.Location = New System.Drawing.Point(458, 1480)
+        Me.TokensValue.Name = "TokensValue"
+        Me.TokensValue.Size = New System.Drawing.Size(150, 20)
+        Me.TokensValue.TabIndex = 197
+        Me.TokensValue.Text = ""
+        '
+        'TypesValue2
+        '
+        Me.TypesValue2.Location = New System.Drawing.Point(616, 1480)
+        Me.TypesValue2.Name = "TypesValue2"
+        Me.TypesValue2.Size = New System.Drawing.Size(150, 20)
+        Me.TypesValue2.TabIndex = 198
+        Me.TypesValue2.Text = ""
+        '
+        'RatioValue
+        '
+        Me.RatioValue.Location = New System.Drawing.Point(774, 1480)
+        Me.RatioValue.Name = "RatioValue"
+        Me.RatioValue.Size = New System.Drawing.Size(150, 20)
+        Me.RatioValue.TabIndex = 199
+        Me.RatioValue.Text = ""
+        '
+        'GuiraudValue
+        '
+        Me.GuiraudValue.Location = New System.Drawing.Point(932, 1480)
+        Me.GuiraudValue.Name = "GuiraudValue"
+        Me.GuiraudValue.Size = New System.Drawing.Size(150, 20)
+        Me.GuiraudValue.TabIndex = 200
+        Me.GuiraudValue.Text = ""
+        '
+        'CarrollValue
+        '
+        Me.CarrollValue.Location = New System.Drawing.Point(1090, 1480)
+        Me.CarrollValue.Name = "CarrollValue"
+        Me.CarrollValue.Size = New System.Drawing.Size(150, 20)
+        Me.CarrollValue.TabIndex = 201
+        Me.CarrollValue.Text = ""
+        '
+        'CountValue
+        '
+        Me.CountValue.Location = New System.Drawing.Point(300, 1506)
+        Me.CountValue.Name = "CountValue"
+        Me.CountValue.Size = New System.Drawing.Size(150, 20)
+        Me.CountValue.TabIndex = 202
+        Me.CountValue.Text = ""
+        '
+        'CountRatioValue
+        '
+        Me.CountRatioValue.Location = New System.Drawing.Point(458, 1506)
+        Me.CountRatioValue.Name = "CountRatioValue"
+        Me.CountRatioValue.Size = New System.Drawing.Size(150, 20)
+        Me.CountRatioValue.TabIndex = 203
+        Me.CountRatioValue.Text = ""
+        '
+        'HerdanValue
+        '
+        Me.HerdanValue.Location = New System.Drawing.Point(616, 1506)
+        Me.HerdanValue.Name = "HerdanValue"
+        Me.HerdanValue.Size = New System.Drawing.Size(150, 20)
+        Me.HerdanValue.TabIndex = 204
+        Me.HerdanValue.Text = ""
+        '
         'MainForm7
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
@@ -1912,6 +2588,80 @@ Partial Friend NotInheritable Class MainForm7
         Me.Controls.Add(Me.CancelButton)
         Me.Controls.Add(Me.BrowseButton2)
         Me.Controls.Add(Me.SearchTextBox2)
+        Me.Controls.Add(Me.TopMenuStrip)
+        Me.Controls.Add(Me.SideToolStrip)
+        Me.Controls.Add(Me.RightPanel)
+        Me.Controls.Add(Me.InfoPanel)
+        Me.Controls.Add(Me.ListPanel)
+        Me.Controls.Add(Me.DataGrid)
+        Me.Controls.Add(Me.Me_DataGridView_STOPlist)
+        Me.Controls.Add(Me.CasesGrid)
+        Me.Controls.Add(Me.ItemsGrid)
+        Me.Controls.Add(Me.ListModeOption)
+        Me.Controls.Add(Me.GridModeOption)
+        Me.Controls.Add(Me.ListModeRadio)
+        Me.Controls.Add(Me.DetailModeRadio)
+        Me.Controls.Add(Me.AllCasesRadio)
+        Me.Controls.Add(Me.DefaultOption)
+        Me.Controls.Add(Me.Me_RadioButton_LOAD_Yes)
+        Me.Controls.Add(Me.CheckBox_Collapse)
+        Me.Controls.Add(Me.CheckChooseContext)
+        Me.Controls.Add(Me.CB_menu)
+        Me.Controls.Add(Me.CB_classificador)
+        Me.Controls.Add(Me.ModeCheckBox)
+        Me.Controls.Add(Me.Ge_dico)
+        Me.Controls.Add(Me.ad_dico)
+        Me.Controls.Add(Me.ExtraOptionControl)
+        Me.Controls.Add(Me.OptionComboBox)
+        Me.Controls.Add(Me.CBX_menu)
+        Me.Controls.Add(Me.FieldComboBox)
+        Me.Controls.Add(Me.TargetComboBox)
+        Me.Controls.Add(Me.cb_Method)
+        Me.Controls.Add(Me.cmbSel)
+        Me.Controls.Add(Me._ComboBox_Options)
+        Me.Controls.Add(Me.OpenTextButton)
+        Me.Controls.Add(Me.NextButton)
+        Me.Controls.Add(Me.PositiveCaseButton)
+        Me.Controls.Add(Me.ListButton)
+        Me.Controls.Add(Me.DetailButton)
+        Me.Controls.Add(Me.Bsn_dico)
+        Me.Controls.Add(Me.CollapseControl)
+        Me.Controls.Add(Me.ModeControl)
+        Me.Controls.Add(Me.InputControl1)
+        Me.Controls.Add(Me.InputControl2)
+        Me.Controls.Add(Me.InputControl3)
+        Me.Controls.Add(Me.InputControl4)
+        Me.Controls.Add(Me.StatusControl)
+        Me.Controls.Add(Me.mc_dico)
+        Me.Controls.Add(Me.TXT_tot_cat)
+        Me.Controls.Add(Me.RunIcon)
+        Me.Controls.Add(Me.CaptionLabel)
+        Me.Controls.Add(Me.SummaryLabel)
+        Me.Controls.Add(Me.NoteLabel)
+        Me.Controls.Add(Me.CountLabel)
+        Me.Controls.Add(Me.PromptLabel)
+        Me.Controls.Add(Me.HeaderLabel)
+        Me.Controls.Add(Me.DescriptionLabel)
+        Me.Controls.Add(Me.InfoLabel)
+        Me.Controls.Add(Me.SectionLabel)
+        Me.Controls.Add(Me.LegendLabel)
+        Me.Controls.Add(Me.TotalLabel)
+        Me.Controls.Add(Me.KeyLabel)
+        Me.Controls.Add(Me.FirstCountLabel)
+        Me.Controls.Add(Me.SecondCountLabel)
+        Me.Controls.Add(Me.ThirdCountLabel)
+        Me.Controls.Add(Me.FourthCountLabel)
+        Me.Controls.Add(Me.RunHintLabel)
+        Me.Controls.Add(Me.TypesValue)
+        Me.Controls.Add(Me.TokensValue)
+        Me.Controls.Add(Me.TypesValue2)
+        Me.Controls.Add(Me.RatioValue)
+        Me.Controls.Add(Me.GuiraudValue)
+        Me.Controls.Add(Me.CarrollValue)
+        Me.Controls.Add(Me.CountValue)
+        Me.Controls.Add(Me.CountRatioValue)
+        Me.Controls.Add(Me.HerdanValue)
+        Me.AutoScroll = True
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Location = New System.Drawing.Point(4, 23)
@@ -1964,4 +2714,144 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 #End Region
+
+    Friend WithEvents CaseComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents EditorButton As System.Windows.Forms.Button
+    Friend WithEvents ChangeRecordMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConcordanceMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContinueButton As System.Windows.Forms.Button
+    Friend WithEvents FirstNodeMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LastNodeMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CodesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents CodesNamesColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CodesMeaningColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToListsButton As System.Windows.Forms.Button
+    Friend WithEvents RecodeToGridButton As System.Windows.Forms.Button
+    Friend WithEvents ReadNumbersButton As System.Windows.Forms.Button
+    Friend WithEvents HideIntegersRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents ExtendedViewRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents CompactLabel As System.Windows.Forms.Label
+    Friend WithEvents ShowCodingButton As System.Windows.Forms.Button
+    Friend WithEvents ShowScriptButton As System.Windows.Forms.Button
+    Friend WithEvents DeselectButton As System.Windows.Forms.Button
+    Friend WithEvents LogTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents RightOptionRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents LeftOptionRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents ProcessButton As System.Windows.Forms.Button
+    Friend WithEvents SearchOptionsGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents MinValueLabel As System.Windows.Forms.Label
+    Friend WithEvents MinValueTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ComputeGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents ComputeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SourceGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents SourceTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents FunctionsGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents FunctionsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents VariablesGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents NewVariableTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NewDocumentsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents CurrentVariableTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NewLabelTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ExtraTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ExtraLabel As System.Windows.Forms.Label
+    Friend WithEvents NewLabelCaption As System.Windows.Forms.Label
+    Friend WithEvents NewDocumentsLabel As System.Windows.Forms.Label
+    Friend WithEvents NewVariableLabel As System.Windows.Forms.Label
+    Friend WithEvents CurrentVariableLabel As System.Windows.Forms.Label
+    Friend WithEvents SidePanel As System.Windows.Forms.Panel
+    Friend WithEvents FrequencyGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents RelativeFrequencyLabel As System.Windows.Forms.Label
+    Friend WithEvents RelativeFrequencyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents FrequencyLabel As System.Windows.Forms.Label
+    Friend WithEvents FrequencyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NormalizedFrequencyLabel As System.Windows.Forms.Label
+    Friend WithEvents NameHintLabel As System.Windows.Forms.Label
+    Friend WithEvents NormalizedFrequencyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NormalizedValueTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ShowComputeButton As System.Windows.Forms.Button
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents SelectToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SelectToolButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SelectSplitButton As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SelectFromCodesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectFromTextsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents DataTab As System.Windows.Forms.TabPage
+    Friend WithEvents OutputTab As System.Windows.Forms.TabPage
+    Friend WithEvents TopMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents ActionMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SideToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents KeywordTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents _TextBox_Icon_Expand As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RightPanel As System.Windows.Forms.Panel
+    Friend WithEvents InfoPanel As System.Windows.Forms.Panel
+    Friend WithEvents ListPanel As System.Windows.Forms.Panel
+    Friend WithEvents DataGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Me_DataGridView_STOPlist As System.Windows.Forms.DataGridView
+    Friend WithEvents CasesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents ItemsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents ListModeOption As System.Windows.Forms.RadioButton
+    Friend WithEvents GridModeOption As System.Windows.Forms.RadioButton
+    Friend WithEvents ListModeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents DetailModeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents AllCasesRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents DefaultOption As System.Windows.Forms.RadioButton
+    Friend WithEvents Me_RadioButton_LOAD_Yes As System.Windows.Forms.RadioButton
+    Friend WithEvents CheckBox_Collapse As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckChooseContext As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_menu As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_classificador As System.Windows.Forms.CheckBox
+    Friend WithEvents ModeCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Ge_dico As System.Windows.Forms.CheckBox
+    Friend WithEvents ad_dico As System.Windows.Forms.CheckBox
+    Friend WithEvents ExtraOptionControl As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents CBX_menu As System.Windows.Forms.ComboBox
+    Friend WithEvents FieldComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents TargetComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cb_Method As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSel As System.Windows.Forms.ComboBox
+    Friend WithEvents _ComboBox_Options As System.Windows.Forms.ComboBox
+    Friend WithEvents OpenTextButton As System.Windows.Forms.Button
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents PositiveCaseButton As System.Windows.Forms.Button
+    Friend WithEvents ListButton As System.Windows.Forms.Button
+    Friend WithEvents DetailButton As System.Windows.Forms.Button
+    Friend WithEvents Bsn_dico As System.Windows.Forms.Button
+    Friend WithEvents CollapseControl As System.Windows.Forms.Button
+    Friend WithEvents ModeControl As System.Windows.Forms.Button
+    Friend WithEvents InputControl1 As System.Windows.Forms.TextBox
+    Friend WithEvents InputControl2 As System.Windows.Forms.TextBox
+    Friend WithEvents InputControl3 As System.Windows.Forms.TextBox
+    Friend WithEvents InputControl4 As System.Windows.Forms.TextBox
+    Friend WithEvents StatusControl As System.Windows.Forms.TextBox
+    Friend WithEvents mc_dico As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_tot_cat As System.Windows.Forms.TextBox
+    Friend WithEvents RunIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents SummaryLabel As System.Windows.Forms.Label
+    Friend WithEvents NoteLabel As System.Windows.Forms.Label
+    Friend WithEvents CountLabel As System.Windows.Forms.Label
+    Friend WithEvents PromptLabel As System.Windows.Forms.Label
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents DescriptionLabel As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents SectionLabel As System.Windows.Forms.Label
+    Friend WithEvents LegendLabel As System.Windows.Forms.Label
+    Friend WithEvents TotalLabel As System.Windows.Forms.Label
+    Friend WithEvents KeyLabel As System.Windows.Forms.Label
+    Friend WithEvents FirstCountLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondCountLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirdCountLabel As System.Windows.Forms.Label
+    Friend WithEvents FourthCountLabel As System.Windows.Forms.Label
+    Friend WithEvents RunHintLabel As System.Windows.Forms.Label
+    Friend WithEvents TypesValue As System.Windows.Forms.Label
+    Friend WithEvents TokensValue As System.Windows.Forms.Label
+    Friend WithEvents TypesValue2 As System.Windows.Forms.Label
+    Friend WithEvents RatioValue As System.Windows.Forms.Label
+    Friend WithEvents GuiraudValue As System.Windows.Forms.Label
+    Friend WithEvents CarrollValue As System.Windows.Forms.Label
+    Friend WithEvents CountValue As System.Windows.Forms.Label
+    Friend WithEvents CountRatioValue As System.Windows.Forms.Label
+    Friend WithEvents HerdanValue As System.Windows.Forms.Label
 End Class

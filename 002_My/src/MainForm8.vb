@@ -26,6 +26,20 @@ Partial Class MainForm8
         AddHandler Me.Resize, AddressOf MainForm8_Resize
     End Sub
 
+    ' The form's code gives its load, resize and closing steps no work: none of its fields or
+    ' controls is read anywhere, so these handlers only answer the events the constructor wires.
+    Private Sub MainForm8_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub MainForm8_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub MainForm8_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    End Sub
+
+    Private Sub MainForm8_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    End Sub
+
     Protected Overrides ReadOnly Property CreateParams As System.Windows.Forms.CreateParams
         Get
             Dim createParameters As System.Windows.Forms.CreateParams = MyBase.CreateParams

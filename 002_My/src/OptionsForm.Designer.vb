@@ -55,11 +55,22 @@ Partial Class OptionsForm
         Me.Label1 = New System.Windows.Forms.Label()
         Me.rbPartial_BigShare1 = New System.Windows.Forms.RadioButton()
         Me.rbPartial_IRaMuTeQ = New System.Windows.Forms.RadioButton()
+        Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.ChoicePanel1 = New System.Windows.Forms.Panel()
+        Me.ChoiceButton1 = New System.Windows.Forms.Button()
+        Me.ChoicePanel2 = New System.Windows.Forms.Panel()
+        Me.ChoiceButton2 = New System.Windows.Forms.Button()
+        Me.ChoiceButton3 = New System.Windows.Forms.Button()
+        Me.HelpLabel = New System.Windows.Forms.Label()
+        Me.ConfirmButton = New System.Windows.Forms.Button()
+        Me.QuitButton = New System.Windows.Forms.Button()
         Me.gbScore.SuspendLayout()
         Me.gbNumWords.SuspendLayout()
         CType(Me.lbfa_pct, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gbSort.SuspendLayout()
         Me.gbAnalysisType.SuspendLayout()
+        Me.ChoicePanel1.SuspendLayout()
+        Me.ChoicePanel2.SuspendLayout()
         Me.SuspendLayout()
         '
         'ToolTip1
@@ -503,6 +514,84 @@ Partial Class OptionsForm
         Me.rbPartial_IRaMuTeQ.UseVisualStyleBackColor = False
         Me.rbPartial_IRaMuTeQ.Visible = False
         '
+        'TitleLabel
+        '
+        Me.TitleLabel.Location = New System.Drawing.Point(12, 290)
+        Me.TitleLabel.Name = "TitleLabel"
+        Me.TitleLabel.Size = New System.Drawing.Size(410, 23)
+        Me.TitleLabel.TabIndex = 78
+        Me.TitleLabel.Visible = False
+        '
+        'ChoicePanel1
+        '
+        Me.ChoicePanel1.Controls.Add(Me.ChoiceButton1)
+        Me.ChoicePanel1.Location = New System.Drawing.Point(12, 319)
+        Me.ChoicePanel1.Name = "ChoicePanel1"
+        Me.ChoicePanel1.Size = New System.Drawing.Size(410, 36)
+        Me.ChoicePanel1.TabIndex = 79
+        Me.ChoicePanel1.Visible = False
+        '
+        'ChoiceButton1
+        '
+        Me.ChoiceButton1.Location = New System.Drawing.Point(3, 3)
+        Me.ChoiceButton1.Name = "ChoiceButton1"
+        Me.ChoiceButton1.Size = New System.Drawing.Size(404, 30)
+        Me.ChoiceButton1.TabIndex = 0
+        Me.ChoiceButton1.UseVisualStyleBackColor = True
+        '
+        'ChoicePanel2
+        '
+        Me.ChoicePanel2.Controls.Add(Me.ChoiceButton2)
+        Me.ChoicePanel2.Location = New System.Drawing.Point(12, 361)
+        Me.ChoicePanel2.Name = "ChoicePanel2"
+        Me.ChoicePanel2.Size = New System.Drawing.Size(410, 36)
+        Me.ChoicePanel2.TabIndex = 80
+        Me.ChoicePanel2.Visible = False
+        '
+        'ChoiceButton2
+        '
+        Me.ChoiceButton2.Location = New System.Drawing.Point(3, 3)
+        Me.ChoiceButton2.Name = "ChoiceButton2"
+        Me.ChoiceButton2.Size = New System.Drawing.Size(404, 30)
+        Me.ChoiceButton2.TabIndex = 0
+        Me.ChoiceButton2.UseVisualStyleBackColor = True
+        '
+        'ChoiceButton3
+        '
+        Me.ChoiceButton3.Location = New System.Drawing.Point(15, 403)
+        Me.ChoiceButton3.Name = "ChoiceButton3"
+        Me.ChoiceButton3.Size = New System.Drawing.Size(404, 30)
+        Me.ChoiceButton3.TabIndex = 81
+        Me.ChoiceButton3.Text = "ChoiceButton3"
+        Me.ChoiceButton3.UseVisualStyleBackColor = True
+        Me.ChoiceButton3.Visible = False
+        '
+        'HelpLabel
+        '
+        Me.HelpLabel.Location = New System.Drawing.Point(12, 439)
+        Me.HelpLabel.Name = "HelpLabel"
+        Me.HelpLabel.Size = New System.Drawing.Size(410, 23)
+        Me.HelpLabel.TabIndex = 82
+        Me.HelpLabel.Visible = False
+        '
+        'ConfirmButton
+        '
+        Me.ConfirmButton.Location = New System.Drawing.Point(12, 468)
+        Me.ConfirmButton.Name = "ConfirmButton"
+        Me.ConfirmButton.Size = New System.Drawing.Size(200, 30)
+        Me.ConfirmButton.TabIndex = 83
+        Me.ConfirmButton.UseVisualStyleBackColor = True
+        Me.ConfirmButton.Visible = False
+        '
+        'QuitButton
+        '
+        Me.QuitButton.Location = New System.Drawing.Point(222, 468)
+        Me.QuitButton.Name = "QuitButton"
+        Me.QuitButton.Size = New System.Drawing.Size(200, 30)
+        Me.QuitButton.TabIndex = 84
+        Me.QuitButton.UseVisualStyleBackColor = True
+        Me.QuitButton.Visible = False
+        '
         'OptionsForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
@@ -511,6 +600,13 @@ Partial Class OptionsForm
         Me.BackColor = System.Drawing.Color.LightSteelBlue
         Me.ClientSize = New System.Drawing.Size(434, 283)
         Me.ControlBox = False
+        Me.Controls.Add(Me.QuitButton)
+        Me.Controls.Add(Me.ConfirmButton)
+        Me.Controls.Add(Me.HelpLabel)
+        Me.Controls.Add(Me.ChoiceButton3)
+        Me.Controls.Add(Me.ChoicePanel2)
+        Me.Controls.Add(Me.ChoicePanel1)
+        Me.Controls.Add(Me.TitleLabel)
         Me.Controls.Add(Me.gbAnalysisType)
         Me.Controls.Add(Me.Label3)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -526,6 +622,8 @@ Partial Class OptionsForm
         CType(Me.lbfa_pct, System.ComponentModel.ISupportInitialize).EndInit()
         Me.gbSort.ResumeLayout(False)
         Me.gbAnalysisType.ResumeLayout(False)
+        Me.ChoicePanel1.ResumeLayout(False)
+        Me.ChoicePanel2.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
@@ -561,4 +659,13 @@ Partial Class OptionsForm
     Public WithEvents rbPartial_IRaMuTeQ As System.Windows.Forms.RadioButton
     Friend WithEvents lbfa_pct As System.Windows.Forms.NumericUpDown
     Public WithEvents lbp_pct As System.Windows.Forms.Label
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ChoicePanel1 As System.Windows.Forms.Panel
+    Friend WithEvents ChoiceButton1 As System.Windows.Forms.Button
+    Friend WithEvents ChoicePanel2 As System.Windows.Forms.Panel
+    Friend WithEvents ChoiceButton2 As System.Windows.Forms.Button
+    Friend WithEvents ChoiceButton3 As System.Windows.Forms.Button
+    Friend WithEvents HelpLabel As System.Windows.Forms.Label
+    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
+    Friend WithEvents QuitButton As System.Windows.Forms.Button
 End Class

@@ -92,7 +92,7 @@ Partial Public NotInheritable Class MainForm3
             lastIndex += 1
             newColumnName += lastIndex.ToString
             Dim textColumn As New DataGridViewTextBoxColumn
-            GetFilterList().Columns.Add(textColumn)
+            GetResultsGrid().Columns.Add(textColumn)
             Me.RecordsTable.Columns.Add(newColumnName, GetType(String))
             ' ---  aggiunge il nuovo record alla tabella
             Dim newRow As DataRow = Me.RecordsTable.NewRow()
@@ -128,7 +128,7 @@ Partial Public NotInheritable Class MainForm3
                     GetDetailGrid().Rows(0).Cells(GetDetailGrid().Columns.Count - 1).Value = EnvironmentProbe.GetText(-353918677)
                     ' ---  aggiunge la colonna alla griglia Numeri  
                     Dim textColumn As New DataGridViewTextBoxColumn
-                    GetFilterList().Columns.Add(textColumn)
+                    GetResultsGrid().Columns.Add(textColumn)
                     '---  aggiunge la colonna e il titolo alla griglia Records  
                     GetRecordsGrid().Columns.Add(GetPathTextBox().Text, GetPathTextBox().Text)
                     GetRecordsGrid().Columns(GetRecordsGrid().Columns.Count - 1).SortMode = DataGridViewColumnSortMode.NotSortable
