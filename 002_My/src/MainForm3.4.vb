@@ -228,11 +228,11 @@ Partial Public NotInheritable Class MainForm3
         End If
     End Sub
 
-    Private Sub ShowContextMenu(sender As Object, e As EventArgs)
+    Private Sub ShowContextMenu(sender As Object, e As EventArgs) Handles HelpButton.Click
         GridContextMenu.Show(GetHelpButton(), New Point(0, GetHelpButton().Height))
     End Sub
 
-    Private Sub ValidateAndProcess(sender As Object, e As EventArgs)
+    Private Sub ValidateAndProcess(sender As Object, e As EventArgs) Handles ExportButton2.Click
         GetDetailGrid().ClearSelection()
         PreviewGrid.ClearSelection()
         Dim i As Integer
@@ -275,6 +275,23 @@ Partial Public NotInheritable Class MainForm3
     End Sub
 
     ''' <summary>
+    ''' Asked only for a copy that runs without a licence (IsValidated): whether the corpus may go
+    ''' on to the project editor. The terms of such a copy are not in this program's files, so the
+    ''' answer stays False and the project editor stays closed to it.
+    ''' </summary>
+    Private Function CheckImportSettings() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The same check for SaveAndExit in a copy without a licence; False shows the caller's
+    ''' message and opens no project editor.
+    ''' </summary>
+    Private Function LoadProjectData() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>
     ''' The previous dialog is disposed before a new one is created, so only one exists at a time.
     ''' </summary>
     Private Sub ShowSettingsDialog()
@@ -305,7 +322,7 @@ Partial Public NotInheritable Class MainForm3
     ''' values. A null box counts as False. A value matching neither case sets every row to False
     ''' and leaves the box unchanged.
     ''' </summary>
-    Private Sub ToggleAllCheckboxes(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub ToggleAllCheckboxes(sender As Object, e As DataGridViewCellEventArgs) Handles DetailGrid.CellContentClick
         Dim checkCell As DataGridViewCheckBoxCell
         Dim i As Integer
         Dim newValue As Boolean
@@ -332,7 +349,7 @@ Partial Public NotInheritable Class MainForm3
         End If
     End Sub
 
-    Private Sub HighlightSelectedColumn(sender As Object, e As EventArgs)
+    Private Sub HighlightSelectedColumn(sender As Object, e As EventArgs) Handles DetailGrid.CurrentCellDirtyStateChanged
         ' Committing first makes the choice just made visible in Rows(0) before it is read.
         GetDetailGrid().CommitEdit(DataGridViewDataErrorContexts.Commit)
         Dim i, j, k As Integer

@@ -172,7 +172,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub CopyColumnWidthToSecondary(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub CopyColumnWidthToSecondary(sender As Object, e As DataGridViewColumnEventArgs) Handles ExplorationGrid.ColumnWidthChanged
         ' This relies on all three grids having the same columns in the same order. A missing
         ' index throws.
         SetDetailGrid.Columns(e.Column.Index).Width = e.Column.Width
@@ -184,7 +184,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub CopyColumnWidthToPrimary(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub CopyColumnWidthToPrimary(sender As Object, e As DataGridViewColumnEventArgs) Handles DetailGrid.ColumnWidthChanged
         dataGridView1_Variables.Columns(e.Column.Index).Width = e.Column.Width
         SetResultsGrid.Columns(e.Column.Index).Width = e.Column.Width
     End Sub
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub DrawRowNumber(sender As Object, e As DataGridViewRowPostPaintEventArgs)
+    Private Sub DrawRowNumber(sender As Object, e As DataGridViewRowPostPaintEventArgs) Handles ExplorationGrid.RowPostPaint
         ' RowIndex is zero-based, so the first row shows 1. Row bounds start at the row header, so
         ' the number lands there.
         e.Graphics.DrawString((e.RowIndex + 1).ToString(), dataGridView1_Variables.Font, Brushes.Black, e.RowBounds.Location)
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub SyncHorizontalScroll(sender As Object, e As ScrollEventArgs)
+    Private Sub SyncHorizontalScroll(sender As Object, e As ScrollEventArgs) Handles ExplorationGrid.Scroll
         If e.ScrollOrientation = ScrollOrientation.HorizontalScroll Then
             SetDetailGrid.HorizontalScrollingOffset = dataGridView1_Variables.HorizontalScrollingOffset
             ' The results grid is synced only while visible. It can drift while hidden and is not
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub OnListSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnListSelectionChanged(sender As Object, e As EventArgs) Handles FileList.SelectedIndexChanged
         Try
             If tgs_name_lstBox.SelectedIndex > -1 Then
                 GetPathPanel.Visible = True
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub OnCellSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnCellSelectionChanged(sender As Object, e As EventArgs) Handles ExplorationGrid.SelectionChanged
         Dim found As Boolean = False
         Dim pendingColumn As Integer = -1
 
@@ -329,7 +329,7 @@ Partial Public NotInheritable Class MainForm3
         End If
     End Sub
 
-    Private Sub OnGridMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub OnGridMouseDown(sender As Object, e As MouseEventArgs) Handles FileList.MouseDown
         ' Marks a grid click so OnListSelectionChanged may move the current cell once.
         _isInitialized = True
     End Sub
@@ -381,7 +381,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub UpdateDetailVisibility(sender As Object, e As EventArgs)
+    Private Sub UpdateDetailVisibility(sender As Object, e As EventArgs) Handles FilterList.SelectedIndexChanged
         If SetFilterList.SelectedIndex > -1 Then
             GetButtonPanel.Visible = True
         Else
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class MainForm3
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub ApplyValueToSelectedCells(sender As Object, e As EventArgs)
+    Private Sub ApplyValueToSelectedCells(sender As Object, e As EventArgs) Handles SaveButton2.Click
         Dim selectedValue As String
 
         If dataGridView1_Variables.SelectedCells.Count > 0 Then

@@ -6,6 +6,35 @@ Partial Public NotInheritable Class MainForm3
     Inherits Form
 
     ''' <summary>
+    ''' Start: loads the source file that OpenFile took into the grids. LoadSourceFile shows its own
+    ''' message when the load fails.
+    ''' </summary>
+    Private Sub ReloadSourceFile(ByVal sender As Object, ByVal e As EventArgs) Handles ActionButton.Click
+        LoadSourceFile(_currentFilePath)
+    End Sub
+
+    ''' <summary>
+    ''' Builds empty Pages, Detail and Results grids for records typed in by hand, as LoadSourceFile
+    ''' builds them for a file: an empty RecordsTable and pending list, the Release check column at
+    ''' index 0 of all three grids, and the single row of the Detail and Results grids.
+    ''' </summary>
+    Private Sub PrepareGrids()
+        RecordsTable = New DataTable : PendingItems = New List(Of String)
+        GetPagesGrid().DataSource = RecordsTable
+        GetPagesGrid().TopLeftHeaderCell.Value = "REL NUM"
+        GetPagesGrid().Columns.Insert(0, New DataGridViewCheckBoxColumn(True))
+        GetPagesGrid().Columns(0).HeaderText = "Release"
+        Dim newColumn As New DataGridViewCheckBoxColumn
+        newColumn.Name = "Release"
+        GetDetailGrid().Columns.Add(newColumn)
+        GetResultsGrid().Columns.Add("Release", "Release")
+        GetPagesGrid().Columns(0).Width = 25
+        GetResultsGrid().Rows.Add()
+        GetDetailGrid().Rows.Add()
+        GetDetailGrid().AllowUserToAddRows = False
+    End Sub
+
+    ''' <summary>
     ''' Loads the file into RecordsTable, builds the Pages, Detail and Results grids, and proposes a
     ''' kind for each column. It returns False after showing a message on any load failure. Once the
     ''' grids are built it returns True, even if classifying the columns failed partway.

@@ -224,7 +224,7 @@ Partial Public NotInheritable Class MainForm3
     End Sub
 
 
-    Private Sub MovePreviousRow(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MovePreviousRow(ByVal sender As Object, ByVal e As EventArgs) Handles PrevButton.Click
         ' ---  il testo del record precedente viene copiato nel riquadro di testo
         If NavigationMode > 0 AndAlso GetRecordsGrid().CurrentCell.RowIndex > 0 Then
             Dim rowIndex As Integer = GetRecordsGrid().CurrentCell.RowIndex
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class MainForm3
         End If
     End Sub
 
-    Private Sub MoveNextRow(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MoveNextRow(ByVal sender As Object, ByVal e As EventArgs) Handles NextButton.Click
         ' ---  il testo del prossimo record viene copiato nel riquadro di testo
         If NavigationMode > 0 AndAlso GetRecordsGrid().CurrentCell.RowIndex < (GetRecordsGrid().RowCount() - 1) Then
             Dim rowIndex As Integer = GetRecordsGrid().CurrentCell.RowIndex
@@ -328,7 +328,7 @@ Partial Public NotInheritable Class MainForm3
 
     End Sub
 
-    Private Sub SaveAndExit(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveAndExit(ByVal sender As Object, ByVal e As EventArgs) Handles ConnectButton.Click
         If IsValidated Then
             GC.Collect()
             ' If loading fails, a message is shown, and the 999 check below still runs.
@@ -424,28 +424,28 @@ Partial Public NotInheritable Class MainForm3
     ''' <summary>
     ''' Each of these handlers passes its own type filter to the shared open routine.
     ''' </summary>
-    Private Sub OpenFirstFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFirstFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353924889))
 
     End Sub
 
-    Private Sub OpenSecondFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenSecondFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles ExitMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353924868))
     End Sub
 
-    Private Sub OpenThirdFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenThirdFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles CopyMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353924983))
     End Sub
 
-    Private Sub OpenFourthFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFourthFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles PasteMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353924939))
     End Sub
 
-    Private Sub OpenFifthFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFifthFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353925037))
     End Sub
 
-    Private Sub OpenSixthFilterFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenSixthFilterFile(ByVal sender As Object, ByVal e As EventArgs) Handles AboutMenuItem.Click
         OpenFileWithFilter(EnvironmentProbe.GetText(-353925014))
     End Sub
 
