@@ -567,7 +567,7 @@ L0:
     ''' subtracting 32, so "b" (98) becomes "B" (66). Every other key is set to 0 and marked
     ''' Handled, so it is dropped.
     ''' </summary>
-    Private Sub CodePartTwoTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CodePartTwoTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles codePartTwoTextBox.KeyPress
         Dim KeyAscii As Short = AscW(eventArgs.KeyChar)
         If KeyAscii = 8 Then
             GoTo EventExitSub
@@ -594,7 +594,7 @@ EventExitSub:
     ''' <summary>
     ''' Same filter as CodePartTwoTextBox_KeyPress.
     ''' </summary>
-    Private Sub CodePartOneTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CodePartOneTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles codePartOneTextBox.KeyPress
         Dim KeyAscii As Short = AscW(eventArgs.KeyChar)
         If KeyAscii = 8 Then
             GoTo EventExitSub
@@ -620,7 +620,7 @@ EventExitSub:
     ''' <summary>
     ''' Same filter as CodePartTwoTextBox_KeyPress.
     ''' </summary>
-    Private Sub CodePartThreeTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CodePartThreeTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles codePartThreeTextBox.KeyPress
         Dim KeyAscii As Short = AscW(eventArgs.KeyChar)
         If KeyAscii = 8 Then
             GoTo EventExitSub
@@ -646,7 +646,7 @@ EventExitSub:
     ''' <summary>
     ''' Same filter as CodePartTwoTextBox_KeyPress.
     ''' </summary>
-    Private Sub CodePartFourTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CodePartFourTextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles codePartFourTextBox.KeyPress
         Dim KeyAscii As Short = AscW(eventArgs.KeyChar)
         If KeyAscii = 8 Then
             GoTo EventExitSub

@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class ChartForm4
     End Sub
 
 
-    Private Sub OnComputeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnComputeClick(ByVal sender As Object, ByVal e As EventArgs) Handles ComputeButton.Click
         ' Same guard as OnRunClick: no run starts while OnRunAnalysisClick has a modal dialog
         ' open.
         If AppUtilities.IsTrialMode = False Then Exit Sub

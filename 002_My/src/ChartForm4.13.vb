@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class ChartForm4
         ArrangeControls(Me, New EventArgs())
     End Sub
 
-    Private Sub OnGalleryItemSelectionChanged(ByVal sender As System.Object, ByVal e As NGalleryItemSelectionChangedEventArgs)
+    Private Sub OnGalleryItemSelectionChanged(ByVal sender As System.Object, ByVal e As NGalleryItemSelectionChangedEventArgs) Handles ItemPanel.ItemSelectionChanged
         Cursor.Current = Cursors.WaitCursor
 
         ' Only a selection acts. A deselection still passes through the wait and default cursor

@@ -7,7 +7,6 @@ Partial Friend NotInheritable Class ChartForm4
     ''' </summary>
     Public WithEvents _inputTextBox As TextBox
     Public WithEvents _toolTip As ToolTip
-    Public WithEvents _runButton As Button
     Public WithEvents _stopButton As Button
     Public WithEvents _browseButton As Button
     Public WithEvents _iconImageList As ImageList

@@ -320,10 +320,10 @@ Partial Friend Class ChartForm4
         DataGridMeta_SelectedRows.Columns(0).Frozen = True
     End Sub
 
-    Private Sub OnMenuItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnMenuItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles LANGUAGE_type_segmentation.ItemClicked
         Dim asName As String = e.ClickedItem.ToString
 
-        ContextMenuStrip_MultiVariabile_Values.Hide()
+        LANGUAGE_type_segmentation.Hide()
 
         Select Case asName
             ' Items are matched by caption text, so the menu text must equal these message strings
@@ -340,7 +340,7 @@ Partial Friend Class ChartForm4
         End Select
     End Sub
 
-    Private Sub OnGridCellClicked(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnGridCellClicked(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridMeta_SelectedRows.CellClick
         If e.RowIndex = -1 Then Return
         '===============================================================================
 
@@ -381,16 +381,16 @@ Partial Friend Class ChartForm4
         ToolStripContainer_TABLES.Visible = True
         Me.WindowState = FormWindowState.Maximized
         Call ArrangeControls(Me, New System.EventArgs())
-        TextBoxFilter.TextBox.Multiline = True
-        TextBoxFilter.TextBox.Location = New Point(TextBoxFilter.TextBox.Location.X, 0)
+        TextBoxContext.TextBox.Multiline = True
+        TextBoxContext.TextBox.Location = New Point(TextBoxContext.TextBox.Location.X, 0)
         Dim acTextFilter As String = String.Empty
         AppUtilities.BuildTemplate(EnvironmentProbe.DecodeString(-354041737), acTextFilter, AppUtilities.SearchKeyword)
-        TextBoxFilter.TextBox.Text = UCase(acTextFilter)
+        TextBoxContext.TextBox.Text = UCase(acTextFilter)
     End Sub
 
     Private Sub CollapseSearchPanel(sender As Object, e As EventArgs)
         ToolStripContainer_TABLES.Height = 20
-        TextBoxFilter.TextBox.Text = String.Empty
+        TextBoxContext.TextBox.Text = String.Empty
         ToolStripContainer_TABLES.Visible = False
         Call ArrangeControls(Me, New System.EventArgs())
     End Sub

@@ -8,7 +8,6 @@ Partial Friend NotInheritable Class ChartForm4
     ''' Components added to this container are disposed together with the form in Dispose below.
     ''' </summary>
     Private _components As System.ComponentModel.IContainer
-    Friend WithEvents _chartControl As Gigasoft.ProEssentials.Pego
     Friend WithEvents _chart3DControl As Gigasoft.ProEssentials.Pe3do
     Friend WithEvents _surfaceChartControl As Gigasoft.ProEssentials.Pesgo
     Friend WithEvents _leftPanel As System.Windows.Forms.Panel
@@ -21,7 +20,6 @@ Partial Friend NotInheritable Class ChartForm4
     Friend WithEvents _toolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents _toolStripOpenButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _toolStripExportSplitButton As System.Windows.Forms.ToolStripSplitButton
-    Friend WithEvents _exportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _printMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _toolStripRefreshButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _galleryPanel As System.Windows.Forms.Panel

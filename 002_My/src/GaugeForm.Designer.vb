@@ -13,6 +13,10 @@ Partial Class GaugeForm
         Me.MainPanel = New System.Windows.Forms.Panel()
         Me.GaugePanel = New System.Windows.Forms.Panel()
         Me.ChartControl = New Nevron.Chart.WinForm.NChartControl()
+        Me.BeginAngleScrollBar = New Nevron.UI.WinForm.Controls.NHScrollBar()
+        Me.SweepAngleScrollBar = New Nevron.UI.WinForm.Controls.NHScrollBar()
+        Me.AutoFitCheckBox = New Nevron.UI.WinForm.Controls.NCheckBox()
+        Me.OptionCheckBox = New Nevron.UI.WinForm.Controls.NCheckBox()
         Me.MainPanel.SuspendLayout()
         Me.GaugePanel.SuspendLayout()
         Me.SuspendLayout()
@@ -20,6 +24,10 @@ Partial Class GaugeForm
         'MainPanel
         '
         Me.MainPanel.Controls.Add(Me.GaugePanel)
+        Me.MainPanel.Controls.Add(Me.BeginAngleScrollBar)
+        Me.MainPanel.Controls.Add(Me.SweepAngleScrollBar)
+        Me.MainPanel.Controls.Add(Me.AutoFitCheckBox)
+        Me.MainPanel.Controls.Add(Me.OptionCheckBox)
         Me.MainPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MainPanel.Location = New System.Drawing.Point(0, 0)
         Me.MainPanel.Name = "MainPanel"
@@ -46,6 +54,39 @@ Partial Class GaugeForm
         Me.ChartControl.State = CType(resources.GetObject("ChartControl.State"), Nevron.Chart.WinForm.NState)
         Me.ChartControl.TabIndex = 1
         Me.ChartControl.Text = "ChartControl"
+        '
+        'BeginAngleScrollBar
+        '
+        Me.BeginAngleScrollBar.Location = New System.Drawing.Point(12, 106)
+        Me.BeginAngleScrollBar.Maximum = 360
+        Me.BeginAngleScrollBar.Minimum = -360
+        Me.BeginAngleScrollBar.Name = "BeginAngleScrollBar"
+        Me.BeginAngleScrollBar.Size = New System.Drawing.Size(280, 20)
+        Me.BeginAngleScrollBar.TabIndex = 2
+        '
+        'SweepAngleScrollBar
+        '
+        Me.SweepAngleScrollBar.Location = New System.Drawing.Point(12, 136)
+        Me.SweepAngleScrollBar.Maximum = 360
+        Me.SweepAngleScrollBar.Name = "SweepAngleScrollBar"
+        Me.SweepAngleScrollBar.Size = New System.Drawing.Size(280, 20)
+        Me.SweepAngleScrollBar.TabIndex = 3
+        '
+        'AutoFitCheckBox
+        '
+        Me.AutoFitCheckBox.Location = New System.Drawing.Point(12, 166)
+        Me.AutoFitCheckBox.Name = "AutoFitCheckBox"
+        Me.AutoFitCheckBox.Size = New System.Drawing.Size(280, 24)
+        Me.AutoFitCheckBox.TabIndex = 4
+        Me.AutoFitCheckBox.Text = "AutoFitCheckBox"
+        '
+        'OptionCheckBox
+        '
+        Me.OptionCheckBox.Location = New System.Drawing.Point(12, 196)
+        Me.OptionCheckBox.Name = "OptionCheckBox"
+        Me.OptionCheckBox.Size = New System.Drawing.Size(280, 24)
+        Me.OptionCheckBox.TabIndex = 5
+        Me.OptionCheckBox.Text = "OptionCheckBox"
         '
         'GaugeForm
         '

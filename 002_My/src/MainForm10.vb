@@ -621,7 +621,7 @@ Partial Friend NotInheritable Class MainForm10
         AppUtilities.ShowHelpTopic("", Me)
     End Sub
 
-    Private Sub ListRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpperListRadio.CheckedChanged, LowerListRadio.CheckedChanged
         If AppUtilities.IsTrialMode Then
             If UpperListRadio.Checked Then
                 LowerListRadio.Checked = False

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class MainForm15
     ''' EVENT HANDLER.  Classifications/Tables: shows the table of counts for C/T or C/S, or builds the table of CO-OCCURRENCES for C/W or C/DOC.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub ExportButtonClick(sender As Object, e As System.EventArgs)
+    Private Sub ExportButtonClick(sender As Object, e As System.EventArgs) Handles btnTables.Click
         Dim mtxT(,) As Long
         Dim lngT As Long
         Dim Select_TaSt As String = Nothing

@@ -4,7 +4,7 @@ Imports System.Text
 Partial Friend NotInheritable Class MainForm15
     Inherits Form
 
-    Private Sub ExportMenuClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub ExportMenuClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
         ContextMenuStrip1.Hide()
         Dim strCount As String = e.ClickedItem.ToString()
         Dim dgw As DataGridView = TabellaCo
@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class MainForm15
 
     End Sub
 
-    Private Sub PrintMenuClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub PrintMenuClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
         If TabellaCo.Rows.Count < 1 Then
             MsgBox(EnvironmentProbe.DecodeText(-354002527))
             Exit Sub
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class MainForm15
 
     End Sub
 
-    Private Sub GridCellClicked(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub GridCellClicked(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles TabellaCo.CellClick
 
         If e.RowIndex < 0 Then
             Exit Sub
@@ -508,7 +508,7 @@ Partial Friend NotInheritable Class MainForm15
 
     End Sub
 
-    Private Sub ToggleSearchPanel(sender As System.Object, e As System.EventArgs)
+    Private Sub ToggleSearchPanel(sender As System.Object, e As System.EventArgs) Handles ToggleSearchButton.Click
         If SearchPanel.Height < 30 Then
 
             ShowSearchPanel(Me, New EventArgs())

@@ -87,7 +87,6 @@ Partial Friend NotInheritable Class MainForm15
         Me.SearchTextBox = New System.Windows.Forms.ToolStripTextBox()
         Me.ToggleSearchButton = New System.Windows.Forms.ToolStripButton()
         Me.TabellaCo = New System.Windows.Forms.DataGridView()
-        Me.dgC = New System.Windows.Forms.DataGridView()
         Me.DataGridView_1 = New System.Windows.Forms.DataGridView()
         Me.lbl_search = New System.Windows.Forms.Label()
         Me.text_search = New System.Windows.Forms.TextBox()
@@ -158,14 +157,15 @@ Partial Friend NotInheritable Class MainForm15
         Me.CheckBox_text_indexing = New System.Windows.Forms.CheckBox()
         Me.TIP_EDIT = New System.Windows.Forms.ToolTip(Me._components)
         Me.GroupBox_graphs_subdocuments_rows = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        ' The code reaches the grid menu and the button menu under these names as well.
+        ' The code reaches the grid menu and the button menu under these names as well, and fills
+        ' the contexts table as dgC before it reads the same rows as TabellaCo.
+        Me.dgC = Me.TabellaCo
         Me.page_TFD = Me.ctxGrid
         Me.ContextMenuStrip1 = Me.ctxGrid
         Me.page_TRI = Me.ctxButtonMenu
         Me.ContextMenuStrip2 = Me.ctxButtonMenu
         Me.ctxButtonMenu.SuspendLayout()
         CType(Me.TabellaCo, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.dgC, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView_1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.UpDown_MINFRE, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.tDOCS_S_VALUE, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -1013,7 +1013,6 @@ Partial Friend NotInheritable Class MainForm15
         'pan_GRID
         '
         Me.pan_GRID.Controls.Add(Me.TabellaCo)
-        Me.pan_GRID.Controls.Add(Me.dgC)
         Me.pan_GRID.Location = New System.Drawing.Point(248, 100)
         Me.pan_GRID.Name = "pan_GRID"
         Me.pan_GRID.Size = New System.Drawing.Size(819, 520)
@@ -1109,15 +1108,8 @@ Partial Friend NotInheritable Class MainForm15
         '
         Me.TabellaCo.Location = New System.Drawing.Point(0, 0)
         Me.TabellaCo.Name = "TabellaCo"
-        Me.TabellaCo.Size = New System.Drawing.Size(819, 260)
+        Me.TabellaCo.Size = New System.Drawing.Size(819, 520)
         Me.TabellaCo.TabIndex = 207
-        '
-        'dgC
-        '
-        Me.dgC.Location = New System.Drawing.Point(0, 260)
-        Me.dgC.Name = "dgC"
-        Me.dgC.Size = New System.Drawing.Size(819, 260)
-        Me.dgC.TabIndex = 208
         '
         'DataGridView_1
         '
@@ -1739,7 +1731,6 @@ Partial Friend NotInheritable Class MainForm15
         Me.tsMain.ResumeLayout(False)
         Me.tsMain.PerformLayout()
         CType(Me.TabellaCo, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.dgC, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView_1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.UpDown_MINFRE, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.tDOCS_S_VALUE, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1823,9 +1814,6 @@ Partial Friend NotInheritable Class MainForm15
     Friend WithEvents mnuMoreItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tstInfo As System.Windows.Forms.ToolStripTextBox
     Friend WithEvents btnFormAction As System.Windows.Forms.Button
-    Friend WithEvents AutoScaleDimensions As System.Drawing.SizeF
-    Friend WithEvents ClientSize As System.Drawing.Size
-    Friend WithEvents Margin As System.Windows.Forms.Padding
     Friend WithEvents SearchPanel As System.Windows.Forms.Panel
     Friend WithEvents Panel_grid As System.Windows.Forms.Panel
     Friend WithEvents mnuBags_block As System.Windows.Forms.ToolStripMenuItem

@@ -338,6 +338,20 @@ Partial Friend NotInheritable Class MainForm7
         DataGrid.Columns(0).Width = (DataGrid.Width * 80) / 100
         DataGrid.Columns(1).Width = (DataGrid.Width * 20) / 100
     End Sub
+    ''' <summary>
+    ''' Gives a message that was put in lower case its capital first letter back, for the tooltips.
+    ''' An empty message stays empty.
+    ''' </summary>
+    Private Function NormalizeText(ByVal text As String) As String
+        Return UCase(Microsoft.VisualBasic.Left(text, 1)) & Mid(text, 2)
+    End Function
+    ''' <summary>
+    ''' Sets up the controls for the selected page; load and closing call it directly after they
+    ''' change the page.
+    ''' </summary>
+    Private Sub HandleTabSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainTabs.SelectedIndexChanged
+        Call UpdateControlStates()
+    End Sub
     Private Sub LoadRowsFromDatabase()
         Me.DataGrid.Rows.Clear()
         Me.DataGrid.Refresh()

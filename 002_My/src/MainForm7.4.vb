@@ -57,7 +57,7 @@ Partial Friend NotInheritable Class MainForm7
         End If
 
     End Sub
-    Private Sub HandleActionMenuClick(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs)
+    Private Sub HandleActionMenuClick(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles MainContextMenu.ItemClicked
         Dim myItem, myWord As String
 
         myItem = e.ClickedItem.ToString
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class MainForm7
             End Select
         End If
     End Sub
-    Private Sub HandleRowMenuClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub HandleRowMenuClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles GridContextMenu.ItemClicked
 
         Dim i As Short, Riga As String, nr1 As Integer
         Dim myDataGrid As DataTable

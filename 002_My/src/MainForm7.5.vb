@@ -57,7 +57,7 @@ Partial Class MainForm7
 
                 ' check for conditions
                 If AppUtilities.ColumnMode <> 3 Then
-                    If check_filter() Then Exit Sub
+                    If IsActionBlocked() Then Exit Sub
                 End If
 
                 ResetControls()
@@ -189,7 +189,7 @@ Partial Class MainForm7
 
                 ' Filter for conditions
                 If AppUtilities.ColumnMode <> 3 Then
-                    If check_filter() Then
+                    If IsActionBlocked() Then
                         Exit Sub
                     End If
                 End If
@@ -289,6 +289,14 @@ Partial Class MainForm7
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Reloads the category table and puts the current row on the category just added.
+    ''' </summary>
+    Private Sub uploadCategorySC(ByVal categoryName As String)
+        _currentName = categoryName
+        Call ReloadGrid()
     End Sub
 
     Private Sub ReloadGrid()

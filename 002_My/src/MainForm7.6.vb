@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class MainForm7
         SearchTextBox.Text = CountUpDown.Text
     End Sub
 
-    Private Sub SuppressMouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub SuppressMouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CountUpDown.MouseWheel
         ' Marking the wheel event handled stops the control from scrolling its value. The cast
         ' relies on Windows Forms passing HandledMouseEventArgs for MouseWheel.
         CType(e, HandledMouseEventArgs).Handled = True

@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class MainForm7
 
         ' This check runs only when ColumnMode is not 3, and ResetControls sets it to 3 after a
         ' completed import.
-        If AppUtilities.ColumnMode <> 3 Then If chkcompling() Then Cursor.Current = Cursors.Default : Exit Sub
+        If AppUtilities.ColumnMode <> 3 Then If IsActionBlocked() Then Cursor.Current = Cursors.Default : Exit Sub
 
         FileClose(1)
 
@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class MainForm7
 
         _currentName = String.Empty
         ItemList.Items.Clear()
-        Load_Corpus_Listbox(_currentName)
+        LoadItemsForPath(_currentName)
 
         ' IsInitialized is set only on this full path, and every earlier Exit Sub leaves it
         ' unchanged.

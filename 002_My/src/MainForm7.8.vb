@@ -510,7 +510,7 @@ QueryReady:
 
     End Sub
 
-    Private Sub DrawTabItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawTabItem(sender As Object, e As DrawItemEventArgs) Handles MainTabs.DrawItem
 
         Dim backBrush As Brush = Nothing
         Try
@@ -575,13 +575,13 @@ QueryReady:
         Me.TopToolStrip.Visible = True
         Me.WindowState = FormWindowState.Maximized
         ArrangeLayout(Me, New EventArgs)
-        Me.SearchTextBox.TextBox.Multiline = True
-        Me.SearchTextBox.TextBox.Location = New Point(Me.SearchTextBox.TextBox.Location.X, 0)
+        Me.KeywordTextBox.TextBox.Multiline = True
+        Me.KeywordTextBox.TextBox.Location = New Point(Me.KeywordTextBox.TextBox.Location.X, 0)
         Dim templateKey As String = EnvironmentProbe.dgh(-354238518)
         Dim templateText As String = String.Empty
 
         AppUtilities.BuildTemplate(templateKey, templateText, AppUtilities.SearchKeyword)
-        Me.SearchTextBox.TextBox.Text = UCase(templateText)
+        Me.KeywordTextBox.TextBox.Text = UCase(templateText)
 
     End Sub
 

@@ -2740,7 +2740,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents ProcessButton As System.Windows.Forms.Button
     Friend WithEvents SearchOptionsGroup As System.Windows.Forms.GroupBox
     Friend WithEvents MinValueLabel As System.Windows.Forms.Label
-    Friend WithEvents MinValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents ComputeGroup As System.Windows.Forms.GroupBox
     Friend WithEvents ComputeTextBox As System.Windows.Forms.TextBox
     Friend WithEvents SourceGroup As System.Windows.Forms.GroupBox
@@ -2769,7 +2768,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents NormalizedFrequencyTextBox As System.Windows.Forms.TextBox
     Friend WithEvents NormalizedValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents ShowComputeButton As System.Windows.Forms.Button
-    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents SelectToolButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents SelectToolButton2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents SelectSplitButton As System.Windows.Forms.ToolStripSplitButton
@@ -2783,7 +2781,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents SideToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents KeywordTextBox As System.Windows.Forms.ToolStripTextBox
     Friend WithEvents _TextBox_Icon_Expand As System.Windows.Forms.ToolStripButton
-    Friend WithEvents RightPanel As System.Windows.Forms.Panel
     Friend WithEvents InfoPanel As System.Windows.Forms.Panel
     Friend WithEvents ListPanel As System.Windows.Forms.Panel
     Friend WithEvents DataGrid As System.Windows.Forms.DataGridView
@@ -2830,7 +2827,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents RunIcon As System.Windows.Forms.PictureBox
     Friend WithEvents CaptionLabel As System.Windows.Forms.Label
     Friend WithEvents SummaryLabel As System.Windows.Forms.Label
-    Friend WithEvents NoteLabel As System.Windows.Forms.Label
     Friend WithEvents CountLabel As System.Windows.Forms.Label
     Friend WithEvents PromptLabel As System.Windows.Forms.Label
     Friend WithEvents HeaderLabel As System.Windows.Forms.Label

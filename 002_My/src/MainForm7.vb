@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _filterGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _filterMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _optionsGroupBox As System.Windows.Forms.GroupBox
-    Friend WithEvents _minValueTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents MinValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _maxValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _rangeSetButton As System.Windows.Forms.Button
     Friend WithEvents _addButton As System.Windows.Forms.Button
@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _settingsTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _settingsDataGridView As System.Windows.Forms.DataGridView
     Friend WithEvents _leftPanel As System.Windows.Forms.Panel
-    Friend WithEvents _rightPanel As System.Windows.Forms.Panel
+    Friend WithEvents RightPanel As System.Windows.Forms.Panel
     Friend WithEvents _accountGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents _userTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _roleComboBox As System.Windows.Forms.ComboBox
@@ -111,11 +111,11 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _keyNameTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _keyValueLabel As System.Windows.Forms.Label
     Friend WithEvents _keyValueTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _noteLabel As System.Windows.Forms.Label
+    Friend WithEvents NoteLabel As System.Windows.Forms.Label
     Friend WithEvents _hintTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _remarkTextBox As System.Windows.Forms.TextBox
     Friend WithEvents _saveKeysButton As System.Windows.Forms.Button
-    Friend WithEvents _mainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents _newToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents _moreToolStripSplitButton As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents _undoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -125,6 +125,45 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents _helpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _aboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _aboutButton As System.Windows.Forms.Button
+
+    ''' <summary>
+    ''' The code reaches some designer controls under a second name: the tab control MainTabs is
+    ''' ContentTabs in the load and closing code (which select its page GeneralTab) and
+    ''' ModeTabControl in DrawTabItem (which paints its three pages in their own colours); the strip
+    ''' SideToolStrip and its text box KeywordTextBox are the ribbon that TogglePanel, CollapsePanel
+    ''' and OnFormLoad open and close; ResetView checks DetailModeRadio as _Button_1940 before it
+    ''' runs OnThirdModeChecked.
+    ''' </summary>
+    Friend ReadOnly Property ContentTabs As System.Windows.Forms.TabControl
+        Get
+            Return MainTabs
+        End Get
+    End Property
+    Friend ReadOnly Property ModeTabControl As System.Windows.Forms.TabControl
+        Get
+            Return MainTabs
+        End Get
+    End Property
+    Friend ReadOnly Property TopToolStrip As System.Windows.Forms.ToolStrip
+        Get
+            Return SideToolStrip
+        End Get
+    End Property
+    Friend ReadOnly Property _TextBox_Ribbon_MultiLine As System.Windows.Forms.ToolStrip
+        Get
+            Return SideToolStrip
+        End Get
+    End Property
+    Friend ReadOnly Property _TextBox As System.Windows.Forms.ToolStripTextBox
+        Get
+            Return KeywordTextBox
+        End Get
+    End Property
+    Friend ReadOnly Property _Button_1940 As System.Windows.Forms.RadioButton
+        Get
+            Return DetailModeRadio
+        End Get
+    End Property
 
 #Region "Variables"
     ''' <summary>

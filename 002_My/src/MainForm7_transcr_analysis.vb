@@ -1,6 +1,15 @@
 Partial Friend NotInheritable Class MainForm7
     Inherits Form
 
+    ''' <summary>
+    ''' Actions that write codes are refused while contexts are being chosen, with the message the
+    ''' tree menu's list exports give in that case.
+    ''' </summary>
+    Private Function IsActionBlocked() As Boolean
+        If CheckChooseContext.Checked Then MsgBox(EnvironmentProbe.GetString(-354253607)) : Return True
+        Return False
+    End Function
+
     Private Sub SubmitItems()
 
         Dim sqlText As String, table As System.Data.DataTable, id As String, hasSequence As Short
@@ -595,7 +604,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub OnExportMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub OnExportMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles TreeContextMenu.ItemClicked
 
         Dim clickedText As String = e.ClickedItem.ToString
 

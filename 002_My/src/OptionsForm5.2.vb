@@ -11,10 +11,10 @@ Partial Friend NotInheritable Class OptionsForm5
     Public WithEvents Caption02 As Label
     Public WithEvents Caption03 As Label
     Public WithEvents Caption04 As Label
-    Public WithEvents Caption05 As Label
+    Public WithEvents Caption45 As Label
     Public WithEvents Caption06 As Label
     Public WithEvents Caption07 As Label
-    Public WithEvents Caption08 As Label
+    Public WithEvents FileNameBox As Label
     Public WithEvents Caption09 As Label
     Public WithEvents Caption10 As Label
     Public WithEvents Caption11 As Label
@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class OptionsForm5
     Public WithEvents Action02 As Button
     Public WithEvents Action03 As Button
     Public WithEvents Section02 As GroupBox
-    Public WithEvents Option03 As RadioButton
+    Public WithEvents DropOutOption As RadioButton
     Public WithEvents Option04 As RadioButton
     Public WithEvents Option05 As RadioButton
     Public WithEvents Caption15 As Label
@@ -41,19 +41,19 @@ Partial Friend NotInheritable Class OptionsForm5
     Public WithEvents Caption18 As Label
     Public WithEvents Section03 As GroupBox
     Public WithEvents Option06 As RadioButton
-    Public WithEvents Option07 As RadioButton
+    Public WithEvents WordsOption As RadioButton
     Public WithEvents Option08 As RadioButton
-    Public WithEvents Caption19 As Label
+    Public WithEvents Caption46 As Label
     Public WithEvents Caption20 As Label
     Public WithEvents Caption21 As Label
-    Public WithEvents Caption22 As Label
+    Public WithEvents WordsCaption As Label
     Public WithEvents Section04 As GroupBox
-    Public WithEvents Option09 As RadioButton
-    Public WithEvents Option10 As RadioButton
+    Public WithEvents ThirdSizeOption As RadioButton
+    Public WithEvents SecondSizeOption As RadioButton
     Public WithEvents Option11 As RadioButton
     Public WithEvents Caption23 As Label
     Public WithEvents Caption24 As Label
-    Public WithEvents Caption25 As Label
+    Public WithEvents SecondSizeCaption As Label
     Public WithEvents Caption26 As Label
     Public WithEvents Section05 As GroupBox
     Public WithEvents Option12 As RadioButton
@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' One ToolTip component can hold the hint text for many controls, with the text set separately
     ''' for each control.
     ''' </summary>
-    Friend WithEvents Hints As ToolTip
+    Friend WithEvents HintProvider As ToolTip
     Friend WithEvents Section06 As GroupBox
     Public WithEvents Section07 As GroupBox
     Public WithEvents Option14 As RadioButton
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class OptionsForm5
     Friend WithEvents Amount As NumericUpDown
     Public WithEvents Caption36 As Label
     Public WithEvents Caption37 As Label
-    Public WithEvents Option16 As RadioButton
+    Public WithEvents FilterOption As RadioButton
     Public WithEvents Option17 As RadioButton
     Public WithEvents Caption38 As Label
     Public WithEvents Option18 As RadioButton

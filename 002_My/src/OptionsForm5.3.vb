@@ -9,7 +9,7 @@ Partial Friend Class OptionsForm5
     ''' Resets the shared settings this dialog changes, then closes. Closing also raises
     ''' FormClosing, which repeats part of the reset.
     ''' </summary>
-    Private Sub HandleExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Action03.Click
         'Reset of some variables affected by the command --> tabulated text
         AppUtilities.TimestampBuffer(10) = 2
         AppUtilities.RetryCount = 0 'not assigned
@@ -141,8 +141,8 @@ Partial Friend Class OptionsForm5
 
         Me.Caption21.Text = AppUtilities.Messages(226)
         Me.Caption26.Text = AppUtilities.Messages(226)
-        Me.Caption43.Text = AppUtilities.Messages(229)
-        Me.Caption44.Text = AppUtilities.Messages(229)
+        Me.WordsCaption.Text = AppUtilities.Messages(229)
+        Me.SecondSizeCaption.Text = AppUtilities.Messages(229)
 
         Me.Caption45.Text = AppUtilities.Messages(248)
 
@@ -190,7 +190,7 @@ Partial Friend Class OptionsForm5
                 Me.Option02.Checked = True
                 Me.Option13.Checked = True
                 Me.Option08.Checked = True
-                Me.Option19.Checked = True
+                Me.SecondSizeOption.Checked = True
 
             Case 2
                 Me.Caption12.Text = AppUtilities.Messages(661)
@@ -198,7 +198,7 @@ Partial Friend Class OptionsForm5
                 Me.Caption28.Text = UCase(AppUtilities.ActiveProfile)
                 Me.Option02.Checked = True
                 Me.Option13.Checked = True
-                Me.Option20.Checked = True
+                Me.WordsOption.Checked = True
                 Me.Option11.Checked = True
 
             Case 3
@@ -207,7 +207,7 @@ Partial Friend Class OptionsForm5
                 Me.Caption28.Text = UCase(AppUtilities.ActiveProfile)
                 Me.Option02.Checked = True
                 Me.Option13.Checked = True
-                Me.Option20.Checked = True
+                Me.WordsOption.Checked = True
                 Me.Option11.Checked = True
 
             ' Index 4 locks the choice to Option01 and Option12. The Option12 block further down
@@ -224,7 +224,7 @@ Partial Friend Class OptionsForm5
                 Me.Option13.Enabled = False
                 Me.Option12.Enabled = False
                 Me.Option12.Checked = True
-                Me.Option20.Checked = True
+                Me.WordsOption.Checked = True
                 Me.Option11.Checked = True
 
         End Select
@@ -316,7 +316,7 @@ Partial Friend Class OptionsForm5
         End If
 
         Cursor.Current = System.Windows.Forms.Cursors.Default
-        Me.Caption47.Text = AppUtilities.TimeSourceName
+        Me.FileNameBox.Text = AppUtilities.TimeSourceName
 
         ' Str puts a leading space before non-negative numbers.
         Me.Caption07.Text = Str(AppUtilities.TimestampBuffer(1)) + ""
@@ -348,7 +348,7 @@ Partial Friend Class OptionsForm5
         ' Unless buffer(2) is 2 or buffer(3) is 1, Option05 is forced and Caption18 gets the
         ' matching message.
         If AppUtilities.TimestampBuffer(2) <> 2 And AppUtilities.TimestampBuffer(3) <> 1 Then
-            Me.Option21.Checked = False
+            Me.DropOutOption.Checked = False
             Me.Option04.Checked = False
             Me.Option05.Checked = True
             Me.Caption18.Text = AppUtilities.Messages(1292)
@@ -358,9 +358,9 @@ Partial Friend Class OptionsForm5
         ' dependent options and sets buffer(5) to 2.
         If Me.Option12.Checked = True Then
             Me.Option13.Checked = False
-            Me.Option19.Enabled = False
+            Me.SecondSizeOption.Enabled = False
             Me.Option11.Checked = True
-            Me.Option20.Checked = True
+            Me.WordsOption.Checked = True
             AppUtilities.TimestampBuffer(5) = 2
         End If
 
@@ -375,7 +375,7 @@ Partial Friend Class OptionsForm5
                 AppUtilities.TimestampBuffer(11) = 2
                 Me.Option18.Enabled = False
                 Me.Option17.Enabled = False
-                Me.Option22.Checked = True
+                Me.FilterOption.Checked = True
             Case 2 To 500
                 Me.Option18.Enabled = True
                 Me.Option17.Enabled = True
@@ -383,20 +383,20 @@ Partial Friend Class OptionsForm5
         End Select
 
         ' Together with the checks below, Option18 stays usable only for 50 to 500 and Option17
-        ' only for 2 to 500. Option22 is always re-enabled.
+        ' only for 2 to 500. FilterOption is always re-enabled.
         If AppUtilities.TimestampBuffer(3) < 50 Then
             Me.Option18.Enabled = False
         End If
         If AppUtilities.TimestampBuffer(3) > 500 Then
             Me.Option17.Enabled = False
         End If
-        Me.Option22.Enabled = True
+        Me.FilterOption.Enabled = True
         If AppUtilities.TimestampBuffer(3) > 500 Then
             Me.Option17.Enabled = False
         End If
-        ' Above 15000, Option21 and Option11 are locked. Above 5000, Option05 is forced.
+        ' Above 15000, DropOutOption and Option11 are locked. Above 5000, Option05 is forced.
         If AppUtilities.TimestampBuffer(1) > 15000 Then
-            Me.Option21.Enabled = False
+            Me.DropOutOption.Enabled = False
             Me.Option11.Enabled = False
         End If
         If AppUtilities.TimestampBuffer(1) > 5000 Then
@@ -405,14 +405,14 @@ Partial Friend Class OptionsForm5
         'long time process >>> so warn the user
         If AppUtilities.TimestampBuffer(1) > 30000 Then
             Me.Caption40.Visible = True
-            Me.Option23.Checked = True
+            Me.ThirdSizeOption.Checked = True
             ' FromOle reads &HC0 as BGR, giving a red of 192.
             Me.Caption23.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
             Me.Caption23.Text = Me.Caption23.Text + ""
         End If
         If AppUtilities.TimestampBuffer(1) > 30000 Then
             Me.Option11.Enabled = False
-            Me.Option23.Enabled = False
+            Me.ThirdSizeOption.Enabled = False
         End If
 
         ' Shows Action04 and reruns the layout only when not logged in and in mode 1.
@@ -425,7 +425,7 @@ Partial Friend Class OptionsForm5
         ' Must come after the Action05 enabling above, so syncing always leaves Action05 and
         ' Action06 disabled.
         If AppUtilities.IsSyncing = True Then
-            Me.Option23.Checked = True
+            Me.ThirdSizeOption.Checked = True
             Me.Action06.Enabled = False
             Me.Action05.Enabled = False
         End If

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' report, stores the choices in TimestampBuffer and starts the analysis. Cancel at either
     ''' prompt returns before anything is written.
     ''' </summary>
-    Private Sub WriteReportFile(sender As Object, e As EventArgs)
+    Private Sub WriteReportFile(sender As Object, e As EventArgs) Handles Action02.Click
 
         ' The profile is upper-cased before the match, so only the stored profile's case is
         ' ignored. Zeroing RetryCount means a later DetermineMode keeps the current profile.
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class OptionsForm5
 
         ' Drops the last four characters as the extension: "corpus.txt" gives "corpus". Text
         ' shorter than four characters makes Left throw.
-        Dim baseName As String = Left(FileNameBox.Text, Len(FileNameBox.Text) - 4)
+        Dim baseName As String = Strings.Left(FileNameBox.Text, Len(FileNameBox.Text) - 4)
 
         ' Any LevelIndex other than 10 or 55 appends to NetworkTimeText, so the folder prefix
         ' grows each time this runs in that state. A value of 55 skips this once and is reset to
@@ -138,11 +138,11 @@ Partial Friend NotInheritable Class OptionsForm5
             End If
         End If
 
-        Dim reportPath As String = AppUtilities.NetworkTimeText + Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) + EnvironmentProbe.GetString(-354242370)
+        Dim reportPath As String = AppUtilities.NetworkTimeText + Strings.Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) + EnvironmentProbe.GetString(-354242370)
 
         If File.Exists(reportPath) Then File.Delete(reportPath)
 
-        FileOpen(2, AppUtilities.NetworkTimeText + Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) + EnvironmentProbe.GetString(-354242370), OpenMode.Output)
+        FileOpen(2, AppUtilities.NetworkTimeText + Strings.Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) + EnvironmentProbe.GetString(-354242370), OpenMode.Output)
 
         ' Each Print writes a heading without ending the line, and the PrintLine after it ends the
         ' line. If no option in a group is checked, that heading runs on into the next one.
@@ -271,7 +271,7 @@ Partial Friend NotInheritable Class OptionsForm5
         AppUtilities.IsAdvanced = True
 
         ' Same four-character extension strip as the report name.
-        AppUtilities.DomainName = Left(AppUtilities.TimeSourceName, Len(AppUtilities.TimeSourceName) - 4)
+        AppUtilities.DomainName = Strings.Left(AppUtilities.TimeSourceName, Len(AppUtilities.TimeSourceName) - 4)
 
         Dim result As String = DatabaseInstaller.ExportSummary(AppUtilities.DatabaseFilePath, AppUtilities.TimeSourceName, AppUtilities.NetworkTimeText)
 
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class OptionsForm5
         ' appended.
         If AppUtilities.IsBusy = True Then
 
-            Dim reportFile As String = AppUtilities.NetworkTimeText & Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) & EnvironmentProbe.GetString(-354242370)
+            Dim reportFile As String = AppUtilities.NetworkTimeText & Strings.Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) & EnvironmentProbe.GetString(-354242370)
 
             Dim fileContent As String = File.ReadAllText(reportFile)
             ' Replace changes every occurrence and rewrites the whole file.
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class OptionsForm5
 
         ElseIf AppUtilities.IsCancelled = True Then
 
-            Dim reportFile As String = AppUtilities.NetworkTimeText & Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) & EnvironmentProbe.GetString(-354242370)
+            Dim reportFile As String = AppUtilities.NetworkTimeText & Strings.Left(FileNameBox.Text, Len(FileNameBox.Text) - 4) & EnvironmentProbe.GetString(-354242370)
 
             ' AppendText creates the file if it is missing. Using closes it before the analysis
             ' reads anything.
@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class OptionsForm5
 
     End Sub
 
-    Private Sub OnBrowseClick(sender As Object, e As EventArgs)
+    Private Sub OnBrowseClick(sender As Object, e As EventArgs) Handles Action01.Click
 
         AppUtilities.ShowHelpTopic(EnvironmentProbe.GetString(-354241556), Me)
 
@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' <summary>
     ''' Mode 4 returns at once, so the option pairing below applies only to the other modes.
     ''' </summary>
-    Private Sub OnModeCheckedChanged(sender As Object, e As EventArgs)
+    Private Sub OnModeCheckedChanged(sender As Object, e As EventArgs) Handles Option01.CheckedChanged, Option02.CheckedChanged
 
         If AppUtilities.ActiveIndex = 4 Then Exit Sub
 
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class OptionsForm5
 
     End Sub
 
-    Private Sub OnSecondModeCheckedChanged(sender As Object, e As EventArgs)
+    Private Sub OnSecondModeCheckedChanged(sender As Object, e As EventArgs) Handles Option12.CheckedChanged, Option13.CheckedChanged
 
         If AppUtilities.ActiveIndex = 4 Then Exit Sub
 
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' A value in TimestampBuffer(1) above 30000 leaves only the third size available, which later
     ''' stores 3 in TimestampBuffer(7).
     ''' </summary>
-    Private Sub OnLoadDefaults(sender As Object, e As EventArgs)
+    Private Sub OnLoadDefaults(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If AppUtilities.TimestampBuffer(1) > 30000 Then
             ThirdSizeOption.Enabled = True

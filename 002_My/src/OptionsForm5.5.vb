@@ -9,7 +9,7 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class OptionsForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub CleanFileLines(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CleanFileLines(ByVal sender As Object, ByVal e As System.EventArgs) Handles Action06.Click
         Dim sTexSource As String = AppUtilities.NetworkTimeText & AppUtilities.TimeSourceName
         Dim sTexResult As String = String.Empty
         Dim fileReader As System.IO.StreamReader = New System.IO.StreamReader(sTexSource)
@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class OptionsForm5
 
     End Sub
 
-    Private Sub MergeLines(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MergeLines(ByVal sender As Object, ByVal e As System.EventArgs) Handles Action05.Click
         Dim sTexSource As String = AppUtilities.NetworkTimeText & AppUtilities.TimeSourceName
         Dim iRowsCount As Integer = File.ReadLines(sTexSource).Count
 
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class OptionsForm5
         ' which is not below 9, so the rewrite goes ahead.
         If totLength < (iRowsCount - 1) Then
             MsgBox(EnvironmentProbe.DecodeString(-354241088))
-            OpenFileButton.Enabled = False
+            Action05.Enabled = False
             Exit Sub
         End If
 
@@ -131,13 +131,13 @@ Partial Friend NotInheritable Class OptionsForm5
         ' '' '' '' ''-------------------------------------------------------------------------
         Caption18.Text = AppUtilities.Messages(1292)
         ' '' ''-------------------------------------------------------------------------
-        ReorganizeButton.Enabled = False
+        Action06.Enabled = False
         ' '' ''-------------------------------------------------------------------------
         Option04.Enabled = False
         ' '' ''-------------------------------------------------------------------------
         Option05.Checked = True
         ' '' ''-------------------------------------------------------------------------
-        OpenFileButton.Enabled = False
+        Action05.Enabled = False
 
     End Sub
 

@@ -13,10 +13,10 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption02 = New System.Windows.Forms.Label()
         Me.Caption03 = New System.Windows.Forms.Label()
         Me.Caption04 = New System.Windows.Forms.Label()
-        Me.Caption05 = New System.Windows.Forms.Label()
+        Me.Caption45 = New System.Windows.Forms.Label()
         Me.Caption06 = New System.Windows.Forms.Label()
         Me.Caption07 = New System.Windows.Forms.Label()
-        Me.Caption08 = New System.Windows.Forms.Label()
+        Me.FileNameBox = New System.Windows.Forms.Label()
         Me.Caption09 = New System.Windows.Forms.Label()
         Me.Caption10 = New System.Windows.Forms.Label()
         Me.Caption11 = New System.Windows.Forms.Label()
@@ -30,7 +30,7 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Action02 = New System.Windows.Forms.Button()
         Me.Action03 = New System.Windows.Forms.Button()
         Me.Section02 = New System.Windows.Forms.GroupBox()
-        Me.Option03 = New System.Windows.Forms.RadioButton()
+        Me.DropOutOption = New System.Windows.Forms.RadioButton()
         Me.Option04 = New System.Windows.Forms.RadioButton()
         Me.Option05 = New System.Windows.Forms.RadioButton()
         Me.Caption15 = New System.Windows.Forms.Label()
@@ -39,19 +39,19 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption18 = New System.Windows.Forms.Label()
         Me.Section03 = New System.Windows.Forms.GroupBox()
         Me.Option06 = New System.Windows.Forms.RadioButton()
-        Me.Option07 = New System.Windows.Forms.RadioButton()
+        Me.WordsOption = New System.Windows.Forms.RadioButton()
         Me.Option08 = New System.Windows.Forms.RadioButton()
-        Me.Caption19 = New System.Windows.Forms.Label()
+        Me.Caption46 = New System.Windows.Forms.Label()
         Me.Caption20 = New System.Windows.Forms.Label()
         Me.Caption21 = New System.Windows.Forms.Label()
-        Me.Caption22 = New System.Windows.Forms.Label()
+        Me.WordsCaption = New System.Windows.Forms.Label()
         Me.Section04 = New System.Windows.Forms.GroupBox()
-        Me.Option09 = New System.Windows.Forms.RadioButton()
-        Me.Option10 = New System.Windows.Forms.RadioButton()
+        Me.ThirdSizeOption = New System.Windows.Forms.RadioButton()
+        Me.SecondSizeOption = New System.Windows.Forms.RadioButton()
         Me.Option11 = New System.Windows.Forms.RadioButton()
         Me.Caption23 = New System.Windows.Forms.Label()
         Me.Caption24 = New System.Windows.Forms.Label()
-        Me.Caption25 = New System.Windows.Forms.Label()
+        Me.SecondSizeCaption = New System.Windows.Forms.Label()
         Me.Caption26 = New System.Windows.Forms.Label()
         Me.Section05 = New System.Windows.Forms.GroupBox()
         Me.Option12 = New System.Windows.Forms.RadioButton()
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption29 = New System.Windows.Forms.Label()
         Me.Caption30 = New System.Windows.Forms.Label()
         Me.Caption31 = New System.Windows.Forms.Label()
-        Me.Hints = New System.Windows.Forms.ToolTip(Me._components)
+        Me.HintProvider = New System.Windows.Forms.ToolTip(Me._components)
         Me.Section06 = New System.Windows.Forms.GroupBox()
         Me.Caption40 = New System.Windows.Forms.Label()
         Me.Action04 = New System.Windows.Forms.Button()
@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Amount = New System.Windows.Forms.NumericUpDown()
         Me.Caption36 = New System.Windows.Forms.Label()
         Me.Caption37 = New System.Windows.Forms.Label()
-        Me.Option16 = New System.Windows.Forms.RadioButton()
+        Me.FilterOption = New System.Windows.Forms.RadioButton()
         Me.Option17 = New System.Windows.Forms.RadioButton()
         Me.Caption38 = New System.Windows.Forms.Label()
         Me.Option18 = New System.Windows.Forms.RadioButton()
@@ -104,10 +104,10 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Section01.Controls.Add(Me.Caption02)
         Me.Section01.Controls.Add(Me.Caption03)
         Me.Section01.Controls.Add(Me.Caption04)
-        Me.Section01.Controls.Add(Me.Caption05)
+        Me.Section01.Controls.Add(Me.Caption45)
         Me.Section01.Controls.Add(Me.Caption06)
         Me.Section01.Controls.Add(Me.Caption07)
-        Me.Section01.Controls.Add(Me.Caption08)
+        Me.Section01.Controls.Add(Me.FileNameBox)
         Me.Section01.Controls.Add(Me.Caption09)
         Me.Section01.Controls.Add(Me.Caption10)
         Me.Section01.Controls.Add(Me.Caption11)
@@ -228,20 +228,20 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption04.Text = "Done by a computer:"
         Me.Caption04.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
-        'Caption05
+        'Caption45
         '
-        Me.Caption05.BackColor = System.Drawing.Color.Transparent
-        Me.Caption05.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Caption05.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Caption05.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Caption05.Location = New System.Drawing.Point(11, 69)
-        Me.Caption05.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Caption05.Name = "Label26"
-        Me.Caption05.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Caption05.Size = New System.Drawing.Size(146, 16)
-        Me.Caption05.TabIndex = 44
-        Me.Caption05.Text = "Daily/personal:"
-        Me.Caption05.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.Caption45.BackColor = System.Drawing.Color.Transparent
+        Me.Caption45.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Caption45.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Caption45.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Caption45.Location = New System.Drawing.Point(11, 69)
+        Me.Caption45.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Caption45.Name = "Label26"
+        Me.Caption45.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Caption45.Size = New System.Drawing.Size(146, 16)
+        Me.Caption45.TabIndex = 44
+        Me.Caption45.Text = "Daily/personal:"
+        Me.Caption45.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Caption06
         '
@@ -271,19 +271,19 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption07.TabIndex = 41
         Me.Caption07.Text = "PUBLISHED OR UNPUBLISHED"
         '
-        'Caption08
+        'FileNameBox
         '
-        Me.Caption08.BackColor = System.Drawing.Color.Transparent
-        Me.Caption08.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Caption08.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Caption08.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Caption08.Location = New System.Drawing.Point(166, 21)
-        Me.Caption08.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Caption08.Name = "Label29"
-        Me.Caption08.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Caption08.Size = New System.Drawing.Size(351, 16)
-        Me.Caption08.TabIndex = 40
-        Me.Caption08.Text = "TONE, FUNNY OR SERIOUS"
+        Me.FileNameBox.BackColor = System.Drawing.Color.Transparent
+        Me.FileNameBox.Cursor = System.Windows.Forms.Cursors.Default
+        Me.FileNameBox.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FileNameBox.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.FileNameBox.Location = New System.Drawing.Point(166, 21)
+        Me.FileNameBox.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.FileNameBox.Name = "Label29"
+        Me.FileNameBox.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.FileNameBox.Size = New System.Drawing.Size(351, 16)
+        Me.FileNameBox.TabIndex = 40
+        Me.FileNameBox.Text = "TONE, FUNNY OR SERIOUS"
         '
         'Caption09
         '
@@ -466,7 +466,7 @@ Partial Friend NotInheritable Class OptionsForm5
         'Section02
         '
         Me.Section02.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Section02.Controls.Add(Me.Option03)
+        Me.Section02.Controls.Add(Me.DropOutOption)
         Me.Section02.Controls.Add(Me.Option04)
         Me.Section02.Controls.Add(Me.Option05)
         Me.Section02.Controls.Add(Me.Caption15)
@@ -485,20 +485,20 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Section02.TabStop = False
         Me.Section02.Text = "SETTINGS"
         '
-        'Option03
+        'DropOutOption
         '
-        Me.Option03.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Option03.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Option03.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Option03.Location = New System.Drawing.Point(220, 38)
-        Me.Option03.Margin = New System.Windows.Forms.Padding(4)
-        Me.Option03.Name = "RadioButton_G3"
-        Me.Option03.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Option03.Size = New System.Drawing.Size(22, 16)
-        Me.Option03.TabIndex = 16
-        Me.Option03.TabStop = True
-        Me.Option03.Text = "b."
-        Me.Option03.UseVisualStyleBackColor = False
+        Me.DropOutOption.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.DropOutOption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.DropOutOption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.DropOutOption.Location = New System.Drawing.Point(220, 38)
+        Me.DropOutOption.Margin = New System.Windows.Forms.Padding(4)
+        Me.DropOutOption.Name = "RadioButton_G3"
+        Me.DropOutOption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.DropOutOption.Size = New System.Drawing.Size(22, 16)
+        Me.DropOutOption.TabIndex = 16
+        Me.DropOutOption.TabStop = True
+        Me.DropOutOption.Text = "b."
+        Me.DropOutOption.UseVisualStyleBackColor = False
         '
         'Option04
         '
@@ -594,12 +594,12 @@ Partial Friend NotInheritable Class OptionsForm5
         '
         Me.Section03.BackColor = System.Drawing.Color.LightSteelBlue
         Me.Section03.Controls.Add(Me.Option06)
-        Me.Section03.Controls.Add(Me.Option07)
+        Me.Section03.Controls.Add(Me.WordsOption)
         Me.Section03.Controls.Add(Me.Option08)
-        Me.Section03.Controls.Add(Me.Caption19)
+        Me.Section03.Controls.Add(Me.Caption46)
         Me.Section03.Controls.Add(Me.Caption20)
         Me.Section03.Controls.Add(Me.Caption21)
-        Me.Section03.Controls.Add(Me.Caption22)
+        Me.Section03.Controls.Add(Me.WordsCaption)
         Me.Section03.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Section03.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Section03.Location = New System.Drawing.Point(301, 310)
@@ -627,20 +627,20 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Option06.Text = "h."
         Me.Option06.UseVisualStyleBackColor = False
         '
-        'Option07
+        'WordsOption
         '
-        Me.Option07.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Option07.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Option07.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Option07.Location = New System.Drawing.Point(220, 42)
-        Me.Option07.Margin = New System.Windows.Forms.Padding(4)
-        Me.Option07.Name = "RadioButton_E2"
-        Me.Option07.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Option07.Size = New System.Drawing.Size(22, 21)
-        Me.Option07.TabIndex = 10
-        Me.Option07.TabStop = True
-        Me.Option07.Text = "h."
-        Me.Option07.UseVisualStyleBackColor = False
+        Me.WordsOption.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.WordsOption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.WordsOption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.WordsOption.Location = New System.Drawing.Point(220, 42)
+        Me.WordsOption.Margin = New System.Windows.Forms.Padding(4)
+        Me.WordsOption.Name = "RadioButton_E2"
+        Me.WordsOption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.WordsOption.Size = New System.Drawing.Size(22, 21)
+        Me.WordsOption.TabIndex = 10
+        Me.WordsOption.TabStop = True
+        Me.WordsOption.Text = "h."
+        Me.WordsOption.UseVisualStyleBackColor = False
         '
         'Option08
         '
@@ -658,19 +658,19 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Option08.Text = "b."
         Me.Option08.UseVisualStyleBackColor = False
         '
-        'Caption19
+        'Caption46
         '
-        Me.Caption19.BackColor = System.Drawing.Color.Transparent
-        Me.Caption19.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Caption19.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Caption19.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Caption19.Location = New System.Drawing.Point(34, 44)
-        Me.Caption19.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Caption19.Name = "Label55"
-        Me.Caption19.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Caption19.Size = New System.Drawing.Size(75, 18)
-        Me.Caption19.TabIndex = 70
-        Me.Caption19.Text = "HELP"
+        Me.Caption46.BackColor = System.Drawing.Color.Transparent
+        Me.Caption46.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Caption46.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Caption46.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Caption46.Location = New System.Drawing.Point(34, 44)
+        Me.Caption46.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Caption46.Name = "Label55"
+        Me.Caption46.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Caption46.Size = New System.Drawing.Size(75, 18)
+        Me.Caption46.TabIndex = 70
+        Me.Caption46.Text = "HELP"
         '
         'Caption20
         '
@@ -701,30 +701,30 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption21.Text = "FUNCTIONAL WORDS"
         Me.Caption21.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
-        'Caption22
+        'WordsCaption
         '
-        Me.Caption22.BackColor = System.Drawing.Color.Transparent
-        Me.Caption22.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Caption22.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Caption22.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Caption22.Location = New System.Drawing.Point(80, 22)
-        Me.Caption22.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Caption22.Name = "Label58"
-        Me.Caption22.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Caption22.Size = New System.Drawing.Size(131, 21)
-        Me.Caption22.TabIndex = 11
-        Me.Caption22.Text = "CONTENT WORDS"
-        Me.Caption22.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.WordsCaption.BackColor = System.Drawing.Color.Transparent
+        Me.WordsCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.WordsCaption.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.WordsCaption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.WordsCaption.Location = New System.Drawing.Point(80, 22)
+        Me.WordsCaption.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.WordsCaption.Name = "Label58"
+        Me.WordsCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.WordsCaption.Size = New System.Drawing.Size(131, 21)
+        Me.WordsCaption.TabIndex = 11
+        Me.WordsCaption.Text = "CONTENT WORDS"
+        Me.WordsCaption.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Section04
         '
         Me.Section04.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Section04.Controls.Add(Me.Option09)
-        Me.Section04.Controls.Add(Me.Option10)
+        Me.Section04.Controls.Add(Me.ThirdSizeOption)
+        Me.Section04.Controls.Add(Me.SecondSizeOption)
         Me.Section04.Controls.Add(Me.Option11)
         Me.Section04.Controls.Add(Me.Caption23)
         Me.Section04.Controls.Add(Me.Caption24)
-        Me.Section04.Controls.Add(Me.Caption25)
+        Me.Section04.Controls.Add(Me.SecondSizeCaption)
         Me.Section04.Controls.Add(Me.Caption26)
         Me.Section04.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Section04.ForeColor = System.Drawing.SystemColors.ControlText
@@ -738,36 +738,36 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Section04.TabStop = False
         Me.Section04.Text = "SOCIONET"
         '
-        'Option09
+        'ThirdSizeOption
         '
-        Me.Option09.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Option09.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Option09.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Option09.Location = New System.Drawing.Point(220, 39)
-        Me.Option09.Margin = New System.Windows.Forms.Padding(4)
-        Me.Option09.Name = "RadioButton_D6"
-        Me.Option09.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Option09.Size = New System.Drawing.Size(22, 18)
-        Me.Option09.TabIndex = 44
-        Me.Option09.TabStop = True
-        Me.Option09.Text = "b."
-        Me.Option09.UseVisualStyleBackColor = False
+        Me.ThirdSizeOption.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ThirdSizeOption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ThirdSizeOption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.ThirdSizeOption.Location = New System.Drawing.Point(220, 39)
+        Me.ThirdSizeOption.Margin = New System.Windows.Forms.Padding(4)
+        Me.ThirdSizeOption.Name = "RadioButton_D6"
+        Me.ThirdSizeOption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.ThirdSizeOption.Size = New System.Drawing.Size(22, 18)
+        Me.ThirdSizeOption.TabIndex = 44
+        Me.ThirdSizeOption.TabStop = True
+        Me.ThirdSizeOption.Text = "b."
+        Me.ThirdSizeOption.UseVisualStyleBackColor = False
         '
-        'Option10
+        'SecondSizeOption
         '
-        Me.Option10.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Option10.Checked = True
-        Me.Option10.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Option10.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Option10.Location = New System.Drawing.Point(220, 58)
-        Me.Option10.Margin = New System.Windows.Forms.Padding(4)
-        Me.Option10.Name = "RadioButton_D5"
-        Me.Option10.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Option10.Size = New System.Drawing.Size(22, 21)
-        Me.Option10.TabIndex = 2
-        Me.Option10.TabStop = True
-        Me.Option10.Text = "b."
-        Me.Option10.UseVisualStyleBackColor = False
+        Me.SecondSizeOption.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.SecondSizeOption.Checked = True
+        Me.SecondSizeOption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.SecondSizeOption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.SecondSizeOption.Location = New System.Drawing.Point(220, 58)
+        Me.SecondSizeOption.Margin = New System.Windows.Forms.Padding(4)
+        Me.SecondSizeOption.Name = "RadioButton_D5"
+        Me.SecondSizeOption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.SecondSizeOption.Size = New System.Drawing.Size(22, 21)
+        Me.SecondSizeOption.TabIndex = 2
+        Me.SecondSizeOption.TabStop = True
+        Me.SecondSizeOption.Text = "b."
+        Me.SecondSizeOption.UseVisualStyleBackColor = False
         '
         'Option11
         '
@@ -813,20 +813,20 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption24.TabIndex = 38
         Me.Caption24.Text = "QUALITY OF NETWORKS:"
         '
-        'Caption25
+        'SecondSizeCaption
         '
-        Me.Caption25.BackColor = System.Drawing.Color.Transparent
-        Me.Caption25.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Caption25.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Caption25.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Caption25.Location = New System.Drawing.Point(80, 60)
-        Me.Caption25.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.Caption25.Name = "Label43"
-        Me.Caption25.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Caption25.Size = New System.Drawing.Size(131, 21)
-        Me.Caption25.TabIndex = 4
-        Me.Caption25.Text = "CONTENT WORDS"
-        Me.Caption25.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.SecondSizeCaption.BackColor = System.Drawing.Color.Transparent
+        Me.SecondSizeCaption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.SecondSizeCaption.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SecondSizeCaption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.SecondSizeCaption.Location = New System.Drawing.Point(80, 60)
+        Me.SecondSizeCaption.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.SecondSizeCaption.Name = "Label43"
+        Me.SecondSizeCaption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.SecondSizeCaption.Size = New System.Drawing.Size(131, 21)
+        Me.SecondSizeCaption.TabIndex = 4
+        Me.SecondSizeCaption.Text = "CONTENT WORDS"
+        Me.SecondSizeCaption.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Caption26
         '
@@ -1033,7 +1033,7 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Section08.Controls.Add(Me.Amount)
         Me.Section08.Controls.Add(Me.Caption36)
         Me.Section08.Controls.Add(Me.Caption37)
-        Me.Section08.Controls.Add(Me.Option16)
+        Me.Section08.Controls.Add(Me.FilterOption)
         Me.Section08.Controls.Add(Me.Option17)
         Me.Section08.Controls.Add(Me.Caption38)
         Me.Section08.Controls.Add(Me.Option18)
@@ -1109,20 +1109,20 @@ Partial Friend NotInheritable Class OptionsForm5
         Me.Caption37.Text = "NO THIRD CONTEXT level [0]"
         Me.Caption37.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'Option16
+        'FilterOption
         '
-        Me.Option16.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.Option16.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Option16.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Option16.Location = New System.Drawing.Point(98, 79)
-        Me.Option16.Margin = New System.Windows.Forms.Padding(4)
-        Me.Option16.Name = "Label13"
-        Me.Option16.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Option16.Size = New System.Drawing.Size(21, 21)
-        Me.Option16.TabIndex = 56
-        Me.Option16.TabStop = True
-        Me.Option16.Text = "b."
-        Me.Option16.UseVisualStyleBackColor = False
+        Me.FilterOption.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.FilterOption.Cursor = System.Windows.Forms.Cursors.Default
+        Me.FilterOption.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.FilterOption.Location = New System.Drawing.Point(98, 79)
+        Me.FilterOption.Margin = New System.Windows.Forms.Padding(4)
+        Me.FilterOption.Name = "Label13"
+        Me.FilterOption.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.FilterOption.Size = New System.Drawing.Size(21, 21)
+        Me.FilterOption.TabIndex = 56
+        Me.FilterOption.TabStop = True
+        Me.FilterOption.Text = "b."
+        Me.FilterOption.UseVisualStyleBackColor = False
         '
         'Option17
         '

@@ -1,0 +1,3 @@
+Friend NotInheritable Class Explorer_Titolo
+
+End Class

@@ -1,0 +1,47 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FORM_IMMISSIONE
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.PG_READER = New System.Windows.Forms.ProgressBar()
+        Me.SuspendLayout()
+        '
+        'PG_READER
+        '
+        Me.PG_READER.Location = New System.Drawing.Point(12, 12)
+        Me.PG_READER.Name = "PG_READER"
+        Me.PG_READER.Size = New System.Drawing.Size(360, 23)
+        Me.PG_READER.TabIndex = 0
+        '
+        'FORM_IMMISSIONE
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(384, 60)
+        Me.Controls.Add(Me.PG_READER)
+        Me.Name = "FORM_IMMISSIONE"
+        Me.Text = "FORM_IMMISSIONE"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents PG_READER As System.Windows.Forms.ProgressBar
+End Class

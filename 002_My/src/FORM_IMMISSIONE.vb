@@ -1,0 +1,3 @@
+Friend NotInheritable Class FORM_IMMISSIONE
+
+End Class

@@ -1,0 +1,3 @@
+Friend NotInheritable Class OutputSettingsForm
+
+End Class

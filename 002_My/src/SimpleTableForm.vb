@@ -1,0 +1,3 @@
+Friend NotInheritable Class SimpleTableForm
+
+End Class

@@ -1,0 +1,3 @@
+Friend NotInheritable Class UploadForm
+
+End Class

@@ -1,0 +1,47 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ibm
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.__n8fa10b3abc0a95e84f90622d = New System.Windows.Forms.Panel()
+        Me.SuspendLayout()
+        '
+        '__n8fa10b3abc0a95e84f90622d
+        '
+        Me.__n8fa10b3abc0a95e84f90622d.Location = New System.Drawing.Point(12, 12)
+        Me.__n8fa10b3abc0a95e84f90622d.Name = "__n8fa10b3abc0a95e84f90622d"
+        Me.__n8fa10b3abc0a95e84f90622d.Size = New System.Drawing.Size(360, 100)
+        Me.__n8fa10b3abc0a95e84f90622d.TabIndex = 0
+        '
+        'ibm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(384, 124)
+        Me.Controls.Add(Me.__n8fa10b3abc0a95e84f90622d)
+        Me.Name = "ibm"
+        Me.Text = "ibm"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents __n8fa10b3abc0a95e84f90622d As System.Windows.Forms.Panel
+End Class

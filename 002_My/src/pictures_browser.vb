@@ -1,0 +1,3 @@
+Friend NotInheritable Class pictures_browser
+
+End Class
