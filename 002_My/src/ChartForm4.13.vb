@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class ChartForm4
                     ShowSettingsDialog(StatusLabel(), New EventArgs())
 
                 ElseIf e.Item.Index = 4 Then
-                    ShowChartOptions(ChartOptionsItem(), New EventArgs())
+                    OnChartMenuClick(ChartOptionsItem(), New EventArgs())
 
                 ElseIf e.Item.Index = 5 Then
                     SettingToggle().Text = AppUtilities.Messages(672)
@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class ChartForm4
                     RunSelectedAction(ActionItem(), New EventArgs())
 
                 ElseIf e.Item.Index = 3 Then
-                    ShowChartOptions(ChartOptionsItem(), New EventArgs())
+                    OnChartMenuClick(ChartOptionsItem(), New EventArgs())
 
                 ElseIf e.Item.Index = 4 Then
                     SettingToggle().Text = AppUtilities.Messages(672)

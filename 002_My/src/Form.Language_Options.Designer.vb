@@ -36,6 +36,14 @@ Partial Class SelectionDialog
     Friend WithEvents Text2 As System.Windows.Forms.TextBox
     Friend WithEvents F_AutoCode As System.Windows.Forms.GroupBox
     Friend WithEvents F_Lib As System.Windows.Forms.GroupBox
+    Friend WithEvents att As System.Windows.Forms.Label
+    Friend WithEvents att1 As System.Windows.Forms.Label
+    Friend WithEvents att2 As System.Windows.Forms.Label
+    Friend WithEvents wh As System.Windows.Forms.Label
+    Friend WithEvents key As System.Windows.Forms.Label
+    Friend WithEvents meth As System.Windows.Forms.Label
+    Friend WithEvents bun As System.Windows.Forms.Label
+    Friend WithEvents sear As System.Windows.Forms.Label
 
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
@@ -62,6 +70,14 @@ Partial Class SelectionDialog
         Me.Text2 = New System.Windows.Forms.TextBox()
         Me.F_AutoCode = New System.Windows.Forms.GroupBox()
         Me.F_Lib = New System.Windows.Forms.GroupBox()
+        Me.att = New System.Windows.Forms.Label()
+        Me.att1 = New System.Windows.Forms.Label()
+        Me.att2 = New System.Windows.Forms.Label()
+        Me.wh = New System.Windows.Forms.Label()
+        Me.key = New System.Windows.Forms.Label()
+        Me.meth = New System.Windows.Forms.Label()
+        Me.bun = New System.Windows.Forms.Label()
+        Me.sear = New System.Windows.Forms.Label()
         CType(Me.HelpIcon, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MarkerBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -269,6 +285,74 @@ Partial Class SelectionDialog
         Me.F_Lib.Text = "F_Lib"
         Me.F_Lib.Visible = False
         '
+        'att
+        '
+        Me.att.Location = New System.Drawing.Point(12, 354)
+        Me.att.Name = "att"
+        Me.att.Size = New System.Drawing.Size(393, 20)
+        Me.att.TabIndex = 18
+        Me.att.Visible = False
+        '
+        'att1
+        '
+        Me.att1.Location = New System.Drawing.Point(12, 378)
+        Me.att1.Name = "att1"
+        Me.att1.Size = New System.Drawing.Size(393, 20)
+        Me.att1.TabIndex = 19
+        Me.att1.Visible = False
+        '
+        'att2
+        '
+        Me.att2.Location = New System.Drawing.Point(12, 402)
+        Me.att2.Name = "att2"
+        Me.att2.Size = New System.Drawing.Size(393, 20)
+        Me.att2.TabIndex = 20
+        Me.att2.Visible = False
+        '
+        'wh
+        '
+        Me.wh.Location = New System.Drawing.Point(12, 426)
+        Me.wh.Name = "wh"
+        Me.wh.Size = New System.Drawing.Size(393, 20)
+        Me.wh.TabIndex = 21
+        Me.wh.Visible = False
+        '
+        'key
+        '
+        Me.key.Location = New System.Drawing.Point(12, 450)
+        Me.key.Name = "key"
+        Me.key.Size = New System.Drawing.Size(393, 20)
+        Me.key.TabIndex = 22
+        Me.key.Text = "key"
+        Me.key.Visible = False
+        '
+        'meth
+        '
+        Me.meth.Location = New System.Drawing.Point(12, 474)
+        Me.meth.Name = "meth"
+        Me.meth.Size = New System.Drawing.Size(393, 20)
+        Me.meth.TabIndex = 23
+        Me.meth.Text = "meth"
+        Me.meth.Visible = False
+        '
+        'bun
+        '
+        Me.bun.Location = New System.Drawing.Point(12, 498)
+        Me.bun.Name = "bun"
+        Me.bun.Size = New System.Drawing.Size(393, 20)
+        Me.bun.TabIndex = 24
+        Me.bun.Text = "bun"
+        Me.bun.Visible = False
+        '
+        'sear
+        '
+        Me.sear.Location = New System.Drawing.Point(12, 522)
+        Me.sear.Name = "sear"
+        Me.sear.Size = New System.Drawing.Size(393, 20)
+        Me.sear.TabIndex = 25
+        Me.sear.Text = "sear"
+        Me.sear.Visible = False
+        '
         'Form4
         '
         Me.AcceptButton = Me.DismissButton
@@ -296,6 +380,14 @@ Partial Class SelectionDialog
         Me.Controls.Add(Me.Text2)
         Me.Controls.Add(Me.F_AutoCode)
         Me.Controls.Add(Me.F_Lib)
+        Me.Controls.Add(Me.att)
+        Me.Controls.Add(Me.att1)
+        Me.Controls.Add(Me.att2)
+        Me.Controls.Add(Me.wh)
+        Me.Controls.Add(Me.key)
+        Me.Controls.Add(Me.meth)
+        Me.Controls.Add(Me.bun)
+        Me.Controls.Add(Me.sear)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Location = New System.Drawing.Point(3, 29)

@@ -5,7 +5,7 @@ Imports Nevron.UI.WinForm.Controls
 Partial Friend NotInheritable Class MainForm9
     Inherits Form
 
-    Private Sub OnGalleryItemSelectionChanged(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs)
+    Private Sub OnGalleryItemSelectionChanged(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.NGalleryItemSelectionChangedEventArgs) Handles ChartGallery.ItemSelectionChanged
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         Dim i, h, l, k As Integer
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class MainForm9
                 Else
                     If e.Item.Index = 0 Then ' > View as Text
                         YAxisCombo.Text = AppUtilities.Messages(1149)
-                        OnYAxisComboChanged(YAxisCombo, New System.EventArgs())
+                        OnChartTypeChanged(YAxisCombo, New System.EventArgs())
 
                     ElseIf e.Item.Index = 1 Then  ' > Words or Expressions
                         ' Items 1, 9, 10 and 11 are blocked from TopMargin 4 upward. Item 3 is
@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class MainForm9
 
                     ElseIf e.Item.Index = 6 Then  ' > View as Text - unco
                         YAxisCombo.Text = AppUtilities.Messages(672)
-                        OnYAxisComboChanged(YAxisCombo, New System.EventArgs())
+                        OnChartTypeChanged(YAxisCombo, New System.EventArgs())
 
                     ElseIf e.Item.Index = 7 Then   ' >   Barplot, Piechart
                         If AppUtilities.Labels(1) = String.Empty Then

@@ -366,7 +366,7 @@ Partial Friend NotInheritable Class MainForm9
             SurfaceChart.PeUserInterface.Menu.CustomMenuText(2) = menuText3
 
             Dim menuText4 As String
-            GetClusterMenuText(menuText4)
+            Statistics.BuildSummary(menuText4)
             SurfaceChart.PeUserInterface.Menu.CustomMenuText(3) = menuText4
         End If
 
@@ -406,7 +406,7 @@ Partial Friend NotInheritable Class MainForm9
             Next
 
             LastError = GetText(-354029760) & Microsoft.VisualBasic.UCase(DomainName) & GetText(-354044862)
-            If Me.Visible = True Then ShowClusterReport(clusterTable, reportName)
+            If Me.Visible = True Then Statistics.ShowSummaryTable(clusterTable, reportName)
             Labels(62) = ""
         End If
     End Sub

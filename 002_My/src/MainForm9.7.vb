@@ -214,9 +214,9 @@ Partial Friend NotInheritable Class MainForm9
             If e.MenuIndex = 0 Then If e.SubmenuIndex = 1 Then RunMainFlow() Else Exit Sub
             ' Only the Else branch exits; submenu 1 sets code 75, redraws and falls through, and
             ' the menu 2 checks below do not match it.
-            If e.MenuIndex = 1 Then If e.SubmenuIndex = 1 Then AppUtilities.LastErrorCode = 75 : RefreshChart() Else AppUtilities.LastErrorCode = False : RefreshChart() : Exit Sub
+            If e.MenuIndex = 1 Then If e.SubmenuIndex = 1 Then AppUtilities.LastErrorCode = 75 : ShowChart() Else AppUtilities.LastErrorCode = False : ShowChart() : Exit Sub
             If e.MenuIndex = 2 Then If e.SubmenuIndex = 1 Then AppUtilities.LastErrorCode = 1 Else AppUtilities.LastErrorCode = 2
-            If e.MenuIndex = 2 Then RefreshChart()
+            If e.MenuIndex = 2 Then ShowChart()
         Else
             If e.MenuIndex = 0 Then
                 If e.SubmenuIndex = 1 Then
@@ -258,11 +258,11 @@ Partial Friend NotInheritable Class MainForm9
 
         If e.MenuIndex = 0 Then
             If e.SubmenuIndex = 1 Then
-                AppUtilities.LastErrorCode = 0 : RefreshChart()
+                AppUtilities.LastErrorCode = 0 : ShowChart()
             Else
                 ' Here 75 goes with any submenu other than 1, the reverse of the submenu mapping
                 ' in OnCustomMenuClick.
-                AppUtilities.LastErrorCode = 75 : RefreshChart()
+                AppUtilities.LastErrorCode = 75 : ShowChart()
             End If
         End If
 

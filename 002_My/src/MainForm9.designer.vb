@@ -13,52 +13,52 @@ Partial Friend NotInheritable Class MainForm9
         Me.OptionsGroup = New System.Windows.Forms.GroupBox()
         Me.SeriesList = New System.Windows.Forms.ListView()
         Me.PaletteCombo = New System.Windows.Forms.ComboBox()
-        Me.NGalleryItem6 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem1 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me._components)
-        Me.NGalleryItem104 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem105 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem106 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem107 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem108 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem109 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem110 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem111 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem112 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem113 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem114 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem115 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem116 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem117 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem118 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem119 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem120 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem121 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem122 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem123 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem124 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem125 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem126 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem127 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem128 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem129 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem130 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem131 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem132 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem133 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem134 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem135 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem136 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem137 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem138 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem139 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem140 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem141 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem142 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem143 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem144 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem145 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem146 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem147 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem2 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem3 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem4 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem5 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem6 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem7 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem8 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem9 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem10 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem11 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem12 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem13 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem14 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem15 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem16 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem17 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem18 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem19 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem20 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem21 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem22 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem23 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem24 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem25 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem26 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem27 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem28 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem29 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem30 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem31 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem32 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem33 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem34 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem35 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem36 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem37 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem38 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem39 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem40 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem41 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem42 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem43 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem44 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem45 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.TitleTextBox = New System.Windows.Forms.TextBox()
         Me.HintProvider = New System.Windows.Forms.ToolTip(Me._components)
         Me.ResetButton = New System.Windows.Forms.Button()
@@ -71,10 +71,10 @@ Partial Friend NotInheritable Class MainForm9
         Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
         Me.GroupBox29 = New System.Windows.Forms.Panel()
-        Me.NGalleryPanel2 = New Nevron.UI.WinForm.Controls.NGalleryPanel()
-        Me.NGalleryItem40 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem41 = New Nevron.UI.WinForm.Controls.NGalleryItem()
-        Me.NGalleryItem42 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.ChartGallery = New Nevron.UI.WinForm.Controls.NGalleryPanel()
+        Me.GalleryItem46 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem47 = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.GalleryItem48 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.PegoChart = New Gigasoft.ProEssentials.Pego()
         Me.ThreeDChart = New Gigasoft.ProEssentials.Pe3do()
         Me.SurfaceChart = New Gigasoft.ProEssentials.Pesgo()
@@ -147,11 +147,59 @@ Partial Friend NotInheritable Class MainForm9
         Me.CharacteristicsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.G_cockpit_popup = New System.Windows.Forms.ToolStripTextBox()
         Me.Label47 = New System.Windows.Forms.Label()
+        Me.TextPanel = New System.Windows.Forms.ToolStrip()
+        Me.HeaderTextBox = New System.Windows.Forms.ToolStripTextBox()
+        Me.TextToggleButton = New System.Windows.Forms.ToolStripButton()
+        Me.DefaultViewItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewAllItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewSummaryItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewDetailItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewTotalsItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LevelInfoItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewBothItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Mi0_File_Save = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SummaryPageItem = New Nevron.UI.WinForm.Controls.NGalleryItem()
+        Me.TokenPanel = New System.Windows.Forms.Panel()
+        Me.StartButton = New Nevron.UI.WinForm.Controls.NButton()
+        Me.Arrange_ListView_Letter = New Nevron.UI.WinForm.Controls.NButton()
+        Me.RepeatButton = New Nevron.UI.WinForm.Controls.NButton()
+        Me.btn_importa_corpus = New System.Windows.Forms.Button()
+        Me.cmdContinue = New System.Windows.Forms.Button()
+        Me.AdvancedButton = New System.Windows.Forms.Button()
+        Me.ReportButton = New System.Windows.Forms.Button()
+        Me.RunButton = New System.Windows.Forms.Button()
+        Me.btnViewResults = New System.Windows.Forms.Button()
+        Me.CountWordsButton = New System.Windows.Forms.Button()
+        Me.IndicatorsButton = New System.Windows.Forms.Button()
+        Me.ConfirmButton = New System.Windows.Forms.Button()
+        Me.HelpImageButton = New System.Windows.Forms.Button()
+        Me.ProcessControl = New System.Windows.Forms.Button()
+        Me.ResultView = New System.Windows.Forms.Button()
+        Me.bnm_ok = New System.Windows.Forms.CheckBox()
+        Me.bknum_ok = New System.Windows.Forms.CheckBox()
+        Me.CheckBox9 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox10 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
+        Me.chb_Normalizzato = New System.Windows.Forms.CheckBox()
+        Me.ckbAnalyzeAll = New System.Windows.Forms.CheckBox()
+        Me.ckbActOnThis = New System.Windows.Forms.CheckBox()
+        Me.LevelOption = New System.Windows.Forms.RadioButton()
+        Me.FilterOption = New System.Windows.Forms.RadioButton()
+        Me.DefaultViewOption = New System.Windows.Forms.RadioButton()
+        Me.DefaultSortOption = New System.Windows.Forms.RadioButton()
+        Me.Rb_eliminaLLebbre_Si = New System.Windows.Forms.RadioButton()
+        Me.tbTKN = New System.Windows.Forms.TextBox()
+        Me.NameBox = New System.Windows.Forms.TextBox()
+        Me.cmb_corpus = New System.Windows.Forms.ComboBox()
+        Me.GridTitleLabel = New System.Windows.Forms.Label()
+        Me.lblNumberofVariables = New System.Windows.Forms.Label()
+        Me.RowCountLabel = New System.Windows.Forms.Label()
+        Me.lblUnit = New System.Windows.Forms.Label()
         Me.OptionsGroup.SuspendLayout()
         Me.SeriesMenu.SuspendLayout()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox29.SuspendLayout()
-        CType(Me.NGalleryPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ChartGallery, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.AxisGroup.SuspendLayout()
         CType(Me.DataGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ListMenu.SuspendLayout()
@@ -221,13 +269,13 @@ Partial Friend NotInheritable Class MainForm9
         Me.PaletteCombo.Sorted = True
         Me.PaletteCombo.TabIndex = 53
         '
-        'NGalleryItem6
+        'GalleryItem1
         '
-        Me.NGalleryItem6.Label.ImageIndex = 0
-        Me.NGalleryItem6.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem6.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem6.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem6.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        Me.GalleryItem1.Label.ImageIndex = 0
+        Me.GalleryItem1.Label.ImageList = Me.ImageList1
+        Me.GalleryItem1.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem1.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem1.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
         'ImageList1
         '
@@ -282,357 +330,357 @@ Partial Friend NotInheritable Class MainForm9
         Me.ImageList1.Images.SetKeyName(46, "")
         Me.ImageList1.Images.SetKeyName(47, "")
         '
-        'NGalleryItem104
-        '
-        Me.NGalleryItem104.Label.ImageIndex = 1
-        Me.NGalleryItem104.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem104.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem104.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem104.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem2
+        '
+        Me.GalleryItem2.Label.ImageIndex = 1
+        Me.GalleryItem2.Label.ImageList = Me.ImageList1
+        Me.GalleryItem2.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem2.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem2.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem105
-        '
-        Me.NGalleryItem105.Label.ImageIndex = 2
-        Me.NGalleryItem105.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem105.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem105.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem105.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem3
+        '
+        Me.GalleryItem3.Label.ImageIndex = 2
+        Me.GalleryItem3.Label.ImageList = Me.ImageList1
+        Me.GalleryItem3.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem3.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem3.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem106
-        '
-        Me.NGalleryItem106.Label.ImageIndex = 3
-        Me.NGalleryItem106.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem106.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem106.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem106.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem4
+        '
+        Me.GalleryItem4.Label.ImageIndex = 3
+        Me.GalleryItem4.Label.ImageList = Me.ImageList1
+        Me.GalleryItem4.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem4.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem4.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem107
-        '
-        Me.NGalleryItem107.Label.ImageIndex = 4
-        Me.NGalleryItem107.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem107.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem107.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem107.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem5
+        '
+        Me.GalleryItem5.Label.ImageIndex = 4
+        Me.GalleryItem5.Label.ImageList = Me.ImageList1
+        Me.GalleryItem5.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem5.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem5.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem108
-        '
-        Me.NGalleryItem108.Label.ImageIndex = 5
-        Me.NGalleryItem108.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem108.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem108.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem108.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem6
+        '
+        Me.GalleryItem6.Label.ImageIndex = 5
+        Me.GalleryItem6.Label.ImageList = Me.ImageList1
+        Me.GalleryItem6.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem6.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem6.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem109
-        '
-        Me.NGalleryItem109.Label.ImageIndex = 6
-        Me.NGalleryItem109.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem109.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem109.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem109.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem7
+        '
+        Me.GalleryItem7.Label.ImageIndex = 6
+        Me.GalleryItem7.Label.ImageList = Me.ImageList1
+        Me.GalleryItem7.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem7.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem7.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem110
-        '
-        Me.NGalleryItem110.Label.ImageIndex = 7
-        Me.NGalleryItem110.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem110.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem110.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem110.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem8
+        '
+        Me.GalleryItem8.Label.ImageIndex = 7
+        Me.GalleryItem8.Label.ImageList = Me.ImageList1
+        Me.GalleryItem8.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem8.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem8.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem111
-        '
-        Me.NGalleryItem111.Label.ImageIndex = 8
-        Me.NGalleryItem111.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem111.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem111.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem111.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem9
+        '
+        Me.GalleryItem9.Label.ImageIndex = 8
+        Me.GalleryItem9.Label.ImageList = Me.ImageList1
+        Me.GalleryItem9.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem9.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem9.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem112
-        '
-        Me.NGalleryItem112.Label.ImageIndex = 9
-        Me.NGalleryItem112.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem112.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem112.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem112.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem10
+        '
+        Me.GalleryItem10.Label.ImageIndex = 9
+        Me.GalleryItem10.Label.ImageList = Me.ImageList1
+        Me.GalleryItem10.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem10.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem10.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem113
-        '
-        Me.NGalleryItem113.Label.ImageIndex = 10
-        Me.NGalleryItem113.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem113.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem113.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem113.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem11
+        '
+        Me.GalleryItem11.Label.ImageIndex = 10
+        Me.GalleryItem11.Label.ImageList = Me.ImageList1
+        Me.GalleryItem11.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem11.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem11.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem114
-        '
-        Me.NGalleryItem114.Label.ImageIndex = 11
-        Me.NGalleryItem114.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem114.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem114.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem114.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem12
+        '
+        Me.GalleryItem12.Label.ImageIndex = 11
+        Me.GalleryItem12.Label.ImageList = Me.ImageList1
+        Me.GalleryItem12.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem12.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem12.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem115
-        '
-        Me.NGalleryItem115.Label.ImageIndex = 12
-        Me.NGalleryItem115.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem115.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem115.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem115.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem13
+        '
+        Me.GalleryItem13.Label.ImageIndex = 12
+        Me.GalleryItem13.Label.ImageList = Me.ImageList1
+        Me.GalleryItem13.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem13.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem13.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem116
-        '
-        Me.NGalleryItem116.Label.ImageIndex = 13
-        Me.NGalleryItem116.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem116.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem116.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem116.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem14
+        '
+        Me.GalleryItem14.Label.ImageIndex = 13
+        Me.GalleryItem14.Label.ImageList = Me.ImageList1
+        Me.GalleryItem14.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem14.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem14.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem117
-        '
-        Me.NGalleryItem117.Label.ImageIndex = 14
-        Me.NGalleryItem117.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem117.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem117.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem117.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem15
+        '
+        Me.GalleryItem15.Label.ImageIndex = 14
+        Me.GalleryItem15.Label.ImageList = Me.ImageList1
+        Me.GalleryItem15.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem15.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem15.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem118
-        '
-        Me.NGalleryItem118.Label.ImageIndex = 15
-        Me.NGalleryItem118.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem118.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem118.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem118.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem16
+        '
+        Me.GalleryItem16.Label.ImageIndex = 15
+        Me.GalleryItem16.Label.ImageList = Me.ImageList1
+        Me.GalleryItem16.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem16.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem16.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem119
-        '
-        Me.NGalleryItem119.Label.ImageIndex = 16
-        Me.NGalleryItem119.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem119.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem119.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem119.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem17
+        '
+        Me.GalleryItem17.Label.ImageIndex = 16
+        Me.GalleryItem17.Label.ImageList = Me.ImageList1
+        Me.GalleryItem17.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem17.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem17.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem120
-        '
-        Me.NGalleryItem120.Label.ImageIndex = 17
-        Me.NGalleryItem120.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem120.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem120.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem120.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem18
+        '
+        Me.GalleryItem18.Label.ImageIndex = 17
+        Me.GalleryItem18.Label.ImageList = Me.ImageList1
+        Me.GalleryItem18.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem18.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem18.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem121
-        '
-        Me.NGalleryItem121.Label.ImageIndex = 18
-        Me.NGalleryItem121.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem121.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem121.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem121.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem19
+        '
+        Me.GalleryItem19.Label.ImageIndex = 18
+        Me.GalleryItem19.Label.ImageList = Me.ImageList1
+        Me.GalleryItem19.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem19.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem19.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem122
-        '
-        Me.NGalleryItem122.Label.ImageIndex = 19
-        Me.NGalleryItem122.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem122.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem122.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem122.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem20
+        '
+        Me.GalleryItem20.Label.ImageIndex = 19
+        Me.GalleryItem20.Label.ImageList = Me.ImageList1
+        Me.GalleryItem20.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem20.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem20.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem123
-        '
-        Me.NGalleryItem123.Label.ImageIndex = 20
-        Me.NGalleryItem123.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem123.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem123.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem123.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem21
+        '
+        Me.GalleryItem21.Label.ImageIndex = 20
+        Me.GalleryItem21.Label.ImageList = Me.ImageList1
+        Me.GalleryItem21.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem21.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem21.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem124
-        '
-        Me.NGalleryItem124.Label.ImageIndex = 21
-        Me.NGalleryItem124.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem124.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem124.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem124.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem22
+        '
+        Me.GalleryItem22.Label.ImageIndex = 21
+        Me.GalleryItem22.Label.ImageList = Me.ImageList1
+        Me.GalleryItem22.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem22.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem22.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem125
-        '
-        Me.NGalleryItem125.Label.ImageIndex = 22
-        Me.NGalleryItem125.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem125.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem125.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem125.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem23
+        '
+        Me.GalleryItem23.Label.ImageIndex = 22
+        Me.GalleryItem23.Label.ImageList = Me.ImageList1
+        Me.GalleryItem23.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem23.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem23.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem126
-        '
-        Me.NGalleryItem126.Label.ImageIndex = 23
-        Me.NGalleryItem126.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem126.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem126.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem126.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem24
+        '
+        Me.GalleryItem24.Label.ImageIndex = 23
+        Me.GalleryItem24.Label.ImageList = Me.ImageList1
+        Me.GalleryItem24.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem24.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem24.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem127
-        '
-        Me.NGalleryItem127.Label.ImageIndex = 24
-        Me.NGalleryItem127.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem127.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem127.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem127.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem25
+        '
+        Me.GalleryItem25.Label.ImageIndex = 24
+        Me.GalleryItem25.Label.ImageList = Me.ImageList1
+        Me.GalleryItem25.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem25.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem25.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem128
-        '
-        Me.NGalleryItem128.Label.ImageIndex = 25
-        Me.NGalleryItem128.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem128.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem128.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem128.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem26
+        '
+        Me.GalleryItem26.Label.ImageIndex = 25
+        Me.GalleryItem26.Label.ImageList = Me.ImageList1
+        Me.GalleryItem26.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem26.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem26.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem129
-        '
-        Me.NGalleryItem129.Label.ImageIndex = 26
-        Me.NGalleryItem129.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem129.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem129.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem129.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem27
+        '
+        Me.GalleryItem27.Label.ImageIndex = 26
+        Me.GalleryItem27.Label.ImageList = Me.ImageList1
+        Me.GalleryItem27.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem27.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem27.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem130
-        '
-        Me.NGalleryItem130.Label.ImageIndex = 27
-        Me.NGalleryItem130.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem130.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem130.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem130.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem28
+        '
+        Me.GalleryItem28.Label.ImageIndex = 27
+        Me.GalleryItem28.Label.ImageList = Me.ImageList1
+        Me.GalleryItem28.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem28.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem28.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem131
-        '
-        Me.NGalleryItem131.Label.ImageIndex = 28
-        Me.NGalleryItem131.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem131.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem131.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem131.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem29
+        '
+        Me.GalleryItem29.Label.ImageIndex = 28
+        Me.GalleryItem29.Label.ImageList = Me.ImageList1
+        Me.GalleryItem29.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem29.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem29.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem132
-        '
-        Me.NGalleryItem132.Label.ImageIndex = 29
-        Me.NGalleryItem132.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem132.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem132.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem132.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem30
+        '
+        Me.GalleryItem30.Label.ImageIndex = 29
+        Me.GalleryItem30.Label.ImageList = Me.ImageList1
+        Me.GalleryItem30.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem30.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem30.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem133
-        '
-        Me.NGalleryItem133.Label.ImageIndex = 30
-        Me.NGalleryItem133.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem133.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem133.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem133.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem31
+        '
+        Me.GalleryItem31.Label.ImageIndex = 30
+        Me.GalleryItem31.Label.ImageList = Me.ImageList1
+        Me.GalleryItem31.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem31.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem31.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem134
-        '
-        Me.NGalleryItem134.Label.ImageIndex = 31
-        Me.NGalleryItem134.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem134.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem134.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem134.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem32
+        '
+        Me.GalleryItem32.Label.ImageIndex = 31
+        Me.GalleryItem32.Label.ImageList = Me.ImageList1
+        Me.GalleryItem32.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem32.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem32.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem135
-        '
-        Me.NGalleryItem135.Label.ImageIndex = 32
-        Me.NGalleryItem135.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem135.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem135.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem135.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem136
-        '
-        Me.NGalleryItem136.Label.ImageIndex = 33
-        Me.NGalleryItem136.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem136.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem136.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem136.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem137
-        '
-        Me.NGalleryItem137.Label.ImageIndex = 34
-        Me.NGalleryItem137.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem137.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem137.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem137.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem138
-        '
-        Me.NGalleryItem138.Label.ImageIndex = 35
-        Me.NGalleryItem138.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem138.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem138.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem138.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem139
-        '
-        Me.NGalleryItem139.Label.ImageIndex = 36
-        Me.NGalleryItem139.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem139.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem139.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem139.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem140
-        '
-        Me.NGalleryItem140.Label.ImageIndex = 37
-        Me.NGalleryItem140.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem140.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem140.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem140.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem141
-        '
-        Me.NGalleryItem141.Label.ImageIndex = 38
-        Me.NGalleryItem141.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem141.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem141.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem141.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem142
-        '
-        Me.NGalleryItem142.Label.ImageIndex = 39
-        Me.NGalleryItem142.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem142.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem142.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem142.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem143
-        '
-        Me.NGalleryItem143.Label.ImageIndex = 40
-        Me.NGalleryItem143.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem143.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem143.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem143.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem144
-        '
-        Me.NGalleryItem144.Label.ImageIndex = 41
-        Me.NGalleryItem144.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem144.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem144.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem144.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem145
-        '
-        Me.NGalleryItem145.Label.ImageIndex = 42
-        Me.NGalleryItem145.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem145.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem145.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem145.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem146
-        '
-        Me.NGalleryItem146.Label.ImageIndex = 43
-        Me.NGalleryItem146.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem146.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem146.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem146.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
-        '
-        'NGalleryItem147
-        '
-        Me.NGalleryItem147.Label.ImageIndex = 44
-        Me.NGalleryItem147.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem147.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem147.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem147.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        'GalleryItem33
+        '
+        Me.GalleryItem33.Label.ImageIndex = 32
+        Me.GalleryItem33.Label.ImageList = Me.ImageList1
+        Me.GalleryItem33.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem33.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem33.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem34
+        '
+        Me.GalleryItem34.Label.ImageIndex = 33
+        Me.GalleryItem34.Label.ImageList = Me.ImageList1
+        Me.GalleryItem34.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem34.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem34.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem35
+        '
+        Me.GalleryItem35.Label.ImageIndex = 34
+        Me.GalleryItem35.Label.ImageList = Me.ImageList1
+        Me.GalleryItem35.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem35.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem35.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem36
+        '
+        Me.GalleryItem36.Label.ImageIndex = 35
+        Me.GalleryItem36.Label.ImageList = Me.ImageList1
+        Me.GalleryItem36.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem36.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem36.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem37
+        '
+        Me.GalleryItem37.Label.ImageIndex = 36
+        Me.GalleryItem37.Label.ImageList = Me.ImageList1
+        Me.GalleryItem37.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem37.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem37.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem38
+        '
+        Me.GalleryItem38.Label.ImageIndex = 37
+        Me.GalleryItem38.Label.ImageList = Me.ImageList1
+        Me.GalleryItem38.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem38.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem38.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem39
+        '
+        Me.GalleryItem39.Label.ImageIndex = 38
+        Me.GalleryItem39.Label.ImageList = Me.ImageList1
+        Me.GalleryItem39.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem39.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem39.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem40
+        '
+        Me.GalleryItem40.Label.ImageIndex = 39
+        Me.GalleryItem40.Label.ImageList = Me.ImageList1
+        Me.GalleryItem40.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem40.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem40.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem41
+        '
+        Me.GalleryItem41.Label.ImageIndex = 40
+        Me.GalleryItem41.Label.ImageList = Me.ImageList1
+        Me.GalleryItem41.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem41.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem41.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem42
+        '
+        Me.GalleryItem42.Label.ImageIndex = 41
+        Me.GalleryItem42.Label.ImageList = Me.ImageList1
+        Me.GalleryItem42.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem42.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem42.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem43
+        '
+        Me.GalleryItem43.Label.ImageIndex = 42
+        Me.GalleryItem43.Label.ImageList = Me.ImageList1
+        Me.GalleryItem43.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem43.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem43.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem44
+        '
+        Me.GalleryItem44.Label.ImageIndex = 43
+        Me.GalleryItem44.Label.ImageList = Me.ImageList1
+        Me.GalleryItem44.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem44.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem44.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        '
+        'GalleryItem45
+        '
+        Me.GalleryItem45.Label.ImageIndex = 44
+        Me.GalleryItem45.Label.ImageList = Me.ImageList1
+        Me.GalleryItem45.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem45.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem45.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
         'TitleTextBox
         '
@@ -771,7 +819,7 @@ Partial Friend NotInheritable Class MainForm9
         '
         'GroupBox29
         '
-        Me.GroupBox29.Controls.Add(Me.NGalleryPanel2)
+        Me.GroupBox29.Controls.Add(Me.ChartGallery)
         Me.GroupBox29.Location = New System.Drawing.Point(1355, 76)
         Me.GroupBox29.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.GroupBox29.Name = "GroupBox29"
@@ -779,47 +827,47 @@ Partial Friend NotInheritable Class MainForm9
         Me.GroupBox29.TabIndex = 131
         Me.HintProvider.SetToolTip(Me.GroupBox29, "Maps database")
         '
-        'NGalleryPanel2
+        'ChartGallery
         '
-        Me.NGalleryPanel2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.NGalleryPanel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.NGalleryPanel2.ItemLayout = CType(0, Nevron.UI.WinForm.Controls.GalleryPanelLayout)
-        Me.NGalleryPanel2.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.NGalleryItem6, Me.NGalleryItem104, Me.NGalleryItem105, Me.NGalleryItem106, Me.NGalleryItem107, Me.NGalleryItem108, Me.NGalleryItem109, Me.NGalleryItem110, Me.NGalleryItem111, Me.NGalleryItem112, Me.NGalleryItem113, Me.NGalleryItem114, Me.NGalleryItem115, Me.NGalleryItem116, Me.NGalleryItem117, Me.NGalleryItem118, Me.NGalleryItem119, Me.NGalleryItem120, Me.NGalleryItem121, Me.NGalleryItem122, Me.NGalleryItem123, Me.NGalleryItem124, Me.NGalleryItem125, Me.NGalleryItem126, Me.NGalleryItem127, Me.NGalleryItem128, Me.NGalleryItem129, Me.NGalleryItem130, Me.NGalleryItem131, Me.NGalleryItem132, Me.NGalleryItem133, Me.NGalleryItem134, Me.NGalleryItem135, Me.NGalleryItem136, Me.NGalleryItem137, Me.NGalleryItem138, Me.NGalleryItem139, Me.NGalleryItem140, Me.NGalleryItem141, Me.NGalleryItem142, Me.NGalleryItem143, Me.NGalleryItem144, Me.NGalleryItem145, Me.NGalleryItem146, Me.NGalleryItem147, Me.NGalleryItem40, Me.NGalleryItem41, Me.NGalleryItem42})
-        Me.NGalleryPanel2.ItemSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryPanel2.Location = New System.Drawing.Point(0, 0)
-        Me.NGalleryPanel2.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.NGalleryPanel2.Name = "NGalleryPanel2"
-        Me.NGalleryPanel2.Palette.Scheme = CType(0, Nevron.UI.WinForm.Controls.ColorScheme)
-        Me.NGalleryPanel2.Size = New System.Drawing.Size(163, 711)
-        Me.NGalleryPanel2.TabIndex = 2
-        Me.NGalleryPanel2.Text = "NGalleryPanel2"
-        Me.NGalleryPanel2.TooltipInfo.InitialDelay = 10
-        Me.NGalleryPanel2.VScrollVisibility = CType(2, Nevron.UI.ScrollVisibility)
+        Me.ChartGallery.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.ChartGallery.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ChartGallery.ItemLayout = CType(0, Nevron.UI.WinForm.Controls.GalleryPanelLayout)
+        Me.ChartGallery.Items.AddRange(New Nevron.UI.WinForm.Controls.NGalleryItem() {Me.GalleryItem1, Me.GalleryItem2, Me.GalleryItem3, Me.GalleryItem4, Me.GalleryItem5, Me.GalleryItem6, Me.GalleryItem7, Me.GalleryItem8, Me.GalleryItem9, Me.GalleryItem10, Me.GalleryItem11, Me.GalleryItem12, Me.GalleryItem13, Me.GalleryItem14, Me.GalleryItem15, Me.GalleryItem16, Me.GalleryItem17, Me.GalleryItem18, Me.GalleryItem19, Me.GalleryItem20, Me.GalleryItem21, Me.GalleryItem22, Me.GalleryItem23, Me.GalleryItem24, Me.GalleryItem25, Me.GalleryItem26, Me.GalleryItem27, Me.GalleryItem28, Me.GalleryItem29, Me.GalleryItem30, Me.GalleryItem31, Me.GalleryItem32, Me.GalleryItem33, Me.GalleryItem34, Me.GalleryItem35, Me.GalleryItem36, Me.GalleryItem37, Me.GalleryItem38, Me.GalleryItem39, Me.GalleryItem40, Me.GalleryItem41, Me.GalleryItem42, Me.GalleryItem43, Me.GalleryItem44, Me.GalleryItem45, Me.GalleryItem46, Me.GalleryItem47, Me.GalleryItem48})
+        Me.ChartGallery.ItemSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.ChartGallery.Location = New System.Drawing.Point(0, 0)
+        Me.ChartGallery.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+        Me.ChartGallery.Name = "ChartGallery"
+        Me.ChartGallery.Palette.Scheme = CType(0, Nevron.UI.WinForm.Controls.ColorScheme)
+        Me.ChartGallery.Size = New System.Drawing.Size(163, 711)
+        Me.ChartGallery.TabIndex = 2
+        Me.ChartGallery.Text = "ChartGallery"
+        Me.ChartGallery.TooltipInfo.InitialDelay = 10
+        Me.ChartGallery.VScrollVisibility = CType(2, Nevron.UI.ScrollVisibility)
         '
-        'NGalleryItem40
+        'GalleryItem46
         '
-        Me.NGalleryItem40.Label.Image = CType(resources.GetObject("NGalleryItem40.Label.Image"), System.Drawing.Image)
-        Me.NGalleryItem40.Label.ImageIndex = 45
-        Me.NGalleryItem40.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem40.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem40.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem40.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        Me.GalleryItem46.Label.Image = CType(resources.GetObject("GalleryItem46.Label.Image"), System.Drawing.Image)
+        Me.GalleryItem46.Label.ImageIndex = 45
+        Me.GalleryItem46.Label.ImageList = Me.ImageList1
+        Me.GalleryItem46.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem46.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem46.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem41
+        'GalleryItem47
         '
-        Me.NGalleryItem41.Label.ImageIndex = 46
-        Me.NGalleryItem41.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem41.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem41.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem41.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        Me.GalleryItem47.Label.ImageIndex = 46
+        Me.GalleryItem47.Label.ImageList = Me.ImageList1
+        Me.GalleryItem47.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem47.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem47.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
-        'NGalleryItem42
+        'GalleryItem48
         '
-        Me.NGalleryItem42.Label.ImageIndex = 47
-        Me.NGalleryItem42.Label.ImageList = Me.ImageList1
-        Me.NGalleryItem42.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
-        Me.NGalleryItem42.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
-        CType(Me.NGalleryItem42.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
+        Me.GalleryItem48.Label.ImageIndex = 47
+        Me.GalleryItem48.Label.ImageList = Me.ImageList1
+        Me.GalleryItem48.Label.ImageSize = New Nevron.GraphicsCore.NSize(90, 90)
+        Me.GalleryItem48.Label.ImageSourceRect = New System.Drawing.Rectangle(0, 0, 0, 0)
+        CType(Me.GalleryItem48.Label, Nevron.UI.NImageAndTextItem).Padding = New Nevron.UI.NPadding(4)
         '
         'PegoChart
         '
@@ -1682,6 +1730,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.ToolStrip1.BackColor = System.Drawing.Color.White
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton12, Me.ToolStripButton2, Me.G_cockpit_popup})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DefaultViewItem, Me.ViewAllItem, Me.ViewSummaryItem, Me.ViewDetailItem, Me.ViewTotalsItem, Me.LevelInfoItem, Me.ViewBothItem, Me.Mi0_File_Save})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1712, 63)
@@ -1748,11 +1797,365 @@ Partial Friend NotInheritable Class MainForm9
         Me.Label47.Text = "NODE NAME"
         Me.Label47.Visible = False
         '
+        'TextPanel
+        '
+        Me.TextPanel.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HeaderTextBox, Me.TextToggleButton})
+        Me.TextPanel.Location = New System.Drawing.Point(0, 0)
+        Me.TextPanel.Name = "TextPanel"
+        Me.TextPanel.Size = New System.Drawing.Size(1712, 25)
+        Me.TextPanel.TabIndex = 200
+        Me.TextPanel.Text = ""
+        '
+        'HeaderTextBox
+        '
+        Me.HeaderTextBox.Name = "HeaderTextBox"
+        Me.HeaderTextBox.Size = New System.Drawing.Size(300, 23)
+        Me.HeaderTextBox.Text = ""
+        '
+        'TextToggleButton
+        '
+        Me.TextToggleButton.Name = "TextToggleButton"
+        Me.TextToggleButton.Size = New System.Drawing.Size(23, 22)
+        Me.TextToggleButton.Text = ""
+        '
+        'DefaultViewItem
+        '
+        Me.DefaultViewItem.Name = "DefaultViewItem"
+        Me.DefaultViewItem.Size = New System.Drawing.Size(120, 60)
+        Me.DefaultViewItem.Text = "DefaultViewItem"
+        '
+        'ViewAllItem
+        '
+        Me.ViewAllItem.Name = "ViewAllItem"
+        Me.ViewAllItem.Size = New System.Drawing.Size(120, 60)
+        Me.ViewAllItem.Text = "ViewAllItem"
+        '
+        'ViewSummaryItem
+        '
+        Me.ViewSummaryItem.Name = "ViewSummaryItem"
+        Me.ViewSummaryItem.Size = New System.Drawing.Size(120, 60)
+        Me.ViewSummaryItem.Text = "ViewSummaryItem"
+        '
+        'ViewDetailItem
+        '
+        Me.ViewDetailItem.Name = "ViewDetailItem"
+        Me.ViewDetailItem.Size = New System.Drawing.Size(120, 60)
+        Me.ViewDetailItem.Text = "ViewDetailItem"
+        '
+        'ViewTotalsItem
+        '
+        Me.ViewTotalsItem.Name = "ViewTotalsItem"
+        Me.ViewTotalsItem.Size = New System.Drawing.Size(120, 60)
+        Me.ViewTotalsItem.Text = "ViewTotalsItem"
+        '
+        'LevelInfoItem
+        '
+        Me.LevelInfoItem.Name = "LevelInfoItem"
+        Me.LevelInfoItem.Size = New System.Drawing.Size(120, 60)
+        Me.LevelInfoItem.Text = "LevelInfoItem"
+        '
+        'ViewBothItem
+        '
+        Me.ViewBothItem.Name = "ViewBothItem"
+        Me.ViewBothItem.Size = New System.Drawing.Size(120, 60)
+        Me.ViewBothItem.Text = "ViewBothItem"
+        '
+        'Mi0_File_Save
+        '
+        Me.Mi0_File_Save.Name = "Mi0_File_Save"
+        Me.Mi0_File_Save.Size = New System.Drawing.Size(120, 60)
+        Me.Mi0_File_Save.Text = "Mi0_File_Save"
+        '
+        'TokenPanel
+        '
+        Me.TokenPanel.Location = New System.Drawing.Point(10, 900)
+        Me.TokenPanel.Name = "TokenPanel"
+        Me.TokenPanel.Size = New System.Drawing.Size(200, 100)
+        Me.TokenPanel.TabIndex = 201
+        '
+        'StartButton
+        '
+        Me.StartButton.Location = New System.Drawing.Point(218, 900)
+        Me.StartButton.Name = "StartButton"
+        Me.StartButton.Size = New System.Drawing.Size(150, 26)
+        Me.StartButton.TabIndex = 202
+        Me.StartButton.Text = "StartButton"
+        '
+        'Arrange_ListView_Letter
+        '
+        Me.Arrange_ListView_Letter.Location = New System.Drawing.Point(376, 900)
+        Me.Arrange_ListView_Letter.Name = "Arrange_ListView_Letter"
+        Me.Arrange_ListView_Letter.Size = New System.Drawing.Size(150, 26)
+        Me.Arrange_ListView_Letter.TabIndex = 203
+        Me.Arrange_ListView_Letter.Text = "Arrange_ListView_Letter"
+        '
+        'RepeatButton
+        '
+        Me.RepeatButton.Location = New System.Drawing.Point(534, 900)
+        Me.RepeatButton.Name = "RepeatButton"
+        Me.RepeatButton.Size = New System.Drawing.Size(150, 26)
+        Me.RepeatButton.TabIndex = 204
+        Me.RepeatButton.Text = "RepeatButton"
+        '
+        'btn_importa_corpus
+        '
+        Me.btn_importa_corpus.Location = New System.Drawing.Point(692, 900)
+        Me.btn_importa_corpus.Name = "btn_importa_corpus"
+        Me.btn_importa_corpus.Size = New System.Drawing.Size(150, 26)
+        Me.btn_importa_corpus.TabIndex = 205
+        Me.btn_importa_corpus.Text = "btn_importa_corpus"
+        '
+        'cmdContinue
+        '
+        Me.cmdContinue.Location = New System.Drawing.Point(850, 900)
+        Me.cmdContinue.Name = "cmdContinue"
+        Me.cmdContinue.Size = New System.Drawing.Size(150, 26)
+        Me.cmdContinue.TabIndex = 206
+        Me.cmdContinue.Text = "cmdContinue"
+        '
+        'AdvancedButton
+        '
+        Me.AdvancedButton.Location = New System.Drawing.Point(1008, 900)
+        Me.AdvancedButton.Name = "AdvancedButton"
+        Me.AdvancedButton.Size = New System.Drawing.Size(150, 26)
+        Me.AdvancedButton.TabIndex = 207
+        Me.AdvancedButton.Text = "AdvancedButton"
+        '
+        'ReportButton
+        '
+        Me.ReportButton.Location = New System.Drawing.Point(1166, 900)
+        Me.ReportButton.Name = "ReportButton"
+        Me.ReportButton.Size = New System.Drawing.Size(150, 26)
+        Me.ReportButton.TabIndex = 208
+        Me.ReportButton.Text = "ReportButton"
+        '
+        'RunButton
+        '
+        Me.RunButton.Location = New System.Drawing.Point(1324, 900)
+        Me.RunButton.Name = "RunButton"
+        Me.RunButton.Size = New System.Drawing.Size(150, 26)
+        Me.RunButton.TabIndex = 209
+        Me.RunButton.Text = "RunButton"
+        '
+        'btnViewResults
+        '
+        Me.btnViewResults.Location = New System.Drawing.Point(1482, 900)
+        Me.btnViewResults.Name = "btnViewResults"
+        Me.btnViewResults.Size = New System.Drawing.Size(150, 26)
+        Me.btnViewResults.TabIndex = 210
+        Me.btnViewResults.Text = "btnViewResults"
+        '
+        'CountWordsButton
+        '
+        Me.CountWordsButton.Location = New System.Drawing.Point(10, 1006)
+        Me.CountWordsButton.Name = "CountWordsButton"
+        Me.CountWordsButton.Size = New System.Drawing.Size(150, 26)
+        Me.CountWordsButton.TabIndex = 211
+        Me.CountWordsButton.Text = "CountWordsButton"
+        '
+        'IndicatorsButton
+        '
+        Me.IndicatorsButton.Location = New System.Drawing.Point(168, 1006)
+        Me.IndicatorsButton.Name = "IndicatorsButton"
+        Me.IndicatorsButton.Size = New System.Drawing.Size(150, 26)
+        Me.IndicatorsButton.TabIndex = 212
+        Me.IndicatorsButton.Text = "IndicatorsButton"
+        '
+        'ConfirmButton
+        '
+        Me.ConfirmButton.Location = New System.Drawing.Point(326, 1006)
+        Me.ConfirmButton.Name = "ConfirmButton"
+        Me.ConfirmButton.Size = New System.Drawing.Size(150, 26)
+        Me.ConfirmButton.TabIndex = 213
+        Me.ConfirmButton.Text = "ConfirmButton"
+        '
+        'HelpImageButton
+        '
+        Me.HelpImageButton.Location = New System.Drawing.Point(484, 1006)
+        Me.HelpImageButton.Name = "HelpImageButton"
+        Me.HelpImageButton.Size = New System.Drawing.Size(150, 26)
+        Me.HelpImageButton.TabIndex = 214
+        Me.HelpImageButton.Text = "HelpImageButton"
+        '
+        'ProcessControl
+        '
+        Me.ProcessControl.Location = New System.Drawing.Point(642, 1006)
+        Me.ProcessControl.Name = "ProcessControl"
+        Me.ProcessControl.Size = New System.Drawing.Size(150, 26)
+        Me.ProcessControl.TabIndex = 215
+        Me.ProcessControl.Text = "ProcessControl"
+        '
+        'ResultView
+        '
+        Me.ResultView.Location = New System.Drawing.Point(800, 1006)
+        Me.ResultView.Name = "ResultView"
+        Me.ResultView.Size = New System.Drawing.Size(150, 26)
+        Me.ResultView.TabIndex = 216
+        Me.ResultView.Text = "ResultView"
+        '
+        'bnm_ok
+        '
+        Me.bnm_ok.Location = New System.Drawing.Point(958, 1006)
+        Me.bnm_ok.Name = "bnm_ok"
+        Me.bnm_ok.Size = New System.Drawing.Size(150, 22)
+        Me.bnm_ok.TabIndex = 217
+        Me.bnm_ok.Text = "bnm_ok"
+        '
+        'bknum_ok
+        '
+        Me.bknum_ok.Location = New System.Drawing.Point(1116, 1006)
+        Me.bknum_ok.Name = "bknum_ok"
+        Me.bknum_ok.Size = New System.Drawing.Size(150, 22)
+        Me.bknum_ok.TabIndex = 218
+        Me.bknum_ok.Text = "bknum_ok"
+        '
+        'CheckBox9
+        '
+        Me.CheckBox9.Location = New System.Drawing.Point(1274, 1006)
+        Me.CheckBox9.Name = "CheckBox9"
+        Me.CheckBox9.Size = New System.Drawing.Size(150, 22)
+        Me.CheckBox9.TabIndex = 219
+        Me.CheckBox9.Text = "CheckBox9"
+        '
+        'CheckBox10
+        '
+        Me.CheckBox10.Location = New System.Drawing.Point(1432, 1006)
+        Me.CheckBox10.Name = "CheckBox10"
+        Me.CheckBox10.Size = New System.Drawing.Size(150, 22)
+        Me.CheckBox10.TabIndex = 220
+        Me.CheckBox10.Text = "CheckBox10"
+        '
+        'CheckBox2
+        '
+        Me.CheckBox2.Location = New System.Drawing.Point(10, 1038)
+        Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Size = New System.Drawing.Size(150, 22)
+        Me.CheckBox2.TabIndex = 221
+        Me.CheckBox2.Text = "CheckBox2"
+        '
+        'chb_Normalizzato
+        '
+        Me.chb_Normalizzato.Location = New System.Drawing.Point(168, 1038)
+        Me.chb_Normalizzato.Name = "chb_Normalizzato"
+        Me.chb_Normalizzato.Size = New System.Drawing.Size(150, 22)
+        Me.chb_Normalizzato.TabIndex = 222
+        Me.chb_Normalizzato.Text = "chb_Normalizzato"
+        '
+        'ckbAnalyzeAll
+        '
+        Me.ckbAnalyzeAll.Location = New System.Drawing.Point(326, 1038)
+        Me.ckbAnalyzeAll.Name = "ckbAnalyzeAll"
+        Me.ckbAnalyzeAll.Size = New System.Drawing.Size(150, 22)
+        Me.ckbAnalyzeAll.TabIndex = 223
+        Me.ckbAnalyzeAll.Text = "ckbAnalyzeAll"
+        '
+        'ckbActOnThis
+        '
+        Me.ckbActOnThis.Location = New System.Drawing.Point(484, 1038)
+        Me.ckbActOnThis.Name = "ckbActOnThis"
+        Me.ckbActOnThis.Size = New System.Drawing.Size(150, 22)
+        Me.ckbActOnThis.TabIndex = 224
+        Me.ckbActOnThis.Text = "ckbActOnThis"
+        '
+        'LevelOption
+        '
+        Me.LevelOption.Location = New System.Drawing.Point(642, 1038)
+        Me.LevelOption.Name = "LevelOption"
+        Me.LevelOption.Size = New System.Drawing.Size(150, 22)
+        Me.LevelOption.TabIndex = 225
+        Me.LevelOption.Text = "LevelOption"
+        '
+        'FilterOption
+        '
+        Me.FilterOption.Location = New System.Drawing.Point(800, 1038)
+        Me.FilterOption.Name = "FilterOption"
+        Me.FilterOption.Size = New System.Drawing.Size(150, 22)
+        Me.FilterOption.TabIndex = 226
+        Me.FilterOption.Text = "FilterOption"
+        '
+        'DefaultViewOption
+        '
+        Me.DefaultViewOption.Location = New System.Drawing.Point(958, 1038)
+        Me.DefaultViewOption.Name = "DefaultViewOption"
+        Me.DefaultViewOption.Size = New System.Drawing.Size(150, 22)
+        Me.DefaultViewOption.TabIndex = 227
+        Me.DefaultViewOption.Text = "DefaultViewOption"
+        '
+        'DefaultSortOption
+        '
+        Me.DefaultSortOption.Location = New System.Drawing.Point(1116, 1038)
+        Me.DefaultSortOption.Name = "DefaultSortOption"
+        Me.DefaultSortOption.Size = New System.Drawing.Size(150, 22)
+        Me.DefaultSortOption.TabIndex = 228
+        Me.DefaultSortOption.Text = "DefaultSortOption"
+        '
+        'Rb_eliminaLLebbre_Si
+        '
+        Me.Rb_eliminaLLebbre_Si.Location = New System.Drawing.Point(1274, 1038)
+        Me.Rb_eliminaLLebbre_Si.Name = "Rb_eliminaLLebbre_Si"
+        Me.Rb_eliminaLLebbre_Si.Size = New System.Drawing.Size(150, 22)
+        Me.Rb_eliminaLLebbre_Si.TabIndex = 229
+        Me.Rb_eliminaLLebbre_Si.Text = "Rb_eliminaLLebbre_Si"
+        '
+        'tbTKN
+        '
+        Me.tbTKN.Location = New System.Drawing.Point(1432, 1038)
+        Me.tbTKN.Name = "tbTKN"
+        Me.tbTKN.Size = New System.Drawing.Size(150, 22)
+        Me.tbTKN.TabIndex = 230
+        '
+        'NameBox
+        '
+        Me.NameBox.Location = New System.Drawing.Point(10, 1066)
+        Me.NameBox.Name = "NameBox"
+        Me.NameBox.Size = New System.Drawing.Size(150, 22)
+        Me.NameBox.TabIndex = 231
+        '
+        'cmb_corpus
+        '
+        Me.cmb_corpus.Location = New System.Drawing.Point(168, 1066)
+        Me.cmb_corpus.Name = "cmb_corpus"
+        Me.cmb_corpus.Size = New System.Drawing.Size(150, 24)
+        Me.cmb_corpus.TabIndex = 232
+        '
+        'GridTitleLabel
+        '
+        Me.GridTitleLabel.Location = New System.Drawing.Point(326, 1066)
+        Me.GridTitleLabel.Name = "GridTitleLabel"
+        Me.GridTitleLabel.Size = New System.Drawing.Size(150, 20)
+        Me.GridTitleLabel.TabIndex = 233
+        Me.GridTitleLabel.Text = ""
+        '
+        'lblNumberofVariables
+        '
+        Me.lblNumberofVariables.Location = New System.Drawing.Point(484, 1066)
+        Me.lblNumberofVariables.Name = "lblNumberofVariables"
+        Me.lblNumberofVariables.Size = New System.Drawing.Size(150, 20)
+        Me.lblNumberofVariables.TabIndex = 234
+        Me.lblNumberofVariables.Text = ""
+        '
+        'RowCountLabel
+        '
+        Me.RowCountLabel.Location = New System.Drawing.Point(642, 1066)
+        Me.RowCountLabel.Name = "RowCountLabel"
+        Me.RowCountLabel.Size = New System.Drawing.Size(150, 20)
+        Me.RowCountLabel.TabIndex = 235
+        Me.RowCountLabel.Text = ""
+        '
+        'lblUnit
+        '
+        Me.lblUnit.Location = New System.Drawing.Point(800, 1066)
+        Me.lblUnit.Name = "lblUnit"
+        Me.lblUnit.Size = New System.Drawing.Size(150, 20)
+        Me.lblUnit.TabIndex = 236
+        Me.lblUnit.Text = ""
+        '
         'MainForm9
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(1712, 881)
         Me.Controls.Add(Me.GroupBox29)
         Me.Controls.Add(Me.Label47)
@@ -1765,6 +2168,43 @@ Partial Friend NotInheritable Class MainForm9
         Me.Controls.Add(Me.TitleTextBox)
         Me.Controls.Add(Me.ColorPanel)
         Me.Controls.Add(Me.FontPanel)
+        Me.Controls.Add(Me.TextPanel)
+        Me.Controls.Add(Me.TokenPanel)
+        Me.Controls.Add(Me.StartButton)
+        Me.Controls.Add(Me.Arrange_ListView_Letter)
+        Me.Controls.Add(Me.RepeatButton)
+        Me.Controls.Add(Me.btn_importa_corpus)
+        Me.Controls.Add(Me.cmdContinue)
+        Me.Controls.Add(Me.AdvancedButton)
+        Me.Controls.Add(Me.ReportButton)
+        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.btnViewResults)
+        Me.Controls.Add(Me.CountWordsButton)
+        Me.Controls.Add(Me.IndicatorsButton)
+        Me.Controls.Add(Me.ConfirmButton)
+        Me.Controls.Add(Me.HelpImageButton)
+        Me.Controls.Add(Me.ProcessControl)
+        Me.Controls.Add(Me.ResultView)
+        Me.Controls.Add(Me.bnm_ok)
+        Me.Controls.Add(Me.bknum_ok)
+        Me.Controls.Add(Me.CheckBox9)
+        Me.Controls.Add(Me.CheckBox10)
+        Me.Controls.Add(Me.CheckBox2)
+        Me.Controls.Add(Me.chb_Normalizzato)
+        Me.Controls.Add(Me.ckbAnalyzeAll)
+        Me.Controls.Add(Me.ckbActOnThis)
+        Me.Controls.Add(Me.LevelOption)
+        Me.Controls.Add(Me.FilterOption)
+        Me.Controls.Add(Me.DefaultViewOption)
+        Me.Controls.Add(Me.DefaultSortOption)
+        Me.Controls.Add(Me.Rb_eliminaLLebbre_Si)
+        Me.Controls.Add(Me.tbTKN)
+        Me.Controls.Add(Me.NameBox)
+        Me.Controls.Add(Me.cmb_corpus)
+        Me.Controls.Add(Me.GridTitleLabel)
+        Me.Controls.Add(Me.lblNumberofVariables)
+        Me.Controls.Add(Me.RowCountLabel)
+        Me.Controls.Add(Me.lblUnit)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = "MainForm9"
@@ -1774,7 +2214,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.SeriesMenu.ResumeLayout(False)
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox29.ResumeLayout(False)
-        CType(Me.NGalleryPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ChartGallery, System.ComponentModel.ISupportInitialize).EndInit()
         Me.AxisGroup.ResumeLayout(False)
         CType(Me.DataGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ListMenu.ResumeLayout(False)
@@ -1798,4 +2238,81 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox29 As System.Windows.Forms.Panel
+    Friend WithEvents Button3 As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button17a As System.Windows.Forms.Button
+    Friend WithEvents G_LABEL As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents Button25 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.ComboBox
+    Friend WithEvents G_sort_Y As System.Windows.Forms.GroupBox
+    Friend WithEvents L_sort_Y As System.Windows.Forms.RadioButton
+    Friend WithEvents G_sort_X As System.Windows.Forms.RadioButton
+    Friend WithEvents G_delete As System.Windows.Forms.Button
+    Friend WithEvents ModeGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents ModeOption2 As System.Windows.Forms.RadioButton
+    Friend WithEvents ModeOption1 As System.Windows.Forms.RadioButton
+    Friend WithEvents L_add_delete As System.Windows.Forms.GroupBox
+    Friend WithEvents L_add1 As System.Windows.Forms.RadioButton
+    Friend WithEvents L_add2 As System.Windows.Forms.RadioButton
+    Friend WithEvents L_sort As System.Windows.Forms.GroupBox
+    Friend WithEvents L_mode2 As System.Windows.Forms.RadioButton
+    Friend WithEvents L_mode1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton12 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SelectionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CharacteristicsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents G_cockpit_popup As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents TextPanel As System.Windows.Forms.ToolStrip
+    Friend WithEvents HeaderTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TextToggleButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DefaultViewItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewAllItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewSummaryItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewDetailItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewTotalsItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LevelInfoItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewBothItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Mi0_File_Save As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SummaryPageItem As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents TokenPanel As System.Windows.Forms.Panel
+    Friend WithEvents StartButton As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents Arrange_ListView_Letter As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents RepeatButton As Nevron.UI.WinForm.Controls.NButton
+    Friend WithEvents btn_importa_corpus As System.Windows.Forms.Button
+    Friend WithEvents cmdContinue As System.Windows.Forms.Button
+    Friend WithEvents AdvancedButton As System.Windows.Forms.Button
+    Friend WithEvents ReportButton As System.Windows.Forms.Button
+    Friend WithEvents RunButton As System.Windows.Forms.Button
+    Friend WithEvents btnViewResults As System.Windows.Forms.Button
+    Friend WithEvents CountWordsButton As System.Windows.Forms.Button
+    Friend WithEvents IndicatorsButton As System.Windows.Forms.Button
+    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
+    Friend WithEvents HelpImageButton As System.Windows.Forms.Button
+    Friend WithEvents ProcessControl As System.Windows.Forms.Button
+    Friend WithEvents ResultView As System.Windows.Forms.Button
+    Friend WithEvents bnm_ok As System.Windows.Forms.CheckBox
+    Friend WithEvents bknum_ok As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chb_Normalizzato As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbAnalyzeAll As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbActOnThis As System.Windows.Forms.CheckBox
+    Friend WithEvents LevelOption As System.Windows.Forms.RadioButton
+    Friend WithEvents FilterOption As System.Windows.Forms.RadioButton
+    Friend WithEvents DefaultViewOption As System.Windows.Forms.RadioButton
+    Friend WithEvents DefaultSortOption As System.Windows.Forms.RadioButton
+    Friend WithEvents Rb_eliminaLLebbre_Si As System.Windows.Forms.RadioButton
+    Friend WithEvents tbTKN As System.Windows.Forms.TextBox
+    Friend WithEvents NameBox As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_corpus As System.Windows.Forms.ComboBox
+    Friend WithEvents GridTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents lblNumberofVariables As System.Windows.Forms.Label
+    Friend WithEvents RowCountLabel As System.Windows.Forms.Label
+    Friend WithEvents lblUnit As System.Windows.Forms.Label
 End Class

@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class MainForm9
     Friend WithEvents _tenthButton As System.Windows.Forms.Button
     Friend WithEvents _seventhMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _eighthGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents _galleryItem48 As Nevron.UI.WinForm.Controls.NGalleryItem
+    Friend WithEvents GalleryItem48 As Nevron.UI.WinForm.Controls.NGalleryItem
 
     ' Contiene le variabili di classe comuni a diverse sub e event-handler di MainForm9
     '----------------------------------------------------------------------------

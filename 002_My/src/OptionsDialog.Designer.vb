@@ -35,6 +35,14 @@ Partial Class OptionsDialog
         Me.ThresholdLabel = New System.Windows.Forms.Label
         Me.ExtendedOption = New System.Windows.Forms.RadioButton
         Me.PresetOption = New System.Windows.Forms.RadioButton
+        Me.HeaderLabel = New System.Windows.Forms.Label
+        Me.OptionButton1 = New System.Windows.Forms.RadioButton
+        Me.OptionButton2 = New System.Windows.Forms.RadioButton
+        Me.OptionButton3 = New System.Windows.Forms.RadioButton
+        Me.OptionButton4 = New System.Windows.Forms.RadioButton
+        Me.OptionButton5 = New System.Windows.Forms.RadioButton
+        Me.ExtraOption = New System.Windows.Forms.RadioButton
+        Me.ProgressLabel = New System.Windows.Forms.Label
         Me.OptionsGroup.SuspendLayout()
         CType(Me.CustomValueBox, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PresetValueBox, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -192,10 +200,77 @@ Partial Class OptionsDialog
         Me.PresetOption.Text = "MANUALE"
         Me.PresetOption.UseVisualStyleBackColor = True
         '
+        'HeaderLabel
+        '
+        Me.HeaderLabel.Location = New System.Drawing.Point(18, 300)
+        Me.HeaderLabel.Name = "HeaderLabel"
+        Me.HeaderLabel.Size = New System.Drawing.Size(534, 20)
+        Me.HeaderLabel.TabIndex = 10
+        Me.HeaderLabel.Visible = False
+        '
+        'OptionButton1
+        '
+        Me.OptionButton1.Location = New System.Drawing.Point(18, 326)
+        Me.OptionButton1.Name = "OptionButton1"
+        Me.OptionButton1.Size = New System.Drawing.Size(534, 22)
+        Me.OptionButton1.TabIndex = 11
+        Me.OptionButton1.Visible = False
+        '
+        'OptionButton2
+        '
+        Me.OptionButton2.Location = New System.Drawing.Point(18, 352)
+        Me.OptionButton2.Name = "OptionButton2"
+        Me.OptionButton2.Size = New System.Drawing.Size(534, 22)
+        Me.OptionButton2.TabIndex = 12
+        Me.OptionButton2.Visible = False
+        '
+        'OptionButton3
+        '
+        Me.OptionButton3.Location = New System.Drawing.Point(18, 378)
+        Me.OptionButton3.Name = "OptionButton3"
+        Me.OptionButton3.Size = New System.Drawing.Size(534, 22)
+        Me.OptionButton3.TabIndex = 13
+        Me.OptionButton3.Visible = False
+        '
+        'OptionButton4
+        '
+        Me.OptionButton4.Location = New System.Drawing.Point(18, 404)
+        Me.OptionButton4.Name = "OptionButton4"
+        Me.OptionButton4.Size = New System.Drawing.Size(534, 22)
+        Me.OptionButton4.TabIndex = 14
+        Me.OptionButton4.Visible = False
+        '
+        'OptionButton5
+        '
+        Me.OptionButton5.Location = New System.Drawing.Point(18, 430)
+        Me.OptionButton5.Name = "OptionButton5"
+        Me.OptionButton5.Size = New System.Drawing.Size(534, 22)
+        Me.OptionButton5.TabIndex = 15
+        Me.OptionButton5.Visible = False
+        '
+        'ExtraOption
+        '
+        Me.ExtraOption.Location = New System.Drawing.Point(18, 456)
+        Me.ExtraOption.Name = "ExtraOption"
+        Me.ExtraOption.Size = New System.Drawing.Size(534, 22)
+        Me.ExtraOption.TabIndex = 16
+        Me.ExtraOption.Text = "ExtraOption"
+        Me.ExtraOption.Visible = False
+        '
+        'ProgressLabel
+        '
+        Me.ProgressLabel.Location = New System.Drawing.Point(18, 482)
+        Me.ProgressLabel.Name = "ProgressLabel"
+        Me.ProgressLabel.Size = New System.Drawing.Size(534, 20)
+        Me.ProgressLabel.TabIndex = 17
+        Me.ProgressLabel.Text = "ProgressLabel"
+        Me.ProgressLabel.Visible = False
+        '
         'OptionsDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(120.0!, 120.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoSize = True
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(573, 328)
         Me.ControlBox = False
@@ -203,6 +278,14 @@ Partial Class OptionsDialog
         Me.Controls.Add(Me.OkButton)
         Me.Controls.Add(Me.CancelButton)
         Me.Controls.Add(Me.SummaryLabel)
+        Me.Controls.Add(Me.HeaderLabel)
+        Me.Controls.Add(Me.OptionButton1)
+        Me.Controls.Add(Me.OptionButton2)
+        Me.Controls.Add(Me.OptionButton3)
+        Me.Controls.Add(Me.OptionButton4)
+        Me.Controls.Add(Me.OptionButton5)
+        Me.Controls.Add(Me.ExtraOption)
+        Me.Controls.Add(Me.ProgressLabel)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Location = New System.Drawing.Point(3, 29)
@@ -233,4 +316,12 @@ Partial Class OptionsDialog
     Public WithEvents ThresholdLabel As System.Windows.Forms.Label
     Friend WithEvents ExtendedOption As System.Windows.Forms.RadioButton
     Friend WithEvents PresetOption As System.Windows.Forms.RadioButton
+    Friend WithEvents HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents OptionButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents ExtraOption As System.Windows.Forms.RadioButton
+    Friend WithEvents ProgressLabel As System.Windows.Forms.Label
 End Class
