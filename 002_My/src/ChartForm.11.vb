@@ -281,7 +281,7 @@ Partial Public NotInheritable Class ChartForm
     ''' fixed text. Submenu 1 enables the option and any other submenu disables it. Both then redraw
     ''' through BuildChart2.
     ''' </summary>
-    Private Sub OnCustomMenuClicked(sender As Object, e As CustomMenuEventArgs)
+    Private Sub OnCustomMenuClicked(sender As Object, e As CustomMenuEventArgs) Handles CustomMenuChart.PeCustomMenu
         If e.MenuIndex = 0 And Strings.Left(CustomMenuChart.PeString.MainTitle, 2) <> EnvironmentProbe.GetText(-354086563) Then
             If e.SubmenuIndex = 1 Then
                 AppUtilities.IsEnabled = True

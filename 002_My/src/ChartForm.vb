@@ -49,6 +49,7 @@ Partial Public NotInheritable Class ChartForm
         Me.TitledChart = New Gigasoft.ProEssentials.Pego
         Me.HelpToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.StatusLabel = New System.Windows.Forms.Label
+        Me.CaptionLabel = New System.Windows.Forms.Label
         Me.MainToolStrip = New System.Windows.Forms.ToolStrip
         Me.FourthButton = New System.Windows.Forms.ToolStripButton
         Me.FirstButton = New System.Windows.Forms.ToolStripButton
@@ -100,6 +101,14 @@ Partial Public NotInheritable Class ChartForm
         Me.StatusLabel.TabIndex = 19
         Me.StatusLabel.Text = "3D MAPS VIEW"
         Me.StatusLabel.Visible = False
+        '
+        'CaptionLabel
+        '
+        Me.CaptionLabel.BackColor = System.Drawing.Color.Transparent
+        Me.CaptionLabel.Location = New System.Drawing.Point(420, 8)
+        Me.CaptionLabel.Name = "CaptionLabel"
+        Me.CaptionLabel.Size = New System.Drawing.Size(300, 19)
+        Me.CaptionLabel.TabIndex = 21
         '
         'MainToolStrip
         '
@@ -161,6 +170,7 @@ Partial Public NotInheritable Class ChartForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(120.0!, 120.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.ClientSize = New System.Drawing.Size(742, 661)
+        Me.Controls.Add(Me.CaptionLabel)
         Me.Controls.Add(Me.StatusLabel)
         Me.Controls.Add(Me.MainToolStrip)
         Me.Controls.Add(Me.PepcoChart)
@@ -190,6 +200,7 @@ Partial Public NotInheritable Class ChartForm
     Friend WithEvents TitledChart As Pego
     Public WithEvents HelpToolTip As System.Windows.Forms.ToolTip
     Public WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
     Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents FourthButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents FirstButton As System.Windows.Forms.ToolStripButton

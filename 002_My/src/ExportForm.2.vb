@@ -213,11 +213,11 @@ Partial Public NotInheritable Class ExportForm
         ' The tab height fills what the menu and button strips leave, less a 30 pixel margin. A
         ' 700 high form with a 24 menu and 40 buttons gives 606.
         MainTabs.Height = Me.Height - StripMENU.Height - StripBUTTONs.Height - 30
-        CategoryCombo.TextBox.Multiline = True
-        CategoryCombo.TextBox.Location = New System.Drawing.Point(CategoryCombo.TextBox.Location.X, 0)
+        ToolStripTextBox1.TextBox.Multiline = True
+        ToolStripTextBox1.TextBox.Location = New System.Drawing.Point(ToolStripTextBox1.TextBox.Location.X, 0)
         Dim captionText As String = String.Empty
         Call BuildCaption(EnvironmentProbe.GetText(-354052731), captionText)
-        CategoryCombo.TextBox.Text = UCase(captionText)
+        ToolStripTextBox1.TextBox.Text = UCase(captionText)
     End Sub
     ''' <summary>
     ''' Only two modes do any work here; for every other mode the call does nothing.

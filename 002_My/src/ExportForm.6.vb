@@ -89,7 +89,7 @@ Partial Public NotInheritable Class ExportForm
         AppUtilities.ExportGridToExcel(Me.dgw, _reportTitle)
     End Sub
 
-    Private Sub GridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub GridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgw.CellClick
         ' Clicks on the column header arrive with RowIndex -1 and are ignored.
         If e.RowIndex < 0 Then Exit Sub
         Select Case AppUtilities.Labels(12)
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class ExportForm
         End Select
     End Sub
 
-    Private Sub TabChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         Dim lRes As Long
         Select Case AppUtilities.Labels(12)
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class ExportForm
 
     End Sub
 
-    Private Sub DetailCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DetailCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles TlDataGridView1.CellClick
 
         ' At level 2 this grid ignores clicks entirely, before StateNames(3) is set.
         If AppUtilities.LevelIndex = 2 Then Exit Sub
@@ -387,7 +387,7 @@ Partial Public NotInheritable Class ExportForm
     End Sub
 
 
-    Private Sub SummaryCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub SummaryCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles TlDataGridView2.CellClick
 
         If AppUtilities.LevelIndex = 2 Then Exit Sub
         If e.RowIndex < 0 Then Exit Sub

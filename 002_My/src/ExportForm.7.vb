@@ -137,7 +137,7 @@ Partial Public NotInheritable Class ExportForm
         ValueTextBox.ForeColor = Color.Blue
         TitleLabel.ForeColor = Color.Blue
     End Sub
-    Private Sub OnSearchTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSearchTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValueTextBox.TextChanged
         Select Case AppUtilities.Labels(12)
             Case EnvironmentProbe.dgh(-354041685)
                 AppUtilities.StateCounts(16) = Val(ValueTextBox.Text)
@@ -162,12 +162,12 @@ Partial Public NotInheritable Class ExportForm
                 End If
         End Select
 
-        ValueTextBox.TextBox.Multiline = True
-        ValueTextBox.TextBox.Location = New Point(ValueTextBox.TextBox.Location.X, 0)
+        ToolStripTextBox1.TextBox.Multiline = True
+        ToolStripTextBox1.TextBox.Location = New Point(ToolStripTextBox1.TextBox.Location.X, 0)
         Dim sx As String = EnvironmentProbe.dgh(-354052731)
         Dim sx1 As String = ""
         BuildCaption(sx, sx1)
-        ValueTextBox.TextBox.Text = UCase(sx1)
+        ToolStripTextBox1.TextBox.Text = UCase(sx1)
     End Sub
     ''' <summary>
     ''' When TimestampBuffer(13) is 3, the grids are hidden and only a message is shown.
@@ -410,7 +410,7 @@ Partial Public NotInheritable Class ExportForm
 
     End Sub
 
-    Private Sub OnGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnGridCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ResultsGrid.CellClick
         ' Header clicks give a row index of -1 and are ignored.
         If e.RowIndex < 0 = True Then Exit Sub
         Select Case AppUtilities.Labels(12)

@@ -1,7 +1,7 @@
 Partial Friend Class MainForm12
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnTabSelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTabSelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MainTabControl.SelectedIndexChanged
         Dim renderer As Nevron.UI.WinForm.Controls.NTabControlRenderer
         If AppUtilities.IsTrialMode Then
             If GetBusyIndicator().Visible Then
@@ -334,7 +334,7 @@ Partial Friend Class MainForm12
         End If
     End Sub
 
-    Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs)
+    Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles _contextMenuStrip.ItemClicked
         Dim grid As DataGridView = Nothing
         Dim reportName As String = Nothing
         GetExportMenu().Hide()
@@ -379,7 +379,7 @@ Partial Friend Class MainForm12
         End Select
     End Sub
 
-    Private Sub OnMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles _contextMenuStrip.Opening
         If GetTabControl().SelectedIndex = 0 Then
             GetExportMenu().Items(3).Visible = True
         Else

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class MainForm12
 #Region "  Temporary variables "
 #Region "  Check ListView "
 
-    Private Sub OnItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs)
+    Private Sub OnItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles ListView1.ItemCheck
         If AppUtilities.IsTrialMode = False Then Exit Sub
         Dim checkedItem As ListViewItem = GetListView1().Items(e.Index)
 

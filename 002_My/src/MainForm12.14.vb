@@ -497,7 +497,7 @@ usciTasto:
         HandleResize(Me, New EventArgs)
     End Sub
 
-    Private Sub OnPanelToggleClick(sender As Object, e As EventArgs)
+    Private Sub OnPanelToggleClick(sender As Object, e As EventArgs) Handles espandi.Click
         ' Any height below 30 counts as collapsed.
         If SearchPanel.Height < 30 Then
             ExpandPanel(Me, New EventArgs)

@@ -10,18 +10,14 @@ Partial Friend NotInheritable Class MainForm12
 #Disable Warning BC42105 ' Il valore restituito da una funzione non è utilizzabile perché la funzione non restituisce un valore
 #Disable Warning BC42105 ' Il valore restituito da una funzione non è utilizzabile perché la funzione non restituisce un valore
     ''' <summary>
-    ''' Holds the MsgBox result of the Yes/No prompts (cases 2, 6, 9, 10, 11 and 12) for the caller
-    ''' to read after this call: 6 for Yes, 7 for No. Every other case, and any FileTypeCode outside
-    ''' 1 to 4, leaves the previous answer in place. A caller should therefore read it only right
-    ''' after a prompt case.
-    ''' </summary>
-    Dim msgAnswer As Integer
-    ''' <summary>
     ''' Each messageId selects one prompt, warning or caption, and FileTypeCode picks which of four
     ''' texts is used. messageId is only read, never assigned, although it is passed ByRef. An id
     ''' outside 1 to 31 shows nothing here but still reaches the tab refresh at the end.
+    ''' The Yes/No prompts (cases 2, 6, 9, 10, 11 and 12) leave their MsgBox result in _dialogResult
+    ''' for the caller to read right after this call: 6 for Yes, 7 for No. Every other case, and any
+    ''' FileTypeCode outside 1 to 4, leaves the previous answer in place.
     ''' </summary>
-    Private Sub ShowLocalizedMessage(ByRef messageId As Short)
+    Private Sub RunStep(ByRef messageId As Short)
 
         Select Case messageId
 
@@ -46,7 +42,7 @@ Partial Friend NotInheritable Class MainForm12
 
             Case 2
                 ' No title argument is passed, so the box shows the application's default title.
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353543681), vbQuestion + vbYesNo) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353543868), vbQuestion + vbYesNo) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353543815), vbQuestion + vbYesNo) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353543999), vbQuestion + vbYesNo) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353543681), vbQuestion + vbYesNo) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353543868), vbQuestion + vbYesNo) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353543815), vbQuestion + vbYesNo) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353543999), vbQuestion + vbYesNo) : End Select
 
             Case 3
                 Select Case AppUtilities.FileTypeCode
@@ -92,7 +88,7 @@ Partial Friend NotInheritable Class MainForm12
             Case 6
                 ' The box title is the same text in all four languages; only the question varies.
                 ' ComboBox4's text is inserted as typed here, whereas case 4 uppercases it.
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353542691) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353542779) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353542748) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353542846) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353542691) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353542779) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353542748) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353542846) & ComboBox4.Text & EnvironmentProbe.GetText(-354086093), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
 
             Case 7
                 Select Case AppUtilities.FileTypeCode
@@ -147,18 +143,18 @@ Partial Friend NotInheritable Class MainForm12
                 End If
 
             Case 9
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549842), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549941), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549909), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549997), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549842), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549941), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549909), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549997), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
 
             Case 10
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549958), vbQuestion + vbYesNo) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353550038), vbQuestion + vbYesNo) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353550119), vbQuestion + vbYesNo) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353550185), vbQuestion + vbYesNo) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549958), vbQuestion + vbYesNo) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353550038), vbQuestion + vbYesNo) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353550119), vbQuestion + vbYesNo) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353550185), vbQuestion + vbYesNo) : End Select
 
             Case 11
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353550258), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353550326), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549364), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549419), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353550258), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353550326), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549364), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549419), vbQuestion + vbYesNo, EnvironmentProbe.GetText(-354033533)) : End Select
 
             Case 12
                 ' The shared AppUtilities.Messages(1210) is appended after the question, which
                 ' differs per language.
-                Select Case AppUtilities.FileTypeCode : Case 1 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549469) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 2 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549522) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 3 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549586) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 4 : msgAnswer = MsgBox(EnvironmentProbe.GetText(-353549643) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : End Select
+                Select Case AppUtilities.FileTypeCode : Case 1 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549469) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 2 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549522) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 3 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549586) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : Case 4 : _dialogResult = MsgBox(EnvironmentProbe.GetText(-353549643) & AppUtilities.Messages(1210), vbQuestion + vbYesNo) : End Select
 
             Case 13
                 Select Case AppUtilities.FileTypeCode : Case 1 : MsgBox(EnvironmentProbe.GetText(-353549699)) : Case 2 : MsgBox(EnvironmentProbe.GetText(-353549787)) : Case 3 : MsgBox(EnvironmentProbe.GetText(-353548851)) : Case 4 : MsgBox(EnvironmentProbe.GetText(-353548812)) : End Select

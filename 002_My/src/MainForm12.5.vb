@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class MainForm12
     ''' those two characters. For example, "a Word" becomes "Word". A header whose real text starts
     ''' with "A " is shortened too.
     ''' </summary>
-    Private Sub HandleColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub HandleColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
 
         Dim clickedColumn As ColumnHeader = ListView1.Columns(e.Column)
         Dim exporter As New ListViewExporter

@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm12
     Inherits Form
 
-    Private Sub RunButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles RunButton.Click
         ' This runs before the 99999 check, so the warning appears even when the click is skipped.
         ReportExporter2.ShowCountWarning()
 

@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
 
     End Sub
-    Private Sub OnCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub OnCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If GetButton22().Enabled Then Exit Sub
 
         Dim rigaclick As Integer = e.RowIndex

@@ -313,7 +313,7 @@ Partial Friend NotInheritable Class MainForm13
         _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)
         NotesBox.Focus() : NotesBox.ScrollToCaret()
     End Sub
-    Private Sub OnFindButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnFindButtonClick(sender As Object, e As EventArgs) Handles FindButton.Click
         _insertPending = False
         If HistoryGrid.RowCount < 1 Then Exit Sub      ' 1 rigo  almeno
         If SearchBox.Text = String.Empty Then Exit Sub      '  nessuna stringa da cercare

@@ -1291,7 +1291,7 @@ Partial Friend NotInheritable Class MainForm7
         '
         'IconList
         '
-        Me.IconList.ImageStream = CType(resources.GetObject(""), System.Windows.Forms.ImageListStreamer)
+        Me.IconList.ImageStream = CType(resources.GetObject("IconList.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.IconList.TransparentColor = System.Drawing.Color.Transparent
         Me.IconList.Images.SetKeyName(0, "")
         Me.IconList.Images.SetKeyName(1, "")

@@ -452,7 +452,7 @@ Partial Friend Class MainForm9
         ExportReport()
     End Sub
 
-    Private Sub UpdateMenuItemsForColumns(sender As Object, e As CancelEventArgs)
+    Private Sub UpdateMenuItemsForColumns(sender As Object, e As CancelEventArgs) Handles ListMenu.Opening
 
 
         ' Each column overwrites the state of item 1, so after this loop only the last column's

@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnCustomMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub OnCustomMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles SurfaceChart.PeCustomMenu
 
         ' Labels(62) is set only for the duration of the UpdateChart call and is cleared
         ' afterwards.

@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.Close()
     End Sub
 
-    Private Sub OnGridCellClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnGridCellClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGrid.CellClick
 
         ' A column header starting with FACOLTATIVA_ turns off all cell editing on this grid.
         For Each myC As DataGridViewColumn In DataGrid.Columns
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub OnMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles SeriesMenu.ItemClicked
         Dim nomefile, myFilter As String
 
         nomefile = e.ClickedItem.ToString

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnMenuItemClicked2(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnMenuItemClicked2(sender As Object, e As ToolStripItemClickedEventArgs) Handles ListMenu.ItemClicked
         Dim stbNumbers As String
         Me.ListMenu.Hide()
         Dim firstItemText As String = Me.ListMenu.Items(0).Text
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.UndoButton.Enabled = False
     End Sub
 
-    Private Sub OnDrawColumnHeader(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs)
+    Private Sub OnDrawColumnHeader(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewColumnHeaderEventArgs) Handles ColumnList.DrawColumnHeader
 
         '-------------------------------------------------------------
         'PURPOSE: Draw the column header (green or orange depending on the current state)
@@ -189,14 +189,14 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnDrawItem(sender As Object, e As System.Windows.Forms.DrawListViewItemEventArgs)
+    Private Sub OnDrawItem(sender As Object, e As System.Windows.Forms.DrawListViewItemEventArgs) Handles ColumnList.DrawItem
         '-------------------------------------------------------------
         'PURPOSE: Draw the item with the default style
         '-------------------------------------------------------------
         e.DrawDefault = True
     End Sub
 
-    Private Sub OnItemChecked(sender As Object, e As ItemCheckedEventArgs)
+    Private Sub OnItemChecked(sender As Object, e As ItemCheckedEventArgs) Handles ColumnList.ItemChecked
         '------------------------------------------------------------------------------
         '    PURPOSE: React to the checking of items in the list.
         '------------------------------------------------------------------------------

@@ -122,4 +122,15 @@ Partial Class SimilarityForm
 		Me.PerformLayout()
 
 	End Sub
+
+	Friend Function GetResultList() As System.Windows.Forms.ListBox
+		Return ResultList
+	End Function
+
+	' Callers size the result list under this name too.
+	Friend ReadOnly Property DetailsPanel() As System.Windows.Forms.ListBox
+		Get
+			Return ResultList
+		End Get
+	End Property
 End Class
