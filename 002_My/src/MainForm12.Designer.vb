@@ -1651,6 +1651,8 @@ Partial Friend NotInheritable Class MainForm12
         Return _contextMenuStrip
     End Function
 
+    ' The renderer is built on GetFileListBox() and set on GetTabControl(), and RunStep passes
+    ' MainTabControl as the tab control: the three names stand for the one tab control.
     Friend Function GetFileListBox() As Nevron.UI.WinForm.Controls.NTabControl
         Return MainTabControl
     End Function
@@ -1819,6 +1821,8 @@ Partial Friend NotInheritable Class MainForm12
         Return TextBox
     End Function
 
+    ' Load captions items 0 to 3 of this menu, and the export handler reads the same four items
+    ' through GetExportMenu().
     Friend Function GetToolStrip() As System.Windows.Forms.ToolStrip
         Return _contextMenuStrip
     End Function

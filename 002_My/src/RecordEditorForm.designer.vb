@@ -482,6 +482,7 @@ Partial Public NotInheritable Class RecordEditorForm
         'SaveFileDialog1
         '
         Me.SaveFileDialog1.DefaultExt = EnvironmentProbe.dgh(-353876717)
+        Me.SaveFileDialog1.Filter = EnvironmentProbe.dgh(-353876699)
         '
         'RecordEditorForm
         '

@@ -769,7 +769,6 @@ Partial Public NotInheritable Class RecordEditorForm
         If workingTable.Columns.Count > 0 Then
             ' The file is written in SaveFileDialog1_FileOk, which runs only when the user
             ' confirms a file name.
-            SaveFileDialog1.Filter = EnvironmentProbe.dgh(-353876699)
             SaveFileDialog1.ShowDialog()
         Else
             MessageBox.Show(Me, Me.Translate(EnvironmentProbe.dgh(-353881340), EnvironmentProbe.dgh(-353881311)), Me.Translate(EnvironmentProbe.dgh(-353874363), EnvironmentProbe.dgh(-353874331)))
