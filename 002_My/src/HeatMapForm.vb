@@ -501,6 +501,16 @@ Public NotInheritable Class HeatMapForm
 
 #End Region 'InitializeExample
 
+    ''' <summary>
+    ''' The value snapper for a cursor (the first argument picks the snapping, the second tells the
+    ''' X-axis cursor from the Y-axis one). The chart stand-in holds ValueSnapper as a plain object
+    ''' and has no snapper type, so no snapper is given and the cursors stop anywhere;
+    ''' FUNCTION_CursorMoved floors their values to cell indexes.
+    ''' </summary>
+    Private Function GetGiniValueSnapper(ByVal snapMode As Integer, ByVal isMinor As Boolean) As Object
+        Return Nothing
+    End Function
+
 
 #Region "cbSynchronization_CheckChanged"
 

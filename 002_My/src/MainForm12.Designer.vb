@@ -1737,6 +1737,8 @@ Partial Friend NotInheritable Class MainForm12
         Return MatrixLabel
     End Function
 
+    ' The source, result and metrics grids are the grids of tab pages 0, 1 and 2, the order in which
+    ' the export handler picks them.
     Friend Function GetMetricsGrid() As System.Windows.Forms.DataGridView
         Return _dataGridViewThird
     End Function

@@ -137,7 +137,6 @@ Partial Friend NotInheritable Class MainForm7
         Me.SelectFromCodesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelectFromTextsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusTextBox = New System.Windows.Forms.ToolStripTextBox()
-        Me.DataTab = New System.Windows.Forms.TabPage()
         Me.OutputTab = New System.Windows.Forms.TabPage()
         Me.TopMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.ActionMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1147,7 +1146,6 @@ Partial Friend NotInheritable Class MainForm7
         Me.MainTabs.Controls.Add(Me.GeneralTab)
         Me.MainTabs.Controls.Add(Me.AdvancedTab)
         Me.MainTabs.Controls.Add(Me.LogTab)
-        Me.MainTabs.Controls.Add(Me.DataTab)
         Me.MainTabs.Controls.Add(Me.OutputTab)
         Me.MainTabs.DrawMode = System.Windows.Forms.TabDrawMode.OwnerDrawFixed
         Me.MainTabs.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -1970,12 +1968,6 @@ Partial Friend NotInheritable Class MainForm7
         Me.StatusTextBox.Size = New System.Drawing.Size(1100, 63)
         Me.StatusTextBox.Text = "Initializing generation of new workspace..."
         '
-        'DataTab
-        '
-        Me.DataTab.Name = "DataTab"
-        Me.DataTab.TabIndex = 130
-        Me.DataTab.Text = ""
-        '
         'OutputTab
         '
         Me.OutputTab.Name = "OutputTab"
@@ -2774,7 +2766,6 @@ Partial Friend NotInheritable Class MainForm7
     Friend WithEvents SelectFromCodesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SelectFromTextsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StatusTextBox As System.Windows.Forms.ToolStripTextBox
-    Friend WithEvents DataTab As System.Windows.Forms.TabPage
     Friend WithEvents OutputTab As System.Windows.Forms.TabPage
     Friend WithEvents TopMenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents ActionMenuItem As System.Windows.Forms.ToolStripMenuItem

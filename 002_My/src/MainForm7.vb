@@ -129,7 +129,8 @@ Partial Friend NotInheritable Class MainForm7
     ''' <summary>
     ''' The code reaches some designer controls under a second name: the tab control MainTabs is
     ''' ContentTabs in the load and closing code (which select its page GeneralTab) and
-    ''' ModeTabControl in DrawTabItem (which paints its three pages in their own colours); the strip
+    ''' ModeTabControl in DrawTabItem (which paints its three pages in their own colours), and its
+    ''' second page AdvancedTab is DataTab where the load code names the pages in order; the strip
     ''' SideToolStrip and its text box KeywordTextBox are the ribbon that TogglePanel, CollapsePanel
     ''' and OnFormLoad open and close; ResetView checks DetailModeRadio as _Button_1940 before it
     ''' runs OnThirdModeChecked.
@@ -142,6 +143,11 @@ Partial Friend NotInheritable Class MainForm7
     Friend ReadOnly Property ModeTabControl As System.Windows.Forms.TabControl
         Get
             Return MainTabs
+        End Get
+    End Property
+    Friend ReadOnly Property DataTab As System.Windows.Forms.TabPage
+        Get
+            Return AdvancedTab
         End Get
     End Property
     Friend ReadOnly Property TopToolStrip As System.Windows.Forms.ToolStrip
