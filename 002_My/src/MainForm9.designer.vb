@@ -1979,6 +1979,7 @@ Partial Friend NotInheritable Class MainForm9
         '
         'ProcessControl
         '
+        Me.ProcessControl.Enabled = False
         Me.ProcessControl.Location = New System.Drawing.Point(642, 1006)
         Me.ProcessControl.Name = "ProcessControl"
         Me.ProcessControl.Size = New System.Drawing.Size(150, 26)
