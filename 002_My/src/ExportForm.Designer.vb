@@ -182,7 +182,7 @@ Partial Public NotInheritable Class ExportForm
         'ToolStripTextBox1
         '
         Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
-        Me.ToolStripTextBox1.Size = New System.Drawing.Size(300, 25)
+        Me.ToolStripTextBox1.Size = New System.Drawing.Size(200, 25)
         '
         'CaptionPanel
         '
@@ -857,6 +857,7 @@ Partial Public NotInheritable Class ExportForm
     Friend WithEvents BigramsButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ActionButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents CaptionPanel As System.Windows.Forms.Panel
+    ' Declared without WithEvents: ExportForm.vb's field _titleLabel already has the name WithEvents would give it.
     Friend TitleLabel As System.Windows.Forms.Label
     Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
     Friend WithEvents OptionLabel As System.Windows.Forms.Label
