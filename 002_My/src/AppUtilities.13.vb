@@ -8,6 +8,12 @@ Partial Module AppUtilities
     ''' </summary>
     Public IsWordTable As Boolean
     ''' <summary>
+    ''' Whether the filter dialog (AppServices.Forms.FilterDialog, now TableExportForm) shows a
+    ''' count box. Set beside TopMargin before the dialog opens (ChartForm3.47.vb:20, 28); the
+    ''' dialog has no count box, so nothing reads it.
+    ''' </summary>
+    Public ShowCountBox As Boolean
+    ''' <summary>
     ''' How the picture selection form was closed: 3 for Continue, 0 for a picture click.
     ''' </summary>
     Public ExitCode As Short

@@ -381,12 +381,12 @@ Partial Class ChartForm2
             If ans = vbNo Then Exit Sub
             AppUtilities.RunConditionalUpdate(_filePaths(1))
         End If
-        ' RetryCount is read again and only then reset to 0, so StartAnalysis runs with the same
+        ' RetryCount is read again and only then reset to 0, so ComputeDistances runs with the same
         ' unit count and a zero RetryCount.
         AppUtilities.FileIndex = CType(AppUtilities.RetryCount, Int16)
         AppUtilities.RetryCount = 0
         ChartControl.Visible = False
-        StartAnalysis()
+        ComputeDistances()
     End Sub
     '< SY_01_ST_Documentation
     Private Sub PopulateControls()

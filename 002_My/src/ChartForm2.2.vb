@@ -279,7 +279,7 @@ Partial Class ChartForm2
             ' 3 marks the selection as accepted, and OnMainActionClick refuses to start again
             ' while it holds 3. Every other exit from this branch sets 0.
             AppUtilities.TimestampBuffer(13) = 3
-            PrepareResultsView()
+            UpdateMenuState()
 
             PrimaryButton2.Enabled = False
             GetGraphControl().Visible = False
@@ -509,7 +509,7 @@ Partial Class ChartForm2
             Else
                 Cursor.Current = Cursors.WaitCursor
                 AppUtilities.EndIndex = 222
-                RunSelectedAnalysis()
+                BuildReport()
                 Cursor.Current = Cursors.Default
             End If
 

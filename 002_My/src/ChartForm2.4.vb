@@ -557,7 +557,7 @@ Partial Class ChartForm2
                     ' Clustering does not run again and the progress window stays as it is.
                     If menuFlag = 1 Then
                         PopulateControls()
-                        ShowCorpusList()
+                        RefreshChart()
                         GetSelectButton().Visible = False
 
                         LoadDataGrid()
@@ -720,7 +720,7 @@ Partial Class ChartForm2
                     GetButton4().Enabled = False
                     AppUtilities.IsLocked = False
                     GetButton10().Enabled = False
-                    ShowCorpusList()
+                    RefreshChart()
                     Exit Sub
 
                 End If

@@ -231,7 +231,7 @@ Partial Friend NotInheritable Class ChartForm2
 
                 AppUtilities.TimestampBuffer(13) = 3
 
-                Call PrepareResultsView()
+                Call UpdateMenuState()
 
                 PrimaryButton2.Enabled = False
                 GetGraphControl().Visible = False

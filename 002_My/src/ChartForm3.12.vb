@@ -253,7 +253,7 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354076288))
             AppUtilities.CommandText = EnvironmentProbe.GetString(-354076447)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
-            distanza_2D_biplot(Me, New EventArgs())
+            BuildChart3()
 
             DragButton.Enabled = True
             AppUtilities.RetryCount = 0

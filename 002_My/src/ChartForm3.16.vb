@@ -344,7 +344,7 @@ Partial Friend Class ChartForm3
             '
             LoadResultsView()
             AppUtilities.LastErrorCode = 0
-            OnResultsShown(Me, New System.EventArgs)
+            AdjustLayout(Me, New System.EventArgs)
         Else
             ReportExporter2.ShowStartupScreen()
             LoadRecordsGrid()

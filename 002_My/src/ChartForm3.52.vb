@@ -278,9 +278,9 @@ Partial Friend NotInheritable Class ChartForm3
             PreviewPicture.Image = Resources2.ResourceBitmap24
             _imageShown = True
         End If
-        ' The handler is called directly, with this form as sender and empty event args, so
-        ' whatever reacts to a memo edit change also runs after each swap.
-        EDITOR_button_memo_edit_change(Me, New System.EventArgs)
+        ' The form is laid out again after each swap, as ChartForm2 and ChartForm4 do after
+        ' the same toggle.
+        AdjustLayout(Me, New System.EventArgs)
     End Sub
 
 #End Region

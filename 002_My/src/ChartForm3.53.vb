@@ -132,14 +132,14 @@ Partial Friend NotInheritable Class ChartForm3
                     ElseIf e.Item.Index = 0 Then
                         FormatBox.Text = AppUtilities.Messages(363) : Call HandleCommandClick(FormatBox, New System.EventArgs)
                     ElseIf e.Item.Index = 1 Then
-                        OnAnalyzeSegmentsClick(ClearButton, New System.EventArgs)
+                        DispatchCommand(ClearButton, New System.EventArgs)
                     ElseIf e.Item.Index = 2 Then
                         FormatBox.Text = EnvironmentProbe.GetString(-354061252) : Call HandleCommandClick(FormatBox, New System.EventArgs)
                     ElseIf e.Item.Index = 3 Then
                         FormatBox.Text = AppUtilities.Messages(595) : Call HandleCommandClick(FormatBox, New System.EventArgs)
                     ElseIf e.Item.Index = 4 Then
                         MsgBox(EnvironmentProbe.GetString(-353902579))
-                        OnAnalyzeSegmentsClick(ClearButton, New System.EventArgs)
+                        DispatchCommand(ClearButton, New System.EventArgs)
                     ElseIf e.Item.Index = 5 Then
                         FormatBox.Text = AppUtilities.Messages(595) : Call HandleCommandClick(FormatBox, New System.EventArgs)
                     ElseIf e.Item.Index >= 6 Then
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class ChartForm3
                         ' and 15 are read, so the array needs at least 16 entries or these items
                         ' throw.
                         SortBox.Text = ButtonCaptions(1)
-                        OnAnalyzeSegmentsClick(ClearButton, New System.EventArgs)
+                        DispatchCommand(ClearButton, New System.EventArgs)
                     ElseIf e.Item.Index = 3 Then
                         SortBox.Text = ButtonCaptions(15)
                         AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354060321)) : AppUtilities.BoxedFlag = False

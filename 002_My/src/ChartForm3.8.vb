@@ -142,8 +142,9 @@ Partial Friend NotInheritable Class ChartForm3
         FontBox.DrawMode = DrawMode.OwnerDrawFixed
         MeasureComboBox.DrawMode = DrawMode.OwnerDrawFixed
 
-        ' Runs the load/save button's click handler once the form is visible and maximized.
-        Call LoadSaveButton_Click(Me, New System.EventArgs())
+        ' Opens the search strip (the open half of the SaveToolButton toggle) once the form is
+        ' visible and maximized.
+        Call OnFormLoad2(Me, New System.EventArgs())
 
     End Sub
 

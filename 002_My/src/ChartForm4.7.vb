@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class ChartForm4
                 AppUtilities.CommandText = EnvironmentProbe.GetString(-354038795) & Trim(ColumnTextBox.Text) & EnvironmentProbe.GetString(-354039103) & Trim(RowTextBox.Text) & EnvironmentProbe.GetString(-354039070)
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             Else
-                PrepareComparisonTables()
+                PrepareSplitTables()
             End If
             If AppUtilities.IsLocked = True Then
                 If Not _reportMode = 1 Then ' on X only

@@ -411,7 +411,7 @@ Partial Friend Class ChartForm4
         '=========================================================================================
         If Not AppUtilities.IsCollapsed Then
             '=========================================================================================
-            Call NavigateObjectContexts(Nothing, Nothing)
+            Call OnRunAnalysisClick(Nothing, Nothing)
             Exit Sub
             '=========================================================================================
         End If
