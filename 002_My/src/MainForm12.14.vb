@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class MainForm12
                 ListView1.Items.Clear()
                 ListView1.Refresh()
                 ListView1.Columns.Clear()
-                My.Forms.frmKeyWords.ShowDialog()
+                My.Forms.MainForm17.ShowDialog()
                 If AppUtilities.ConnectFailureCode = 3 Then
                     ComboBox1.Text = EnvironmentProbe.DecodeText(-354036422)
                     GoTo usciTasto

@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class MainForm15
             dgC.Columns(0).Frozen = True
             Dim dgv As DataGridView = dgC
             ' Colouring needs the bound data, so it runs after DataSource is set.
-            Call AppUtilities.ColorizeCellsByZScore(dgv) : Call Data_TABLES_SYMBOLS(dgv)
+            Call AppUtilities.ColorizeCellsByZScore(dgv) : Call ResetCellColors(Me, New System.EventArgs)
             dgC.Visible = True : dgC.Refresh()
             ' The row count goes to txtC1 for the alternative chosen when rdbCT1 is unchecked, and
             ' to txtC2 otherwise.

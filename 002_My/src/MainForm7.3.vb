@@ -384,7 +384,7 @@ Partial Friend NotInheritable Class MainForm7
     End Sub
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' carica la versione breve dell'analisi prima della chiusura
-        Call StoreAnalysisSummary()
+        Call LoadRowsFromDatabase()
         ' reimposta il caricatore della LAB
         AppServices.Forms.ibl.LoadButton.Text = EnvironmentProbe.GetString(-354318442) + UCase(DomainName) + PreviewText
         AppServices.Forms.ibl.LoadButton.Enabled = True

@@ -389,8 +389,8 @@ Partial Friend NotInheritable Class MainForm9
         Cursor.Current = Cursors.Default
 
     End Sub
-    Private Sub OnResizeRefresh(sender As Object, e As EventArgs)
-        RichTextBox1_SelectionChanged(Me, New EventArgs())
+    Private Sub OnResizeRefresh(sender As Object, e As EventArgs) Handles Me.Resize
+        RefreshTextBox(Me, New EventArgs())
     End Sub
     Private Sub ExpandTextPanel(sender As Object, e As EventArgs)
         TextPanel.Height = 60

@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class MainForm9
     End Sub
 
     Private Sub OnShowSelectedPage(ByVal sender As Object, ByVal e As System.EventArgs)
-        RefreshPages()
+        RebuildGalleryItems()
         ' repeating the previous settings
         SummaryPageItem.Selected = True
     End Sub

@@ -271,10 +271,10 @@ Partial Friend NotInheritable Class MainForm9
     Private Sub ShowOptionsDialog()
         AppUtilities.IsOptionApplied = False
         AppServices.Forms.OptionsDialog.ShowDialog()
-        ' EndIndex is set after the modal options dialog returns, so RebuildChart sees 3 whatever
+        ' EndIndex is set after the modal options dialog returns, so ShowChart sees 3 whatever
         ' the dialog left.
         AppUtilities.EndIndex = 3
-        RebuildChart()
+        ShowChart()
     End Sub
 
 End Class

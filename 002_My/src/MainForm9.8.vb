@@ -289,7 +289,7 @@ Partial Friend NotInheritable Class MainForm9
         If SurfaceChart.Visible Then
 
             AppUtilities.RunConditionalUpdate(" ")
-            LBL_titolo_Click(XAxisCombo, New System.EventArgs())
+            Rbt_prs_Click(XAxisCombo, New System.EventArgs())
 
 
         End If
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class MainForm9
         If SurfaceChart.Visible Then
 
             AppUtilities.RunConditionalUpdate(" ")
-            LBL_titolo_Click(XAxisCombo, New System.EventArgs())
+            Rbt_prs_Click(XAxisCombo, New System.EventArgs())
 
         End If
 
