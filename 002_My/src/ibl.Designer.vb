@@ -97,7 +97,7 @@ Partial Class ibl
         '
         Me.FormsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ActivationFormMenuItem, Me.ChartForm3MenuItem, Me.ChartForm4MenuItem, Me.ChartForm5MenuItem, Me.ChoiceDialog2MenuItem, Me.ChoiceFormMenuItem, Me.DocumentFormMenuItem, Me.EntryListFormMenuItem, Me.GaugeFormMenuItem, Me.InfoFormMenuItem, Me.IntervalSettingsFormMenuItem, Me.ItemManagerFormMenuItem, Me.ItemSelectionFormMenuItem, Me.MainFormMenuItem, Me.MainForm5MenuItem, Me.MainForm7MenuItem, Me.MainForm8MenuItem, Me.MainForm10MenuItem, Me.MainForm12MenuItem, Me.MainForm15MenuItem, Me.MainForm16MenuItem, Me.ModeSelectDialogMenuItem, Me.OptionsDialog4MenuItem, Me.OptionsForm2MenuItem, Me.OptionsForm3MenuItem, Me.OptionsForm4MenuItem, Me.OptionsForm5MenuItem, Me.PictureSelectionFormMenuItem, Me.RecordExportFormMenuItem, Me.SettingsDialogMenuItem, Me.SettingsDialog2MenuItem, Me.TableExportFormMenuItem})
         Me.FormsMenuItem.Name = "FormsMenuItem"
-        Me.FormsMenuItem.Text = "FormsMenuItem"
+        Me.FormsMenuItem.Text = "Forms"
         '
         'ActivationFormMenuItem
         '

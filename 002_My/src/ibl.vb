@@ -10,17 +10,27 @@ Friend NotInheritable Class ibl
     ''' run), which LoadLocalizedTexts needs to read the texts; the licence check comes next, as
     ''' its AboutDialog shows texts in that language, and VerifyLicenseState reads what it set.
     ''' RestoreModeSelection sets DisplayMode, which UpdateStatusDisplay reads when it opens the
-    ''' home section.
+    ''' home section. The language code and the display mode are kept under a registry key whose
+    ''' name is one of the program's hidden texts; where that name is not a registry path, the
+    ''' registry refuses it, the start says so and goes on with the default language and mode.
     ''' </summary>
     Private Sub ibl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim code As String = String.Empty
         Dim home As Byte = 1
 
-        AppUtilities.EnforceRegistrationTrial()
+        Try
+            AppUtilities.EnforceRegistrationTrial()
+        Catch ex As ArgumentException
+            MsgBox(ex.Message)
+        End Try
         AppUtilities.LoadLocalizedTexts()
         AppUtilities.InitializeConfiguration(code)
         AppUtilities.VerifyLicenseState()
-        AppUtilities.RestoreModeSelection()
+        Try
+            AppUtilities.RestoreModeSelection()
+        Catch ex As ArgumentException
+            MsgBox(ex.Message)
+        End Try
         AppUtilities.UpdateStatusDisplay(home)
     End Sub
 
