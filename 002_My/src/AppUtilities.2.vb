@@ -379,7 +379,7 @@ Partial Module AppUtilities
         End If
 
         Try
-            Using sourceConnection As New SqlConnection("Server=(LocalDB)\mssqllocaldb; Integrated Security = True")
+            Using sourceConnection As New SqlConnection("Server=" & My.Settings.DatabaseServer & "; Integrated Security = True")
                 If sourceConnection.State.ToString() <> "Open" Then
                     sourceConnection.Open()
                 End If
@@ -466,7 +466,7 @@ Partial Module AppUtilities
     ''' </summary>
     Sub LoadDatabaseListInto(ByRef tl As Object)
         Try
-            Using sourceConnection As New SqlConnection("Server=(LocalDB)\mssqllocaldb; Integrated Security = True")
+            Using sourceConnection As New SqlConnection("Server=" & My.Settings.DatabaseServer & "; Integrated Security = True")
                 CommandText = "SELECT NAME FROM SYS.DATABASES"
                 If sourceConnection.State.ToString() <> "Open" Then
                     sourceConnection.Open()
@@ -489,7 +489,7 @@ Partial Module AppUtilities
     End Sub
     Sub ExecuteForEachDatabase(ByRef tl As Object)
         Try
-            Using sourceConnection As New SqlConnection("Server=(LocalDB)\mssqllocaldb; Integrated Security = True")
+            Using sourceConnection As New SqlConnection("Server=" & My.Settings.DatabaseServer & "; Integrated Security = True")
                 sourceConnection.Open()
                 ' Column 0 of the Databases schema collection holds the database name.
                 Dim BANANA As DataTable = sourceConnection.GetSchema(SqlClient.SqlClientMetaDataCollectionNames.Databases)
@@ -546,7 +546,7 @@ Partial Module AppUtilities
             End
         End If
 
-        Dim serverPart As String = "SERVER=(LocalDB)\mssqllocaldb;"
+        Dim serverPart As String = "SERVER=" & My.Settings.DatabaseServer & ";"
         Dim databasePart As String = "DataBase=GALLEFEN 11.mdf;"
         Dim optionsPart As String = "Asynchronous Processing=True"
         Dim ds As String = serverPart & databasePart & optionsPart

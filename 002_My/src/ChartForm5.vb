@@ -8,7 +8,9 @@ Public Class ChartForm5
 
     Private Sub ChartForm5_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Load is not attached to the Load event; it runs from Shown, so the form already has a
-        ' handle and a size when the chart is built.
+        ' handle and a size when the chart is built. Mono raises Shown again each time the form
+        ' is shown after a Hide, as Load does, so Load runs for the first Shown only, as on .NET.
+        RemoveHandler MyBase.Shown, AddressOf ChartForm5_Shown
         Call ChartForm5_Load(Me, New System.EventArgs())
     End Sub
 

@@ -18,6 +18,12 @@ Friend NotInheritable Class ibl
         Dim code As String = String.Empty
         Dim home As Byte = 1
 
+        ' The shared connection that the queries use: the server that InitializeDatabase checks,
+        ' at the address of the DatabaseServer setting.
+        AppUtilities.ConnStringPrefix = "Server="
+        AppUtilities.ConnStringMiddle = My.Settings.DatabaseServer
+        AppUtilities.ConnStringSuffix = "; Integrated Security = True"
+        AppUtilities.Connection = New SqlClient.SqlConnection(AppUtilities.ConnStringPrefix & AppUtilities.ConnStringMiddle & AppUtilities.ConnStringSuffix)
         Try
             AppUtilities.EnforceRegistrationTrial()
         Catch ex As ArgumentException

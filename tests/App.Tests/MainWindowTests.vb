@@ -1,7 +1,7 @@
-' The main window as the program starts it, and the tool forms its Forms menu opens. The forms run
-' in this process. A timer closes each window that a menu item or the start opens, a watcher
-' answers each message box as a user would (OK, or No where it asks), and every exception that
-' reaches the message loop is recorded.
+' The program's start and the tool forms that the main window's Forms menu opens. The forms run in
+' this process, on a thread of their own as on the program's main thread. A timer closes each
+' window that the start or a menu item opens, a watcher answers each message box as a user would
+' (OK, or No where it asks), and every exception that reaches the message loop is recorded.
 Public Class MainWindowTests
     Implements IDisposable
 
@@ -9,6 +9,7 @@ Public Class MainWindowTests
     Private ReadOnly Watching As New Threading.CancellationTokenSource()
 
     Public Sub New()
+        DatabaseServer.Start()
         AddHandler Application.ThreadException, AddressOf Record
         Dim watcher As New Threading.Thread(AddressOf AnswerMessageBoxes)
         watcher.IsBackground = True
@@ -19,35 +20,40 @@ Public Class MainWindowTests
         Failures.Add(e.Exception.ToString())
     End Sub
 
-    ' Message boxes are windows of their own with a button per answer: click the answer.
+    Private Shared Function XDoTool(ByVal arguments As String) As String
+        Dim info As New ProcessStartInfo("xdotool", arguments)
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
+        Using p As Process = Process.Start(info)
+            Dim output As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return output
+        End Using
+    End Function
+
+    ' A message box is a window of its own with a button per answer: click the answer.
     Private Sub AnswerMessageBoxes()
         Do Until Watching.IsCancellationRequested
             For Each answer As String In New String() {"^OK$", "^No$"}
-                Dim info As New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & answer & """")
-                info.UseShellExecute = False
-                info.RedirectStandardOutput = True
-                Using p As Process = Process.Start(info)
-                    For Each window As String In p.StandardOutput.ReadToEnd().Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-                        Process.Start(New ProcessStartInfo("xdotool", "mousemove --window " & window & " 5 5 click 1") With {.UseShellExecute = False}).WaitForExit()
-                    Next
-                    p.WaitForExit()
-                End Using
+                For Each window As String In XDoTool("search --onlyvisible --name """ & answer & """").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+                    XDoTool("mousemove --window " & window & " 5 5 click 1")
+                Next
             Next
             Threading.Thread.Sleep(300)
         Loop
     End Sub
 
-    ' Closes every form that is not in the given list, and notes the type of each.
+    ' Closes each form that is not in the list, and notes the type of each. A form that does not
+    ' close when asked is hidden.
     Private Shared Function StartCloser(ByVal keep As List(Of Form), ByVal closed As List(Of String)) As Timer
         Dim closer As New Timer()
         closer.Interval = 500
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If Not keep.Contains(f) Then
-                                            ' A form that refuses to close the first time is disposed.
-                                            If closed.Contains(f.GetType().Name) Then f.Dispose() Else f.Close()
+                                            If closed.Contains(f.GetType().Name) Then f.Hide() Else f.Close()
                                             closed.Add(f.GetType().Name)
-                                            Console.Error.WriteLine("  CLOSE " & f.GetType().Name & " modal=" & f.Modal)
                                         End If
                                     Next
                                 End Sub
@@ -55,36 +61,106 @@ Public Class MainWindowTests
         Return closer
     End Function
 
+    Private Shared Sub Pump(ByVal seconds As Double, ByVal done As Func(Of Boolean))
+        Dim limit As Date = Date.Now.AddSeconds(seconds)
+        Do Until done() OrElse Date.Now > limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ' The forms run on one thread of their own, with a program's stack size, as on the program's
+    ' main thread; there the program's My.Forms (AppServices.Forms) has its own instances.
+    Private Shared ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+    Private Shared UiThread As Threading.Thread
+
+    Private Shared Sub OnUiThread(ByVal job As Action)
+        SyncLock Work
+            If UiThread Is Nothing Then
+                UiThread = New Threading.Thread(Sub()
+                                                    For Each a As Action In Work.GetConsumingEnumerable()
+                                                        a()
+                                                    Next
+                                                End Sub, 16 * 1024 * 1024)
+                UiThread.IsBackground = True
+                UiThread.SetApartmentState(Threading.ApartmentState.STA)
+                UiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            Work.Add(Sub()
+                         Try
+                             job()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             ' The next test starts the program afresh.
+                             AppServices.Forms.ibl.Dispose()
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ' Starts the program's main window as My.Application does, and returns the dialogs its start
+    ' showed.
+    Private Function Start() As List(Of String)
+        Dim closed As New List(Of String)
+        Dim window As ibl = AppServices.Forms.ibl
+        Dim closer As Timer = StartCloser(New List(Of Form) From {window}, closed)
+        window.Show()
+        Pump(30, Function() window.Visible AndAlso closed.Contains("AboutDialog"))
+        Pump(1, Function() False)
+        closer.Stop()
+        Return closed
+    End Function
+
+    <Fact>
+    Public Sub StartOpensTheMainWindowInDemoModeWithoutALicence()
+        OnUiThread(Sub()
+                       Dim shown As List(Of String) = Start()
+                       Assert.Contains("AboutDialog", shown)
+                       Assert.True(AppServices.Forms.ibl.Visible)
+                       Assert.Equal(System.Drawing.Color.Black, AppServices.Forms.ibl.__ne00ee87de00407116547732c.ForeColor)
+                   End Sub)
+        Assert.True(AppUtilities.IsDebugMode)
+        Assert.Empty(Failures)
+    End Sub
+
     <Fact>
     Public Sub EveryToolFormOpensFromTheFormsMenu()
-        Dim window As New ibl()
-        Dim keep As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        keep.Add(window)
-        For Each item As ToolStripMenuItem In window.FormsMenuItem.DropDownItems
-            Dim closed As New List(Of String)
-            Dim closer As Timer = StartCloser(keep, closed)
-            Dim count As Integer = Failures.Count
-            Console.Error.WriteLine("OPEN " & item.Text)
-            Try
-                item.PerformClick()
-                Dim limit As Date = Date.Now.AddSeconds(5)
-                Do While closed.Count = 0 AndAlso Date.Now < limit
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                Loop
-            Catch ex As Exception
-                Failures.Add(item.Text & ": " & ex.ToString())
-            End Try
-            closer.Stop()
-            If Not closed.Contains(item.Text) Then Failures.Add(item.Text & " did not open (closed: " & String.Join(", ", closed) & ")")
-            For i As Integer = count To Failures.Count - 1
-                Failures(i) = "[" & item.Text & "] " & Failures(i)
-            Next
-        Next
+        OnUiThread(AddressOf OpenEveryToolForm)
         For Each f As String In Failures
             Console.Error.WriteLine("FAIL " & f)
         Next
         Assert.Empty(Failures)
+    End Sub
+
+    Private Sub OpenEveryToolForm()
+        Start()
+        Dim window As ibl = AppServices.Forms.ibl
+        Dim keep As New List(Of Form) From {window}
+        For Each item As ToolStripMenuItem In window.FormsMenuItem.DropDownItems
+            If Environment.GetEnvironmentVariable("ONLY") IsNot Nothing AndAlso Not Environment.GetEnvironmentVariable("ONLY").Split(","c).Contains(item.Text) Then Continue For
+            Console.Error.WriteLine("OPEN " & item.Text)
+            Dim closed As New List(Of String)
+            Dim closer As Timer = StartCloser(keep, closed)
+            Dim count As Integer = Failures.Count
+            Try
+                item.PerformClick()
+                Pump(5, Function() closed.Count > 0)
+            Catch ex As Exception
+                Failures.Add(ex.ToString())
+            End Try
+            closer.Stop()
+            If Not closed.Contains(item.Text) Then Failures.Add("did not open (closed: " & String.Join(", ", closed) & ")")
+            For i As Integer = count To Failures.Count - 1
+                Failures(i) = "[" & item.Text & "] " & Failures(i)
+            Next
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -41,5 +41,15 @@ Namespace My
 #End If
             Return defaultInstance
         End Function
+
+        ' The database server's address. The program's own is LocalDB's; where a run needs another
+        ' server, App.config names it.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("(LocalDB)\mssqllocaldb")>  _
+        Public ReadOnly Property DatabaseServer() As String
+            Get
+                Return CType(Me("DatabaseServer"),String)
+            End Get
+        End Property
     End Class
 End Namespace
