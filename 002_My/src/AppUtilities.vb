@@ -34,8 +34,9 @@ Partial Module AppUtilities
     Public SecondaryCode As Short
     Public IsInitialized As Boolean
     ' The texts come from the language file. Until LoadLocalizedTexts has read it, every text
-    ' up to the highest number the forms read (2427) is empty rather than missing.
-    Public Messages() As String = Enumerable.Repeat(String.Empty, 2428).ToArray()
+    ' up to the highest number the forms read (2427) shows empty rather than missing: a blank,
+    ' as the screens that drop a text's last character (Left(t, Len(t) - 1)) need one.
+    Public Messages() As String = Enumerable.Repeat(" ", 2428).ToArray()
     Public StatusText As String
     Public FileTypeCode As Short
     Public ColumnMode As Short

@@ -18,6 +18,10 @@ Friend NotInheritable Class ibl
         Dim code As String = String.Empty
         Dim home As Byte = 1
 
+        ' An error that reaches the program's message loop (a tool window whose database is not
+        ' reachable, say) is told to the user, and the program goes on.
+        AddHandler Application.ThreadException, AddressOf ReportError
+
         ' The shared connection that the queries use: the server that InitializeDatabase checks,
         ' at the address of the DatabaseServer setting.
         AppUtilities.ConnStringPrefix = "Server="
@@ -38,6 +42,10 @@ Friend NotInheritable Class ibl
             MsgBox(ex.Message)
         End Try
         AppUtilities.UpdateStatusDisplay(home)
+    End Sub
+
+    Private Sub ReportError(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        MsgBox(e.Exception.Message)
     End Sub
 
     ''' <summary>
@@ -183,11 +191,19 @@ Friend NotInheritable Class ibl
         AppServices.Forms.RecordExportForm.ShowDialog()
     End Sub
 
+    ' The two parameter dialogs show the values that their caller hands over, within the ranges
+    ' their Load sets; opened from here, with no analysis to hand them over, each value is kept
+    ' within its range.
     Private Sub SettingsDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialogMenuItem.Click
+        AppUtilities.FileIndex = Math.Min(Math.Max(AppUtilities.FileIndex, 3), 20)
         AppServices.Forms.SettingsDialog.ShowDialog()
     End Sub
 
     Private Sub SettingsDialog2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialog2MenuItem.Click
+        AppUtilities.StartValue = Math.Min(Math.Max(AppUtilities.StartValue, 0.01), 0.2)
+        AppUtilities.EndValue = Math.Min(Math.Max(AppUtilities.EndValue, 0.01), 2)
+        AppUtilities.StepSize = Math.Min(Math.Max(AppUtilities.StepSize, 100), 1000)
+        AppUtilities.IterationCount = Math.Min(Math.Max(AppUtilities.IterationCount, 3), 50)
         AppServices.Forms.SettingsDialog2.ShowDialog()
     End Sub
 
