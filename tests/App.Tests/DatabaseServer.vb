@@ -8,11 +8,12 @@ Module DatabaseServer
 
     Sub Start()
         If Server IsNot Nothing Then Return
-        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim tests As String = Reflection.Assembly.GetExecutingAssembly().Location
+        Dim folder As String = Path.GetDirectoryName(tests)
         Do Until Directory.Exists(Path.Combine(folder, "stubs"))
             folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
         Loop
-        Dim settings As Configuration.ClientSettingsSection = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/My.MySettings"), Configuration.ClientSettingsSection)
+        Dim settings As Configuration.ClientSettingsSection = CType(Configuration.ConfigurationManager.OpenExeConfiguration(tests).GetSection("applicationSettings/My.MySettings"), Configuration.ClientSettingsSection)
         Dim address As String = settings.Settings.Get("DatabaseServer").Value.ValueXml.InnerText
         Global.My.MySettings.GetInstance()("DatabaseServer") = address
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(folder, "stubs", "SqlServer", "bin", "Release", "net48", "SqlServer.exe") & """ " & address.Split(","c)(1))
@@ -20,7 +21,7 @@ Module DatabaseServer
         info.RedirectStandardOutput = True
         Server = Process.Start(info)
         Server.StandardOutput.ReadLine()
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() If Not Server.HasExited Then Server.Kill()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not Server.HasExited Then Server.Kill()
     End Sub
 
 End Module

@@ -68,8 +68,15 @@ Public Class MainWindowTests
                          Catch ex As Exception
                              failure = ex
                          Finally
-                             ' The next test starts the program afresh.
-                             AppServices.Forms.ibl.Dispose()
+                             ' The next test starts the program afresh. Every form is disposed here,
+                             ' on its own thread: Mono's finalizer can't dispose a tool strip's text box.
+                             For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                 Dim f As Form = TryCast(field.GetValue(AppServices.Forms), Form)
+                                 If f IsNot Nothing Then f.Dispose()
+                             Next
+                             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                 f.Dispose()
+                             Next
                              done.Set()
                          End Try
                      End Sub)
@@ -112,10 +119,7 @@ Public Class MainWindowTests
         Dim notOpened As New List(Of String)
         OnUiThread(Sub() OpenEveryToolForm(notOpened))
         For Each f As String In Failures
-            Console.Error.WriteLine("REPORTED " & f)
-        Next
-        For Each f As String In notOpened
-            Console.Error.WriteLine("NOT OPENED " & f)
+            Console.Error.WriteLine("Reported by the main window: " & f.Split(ControlChars.Lf)(0))
         Next
         Assert.Empty(notOpened)
     End Sub
@@ -125,8 +129,6 @@ Public Class MainWindowTests
         Dim window As ibl = AppServices.Forms.ibl
         Dim keep As New List(Of Form) From {window}
         For Each item As ToolStripMenuItem In window.FormsMenuItem.DropDownItems
-            If Environment.GetEnvironmentVariable("ONLY") IsNot Nothing AndAlso Not Environment.GetEnvironmentVariable("ONLY").Split(","c).Contains(item.Text) Then Continue For
-            Console.Error.WriteLine("OPEN " & item.Text)
             Dim closed As New List(Of String)
             Dim closer As Timer = StartCloser(keep, closed)
             Dim count As Integer = Failures.Count

@@ -12,7 +12,7 @@ Public Class RepairToolTests
     Private Tool As Process
 
     Private Shared Function FindRoot() As String
-        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim folder As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         Do Until Directory.Exists(Path.Combine(folder, "stubs")) AndAlso Directory.Exists(Path.Combine(folder, "001_GalleFen"))
             folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
         Loop
