@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class ChartForm2
             Call AppUtilities.BulkCopyValue(table, EnvironmentProbe.GetString(-354067798))
             '/////////////////////////////////////////
             AppUtilities.WarningCount = 4
-            My.Forms.ResultsForm.ShowDialog()
+            My.Forms.MainForm5.ShowDialog()
             AppUtilities.WarningCount = 0
             AppUtilities.LicenseFlags = 0 : AppUtilities.RetryCount = 0
 

@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         AppUtilities.Labels(12) = EnvironmentProbe.GetString(-354041685)
         ' The dialog is modal, so the resets below run only after it closes.
-        AppServices.Forms.GetLexiconDialog().ShowDialog()
+        AppServices.Forms.ExportForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
         ' Labels(12) and IsReadOnly are restored after the dialog closes, so they keep their

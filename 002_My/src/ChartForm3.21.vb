@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class ChartForm3
                 End If
                 ConnectFailureCode = 0
             End If
-            AppServices.Forms.ibz().ShowDialog()
+            AppServices.Forms.MainForm5.ShowDialog()
             EndIndex = 3
             Labels(20) = String.Empty
         Else

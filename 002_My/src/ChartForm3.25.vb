@@ -374,7 +374,7 @@ Partial Friend NotInheritable Class ChartForm3
                                 ' LastErrorCode 3 after the dialog closes the results form and
                                 ' aborts the export.
                                 If AppUtilities.LastErrorCode = 3 Then
-                                    Call AppServices.Forms.ResultsForm.Close()
+                                    Call AppServices.Forms.MainForm5.Close()
                                     Return
                                 Else
                                     If AppUtilities.LastErrorCode = 2 Then

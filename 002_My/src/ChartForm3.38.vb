@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' open.
         AppUtilities.ColumnCount = 2
 
-        AppServices.Forms.ResultsForm.ShowDialog()
+        AppServices.Forms.MainForm5.ShowDialog()
         AppUtilities.EndIndex = 3
         AppUtilities.ColumnCount = 2
     End Sub

@@ -558,7 +558,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             AppUtilities.StateCodes(17) = 12
             AppUtilities.StateCodes(19) = 12
-            AppServices.Forms.ibz().ShowDialog()
+            AppServices.Forms.MainForm5.ShowDialog()
             AppUtilities.EndIndex = 3
 
             AppUtilities.StateCodes(17) = 0

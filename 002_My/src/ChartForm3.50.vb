@@ -176,7 +176,7 @@ Partial Class ChartForm3
 
             ' WarningCount is 8 only while the viewer is open and goes back to 0 when it closes.
             WarningCount = 8
-            My.Forms.TextViewerForm.ShowDialog()
+            My.Forms.MainForm5.ShowDialog()
 
             WarningCount = 0 : LicenseFlags = 0
             RetryCount = 0

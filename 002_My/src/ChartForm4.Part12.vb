@@ -445,8 +445,8 @@ Partial Friend Class ChartForm4
         AppUtilities.IterationCount = 0
         AppUtilities.LastErrorCode = 0
         AppUtilities.ConnectFailureCode = 0
-        My.Forms.FORM_ch_SELECT_OBJECT.ShowDialog()
-        My.Forms.FORM_ch_SELECT_OBJECT.Close()
+        My.Forms.OptionsDialog.ShowDialog()
+        My.Forms.OptionsDialog.Close()
 
         '=========================================================================================
         If AppUtilities.LastErrorCode = 3 Then Return

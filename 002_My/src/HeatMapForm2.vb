@@ -1185,7 +1185,7 @@ Public NotInheritable Class HeatMapForm2
             ' The value of LastErrorCode after the dialog selects the action: 3 closes
             ' ResultsForm, 2 asks for a new name, and any other non-zero value builds groups.
             If AppUtilities.LastErrorCode = 3 Then
-                My.Forms.ResultsForm.Close()
+                My.Forms.MainForm5.Close()
                 AppUtilities.LastErrorCode = 0
             End If
             If AppUtilities.LastErrorCode = 2 Then

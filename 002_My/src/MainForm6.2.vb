@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class MainForm6
                         Me.TopMost = False
 
 
-                        My.Forms.OutputTableForm.ShowDialog()
+                        My.Forms.MainForm5.ShowDialog()
 
                         WarningCount = 0
                         Me.TopMost = True

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class MainForm9
         Else
             AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-353957923)
             AppUtilities.StateNames(1) = Me.StatusLabel.Text
-            Call AppServices.AppHost.GetDialogForm().ShowDialog()
+            Call AppServices.AppHost.ExportForm.ShowDialog()
             AppUtilities.Labels(12) = String.Empty
         End If
 

@@ -96,8 +96,8 @@ Partial Module ReportExporter2
                 End If
                 AppUtilities.LastErrorCode = 1
             Else
-                My.Forms.TopicOptionsForm.ShowDialog()
-                My.Forms.TopicOptionsForm.Close()
+                My.Forms.OptionsForm2.ShowDialog()
+                My.Forms.OptionsForm2.Close()
             End If
 
             ' Code 3, or a cleared lock, ends the run with cleanup. Code 122 also ends it but
@@ -118,7 +118,7 @@ Partial Module ReportExporter2
                 If AppUtilities.LastErrorCode = 2 Then
                     AppUtilities.ConnectFailureCode = 0
                     AppUtilities.Labels(1) = EnvironmentProbe.DecodeString(-354065183)
-                    My.Forms.ModelChoiceForm.ShowDialog()
+                    My.Forms.MainForm17.ShowDialog()
                     If AppUtilities.ConnectFailureCode = 3 Then
                         AppUtilities.IsLocked = False
                         Exit Sub
