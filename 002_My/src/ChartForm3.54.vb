@@ -469,7 +469,6 @@ Partial Friend NotInheritable Class ChartForm3
                     End If
                 Next
             Next
-            ReDim frequenze(kk)
             nNodi = kk
             ' The Ada library runtime must be initialised before any call into the library. It is
             ' finalised and initialised again after clustering, so it is left initialised on exit.
