@@ -77,6 +77,10 @@ Public Class MainWindowTests
                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                  f.Dispose()
                              Next
+                             ' A form that could not be made is left to the finalizer: let it run
+                             ' while the display is still there.
+                             GC.Collect()
+                             GC.WaitForPendingFinalizers()
                              done.Set()
                          End Try
                      End Sub)
