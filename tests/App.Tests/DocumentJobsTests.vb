@@ -20,17 +20,14 @@ Public Class DocumentJobsTests
     End Sub
 
     ' Runs job on a thread of its own, as the program's forms run on its main thread. A timer there
-    ' answers the dialogs that the job opens on that thread, as a user would: a file dialog gets
-    ' the file named by answer, and each message box is closed; their texts are returned.
+    ' answers the dialogs that the job opens on that thread, as a user would (ProgramRun): a file
+    ' dialog gets the file named by answer, and each message box is closed; their texts are returned.
     Private Shared Function RunAnswering(ByVal answer As String, ByVal job As Action) As List(Of String)
-        Dim messages As New List(Of String)
+        Dim answers As New Answers()
+        answers.Files.Enqueue(answer)
         Dim failure As Exception = Nothing
         Dim worker As New Threading.Thread(Sub()
-                                               Dim answered As New List(Of Form)
-                                               Dim answerer As New Timer()
-                                               answerer.Interval = 100
-                                               AddHandler answerer.Tick, Sub() AnswerDialogs(answer, answered, messages)
-                                               answerer.Start()
+                                               Dim answerer As Timer = StartAnswering(answers)
                                                Try
                                                    job()
                                                Catch ex As Exception
@@ -43,33 +40,7 @@ Public Class DocumentJobsTests
         worker.Start()
         worker.Join()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-        Return messages
-    End Function
-
-    Private Shared Sub AnswerDialogs(ByVal answer As String, ByVal answered As List(Of Form), ByVal messages As List(Of String))
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.InvokeRequired OrElse Not f.Visible Then Continue For
-            If answered.Contains(f) Then
-                ' A window still open a tick after its answer is cancelled, so that no test waits.
-                f.Close()
-            ElseIf f.GetType().Name = "DialogForm" Then
-                ' A file dialog: its file name box is the one combo box that can be typed in. The
-                ' click is posted, so that the timer ticks on while the click shows a message box.
-                answered.Add(f)
-                AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
-                f.BeginInvoke(New MethodInvoker(AddressOf CType(f.AcceptButton, Button).PerformClick))
-            Else
-                ' A message box, or any other window, is noted and closed.
-                answered.Add(f)
-                Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                messages.Add(If(text Is Nothing, f.GetType().Name & ": " & f.Text, CStr(text.GetValue(f))))
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+        Return answers.Shown
     End Function
 
     ' MainForm16 ("add a Chinese document to processing") reads the chosen document into its
