@@ -276,7 +276,7 @@ Partial Public NotInheritable Class ChartForm
 
 	End Sub
 
-	Private Sub ExportChart(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ExportChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthButton.Click
 		TitledChart.PeFunction.Dialog.Export()
 	End Sub
 

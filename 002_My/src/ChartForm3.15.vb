@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class ChartForm3
     ''' The level 4 checks at the top must stay first. MenuIndex 5 would otherwise be dropped by the
     ''' MenuIndex &gt; 4 and &gt; 2 exits further down.
     ''' </summary>
-    Private Sub OnCustomMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub OnCustomMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles PrimaryChart.PeCustomMenu
         If AppUtilities.LevelIndex = 4 Then
             If e.MenuIndex = 2 And LanguageBox.Text = Trim(UCase(AppUtilities.Messages(21))) Then
                 ' Labels(62) carries a value only while InitializeChart2 runs, and is cleared
@@ -608,7 +608,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub OnDataHotSpotClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.DataHotSpotEventArgs)
+    Private Sub OnDataHotSpotClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.DataHotSpotEventArgs) Handles PrimaryChart.PeDataHotSpot
         If AppUtilities.LevelIndex = 2 Then Exit Sub
         ' PointIndex starts at 0 while the labels start at 1.
         AppUtilities.Labels(4) = _pointLabels(e.PointIndex + 1) ' Didascalia

@@ -22,7 +22,7 @@ Partial Friend Class ChartForm3
     End Sub
 
     Private Sub CheckAnnotationMoved(ByVal sender As Object,
-                    ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotationMovedEventArgs)
+                    ByVal e As Gigasoft.ProEssentials.EventArg.GraphAnnotationMovedEventArgs) Handles PrimaryChart.PeGraphAnnotationMoved
         If AppUtilities.LevelIndex = 3 And (Me.FormatBox.Text = EnvironmentProbe.GetString(-354060803) Or Me.FormatBox.Text = ButtonCaptions(15)) Then
             Exit Sub                        'no annotation positions are recorded in the study map
         ElseIf AppUtilities.LevelIndex = 3 And Me.FormatBox.Text = AppUtilities.Messages(1309) Then
@@ -95,7 +95,7 @@ Partial Friend Class ChartForm3
         newEntryForm.ShowDialog()
     End Sub
 
-    Private Sub OnCustomMenuItemClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub OnCustomMenuItemClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles SecondaryChart.PeCustomMenu
         '
         'menu for the selection of specific graph components
         '
@@ -265,7 +265,7 @@ Partial Friend Class ChartForm3
         Exit Sub
     End Sub
 
-    Private Sub OnPointHotSpotClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.PointHotSpotEventArgs)
+    Private Sub OnPointHotSpotClicked(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.PointHotSpotEventArgs) Handles SecondaryChart.PePointHotSpot
         If AppUtilities.LevelIndex = 5 Then Exit Sub
         AppUtilities.Labels(4) = _pointLabels(e.PointIndex + 1)
         '
@@ -286,7 +286,7 @@ Partial Friend Class ChartForm3
         Next
     End Sub
 
-    Private Sub OnStartupLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnStartupLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartupButton.Click
         AppUtilities.IsLocked = True
         AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354060443))
         '

@@ -3,7 +3,7 @@ Imports System.Text
 Partial Friend NotInheritable Class ChartForm3
     Inherits Form
 
-    Private Sub ExportMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub ExportMenuItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles RowMenu.ItemClicked
         Dim rawMatrix As Object
         Dim factor As Single
         Dim resultMatrix As Double(,)

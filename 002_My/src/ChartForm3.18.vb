@@ -11,7 +11,7 @@ Partial Class ChartForm3
     ''' Saves what the current stage picked, then either asks through a dialog at stage 1 or opens
     ''' the export window directly at other stages.
     ''' </summary>
-    Private Sub LoadFrozenColumnTable(sender As Object, e As EventArgs)
+    Private Sub LoadFrozenColumnTable(sender As Object, e As EventArgs) Handles ResultsViewButton.Click
 
 
         '========================================================================================
@@ -73,7 +73,7 @@ Partial Class ChartForm3
 
     End Sub
 
-    Private Sub LoadResultsView(sender As Object, e As EventArgs)
+    Private Sub LoadResultsView(sender As Object, e As EventArgs) Handles CloseButton.Click
         Close()
     End Sub
 

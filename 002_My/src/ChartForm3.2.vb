@@ -183,6 +183,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.RefreshTimer = New System.Windows.Forms.Timer(Me._components)
         Me.CaptionLabel = New System.Windows.Forms.Label
         Me.ResultsViewButton = New System.Windows.Forms.Button
+        Me.StartupButton = New System.Windows.Forms.Button
         Me.LBL_TAB06_NAME = New System.Windows.Forms.Label
         Me.DetailsLabel = New System.Windows.Forms.Label
         Me.KeywordsLabel = New System.Windows.Forms.Label
@@ -1056,10 +1057,11 @@ Partial Friend NotInheritable Class ChartForm3
         Me.DetailPanel.Controls.Add(Me.ClearButton)
         Me.DetailPanel.Controls.Add(Me.OptionsGroup)
         Me.DetailPanel.Controls.Add(Me.ResultsViewButton)
+        Me.DetailPanel.Controls.Add(Me.StartupButton)
         Me.DetailPanel.Location = New System.Drawing.Point(16, 486)
         Me.DetailPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.DetailPanel.Name = "frmPanel_01_VISUAL"
-        Me.DetailPanel.Size = New System.Drawing.Size(309, 213)
+        Me.DetailPanel.Size = New System.Drawing.Size(309, 240)
         Me.DetailPanel.TabIndex = 36
         '
         'LayoutGroup
@@ -2231,6 +2233,14 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ResultsViewButton.Size = New System.Drawing.Size(300, 26)
         Me.ResultsViewButton.TabIndex = 131
         Me.ResultsViewButton.Visible = False
+        '
+        'StartupButton
+        '
+        Me.StartupButton.Location = New System.Drawing.Point(3, 212)
+        Me.StartupButton.Name = "StartupButton"
+        Me.StartupButton.Size = New System.Drawing.Size(300, 26)
+        Me.StartupButton.TabIndex = 135
+        Me.StartupButton.Text = "StartupButton"
         '
         'LBL_TAB06_NAME
         '

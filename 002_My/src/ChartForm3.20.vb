@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class ChartForm3
         End If
     End Sub
 
-    Private Sub OnMenuItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnMenuItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles HeaderMenu.ItemClicked
         Dim nRow As Short = ResultsGrid.CurrentCell.RowIndex
         Dim izsString As String = e.ClickedItem.ToString
         Dim sString As String = ResultsGrid.CurrentRow.Cells(0).Value
@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class ChartForm3
         End Select
     End Sub
 
-    Private Sub OnToolStripItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub OnToolStripItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles GridMenu.ItemClicked
         Dim izsString As String = e.ClickedItem.ToString
         HeaderMenu.Hide()
         Dim sourceText As String

@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class ChartForm3
     Private Sub OnCellContextMenuStripNeeded(sender As Object, e As DataGridViewCellContextMenuStripNeededEventArgs)
     End Sub
 
-    Private Sub OnCellPaintingDrawBar(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub OnCellPaintingDrawBar(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DataGrid.CellPainting
         Dim bar As Rectangle
         ' Unless ButtonCaptions(16) holds this value, bars are drawn only at level 3 with the sort
         ' box on ButtonCaptions(4).
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class ChartForm3
         End If
     End Sub
 
-    Private Sub OnMouseShowContextMenu(sender As Object, e As MouseEventArgs)
+    Private Sub OnMouseShowContextMenu(sender As Object, e As MouseEventArgs) Handles DragButton.MouseClick
         ' The location is relative to the control that raised the event.
         RowMenu().Show(CType(sender, Control), e.Location)
     End Sub
@@ -264,11 +264,11 @@ Partial Friend NotInheritable Class ChartForm3
         End If
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As EventArgs)
+    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles RefreshButton.Click
         Call LoadChartData2()
     End Sub
 
-    Private Sub OnAnnotationHotSpotClicked(sender As Object, e As GraphAnnotHotSpotEventArgs)
+    Private Sub OnAnnotationHotSpotClicked(sender As Object, e As GraphAnnotHotSpotEventArgs) Handles PrimaryChart.PeGraphAnnotHotSpot
         If LevelIndex = 2 Then Exit Sub
         If LevelIndex = 3 And (FormatBox().Text = EnvironmentProbe.dgh(-354060803) Or FormatBox().Text = ButtonCaptions(15)) Then Exit Sub
         If LevelIndex = 3 And FormatBox().Text = Messages(1309) Then Exit Sub

@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class ChartForm3
 ChartDone:
     End Sub
 
-    Private Sub SaveVisibleSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveVisibleSettings(ByVal sender As Object, ByVal e As EventArgs) Handles ColumnBox.SelectedIndexChanged, PageSizeBox.SelectedIndexChanged
         If Not AppUtilities.IsTrialMode Then Exit Sub
         If Not Me.PrimaryChart.Visible Then Exit Sub
         AppUtilities.RunConditionalUpdate("www.gigasoft.com")

@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Class ChartForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunButtonClick(sender As Object, e As EventArgs)
+    Private Sub RunButtonClick(sender As Object, e As EventArgs) Handles ApplyButton2.Click
         ' Set before CheckReady so that only CheckReady's outcome decides whether the exit check
         ' below stops the run.
         AppUtilities.IsLocked = True

@@ -292,7 +292,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub UpdateTitle(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateTitle(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton.Click
         Dim topic As String
 
         Select Case AppUtilities.LevelIndex

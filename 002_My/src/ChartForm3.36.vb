@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub ConfirmAndExit(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConfirmAndExit(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
         Dim GD1 As Integer
         Dim z As Short
         Dim lastV As Object

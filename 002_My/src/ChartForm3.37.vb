@@ -402,7 +402,7 @@ Partial Friend NotInheritable Class ChartForm3
     ''' When the button shows message 1309, the chart is reloaded. Otherwise the data are prepared
     ''' after an optional confirmation.
     ''' </summary>
-    Private Sub StartButtonClick(sender As Object, e As EventArgs)
+    Private Sub StartButtonClick(sender As Object, e As EventArgs) Handles DeleteButton.Click
         Dim flag, answer As Short
         Dim lastTable As DataTable
         Dim lastValue As Object

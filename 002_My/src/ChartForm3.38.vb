@@ -184,7 +184,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub ToggleDisplayMode(sender As Object, e As EventArgs)
+    Private Sub ToggleDisplayMode(sender As Object, e As EventArgs) Handles StatusPicture.Click
         Dim topic As String = String.Empty
         ' The help topic follows which panel is visible at the time of the click.
         If ContentPanel.Visible Then
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.ColumnCount = 2
     End Sub
 
-    Private Sub ResetZeroValues(sender As Object, e As EventArgs)
+    Private Sub ResetZeroValues(sender As Object, e As EventArgs) Handles ResetButton.Click
 
         Dim table As DataTable
         Dim msg As String = EnvironmentProbe.GetText(-354067596)
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class ChartForm3
 
 #Region "Grid"
 
-    Private Sub FormatCellTooltip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub FormatCellTooltip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles ResultsGrid.CellFormatting
 
         ' Header cells come through with RowIndex -1 and have no data to inspect.
         If e.RowIndex = -1 Then Exit Sub

@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class ChartForm3
         Return value Mod 2 <> 0
     End Function
 
-    Private Sub OnPopupMenuClick(sender As Object, e As EventArgs)
+    Private Sub OnPopupMenuClick(sender As Object, e As EventArgs) Handles PrintButton.Click
         ' Both charts are checked separately, so a popup opens on every chart that is visible.
         If PrimaryChart.Visible Then
             PrimaryChart.PeFunction.Dialog.PopupMenu(1, 1)
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class ChartForm3
         End If
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs)
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles ExportButton.Click
         Dim firstCount, secondCount As Integer
         Dim line As String
         Dim j As Integer

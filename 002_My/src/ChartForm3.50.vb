@@ -20,7 +20,7 @@ Partial Class ChartForm3
     ''' dialog and sets it back afterwards.
     ''' </summary>
     Private Sub OnPrimaryButtonClick(ByVal sender As Object, _
-        ByVal e As EventArgs)
+        ByVal e As EventArgs) Handles SearchButton.Click
 
         If IsTrialMode = False Then Exit Sub
 
@@ -101,7 +101,7 @@ Partial Class ChartForm3
 
     End Sub
     Private Sub OnToggleClick(ByVal sender As Object, _
-          ByVal e As EventArgs)
+          ByVal e As EventArgs) Handles SaveToolButton.Click
 
         ' 30 lies between the open (60) and closed (20) heights.
         If MainToolStrip.Height < 30 Then

@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class ChartForm3
     Inherits Form
 
-    Private Sub OnActionButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnActionButtonClick(sender As Object, e As EventArgs) Handles BrowseButton.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -370,7 +370,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub OnPreviewClick(sender As Object, e As EventArgs)
+    Private Sub OnPreviewClick(sender As Object, e As EventArgs) Handles TitleLabel2.Click
 
         If LogRadio.Checked = True Then
 
@@ -399,7 +399,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub OnVerifyClick(sender As Object, e As EventArgs)
+    Private Sub OnVerifyClick(sender As Object, e As EventArgs) Handles BackButton.Click
 
         ' -----------------------
         If AppUtilities.TableExists(EnvironmentProbe.GetString(-354068552)) = True Then
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     End Sub
 
-    Private Sub OnRunClick(sender As Object, e As EventArgs)
+    Private Sub OnRunClick(sender As Object, e As EventArgs) Handles NextButton.Click
 
         Dim firstValue, secondValue As String, sourceTable As DataTable
         Dim newRow As DataRow

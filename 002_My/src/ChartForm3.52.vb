@@ -265,9 +265,9 @@ Partial Friend NotInheritable Class ChartForm3
 
     ''' <summary>
     ''' Swaps PreviewPicture between two images, flipping _imageShown to match, then passes the
-    ''' change on. The signature fits an event handler so it can be wired to one.
+    ''' change on.
     ''' </summary>
-    Private Sub ToggleImage(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToggleImage(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewPicture.Click
 
         ' The flag, not the current image, decides which picture comes next. Setting
         ' PreviewPicture.Image elsewhere does not update it.

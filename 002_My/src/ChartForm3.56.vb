@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class ChartForm3
         End If
     End Sub
 
-    Private Sub ShowHelpMessage(sender As Object, e As EventArgs)
+    Private Sub ShowHelpMessage(sender As Object, e As EventArgs) Handles LogoPicture.Click
         MsgBox(EnvironmentProbe.dgh(-353905481))
     End Sub
 

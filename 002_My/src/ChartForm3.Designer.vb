@@ -80,6 +80,7 @@ Partial Friend NotInheritable Class ChartForm3
     Public WithEvents ConfirmButton As Button
     Public WithEvents LanguageGroup As GroupBox
     Public WithEvents ResultsViewButton As Button
+    Public WithEvents StartupButton As Button
     Public WithEvents LBL_TAB06_NAME As Label
     Public WithEvents DetailsLabel As Label
     Public WithEvents KeywordsLabel As Label

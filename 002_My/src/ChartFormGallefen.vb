@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ChartForm
     ''' Only the first visible chart in this order gets the menu; if none is visible, nothing
     ''' happens.
     ''' </summary>
-    Private Sub ShowChartPopupMenu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowChartPopupMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
 
         If TitledChart.Visible = True Then
             TitledChart.Focus()
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class ChartForm
 
     End Sub
 
-    Private Sub ExportSignificanceReport(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.TitleHotSpotEventArgs)
+    Private Sub ExportSignificanceReport(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.TitleHotSpotEventArgs) Handles TitledChart.PeTitleHotSpot
 
         Dim myFileDialog As SaveFileDialog
 
