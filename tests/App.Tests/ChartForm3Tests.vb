@@ -1,0 +1,54 @@
+' The multi-level results window (ChartForm3) and the chart window it and the other result forms
+' open (ChartForm). Both are made through their Resize handlers, which ask the database for the
+' level's tables while InitializeComponent sizes the window: the database server is not on this
+' machine, so making either is as far as a job of theirs goes here (ProgramRun).
+Public Class ChartForm3Tests
+
+    ' Whether ex or one of the exceptions inside it is the stand-in server's refusal.
+    Private Shared Function ReachedDatabase(ByVal ex As Exception) As Boolean
+        Do While ex IsNot Nothing
+            If TypeOf ex Is System.Data.SqlClient.SqlException Then Return True
+            ex = ex.InnerException
+        Loop
+        Return False
+    End Function
+
+    ' Forms › ChartForm3: the window asks for the level's working tables while it is made.
+    <Fact>
+    Public Sub ChartForm3FromTheFormsMenuReachesTheDatabase()
+        Dim failure As Exception = Nothing
+        Dim shown As Boolean = True
+        OnUiThread(Sub()
+                       StartProgram()
+                       failure = Record.Exception(Sub() Click(AppServices.Forms.ibl.ChartForm3MenuItem))
+                       shown = Application.OpenForms.OfType(Of ChartForm3)().Any()
+                   End Sub)
+        Assert.True(ReachedDatabase(failure), If(failure Is Nothing, "no error", failure.ToString()))
+        Assert.False(shown)
+    End Sub
+
+    ' MainForm15 (Forms › MainForm15) opens ChartForm on a click in the first column of its
+    ' co-occurrence grid, with the row's word, the other columns' names and the row's values set
+    ' as below: the chart window counts the project's documents while it is made.
+    <Fact>
+    Public Sub ChartFormOpenedAsMainForm15OpensItReachesTheDatabase()
+        Dim failure As Exception = Nothing
+        OnUiThread(Sub()
+                       StartProgram()
+                       AppUtilities.Labels(7) = "CASA"
+                       AppUtilities.Labels(12) = "TW_IN_CO"
+                       AppUtilities.ConnectFailureCode = 0
+                       AppUtilities.SearchTerms = New String(2) {}
+                       AppUtilities.ColumnNames = New String(2) {}
+                       AppUtilities.ColumnNames(1) = "MARE"
+                       AppUtilities.SearchTerms(1) = "3"
+                       AppUtilities.ConnectFailureCode = 1
+                       failure = Record.Exception(Sub()
+                                                      Dim myONE As New ChartForm
+                                                      myONE.ShowDialog()
+                                                  End Sub)
+                   End Sub)
+        Assert.True(ReachedDatabase(failure), If(failure Is Nothing, "no error", failure.ToString()))
+    End Sub
+
+End Class
