@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class MainForm9
     Friend WithEvents ChiSquareCheck As CheckBox
     Friend WithEvents SingleTableCheck As CheckBox
 
-    Private Sub ExportReportClick(sender As Object, e As EventArgs)
+    Private Sub ExportReportClick(sender As Object, e As EventArgs) Handles UndoButton.Click
         Dim reportDomain As String
         Dim sqlText, passageText As String
         Dim pos, k As Integer

@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm9
     Inherits System.Windows.Forms.Form
 
-    Private Sub ShowHelpDocument(sender As Object, e As EventArgs)
+    Private Sub ShowHelpDocument(sender As Object, e As EventArgs) Handles HelpButton.Click
         Dim message As String
         ' Export format 1 selects one topic and every other value selects the second.
         If AppUtilities.ExportFormat = 1 Then
@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
         AppUtilities.ShowHelpTopic(message, Me)
     End Sub
-    Private Sub RunCheckSequence(sender As Object, e As EventArgs)
+    Private Sub RunCheckSequence(sender As Object, e As EventArgs) Handles ExportButton.Click
         If AppUtilities.TopMargin < 5 Then
             Select Case AppUtilities.TopMargin
                 Case 1
@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
 
     End Sub
-    Private Sub ApplyCheckedFilter(sender As Object, e As EventArgs)
+    Private Sub ApplyCheckedFilter(sender As Object, e As EventArgs) Handles FilterOption.Click
         If LevelOption.Checked Then
             ShowLevelMessage()
         Else
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
     End Sub
 
-    Private Sub ApplyTextFilter(sender As Object, e As EventArgs)
+    Private Sub ApplyTextFilter(sender As Object, e As EventArgs) Handles ApplyButton.Click
         My.Forms.frmSelect.Text = EnvironmentProbe.GetString(-354136880)
         My.Forms.frmSelect.ShowDialog()
         ' An error code of 3 skips the export and is reset to 0 for the next run.
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class MainForm9
     ''' <summary>
     ''' This differs from LoadDetailView only in the flag passed to BuildSummaryTable.
     ''' </summary>
-    Private Sub LoadAggregatedView(sender As Object, e As EventArgs)
+    Private Sub LoadAggregatedView(sender As Object, e As EventArgs) Handles IndicatorsButton.Click
         NotesBox.Visible = False
         _flagSetting02 = True
         PopulateGrid()
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class MainForm9
     End Sub
 
 
-    Private Sub LoadDetailView(sender As Object, e As EventArgs)
+    Private Sub LoadDetailView(sender As Object, e As EventArgs) Handles btnViewResults.Click
         NotesBox.Visible = False
         _flagSetting02 = True
         PopulateGrid()
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class MainForm9
         TextPanel.Visible = False
         RefreshTextBox(Me, New EventArgs())
     End Sub
-    Private Sub ToggleTextPanel(sender As Object, e As EventArgs)
+    Private Sub ToggleTextPanel(sender As Object, e As EventArgs) Handles TextToggleButton.Click
         ' 30 lies between the collapsed height of 20 and the expanded height of 60, so it tells
         ' the two states apart.
         If TextPanel.Height < 30 Then
@@ -422,7 +422,7 @@ Partial Friend NotInheritable Class MainForm9
             TextToggleButton.Image = Resources2.ResourceBitmap61
         End If
     End Sub
-    Private Sub ValidateEntry(sender As Object, e As EventArgs)
+    Private Sub ValidateEntry(sender As Object, e As EventArgs) Handles CountWordsButton.Click
         ' ConfirmButton stays disabled afterwards, because this method never re-enables it.
         If LegendCombo.Text = AppUtilities.ZoomLevel Then
             MsgBox(EnvironmentProbe.GetString(-353980557), MsgBoxStyle.OkOnly)
@@ -545,7 +545,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
 
     End Sub
-    Private Sub ToggleHelpImage(sender As Object, e As EventArgs)
+    Private Sub ToggleHelpImage(sender As Object, e As EventArgs) Handles HelpImageButton.Click
 
         ' The flag records which of the two images is showing, so each click swaps it.
         If _flagSetting05 Then

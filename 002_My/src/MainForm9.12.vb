@@ -309,7 +309,7 @@ Partial Friend NotInheritable Class MainForm9
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
-    Private Sub OnShowSelectedPage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnShowSelectedPage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         RebuildGalleryItems()
         ' repeating the previous settings
         SummaryPageItem.Selected = True

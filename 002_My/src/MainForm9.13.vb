@@ -223,7 +223,7 @@ Partial Friend Class MainForm9
         Process.Start(m1.FileName)
     End Sub
 
-    Private Sub OnViewAllClicked(sender As Object, e As EventArgs)
+    Private Sub OnViewAllClicked(sender As Object, e As EventArgs) Handles ViewAllItem.Click
 
         ' Each view handler acts only when AppUtilities.IsTrialMode is True.
         If AppUtilities.IsTrialMode = False Then Exit Sub
@@ -237,7 +237,7 @@ Partial Friend Class MainForm9
         End If
     End Sub
 
-    Private Sub OnViewSummaryClicked(sender As Object, e As EventArgs)
+    Private Sub OnViewSummaryClicked(sender As Object, e As EventArgs) Handles ViewSummaryItem.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -249,7 +249,7 @@ Partial Friend Class MainForm9
         End If
     End Sub
 
-    Private Sub OnViewDetailClicked(sender As Object, e As EventArgs)
+    Private Sub OnViewDetailClicked(sender As Object, e As EventArgs) Handles ViewDetailItem.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -262,7 +262,7 @@ Partial Friend Class MainForm9
         End If
     End Sub
 
-    Private Sub OnViewTotalsClicked(sender As Object, e As EventArgs)
+    Private Sub OnViewTotalsClicked(sender As Object, e As EventArgs) Handles ViewTotalsItem.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -276,7 +276,7 @@ Partial Friend Class MainForm9
 
     End Sub
 
-    Private Sub OnLevelInfoClicked(sender As Object, e As EventArgs)
+    Private Sub OnLevelInfoClicked(sender As Object, e As EventArgs) Handles LevelInfoItem.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -303,7 +303,7 @@ Partial Friend Class MainForm9
         End If
     End Sub
 
-    Private Sub OnViewBothClicked(sender As Object, e As EventArgs)
+    Private Sub OnViewBothClicked(sender As Object, e As EventArgs) Handles ViewBothItem.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -316,7 +316,7 @@ Partial Friend Class MainForm9
         End If
     End Sub
 
-    Private Sub OnExportClicked2(sender As Object, e As EventArgs)
+    Private Sub OnExportClicked2(sender As Object, e As EventArgs) Handles ReportButton.Click
 
         ExportReport()
     End Sub
@@ -358,7 +358,7 @@ Partial Friend Class MainForm9
     End Function
 
 
-    Private Sub OnLoadPrimaryClicked(sender As Object, e As EventArgs)
+    Private Sub OnLoadPrimaryClicked(sender As Object, e As EventArgs) Handles Button17a.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
@@ -399,7 +399,7 @@ Partial Friend Class MainForm9
 
     End Sub
 
-    Private Sub OnLoadSecondaryClicked(sender As Object, e As EventArgs)
+    Private Sub OnLoadSecondaryClicked(sender As Object, e As EventArgs) Handles G_delete.Click
 
         If AppUtilities.IsTrialMode = False Then Exit Sub
 

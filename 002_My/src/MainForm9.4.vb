@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class MainForm9
     Inherits Form
 
     '*********************************|FREQUENCY LIST|**********************************************
-    Private Sub RadButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
         If DataGrid.ColumnCount < 4 Then
             MsgBox(EnvironmentProbe.dgh(-353965288), MsgBoxStyle.Exclamation, EnvironmentProbe.dgh(-354033533))
             CType(StartButton, Control).Enabled = False
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class MainForm9
         '--------------------------------------------------------------------------
     End Sub
     '***********************************************************************************************************
-    Private Sub Rbt_prs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Rbt_prs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XAxisCombo.SelectionChangeCommitted
         If XAxisCombo.Text = AppUtilities.Messages(1495) Then
             AppUtilities.IsLocked = False
         Else
@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class MainForm9
         OnChartTypeChanged(YAxisCombo, New EventArgs)
     End Sub
 
-    Private Sub OnChartTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnChartTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YAxisCombo.SelectionChangeCommitted
         AppUtilities.IsChecked = True
         Dim found As Short
         Dim tableName As String = EnvironmentProbe.dgh(-354041672)

@@ -226,7 +226,7 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnNavigateClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnNavigateClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles WidthCombo.SelectionChangeCommitted
         ' The handler goes on only while IsTrialMode is True.
         Dim Cancel As Boolean = Not AppUtilities.IsTrialMode
 
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class MainForm9
         OnEditorCommit(StyleCombo, New System.EventArgs())
     End Sub
 
-    Private Sub OnEditorCommit(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnEditorCommit(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StyleCombo.SelectionChangeCommitted
         Dim Cancel As Boolean = Not AppUtilities.IsTrialMode
 
 
@@ -351,7 +351,7 @@ Partial Friend NotInheritable Class MainForm9
         AppUtilities.IsReadOnly = False ' segnala che era impostato elimina NULL da gestione dati
     End Sub
 
-    Private Sub OnNewItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNewItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
         AppUtilities.Labels(12) = "VAR_NOM"
         Dim objFind As New ChartForm
         objFind.ShowDialog()
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class MainForm9
         AppUtilities.StartIndex = 3
     End Sub
 
-    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         Me.Close()
     End Sub
 
@@ -468,7 +468,7 @@ Partial Friend NotInheritable Class MainForm9
 
     End Sub
 
-    Private Sub OnExportClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnExportClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mi0_File_Save.Click
 
         If NotesBox.Visible = True Then
 
@@ -529,7 +529,7 @@ Partial Friend NotInheritable Class MainForm9
     End Sub
 
 
-    Private Sub ReloadGridData(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReloadGridData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkerCombo.SelectionChangeCommitted
         Dim Cancel As Boolean = Not AppUtilities.IsTrialMode
 
 

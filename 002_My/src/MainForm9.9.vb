@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class MainForm9
         End Select
     End Sub
 
-    Private Sub OnClearSelectionClick(sender As Object, e As EventArgs)
+    Private Sub OnClearSelectionClick(sender As Object, e As EventArgs) Handles L_add1.Click
         If Not AppUtilities.IsTrialMode Then Exit Sub
         AppUtilities.Fields(1) = String.Empty
         AppUtilities.Fields(2) = String.Empty
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class MainForm9
         Return
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs)
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles ChiSquareExportButton.Click
 
         If Me.CheckBox2.Checked Then
             Call ShowLevelMessage()

@@ -78,6 +78,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.PegoChart = New Gigasoft.ProEssentials.Pego()
         Me.ThreeDChart = New Gigasoft.ProEssentials.Pe3do()
         Me.SurfaceChart = New Gigasoft.ProEssentials.Pesgo()
+        Me.DetailChart = New Gigasoft.ProEssentials.Pego()
         Me.IconList = New System.Windows.Forms.ImageList(Me._components)
         Me.PrintOptions = New System.Windows.Forms.PrintDialog()
         Me.ColorPicker = New System.Windows.Forms.ColorDialog()
@@ -175,10 +176,14 @@ Partial Friend NotInheritable Class MainForm9
         Me.HelpImageButton = New System.Windows.Forms.Button()
         Me.ProcessControl = New System.Windows.Forms.Button()
         Me.ResultView = New System.Windows.Forms.Button()
+        Me.ChiSquareExportButton = New System.Windows.Forms.Button()
         Me.bnm_ok = New System.Windows.Forms.CheckBox()
         Me.bknum_ok = New System.Windows.Forms.CheckBox()
         Me.CheckBox9 = New System.Windows.Forms.CheckBox()
         Me.CheckBox10 = New System.Windows.Forms.CheckBox()
+        Me.HelpModeCheck = New System.Windows.Forms.CheckBox()
+        Me.ChiSquareCheck = New System.Windows.Forms.CheckBox()
+        Me.SingleTableCheck = New System.Windows.Forms.CheckBox()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
         Me.chb_Normalizzato = New System.Windows.Forms.CheckBox()
         Me.ckbAnalyzeAll = New System.Windows.Forms.CheckBox()
@@ -896,6 +901,15 @@ Partial Friend NotInheritable Class MainForm9
         Me.SurfaceChart.TabIndex = 87
         Me.SurfaceChart.Text = "Pesgo1"
         '
+        'DetailChart
+        '
+        Me.DetailChart.Location = New System.Drawing.Point(8, 6)
+        Me.DetailChart.Margin = New System.Windows.Forms.Padding(4)
+        Me.DetailChart.Name = "DetailChart"
+        Me.DetailChart.Size = New System.Drawing.Size(796, 620)
+        Me.DetailChart.TabIndex = 86
+        Me.DetailChart.Text = "DetailChart"
+        '
         'IconList
         '
         Me.IconList.ImageStream = CType(resources.GetObject("ImageList4.ImageStream"), System.Windows.Forms.ImageListStreamer)
@@ -1159,6 +1173,7 @@ Partial Friend NotInheritable Class MainForm9
         Me.PreviewPanel.Controls.Add(Me.PegoChart)
         Me.PreviewPanel.Controls.Add(Me.ThreeDChart)
         Me.PreviewPanel.Controls.Add(Me.SurfaceChart)
+        Me.PreviewPanel.Controls.Add(Me.DetailChart)
         Me.PreviewPanel.Location = New System.Drawing.Point(248, 33)
         Me.PreviewPanel.Margin = New System.Windows.Forms.Padding(4)
         Me.PreviewPanel.Name = "Panel5"
@@ -1827,36 +1842,42 @@ Partial Friend NotInheritable Class MainForm9
         'ViewAllItem
         '
         Me.ViewAllItem.Name = "ViewAllItem"
+        Me.ViewAllItem.CheckOnClick = True
         Me.ViewAllItem.Size = New System.Drawing.Size(120, 60)
         Me.ViewAllItem.Text = "ViewAllItem"
         '
         'ViewSummaryItem
         '
         Me.ViewSummaryItem.Name = "ViewSummaryItem"
+        Me.ViewSummaryItem.CheckOnClick = True
         Me.ViewSummaryItem.Size = New System.Drawing.Size(120, 60)
         Me.ViewSummaryItem.Text = "ViewSummaryItem"
         '
         'ViewDetailItem
         '
         Me.ViewDetailItem.Name = "ViewDetailItem"
+        Me.ViewDetailItem.CheckOnClick = True
         Me.ViewDetailItem.Size = New System.Drawing.Size(120, 60)
         Me.ViewDetailItem.Text = "ViewDetailItem"
         '
         'ViewTotalsItem
         '
         Me.ViewTotalsItem.Name = "ViewTotalsItem"
+        Me.ViewTotalsItem.CheckOnClick = True
         Me.ViewTotalsItem.Size = New System.Drawing.Size(120, 60)
         Me.ViewTotalsItem.Text = "ViewTotalsItem"
         '
         'LevelInfoItem
         '
         Me.LevelInfoItem.Name = "LevelInfoItem"
+        Me.LevelInfoItem.CheckOnClick = True
         Me.LevelInfoItem.Size = New System.Drawing.Size(120, 60)
         Me.LevelInfoItem.Text = "LevelInfoItem"
         '
         'ViewBothItem
         '
         Me.ViewBothItem.Name = "ViewBothItem"
+        Me.ViewBothItem.CheckOnClick = True
         Me.ViewBothItem.Size = New System.Drawing.Size(120, 60)
         Me.ViewBothItem.Text = "ViewBothItem"
         '
@@ -1994,6 +2015,14 @@ Partial Friend NotInheritable Class MainForm9
         Me.ResultView.TabIndex = 216
         Me.ResultView.Text = "ResultView"
         '
+        'ChiSquareExportButton
+        '
+        Me.ChiSquareExportButton.Location = New System.Drawing.Point(1432, 1066)
+        Me.ChiSquareExportButton.Name = "ChiSquareExportButton"
+        Me.ChiSquareExportButton.Size = New System.Drawing.Size(150, 26)
+        Me.ChiSquareExportButton.TabIndex = 240
+        Me.ChiSquareExportButton.Text = "ChiSquareExportButton"
+        '
         'bnm_ok
         '
         Me.bnm_ok.Location = New System.Drawing.Point(958, 1006)
@@ -2025,6 +2054,30 @@ Partial Friend NotInheritable Class MainForm9
         Me.CheckBox10.Size = New System.Drawing.Size(150, 22)
         Me.CheckBox10.TabIndex = 220
         Me.CheckBox10.Text = "CheckBox10"
+        '
+        'HelpModeCheck
+        '
+        Me.HelpModeCheck.Location = New System.Drawing.Point(958, 1066)
+        Me.HelpModeCheck.Name = "HelpModeCheck"
+        Me.HelpModeCheck.Size = New System.Drawing.Size(150, 22)
+        Me.HelpModeCheck.TabIndex = 237
+        Me.HelpModeCheck.Text = "HelpModeCheck"
+        '
+        'ChiSquareCheck
+        '
+        Me.ChiSquareCheck.Location = New System.Drawing.Point(1116, 1066)
+        Me.ChiSquareCheck.Name = "ChiSquareCheck"
+        Me.ChiSquareCheck.Size = New System.Drawing.Size(150, 22)
+        Me.ChiSquareCheck.TabIndex = 238
+        Me.ChiSquareCheck.Text = "ChiSquareCheck"
+        '
+        'SingleTableCheck
+        '
+        Me.SingleTableCheck.Location = New System.Drawing.Point(1274, 1066)
+        Me.SingleTableCheck.Name = "SingleTableCheck"
+        Me.SingleTableCheck.Size = New System.Drawing.Size(150, 22)
+        Me.SingleTableCheck.TabIndex = 239
+        Me.SingleTableCheck.Text = "SingleTableCheck"
         '
         'CheckBox2
         '
@@ -2186,10 +2239,14 @@ Partial Friend NotInheritable Class MainForm9
         Me.Controls.Add(Me.HelpImageButton)
         Me.Controls.Add(Me.ProcessControl)
         Me.Controls.Add(Me.ResultView)
+        Me.Controls.Add(Me.ChiSquareExportButton)
         Me.Controls.Add(Me.bnm_ok)
         Me.Controls.Add(Me.bknum_ok)
         Me.Controls.Add(Me.CheckBox9)
         Me.Controls.Add(Me.CheckBox10)
+        Me.Controls.Add(Me.HelpModeCheck)
+        Me.Controls.Add(Me.ChiSquareCheck)
+        Me.Controls.Add(Me.SingleTableCheck)
         Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.chb_Normalizzato)
         Me.Controls.Add(Me.ckbAnalyzeAll)
@@ -2296,6 +2353,7 @@ Partial Friend NotInheritable Class MainForm9
     Friend WithEvents HelpImageButton As System.Windows.Forms.Button
     Friend WithEvents ProcessControl As System.Windows.Forms.Button
     Friend WithEvents ResultView As System.Windows.Forms.Button
+    Friend WithEvents ChiSquareExportButton As System.Windows.Forms.Button
     Friend WithEvents bnm_ok As System.Windows.Forms.CheckBox
     Friend WithEvents bknum_ok As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
