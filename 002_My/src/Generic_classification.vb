@@ -36,7 +36,7 @@ Partial Friend Class MainForm12
         End If
     End Sub
 
-    Private Sub ComputeMetrics(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ComputeMetrics(ByVal sender As Object, ByVal e As EventArgs) Handles AnalysisButton.Click
         AppUtilities.CommandText = EnvironmentProbe.dgh(-353580502)
         Dim i As Integer
         Dim command As String

@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class MainForm12
 #End Region
 #End Region
 
-    Private Sub SaveCharacteristicWords(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveCharacteristicWords(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
         If GetListView1().Visible = False Then Exit Sub
         If GetListView1().Enabled = False Then Exit Sub
         If GetListView1().Items.Count < 1 Then Exit Sub
@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class MainForm12
         End Using
     End Sub
 
-    Private Sub OnCreateMatrixClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCreateMatrixClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button15.Click
         CreateMatrix()
     End Sub
 
@@ -461,7 +461,7 @@ Partial Friend NotInheritable Class MainForm12
         '
     End Sub
 
-    Private Sub OnTotalWordClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTotalWordClick(ByVal sender As Object, ByVal e As EventArgs) Handles CorpusButton.Click
         AppUtilities.RetryCount = AppUtilities.RetryCount
         Dim savedColumnCount As Short = AppUtilities.ColumnCount
         AppUtilities.LeftMargin = 99

@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub
 
-    Private Sub ResetView(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetView(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Button26.Click
 
         Dim tableName As String = "Contesti"
         AppUtilities.RunConditionalUpdate(tableName)
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub
 
-    Private Sub RunAnalysis2(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunAnalysis2(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
         ' Text longer than 5000 characters stops the run, and the message reports the actual
         ' length.
         If Len(TEXT_BOX_WORKING_COMMENT_COOC.Text) > 5000 Then

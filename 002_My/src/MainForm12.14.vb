@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm12
     Inherits Form
 
-    Private Sub OnSearchClick(sender As Object, e As EventArgs)
+    Private Sub OnSearchClick(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         Dim tableName As String
 
         ' The search runs only while IsTrialMode is True. Otherwise it jumps to the exit label and
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class MainForm12
 usciTasto:
     End Sub
 
-    Private Sub OnModeChanged(sender As Object, e As EventArgs)
+    Private Sub OnModeChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
 
         T_filtro.Text = String.Empty
         CBrilascia.Enabled = False
@@ -194,7 +194,7 @@ usciTasto:
         End If
     End Sub
 
-    Private Sub OnNewClick(sender As Object, e As EventArgs)
+    Private Sub OnNewClick(sender As Object, e As EventArgs) Handles _toolStripButtonNew.Click
         AppUtilities.LastErrorCode = 545
         ComboBox2.Text = UCase(AppUtilities.Messages(1292))
         ' The handler is called directly to apply the UI state of the new mode. The lines after it
@@ -207,7 +207,7 @@ usciTasto:
         Button8.Enabled = True
     End Sub
 
-    Private Sub OnClearClick(sender As Object, e As EventArgs)
+    Private Sub OnClearClick(sender As Object, e As EventArgs) Handles Button7.Click
 
         T_filtro.Text = String.Empty
 
@@ -223,7 +223,7 @@ usciTasto:
         End If
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles Button_SCIVIAlClick.Click
         ' An empty filter saves nothing and opens no dialog.
         If T_filtro.Text = String.Empty Then Exit Sub
         Dim wFileName As String = EnvironmentProbe.DecodeText(-353576143)
@@ -448,7 +448,7 @@ usciTasto:
         My.Forms.StatusForm.Close()
     End Sub
 
-    Private Sub OnHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnHelpClick(sender As Object, e As EventArgs) Handles Button1.Click
         Dim FORM_ATTIVO As String
 
         ' The help topic depends on IsCompressed.
@@ -460,7 +460,7 @@ usciTasto:
         AppUtilities.ShowHelpTopic(FORM_ATTIVO, Me)
     End Sub
 
-    Private Sub OnSettingsClick(sender As Object, e As EventArgs)
+    Private Sub OnSettingsClick(sender As Object, e As EventArgs) Handles OptionsButton.Click
         My.Forms.frmSelect.Text = EnvironmentProbe.DecodeText(-354136880)
         My.Forms.frmSelect.ShowDialog()
         ' A 3 left by the dialog stops here and is reset to 0, so the next check does not see it.
@@ -508,7 +508,7 @@ usciTasto:
         End If
     End Sub
 
-    Private Sub OnExportClick2(sender As Object, e As EventArgs)
+    Private Sub OnExportClick2(sender As Object, e As EventArgs) Handles Button12.Click
         Cursor.Current = Cursors.WaitCursor
         If AppUtilities.ColumnCount = 1 Then
             AppUtilities.CommandText = EnvironmentProbe.DecodeText(-353580895)

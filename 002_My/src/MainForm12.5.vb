@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class MainForm12
     ''' <summary>
     ''' The click is ignored while ApplyMode is running, because IsTrialMode is False then.
     ''' </summary>
-    Private Sub HandleActionClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleActionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged
 
         If Not AppUtilities.IsTrialMode Then Exit Sub
 

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class MainForm12
 #Region "Private variables used only in this Form page"
 #End Region
 
-    Private Sub LoadGridData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadGridData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button25.Click
         AppUtilities.InputLength = 0
         select_DGV.Visible = False
 
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class MainForm12
         AppUtilities.IsTrialMode = True
     End Sub
 
-    Private Sub RefreshControlStates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshControlStates(ByVal sender As Object, ByVal e As EventArgs) Handles Button19.Click
         RadioButton1.Enabled = False
         RadioButton2.Enabled = False
         Button22.Enabled = False
@@ -223,7 +223,7 @@ Partial Friend NotInheritable Class MainForm12
         Button22.Enabled = False
     End Sub
 
-    Private Sub HandleRefreshTick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleRefreshTick(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox4.SelectedIndexChanged
         If AppUtilities.LastErrorCode = 1578 Then
             AppUtilities.LastErrorCode = 0
         Else
@@ -231,7 +231,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub ' --------------------------------------------------------------------------
 
-    Private Sub OnRemoveLastClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRemoveLastClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Button18.Click
         Dim im_found_ As Short
 
         If RadioButton4.Checked And TextBox2.Text <> String.Empty Then
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub ' -----------------------------------------------------------------------------
 
-    Private Sub OnCheckChanged(ByVal sender As Object, ByVal e As EventArgs) ' -----------
+    Private Sub OnCheckChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox2.TextChanged ' -----------
         Select Case AppUtilities.Labels(62)
             Case Is = EnvironmentProbe.GetString(-353944936)
             Case Else
@@ -275,7 +275,7 @@ Partial Friend NotInheritable Class MainForm12
         End Select
     End Sub ' -----------------------------------------------------------------------------
 
-    Private Sub OnSubmitClicked(ByVal sender As Object, ByVal e As EventArgs) ' -------------
+    Private Sub OnSubmitClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Button17.Click ' -------------
         AppUtilities.LastErrorCode = 8
 
         ReportExporter2.CountWordFrequencies(TextBox2.Text)
@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class MainForm12
         ComboBox4.Enabled = False
     End Sub ' -----------------------------------------------------------------------------
 
-    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Button9.Click
         Dim ii_cnt_occur_ As Integer = 0
         Dim ii_selected_per_form_cnt_ As Integer = 0
         Dim product As DataTable
@@ -517,7 +517,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub
 
-    Private Sub OnExportClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExportClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Button14.Click
         Dim idt, objStdva As DataTable
         Dim ii_ As Integer
         Dim rw As DataRow
@@ -569,7 +569,7 @@ Partial Friend NotInheritable Class MainForm12
         AppUtilities.IsTrialMode = True
     End Sub    ' ----------------------------------------------------------------------------
 
-    Private Sub OnExitClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExitClicked(ByVal sender As Object, ByVal e As EventArgs) Handles _closeButton.Click
         ' ................................... QUIT ..........................
         Me.Close()
     End Sub

@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Friend NotInheritable Class MainForm12
     Inherits Form
 
-    Private Sub RunAnalysis(sender As Object, e As EventArgs)
+    Private Sub RunAnalysis(sender As Object, e As EventArgs) Handles Button16.Click
         Call ReportExporter2.ShowCountWarning()
         ' The value 99999 makes this handler only reset RetryCount to 0 and run no analysis.
         If AppUtilities.RetryCount = 99999 Then

@@ -249,7 +249,7 @@ Partial Friend NotInheritable Class MainForm12
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReportButton.Click
         If AppUtilities.ColumnCount = 1 Then
             ExportFormattedReport()
         Else
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub
 
-    Private Sub OnEditItemsClick(sender As Object, e As EventArgs)
+    Private Sub OnEditItemsClick(sender As Object, e As EventArgs) Handles Button13.Click
         Cursor.Current = Cursors.WaitCursor
 
         AppUtilities.CommandText = EnvironmentProbe.GetString(-353559276)
@@ -343,7 +343,7 @@ Partial Friend NotInheritable Class MainForm12
         AppUtilities.ConnectFailureCode = 0
     End Sub
 
-    Private Sub OnMultiSelectChanged(sender As Object, e As EventArgs)
+    Private Sub OnMultiSelectChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged
         If Not AppUtilities.IsTrialMode Then Exit Sub
         If AppUtilities.ConnectFailureCode = 21 Then
             AppUtilities.ConnectFailureCode = 0
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class MainForm12
         End If
     End Sub
 
-    Private Sub OnSelectedRowsClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSelectedRowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button22.Click
 
         If Not GetRadioButton1().Enabled Then Exit Sub
 

@@ -12,6 +12,7 @@ Partial Friend NotInheritable Class MainForm12
         Me.SearchToolStripTextBox = New System.Windows.Forms.ToolStripTextBox()
         Me.Ctree = New System.Windows.Forms.ToolStripTextBox()
         Me.espandi = New System.Windows.Forms.ToolStripButton()
+        Me._toolStripButtonNew = New System.Windows.Forms.ToolStripButton()
         Me.Panel6 = New System.Windows.Forms.Panel()
         Me.ModePanel = New System.Windows.Forms.Panel()
         Me.SearchPanel = New System.Windows.Forms.Panel()
@@ -26,6 +27,7 @@ Partial Friend NotInheritable Class MainForm12
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Button5 = New System.Windows.Forms.Button()
         Me.Button26 = New System.Windows.Forms.Button()
+        Me._closeButton = New System.Windows.Forms.Button()
         Me.BusyIndicator = New System.Windows.Forms.ProgressBar()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PictureBox12 = New System.Windows.Forms.PictureBox()
@@ -141,6 +143,7 @@ Partial Friend NotInheritable Class MainForm12
         Me.SelectionControl = New System.Windows.Forms.TextBox()
         Me.ModeSettingControl = New System.Windows.Forms.TextBox()
         Me.DocumentTextBox = New System.Windows.Forms.TextBox()
+        Me._submitButton = New System.Windows.Forms.Button()
         Me._toolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me._contextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me._menuItemCopy = New System.Windows.Forms.ToolStripMenuItem()
@@ -184,7 +187,7 @@ Partial Friend NotInheritable Class MainForm12
         '
         'BottomBar
         '
-        Me.BottomBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._toolStripTextBoxSearch, Me.SearchToolStripTextBox, Me.Ctree, Me.espandi})
+        Me.BottomBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._toolStripTextBoxSearch, Me.SearchToolStripTextBox, Me.Ctree, Me.espandi, Me._toolStripButtonNew})
         Me.BottomBar.Location = New System.Drawing.Point(0, 0)
         Me.BottomBar.Name = "BottomBar"
         Me.BottomBar.Size = New System.Drawing.Size(1400, 25)
@@ -208,6 +211,11 @@ Partial Friend NotInheritable Class MainForm12
         '
         Me.espandi.Name = "espandi"
         Me.espandi.Text = "espandi"
+        '
+        '_toolStripButtonNew
+        '
+        Me._toolStripButtonNew.Name = "_toolStripButtonNew"
+        Me._toolStripButtonNew.Text = "_toolStripButtonNew"
         '
         'Panel6
         '
@@ -392,6 +400,7 @@ Partial Friend NotInheritable Class MainForm12
         Me.Panel1.Controls.Add(Me.SelectionControl)
         Me.Panel1.Controls.Add(Me.ModeSettingControl)
         Me.Panel1.Controls.Add(Me.DocumentTextBox)
+        Me.Panel1.Controls.Add(Me._submitButton)
         Me.Panel1.Location = New System.Drawing.Point(250, 575)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(900, 90)
@@ -413,6 +422,15 @@ Partial Friend NotInheritable Class MainForm12
         Me.Button26.Size = New System.Drawing.Size(200, 25)
         Me.Button26.TabIndex = 14
         Me.Button26.UseVisualStyleBackColor = True
+        '
+        '_closeButton
+        '
+        Me._closeButton.Location = New System.Drawing.Point(460, 670)
+        Me._closeButton.Name = "_closeButton"
+        Me._closeButton.Size = New System.Drawing.Size(200, 25)
+        Me._closeButton.TabIndex = 130
+        Me._closeButton.Text = "_closeButton"
+        Me._closeButton.UseVisualStyleBackColor = True
         '
         'BusyIndicator
         '
@@ -1313,6 +1331,15 @@ Partial Friend NotInheritable Class MainForm12
         Me.DocumentTextBox.Size = New System.Drawing.Size(210, 23)
         Me.DocumentTextBox.TabIndex = 129
         '
+        '_submitButton
+        '
+        Me._submitButton.Location = New System.Drawing.Point(433, 84)
+        Me._submitButton.Name = "_submitButton"
+        Me._submitButton.Size = New System.Drawing.Size(210, 23)
+        Me._submitButton.TabIndex = 131
+        Me._submitButton.Text = "_submitButton"
+        Me._submitButton.UseVisualStyleBackColor = True
+        '
         '_contextMenuStrip
         '
         Me._contextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._menuItemCopy, Me._menuItemPaste, Me._menuItemDelete, Me._menuItemRename})
@@ -1362,6 +1389,7 @@ Partial Friend NotInheritable Class MainForm12
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Button5)
         Me.Controls.Add(Me.Button26)
+        Me.Controls.Add(Me._closeButton)
         Me.Controls.Add(Me.BusyIndicator)
         Me.Controls.Add(Me.PictureBox2)
         Me.Controls.Add(Me.PictureBox12)
