@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm7
     Inherits System.Windows.Forms.Form
 
-    Private Sub SetTargetNameFromSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SetTargetNameFromSelection(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton.Click
         Dim myText As String
 
 
@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub ShowContextMenuAtCursor(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowContextMenuAtCursor(ByVal sender As Object, ByVal e As EventArgs) Handles BrowseButton2.Click
         TreeContextMenu.Show(Me, Me.PointToClient(MousePosition))
     End Sub
 
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class MainForm7
 
         Call ReloadGrid()
     End Sub
-    Private Sub ResetDataViews(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetDataViews(ByVal sender As Object, ByVal e As EventArgs) Handles ListModeOption.Click
         If Not IsTrialMode Then Exit Sub
 
         Dim lastID As Short
@@ -425,7 +425,7 @@ Partial Friend NotInheritable Class MainForm7
         Call ReloadGrid()
     End Sub
 
-    Private Sub ClearItemsAndText(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClearItemsAndText(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
         ItemList.Items.Clear()
         NameTextBox.Text = String.Empty
     End Sub

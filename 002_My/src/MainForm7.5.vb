@@ -5,7 +5,7 @@ Partial Class MainForm7
 
     ' Enter or update category
     '=========================
-    Private Sub SubmitEntry(sender As Object, e As EventArgs)
+    Private Sub SubmitEntry(sender As Object, e As EventArgs) Handles ApplyButton.Click
         Dim answer As Integer
         Dim upperName As String
         Dim message As String

@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm7
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnAddEntryClick(sender As Object, e As EventArgs)
+    Private Sub OnAddEntryClick(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         Dim totDocAll As Int16, qNames() As String, nQuan As Int16
         Dim IOTname As String, cc As Object
@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class MainForm7
         MsgBox(Messages(645) & " (" & Messages(281) & ") " & IOTname, MsgBoxStyle.Information)
 
     End Sub
-    Private Sub OnEditEntryClick(sender As Object, e As EventArgs)
+    Private Sub OnEditEntryClick(sender As Object, e As EventArgs) Handles EditorButton.Click
 
         Dim id As String, wo, wo1 As String, da As String, nv As Int16
 
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub OnSubmitCountClick(sender As Object, e As EventArgs)
+    Private Sub OnSubmitCountClick(sender As Object, e As EventArgs) Handles CloseButton.Click
 
         Dim d1 As String, totDocAll, rowCount As Integer
         SecondaryLevel = 0
@@ -272,7 +272,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub OnCopyCountToInput(sender As Object, e As EventArgs)
+    Private Sub OnCopyCountToInput(sender As Object, e As EventArgs) Handles CountUpDown.TextChanged
         SearchTextBox.Text = CountUpDown.Text
     End Sub
 
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub SelectRowByInitial(sender As Object, e As EventArgs)
+    Private Sub SelectRowByInitial(sender As Object, e As EventArgs) Handles SortComboBox.SelectedIndexChanged
         Dim cc As String
         Dim idx As Integer
         Dim grid As DataGridView
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class MainForm7
         ' Only indexes 0, 1 and 2 assign a grid. On MainGrid the searched column depends on
         ' ColumnMode: column 1 when it is above 1, otherwise column 2. The other grids search
         ' column 0.
-        Select Case TargetComboBox.SelectedIndex
+        Select Case MainTabs.SelectedIndex
             Case 0
                 grid = MainGrid
                 If ColumnMode > 1 Then
@@ -409,12 +409,12 @@ Partial Friend NotInheritable Class MainForm7
         HandleExitClick(CancelButton, New EventArgs)
     End Sub
 
-    Private Sub OnSetModeOne(sender As Object, e As EventArgs)
+    Private Sub OnSetModeOne(sender As Object, e As EventArgs) Handles ContinueButton.Click
         ViewMode = 1
         HandleExitClick(CancelButton, New EventArgs)
     End Sub
 
-    Private Sub OnSetModeTwo(sender As Object, e As EventArgs)
+    Private Sub OnSetModeTwo(sender As Object, e As EventArgs) Handles ResetButton.Click
         ViewMode = 2
         HandleExitClick(CancelButton, New EventArgs)
     End Sub
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub OnResetCountClick(sender As Object, e As EventArgs)
+    Private Sub OnResetCountClick(sender As Object, e As EventArgs) Handles BackButton.Click
         CommandText = ""
         ExecuteNonQuery(CommandText)
         FileSizeBytes = 0
@@ -488,7 +488,7 @@ Partial Friend NotInheritable Class MainForm7
         ReloadGrid()
     End Sub
 
-    Private Sub OnClearCountClick(sender As Object, e As EventArgs)
+    Private Sub OnClearCountClick(sender As Object, e As EventArgs) Handles DeselectButton.Click
         CommandText = ""
         ExecuteNonQuery(CommandText)
         FileSizeBytes = 0

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class MainForm7
 
 #End Region
 
-    Private Sub ImportFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ImportFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bsn_dico.Click
 
         If cb_Method.SelectedIndex = 0 Then Exit Sub
 
@@ -522,7 +522,7 @@ Partial Friend NotInheritable Class MainForm7
     End Sub
 
 
-    Private Sub ForwardRefresh(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ForwardRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles PositiveCaseButton.Click
         ' Me is passed as the sender, not the original sender.
         OnConnectClick(Me, New System.EventArgs())
     End Sub

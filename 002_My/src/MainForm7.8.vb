@@ -3,9 +3,9 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class MainForm7
     Inherits System.Windows.Forms.Form
 
-    Private Sub RefreshResults(sender As Object, e As EventArgs)
+    Private Sub RefreshResults(sender As Object, e As EventArgs) Handles OptionComboBox.SelectedIndexChanged
 
-        If Me.FieldComboBox.Text = String.Empty Then Exit Sub
+        If Me.OptionComboBox.Text = String.Empty Then Exit Sub
 
         Dim fieldName As String
         Dim isMatch As Boolean
@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class MainForm7
         If AppUtilities.Labels(1) = EnvironmentProbe.dgh(-354259114) Then title = UCase(AppUtilities.Messages(1408)) + EnvironmentProbe.dgh(-354108159) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-354096298) Else title = UCase(AppUtilities.Messages(52))
         title += EnvironmentProbe.dgh(-354266524)
         If AppUtilities.IsResizing = False Then
-            fieldName = FieldComboBox.Text
+            fieldName = OptionComboBox.Text
             isMatch = fieldName = AppUtilities.Messages(1121)
             If isMatch = True Then AppUtilities.CommandText = EnvironmentProbe.dgh(-354266509) : GoTo QueryReady
             isMatch = fieldName = AppUtilities.Messages(660)
@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class MainForm7
             isMatch = fieldName = EnvironmentProbe.dgh(-354266552)
             If isMatch = True Then AppUtilities.CommandText = EnvironmentProbe.dgh(-354265492) : GoTo QueryReady
         Else
-            fieldName = FieldComboBox.Text
+            fieldName = OptionComboBox.Text
             isAltMatch = fieldName = AppUtilities.Messages(1121)
             If isAltMatch = True Then AppUtilities.CommandText = EnvironmentProbe.dgh(-354264768) : GoTo QueryReady
             isAltMatch = fieldName = AppUtilities.Messages(660)
@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class MainForm7
 
 QueryReady:
 
-        If FieldComboBox.Text = AppUtilities.Messages(1217) Then MainContextMenu.Items(4).Enabled = False Else MainContextMenu.Items(4).Enabled = True
+        If OptionComboBox.Text = AppUtilities.Messages(1217) Then MainContextMenu.Items(4).Enabled = False Else MainContextMenu.Items(4).Enabled = True
 
         Dim adapter As New SqlClient.SqlDataAdapter(AppUtilities.CommandText, AppUtilities.Connection)
         Dim table As New DataTable
@@ -77,7 +77,7 @@ QueryReady:
 
     End Sub
 
-    Private Sub OnClearClick(sender As Object, e As EventArgs)
+    Private Sub OnClearClick(sender As Object, e As EventArgs) Handles AllCasesRadio.Click
 
         AppUtilities.Labels(1) = String.Empty
         AppUtilities.Labels(8) = String.Empty
@@ -104,12 +104,12 @@ QueryReady:
 
     End Sub
 
-    Private Sub OnGridSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnGridSelectionChanged(sender As Object, e As EventArgs) Handles ResultGrid.SelectionChanged
         Dim cellValue As String = ResultGrid.CurrentRow.Cells(0).Value
         MainContextMenu.Items(0).Text = AppUtilities.Messages(1718) + EnvironmentProbe.dgh(-354058393) + UCase(cellValue)
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs)
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles _exportButton.Click
 
         Dim singleResult As Boolean = False
         Dim dialog As SelectionDialog
@@ -428,7 +428,7 @@ QueryReady:
 
     End Sub
 
-    Private Sub OnFirstModeChecked(sender As Object, e As EventArgs)
+    Private Sub OnFirstModeChecked(sender As Object, e As EventArgs) Handles ListModeRadio.Click
 
         Dim isActive As Boolean = Not (AppUtilities.ColumnMode = 3)
         If isActive = True Then
@@ -444,7 +444,7 @@ QueryReady:
 
     End Sub
 
-    Private Sub OnSecondModeChecked(sender As Object, e As EventArgs)
+    Private Sub OnSecondModeChecked(sender As Object, e As EventArgs) Handles ListModeRadio.CheckedChanged
 
         Dim isChecked As Boolean = Me.ListModeRadio.Checked
         If isChecked = True Then

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class MainForm7
         Me.ArrangeLayout(Me, New System.EventArgs)
     End Sub
 
-    Private Sub TogglePanel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TogglePanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _TextBox_Icon_Expand.Click
         ' Heights under 30 count as collapsed, so the 20 set by CollapsePanel makes the next
         ' toggle expand.
         If _TextBox_Ribbon_MultiLine.Height < 30 Then
@@ -21,14 +21,14 @@ Partial Friend NotInheritable Class MainForm7
         End If
     End Sub
 
-    Private Sub ResetView(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GridModeOption.Click
         _Button_1940.Checked = True
         Me.OnThirdModeChecked(Nothing, Nothing)
         Me.ResetAndReloadData(Nothing, Nothing)
         _ComboBox_Options.Enabled = False
     End Sub
 
-    Private Sub ShowOptionsDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowOptionsDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModeControl.Click
         Dim vo As New ChoiceDialog3
         ChoiceDialog3.ShowDialog(Me)
         ' A value of 15 skips the analysis and leaves EndIndex at 15.

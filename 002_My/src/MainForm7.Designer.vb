@@ -21,6 +21,7 @@ Partial Friend NotInheritable Class MainForm7
         Me.SortComboBox = New System.Windows.Forms.ComboBox()
         Me.CaseComboBox = New System.Windows.Forms.ComboBox()
         Me.EditorButton = New System.Windows.Forms.Button()
+        Me._exportButton = New System.Windows.Forms.Button()
         Me.SearchTextBox2 = New System.Windows.Forms.TextBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
         Me.SaveDialog = New System.Windows.Forms.SaveFileDialog()
@@ -383,6 +384,23 @@ Partial Friend NotInheritable Class MainForm7
         Me.EditorButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.HelpToolTip.SetToolTip(Me.EditorButton, "Open Text Editor")
         Me.EditorButton.UseVisualStyleBackColor = False
+        '
+        '_exportButton
+        '
+        Me._exportButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me._exportButton.Cursor = System.Windows.Forms.Cursors.Default
+        Me._exportButton.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._exportButton.ForeColor = System.Drawing.SystemColors.ControlText
+        Me._exportButton.Location = New System.Drawing.Point(295, 833)
+        Me._exportButton.Margin = New System.Windows.Forms.Padding(4)
+        Me._exportButton.Name = "_exportButton"
+        Me._exportButton.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._exportButton.Size = New System.Drawing.Size(49, 46)
+        Me._exportButton.TabIndex = 205
+        Me._exportButton.Text = "Export"
+        Me._exportButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.HelpToolTip.SetToolTip(Me._exportButton, "Export the texts")
+        Me._exportButton.UseVisualStyleBackColor = False
         '
         'SearchTextBox2
         '
@@ -2565,6 +2583,7 @@ Partial Friend NotInheritable Class MainForm7
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(1371, 873)
         Me.Controls.Add(Me.EditorButton)
+        Me.Controls.Add(Me._exportButton)
         Me.Controls.Add(Me.MainToolStrip)
         Me.Controls.Add(Me.ShowComputeButton)
         Me.Controls.Add(Me.FrequencyGroup)

@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class MainForm7
 
 #Region "ACTION"
 
-    Private Sub OnCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainGrid.CellClick
 
         Dim selection As String, askTag As String
 
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub UpdateTotalFromCell(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub UpdateTotalFromCell(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MainGrid.CellEndEdit
 
         Dim LngNumContext As Long
 
@@ -273,7 +273,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub UpdateStatusFromRow(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateStatusFromRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainGrid.SelectionChanged
 
         Dim cellText As String = MainGrid.CurrentRow.Cells(1).Value
         MainContextMenu.Items(0).Text = AppUtilities.Messages(1718) + EnvironmentProbe.GetString(-354058393) + UCase(cellText)
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class MainForm7
 
 #Region "New action"
 
-    Private Sub OnHeaderMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub OnHeaderMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles MainGrid.ColumnHeaderMouseClick
 
         Dim a As Short, sortDirection As Short, sortedColumn As String
 
@@ -454,7 +454,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub OnLoadFileClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnLoadFileClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenTextButton.Click
 
         Dim status As Short, lineCount As Integer
         Dim tableName As String, importTable As String
@@ -612,7 +612,7 @@ Partial Friend NotInheritable Class MainForm7
 
 
         TreeContextMenu.Hide()
-        Select Case cmbSel.SelectedIndex
+        Select Case MainTabs.SelectedIndex
             Case 0 : dgv = MainGrid
             Case 1 : dgv = PreviewGrid
             Case 2 : dgv = ResultGrid
