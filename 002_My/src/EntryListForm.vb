@@ -52,7 +52,7 @@ Public NotInheritable Class EntryListForm
         ' Dispose so the flag does not carry over to the next opening.
         If AppUtilities.LastErrorCode = 7115 Then
             AppUtilities.LastErrorCode = 0
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
             Exit Sub
         End If
 

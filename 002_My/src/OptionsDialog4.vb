@@ -25,7 +25,7 @@ Friend NotInheritable Class OptionsDialog4
     ''' The instance is disposed on closing, so it cannot be shown again.
     ''' </summary>
     Private Sub OptionsDialog4_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        MyBase.Dispose()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
     End Sub
 
     Private Sub OptionsDialog4_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class OptionsForm3
     Private Sub OptionsForm3_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Disposing on close means this instance cannot be shown again, so a new OptionsForm3 is
         ' needed each time.
-        MyBase.Dispose()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
     End Sub
 
     Private Sub OptionsForm3_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

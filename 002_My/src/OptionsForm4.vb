@@ -22,7 +22,7 @@ Handles CancelButton.Click
 
     Private Sub OptionsForm4_FormClosed(ByVal eventSender As Object, ByVal eventArgs As FormClosedEventArgs) Handles Me.FormClosed
         ' The form is disposed on close and cannot be shown again.
-        MyBase.Dispose()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
     End Sub
 
     Private Sub OptionsForm4_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
