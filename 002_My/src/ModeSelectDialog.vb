@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class ModeSelectDialog
 
     End Sub
 
-    Private Sub Label101MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label101MouseHover(sender As Object, e As EventArgs) Handles HiddenLabel.MouseHover
 
         If AppUtilities.LastErrorCode = 283 Then HelpButton.Text = "Language: " & AppUtilities.Labels(11) & " "
     End Sub
@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class ModeSelectDialog
         End Select
         AppUtilities.ApplyTheme(Me)
     End Sub
-    Private Sub HelpbuttonClick(sender As Object, e As EventArgs)
+    Private Sub HelpbuttonClick(sender As Object, e As EventArgs) Handles HelpButton.Click
         AppUtilities.ShowHelpTopic(AppUtilities.TimeSourceName, Me)
     End Sub
 
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class ModeSelectDialog
     End Sub
 
     ''' <summary>
-    ''' HelpButton's click starts the alternative mode; HelpbuttonClick is not wired to any event.
+    ''' HelpButton's click also starts the alternative mode, after HelpbuttonClick has shown the help.
     ''' </summary>
     Private Sub AlternativeButtonClick(sender As Object, e As EventArgs) Handles HelpButton.Click
         AppUtilities.CommandText = ""

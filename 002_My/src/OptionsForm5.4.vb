@@ -565,7 +565,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' Sets the flag before calling AdjustLayout so the first layout pass scales and centers the
     ''' form.
     ''' </summary>
-    Private Sub OnDelayedShow(sender As Object, e As EventArgs)
+    Private Sub OnDelayedShow(sender As Object, e As EventArgs) Handles Me.Shown
 
         Action04.Visible = True
         Action04.Enabled = False

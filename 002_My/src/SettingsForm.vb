@@ -420,7 +420,7 @@ Friend NotInheritable Class SettingsForm
 
     End Sub
 
-    Private Sub Substitute_Crosstab(sender As Object, e As EventArgs)
+    Private Sub Substitute_Crosstab(sender As Object, e As EventArgs) Handles FirstRadio.CheckedChanged, ExtraRadio.CheckedChanged
         If Not AppUtilities.IsTrialMode Then Exit Sub
 
         If sender.Checked Then
