@@ -1,0 +1,203 @@
+' The option dialogs and small forms that the main window's Forms menu opens (ProgramRun): each is
+' opened from its menu item as the user opens it, and the user's choices are made once it is shown,
+' in its own message loop. The database server is not on this machine, so their Loads stop at the
+' first query, reported by the main window (a SqlException); nothing else may be reported.
+Public Class DialogsTests
+
+    ' Opens dialog through item of the main window's Forms menu, and once it is shown runs steps
+    ' on it, the user's choices; answers answers the windows they open. Returns when the menu
+    ' item's handler has returned, True if the steps left the dialog open (it is closed after five
+    ' seconds then).
+    Private Shared Function OpenFromFormsMenu(ByVal item As ToolStripMenuItem, ByVal dialog As Form, ByVal answers As Answers, ByVal steps As Action) As Boolean
+        Dim leftOpen As Boolean = False
+        answers.Keep.Add(AppServices.Forms.ibl)
+        answers.Keep.Add(dialog)
+        Using user As New Timer()
+            user.Interval = 50
+            AddHandler user.Tick, Sub()
+                                      If user.Interval = 50 Then
+                                          user.Interval = 5000
+                                          steps()
+                                      Else
+                                          user.Stop()
+                                          leftOpen = True
+                                          dialog.Close()
+                                      End If
+                                  End Sub
+            AddHandler dialog.Shown, Sub() user.Start()
+            Using answerer As Timer = StartAnswering(answers)
+                Click(item)
+            End Using
+        End Using
+        Return leftOpen
+    End Function
+
+    ' Clicks button as the user's mouse does: a press and a release queued for the message loop
+    ' of its window, which takes them once the job that queues them has returned. (Mono's
+    ' Windows Forms queues them through its XplatUI.)
+    Private Shared Sub MouseClick(ByVal button As Control)
+        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post As Reflection.MethodInfo = xplat.GetMethod("PostMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        Dim centre As New IntPtr((button.Height \ 2) << 16 Or (button.Width \ 2))
+        post.Invoke(Nothing, {button.Handle, [Enum].ToObject(msg, &H201), New IntPtr(1), centre})
+        post.Invoke(Nothing, {button.Handle, [Enum].ToObject(msg, &H202), IntPtr.Zero, centre})
+    End Sub
+
+    ' A click whose handler throws: the main window's message loop reports what it throws.
+    Private Shared Sub ClickReported(ByVal target As Object)
+        Try
+            Click(target)
+        Catch ex As Exception
+            Failures.Add(ex.ToString())
+        End Try
+    End Sub
+
+    Private Shared Sub AssertOnlyTheDatabaseWasReported()
+        Assert.All(Failures, Sub(f) Assert.StartsWith("System.Data.SqlClient.SqlException", f))
+    End Sub
+
+    ' Each dialog hands the choices back when OK is clicked: its ShowDialog returns to the menu
+    ' item with the dialog still whole, which is disposed right after, so the next opening makes a
+    ' fresh one.
+    <Fact>
+    Public Sub OptionDialogsHandTheirChoicesBackAndAreMadeAfreshForTheNextOpening()
+        OnUiThread(Sub()
+                       StartProgram()
+                       Dim window As ibl = AppServices.Forms.ibl
+
+                       Dim lexemes As OptionsDialog4 = AppServices.Forms.OptionsDialog4
+                       Assert.False(OpenFromFormsMenu(window.OptionsDialog4MenuItem, lexemes, New Answers(), Sub()
+                                                                                                                Click(lexemes.OptionNoRadio)
+                                                                                                                Click(lexemes.EnableLimitRadio)
+                                                                                                                lexemes.LimitUpDown.Value = 4
+                                                                                                                MouseClick(lexemes.OkButton)
+                                                                                                            End Sub))
+                       Assert.False(lexemes.IsDisposed)
+                       Assert.Equal(0S, AppUtilities.EndIndex)
+                       Assert.True(AppUtilities.IsTimedOut)
+                       Assert.Equal(CInt(lexemes.CountUpDown.Value), AppUtilities.StateCodes(48))
+                       Assert.Equal(4, AppUtilities.StateCodes(49))
+
+                       Dim analysis As OptionsForm3 = AppServices.Forms.OptionsForm3
+                       Assert.False(OpenFromFormsMenu(window.OptionsForm3MenuItem, analysis, New Answers(), Sub()
+                                                                                                              ClickReported(analysis.SecondModeRadio)
+                                                                                                              MouseClick(analysis.OkButton)
+                                                                                                          End Sub))
+                       Assert.False(analysis.IsDisposed)
+                       Assert.Equal(21S, AppUtilities.EndIndex)
+                       Assert.Equal(CByte(4), AppUtilities.ExportFormat)
+
+                       Dim setup As OptionsForm4 = AppServices.Forms.OptionsForm4
+                       Assert.False(OpenFromFormsMenu(window.OptionsForm4MenuItem, setup, New Answers(), Sub()
+                                                                                                           Click(setup.LimitRadio)
+                                                                                                           setup.CountBox.Value = 5
+                                                                                                           MouseClick(setup.OkButton)
+                                                                                                       End Sub))
+                       Assert.False(setup.IsDisposed)
+                       Assert.Equal(0S, AppUtilities.EndIndex)
+                       Assert.True(AppUtilities.IsLocked)
+                       Assert.Equal(3S, AppUtilities.ColumnCount)
+                       Assert.Equal(5, AppUtilities.StateCodes(49))
+
+                       Pump(1, Function() lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
+                       Assert.True(lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
+                       Assert.NotSame(lexemes, AppServices.Forms.OptionsDialog4)
+                   End Sub)
+        AssertOnlyTheDatabaseWasReported()
+    End Sub
+
+    ' Without the list file (CUES_LMDB.txt in the user's Documents) the archive list says so and
+    ' closes itself; with it, the list shows each archive, and "?" saves the list to the file the
+    ' user names.
+    <Fact>
+    Public Sub ArchiveListWarnsWithoutItsFileAndOtherwiseSavesItsArchives()
+        Dim archives As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "CUES_LMDB.txt")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "tdlg_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim corpus As String = Path.Combine(folder, "Corpus.txt")
+        Dim saved As String = Path.Combine(folder, "archivi.txt")
+        Dim listed As String = Nothing
+        Dim warned As New Answers()
+        Try
+            If File.Exists(archives) Then File.Delete(archives)
+            OnUiThread(Sub()
+                           StartProgram()
+                           Dim list As EntryListForm = AppServices.Forms.EntryListForm
+                           Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
+                                                                                                                     End Sub))
+                           Pump(1, Function() list.IsDisposed)
+                           Assert.True(list.IsDisposed)
+
+                           File.WriteAllText(archives, "Corpus.txt" & vbTab & corpus & vbCrLf)
+                           list = AppServices.Forms.EntryListForm
+                           Dim answers As New Answers()
+                           answers.Files.Enqueue(saved)
+                           Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
+                                                                                                                      listed = list.EntryGrid.Rows(0).Cells(0).Value & "|" & list.EntryGrid.Rows(0).Cells(1).Value
+                                                                                                                      Click(list.RefreshButton)
+                                                                                                                      list.Close()
+                                                                                                                  End Sub))
+                       End Sub)
+            AssertOnlyTheDatabaseWasReported()
+            Assert.Single(warned.Shown)
+            Assert.Equal("Corpus|" & corpus, listed)
+            Assert.Contains("Corpus" & corpus, File.ReadAllLines(saved))
+        Finally
+            If File.Exists(archives) Then File.Delete(archives)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' HELP... shows the help (its file is not on this machine: the message says so), then asks the
+    ' database for the alternative mode; CLOSE & REPEAT hands the threshold back.
+    <Fact>
+    Public Sub ThresholdDialogShowsItsHelpAndHandsTheThresholdBack()
+        Dim answers As New Answers()
+        Dim help As New List(Of String)
+        Dim reported As Integer
+        OnUiThread(Sub()
+                       StartProgram()
+                       Dim dialog As ModeSelectDialog = AppServices.Forms.ModeSelectDialog
+                       Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
+                                                                                                                          reported = Failures.Count
+                                                                                                                          answers.Shown.Clear()
+                                                                                                                          ClickReported(dialog.HelpButton)
+                                                                                                                          help.AddRange(answers.Shown)
+                                                                                                                          reported = Failures.Count - reported
+                                                                                                                          dialog.ValuePicker.UpButton()
+                                                                                                                          Click(dialog.ConfirmButton)
+                                                                                                                      End Sub))
+                   End Sub)
+        AssertOnlyTheDatabaseWasReported()
+        Assert.Single(help)
+        Assert.Equal(1, reported)
+        Assert.Equal(2, AppUtilities.RetryCount)
+        Assert.Equal(1S, AppUtilities.LastErrorCode)
+    End Sub
+
+    ' Once shown, the report options are fitted to the screen (the form's own scaling replaces the
+    ' automatic one) and centred, and the spare button is shown disabled.
+    <Fact>
+    Public Sub ReportOptionsAreFittedToTheScreenOnceShown()
+        Dim fitted As AutoScaleMode
+        Dim centre As Drawing.Point
+        Dim spare As Boolean() = Nothing
+        OnUiThread(Sub()
+                       StartProgram()
+                       Dim options As OptionsForm5 = AppServices.Forms.OptionsForm5
+                       Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
+                                                                                                                             fitted = options.AutoScaleMode
+                                                                                                                             centre = New Drawing.Point(options.Left + options.Width \ 2, options.Top + options.Height \ 2)
+                                                                                                                             spare = {options.Action04.Visible, options.Action04.Enabled}
+                                                                                                                             options.Close()
+                                                                                                                         End Sub))
+                   End Sub)
+        AssertOnlyTheDatabaseWasReported()
+        Assert.Equal(AutoScaleMode.None, fitted)
+        Dim screen As Drawing.Rectangle = Windows.Forms.Screen.PrimaryScreen.Bounds
+        Assert.InRange(centre.X, screen.Width \ 2 - 2, screen.Width \ 2 + 2)
+        Assert.Equal({True, False}, spare)
+    End Sub
+
+End Class
