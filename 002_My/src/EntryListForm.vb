@@ -56,8 +56,9 @@ Public NotInheritable Class EntryListForm
             Exit Sub
         End If
 
-        ' This relies on the column named "documenti" that LoadArchiveList adds.
-        EntryGrid.Sort(EntryGrid.Columns("documenti"), System.ComponentModel.ListSortDirection.Ascending)
+        ' Column 0 holds the archive names: LoadArchiveList adds it as "documenti", and the "?" button
+        ' renames it for the export, which a later opening of the same form keeps.
+        EntryGrid.Sort(EntryGrid.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         If EntryGrid.Rows.Count > 0 Then
             EntryGrid.Rows(0).Selected = True
         End If
