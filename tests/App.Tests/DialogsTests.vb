@@ -4,6 +4,27 @@
 ' first query, reported by the main window (a SqlException); nothing else may be reported.
 Public Class DialogsTests
 
+    ' Runs job on the program's thread (ProgramRun) with none of the forms that My.Forms keeps
+    ' (AppServices.Forms) left from an earlier job, and leaves none behind: a dialog that is closed
+    ' but not disposed is not among the open forms that ProgramRun disposes, and its next opening
+    ' would reuse it.
+    Private Shared Sub OnUiThreadAfresh(ByVal job As Action)
+        Dim dropForms As Action = Sub()
+                                      For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
+                                          Dim f As Form = TryCast(field.GetValue(AppServices.Forms), Form)
+                                          If f IsNot Nothing Then f.Dispose()
+                                      Next
+                                  End Sub
+        OnUiThread(Sub()
+                       dropForms()
+                       Try
+                           job()
+                       Finally
+                           dropForms()
+                       End Try
+                   End Sub)
+    End Sub
+
     ' Opens dialog through item of the main window's Forms menu, and once it is shown runs steps
     ' on it, the user's choices; answers answers the windows they open. Returns when the menu
     ' item's handler has returned, True if the steps left the dialog open (it is closed after five
@@ -62,54 +83,54 @@ Public Class DialogsTests
     ' fresh one.
     <Fact>
     Public Sub OptionDialogsHandTheirChoicesBackAndAreMadeAfreshForTheNextOpening()
-        OnUiThread(Sub()
-                       StartProgram()
-                       Dim window As ibl = AppServices.Forms.ibl
+        OnUiThreadAfresh(Sub()
+                             StartProgram()
+                             Dim window As ibl = AppServices.Forms.ibl
 
-                       Dim lexemes As OptionsDialog4 = AppServices.Forms.OptionsDialog4
-                       Assert.False(OpenFromFormsMenu(window.OptionsDialog4MenuItem, lexemes, New Answers(), Sub()
-                                                                                                                Click(lexemes.OptionNoRadio)
-                                                                                                                Click(lexemes.EnableLimitRadio)
-                                                                                                                lexemes.LimitUpDown.Value = 4
-                                                                                                                MouseClick(lexemes.OkButton)
-                                                                                                            End Sub))
-                       Assert.False(lexemes.IsDisposed)
-                       Assert.Equal(0S, AppUtilities.EndIndex)
-                       Assert.True(AppUtilities.IsTimedOut)
-                       Assert.Equal(CInt(lexemes.CountUpDown.Value), AppUtilities.StateCodes(48))
-                       Assert.Equal(4, AppUtilities.StateCodes(49))
+                             Dim lexemes As OptionsDialog4 = AppServices.Forms.OptionsDialog4
+                             Assert.False(OpenFromFormsMenu(window.OptionsDialog4MenuItem, lexemes, New Answers(), Sub()
+                                                                                                                      Click(lexemes.OptionNoRadio)
+                                                                                                                      Click(lexemes.EnableLimitRadio)
+                                                                                                                      lexemes.LimitUpDown.Value = 4
+                                                                                                                      MouseClick(lexemes.OkButton)
+                                                                                                                  End Sub))
+                             Assert.False(lexemes.IsDisposed)
+                             Assert.Equal(0S, AppUtilities.EndIndex)
+                             Assert.True(AppUtilities.IsTimedOut)
+                             Assert.Equal(CInt(lexemes.CountUpDown.Value), AppUtilities.StateCodes(48))
+                             Assert.Equal(4, AppUtilities.StateCodes(49))
 
-                       Dim analysis As OptionsForm3 = AppServices.Forms.OptionsForm3
-                       Assert.False(OpenFromFormsMenu(window.OptionsForm3MenuItem, analysis, New Answers(), Sub()
-                                                                                                              ClickReported(analysis.SecondModeRadio)
-                                                                                                              MouseClick(analysis.OkButton)
-                                                                                                          End Sub))
-                       Assert.False(analysis.IsDisposed)
-                       Assert.Equal(21S, AppUtilities.EndIndex)
-                       Assert.Equal(CByte(4), AppUtilities.ExportFormat)
+                             Dim analysis As OptionsForm3 = AppServices.Forms.OptionsForm3
+                             Assert.False(OpenFromFormsMenu(window.OptionsForm3MenuItem, analysis, New Answers(), Sub()
+                                                                                                                    ClickReported(analysis.SecondModeRadio)
+                                                                                                                    MouseClick(analysis.OkButton)
+                                                                                                                End Sub))
+                             Assert.False(analysis.IsDisposed)
+                             Assert.Equal(21S, AppUtilities.EndIndex)
+                             Assert.Equal(CByte(4), AppUtilities.ExportFormat)
 
-                       Dim setup As OptionsForm4 = AppServices.Forms.OptionsForm4
-                       Assert.False(OpenFromFormsMenu(window.OptionsForm4MenuItem, setup, New Answers(), Sub()
-                                                                                                           Click(setup.LimitRadio)
-                                                                                                           setup.CountBox.Value = 5
-                                                                                                           MouseClick(setup.OkButton)
-                                                                                                       End Sub))
-                       Assert.False(setup.IsDisposed)
-                       Assert.Equal(0S, AppUtilities.EndIndex)
-                       Assert.True(AppUtilities.IsLocked)
-                       Assert.Equal(3S, AppUtilities.ColumnCount)
-                       Assert.Equal(5, AppUtilities.StateCodes(49))
+                             Dim setup As OptionsForm4 = AppServices.Forms.OptionsForm4
+                             Assert.False(OpenFromFormsMenu(window.OptionsForm4MenuItem, setup, New Answers(), Sub()
+                                                                                                                 Click(setup.LimitRadio)
+                                                                                                                 setup.CountBox.Value = 5
+                                                                                                                 MouseClick(setup.OkButton)
+                                                                                                             End Sub))
+                             Assert.False(setup.IsDisposed)
+                             Assert.Equal(0S, AppUtilities.EndIndex)
+                             Assert.True(AppUtilities.IsLocked)
+                             Assert.Equal(3S, AppUtilities.ColumnCount)
+                             Assert.Equal(5, AppUtilities.StateCodes(49))
 
-                       Pump(1, Function() lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
-                       Assert.True(lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
-                       Assert.NotSame(lexemes, AppServices.Forms.OptionsDialog4)
-                   End Sub)
+                             Pump(1, Function() lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
+                             Assert.True(lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
+                             Assert.NotSame(lexemes, AppServices.Forms.OptionsDialog4)
+                         End Sub)
         AssertOnlyTheDatabaseWasReported()
     End Sub
 
     ' Without the list file (CUES_LMDB.txt in the user's Documents) the archive list says so and
-    ' closes itself; with it, the list shows each archive, and "?" saves the list to the file the
-    ' user names.
+    ' closes itself; with it, the list shows each archive, "?" saves the list to the file the user
+    ' names, and the list opens again after that.
     <Fact>
     Public Sub ArchiveListWarnsWithoutItsFileAndOtherwiseSavesItsArchives()
         Dim archives As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "CUES_LMDB.txt")
@@ -118,30 +139,36 @@ Public Class DialogsTests
         Dim corpus As String = Path.Combine(folder, "Corpus.txt")
         Dim saved As String = Path.Combine(folder, "archivi.txt")
         Dim listed As String = Nothing
+        Dim relisted As String = Nothing
         Dim warned As New Answers()
         Try
             If File.Exists(archives) Then File.Delete(archives)
-            OnUiThread(Sub()
-                           StartProgram()
-                           Dim list As EntryListForm = AppServices.Forms.EntryListForm
-                           Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
-                                                                                                                     End Sub))
-                           Pump(1, Function() list.IsDisposed)
-                           Assert.True(list.IsDisposed)
+            OnUiThreadAfresh(Sub()
+                                 StartProgram()
+                                 Dim list As EntryListForm = AppServices.Forms.EntryListForm
+                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
+                                                                                                                           End Sub))
+                                 Pump(1, Function() list.IsDisposed)
+                                 Assert.True(list.IsDisposed)
 
-                           File.WriteAllText(archives, "Corpus.txt" & vbTab & corpus & vbCrLf)
-                           list = AppServices.Forms.EntryListForm
-                           Dim answers As New Answers()
-                           answers.Files.Enqueue(saved)
-                           Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
-                                                                                                                      listed = list.EntryGrid.Rows(0).Cells(0).Value & "|" & list.EntryGrid.Rows(0).Cells(1).Value
-                                                                                                                      Click(list.RefreshButton)
-                                                                                                                      list.Close()
-                                                                                                                  End Sub))
-                       End Sub)
+                                 File.WriteAllText(archives, "Corpus.txt" & vbTab & corpus & vbCrLf)
+                                 list = AppServices.Forms.EntryListForm
+                                 Dim answers As New Answers()
+                                 answers.Files.Enqueue(saved)
+                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
+                                                                                                                            listed = list.EntryGrid.Rows(0).Cells(0).Value & "|" & list.EntryGrid.Rows(0).Cells(1).Value
+                                                                                                                            Click(list.RefreshButton)
+                                                                                                                            list.Close()
+                                                                                                                        End Sub))
+                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, New Answers(), Sub()
+                                                                                                                                  relisted = list.EntryGrid.Rows(0).Cells(0).Value
+                                                                                                                                  list.Close()
+                                                                                                                              End Sub))
+                             End Sub)
             AssertOnlyTheDatabaseWasReported()
             Assert.Single(warned.Shown)
             Assert.Equal("Corpus|" & corpus, listed)
+            Assert.Equal("Corpus", relisted)
             Assert.Contains("Corpus" & corpus, File.ReadAllLines(saved))
         Finally
             If File.Exists(archives) Then File.Delete(archives)
@@ -156,19 +183,19 @@ Public Class DialogsTests
         Dim answers As New Answers()
         Dim help As New List(Of String)
         Dim reported As Integer
-        OnUiThread(Sub()
-                       StartProgram()
-                       Dim dialog As ModeSelectDialog = AppServices.Forms.ModeSelectDialog
-                       Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
-                                                                                                                          reported = Failures.Count
-                                                                                                                          answers.Shown.Clear()
-                                                                                                                          ClickReported(dialog.HelpButton)
-                                                                                                                          help.AddRange(answers.Shown)
-                                                                                                                          reported = Failures.Count - reported
-                                                                                                                          dialog.ValuePicker.UpButton()
-                                                                                                                          Click(dialog.ConfirmButton)
-                                                                                                                      End Sub))
-                   End Sub)
+        OnUiThreadAfresh(Sub()
+                             StartProgram()
+                             Dim dialog As ModeSelectDialog = AppServices.Forms.ModeSelectDialog
+                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
+                                                                                                                                reported = Failures.Count
+                                                                                                                                answers.Shown.Clear()
+                                                                                                                                ClickReported(dialog.HelpButton)
+                                                                                                                                help.AddRange(answers.Shown)
+                                                                                                                                reported = Failures.Count - reported
+                                                                                                                                dialog.ValuePicker.UpButton()
+                                                                                                                                Click(dialog.ConfirmButton)
+                                                                                                                            End Sub))
+                         End Sub)
         AssertOnlyTheDatabaseWasReported()
         Assert.Single(help)
         Assert.Equal(1, reported)
@@ -183,16 +210,16 @@ Public Class DialogsTests
         Dim fitted As AutoScaleMode
         Dim centre As Drawing.Point
         Dim spare As Boolean() = Nothing
-        OnUiThread(Sub()
-                       StartProgram()
-                       Dim options As OptionsForm5 = AppServices.Forms.OptionsForm5
-                       Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
-                                                                                                                             fitted = options.AutoScaleMode
-                                                                                                                             centre = New Drawing.Point(options.Left + options.Width \ 2, options.Top + options.Height \ 2)
-                                                                                                                             spare = {options.Action04.Visible, options.Action04.Enabled}
-                                                                                                                             options.Close()
-                                                                                                                         End Sub))
-                   End Sub)
+        OnUiThreadAfresh(Sub()
+                             StartProgram()
+                             Dim options As OptionsForm5 = AppServices.Forms.OptionsForm5
+                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
+                                                                                                                                   fitted = options.AutoScaleMode
+                                                                                                                                   centre = New Drawing.Point(options.Left + options.Width \ 2, options.Top + options.Height \ 2)
+                                                                                                                                   spare = {options.Action04.Visible, options.Action04.Enabled}
+                                                                                                                                   options.Close()
+                                                                                                                               End Sub))
+                         End Sub)
         AssertOnlyTheDatabaseWasReported()
         Assert.Equal(AutoScaleMode.None, fitted)
         Dim screen As Drawing.Rectangle = Windows.Forms.Screen.PrimaryScreen.Bounds
