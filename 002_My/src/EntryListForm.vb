@@ -52,12 +52,13 @@ Public NotInheritable Class EntryListForm
         ' Dispose so the flag does not carry over to the next opening.
         If AppUtilities.LastErrorCode = 7115 Then
             AppUtilities.LastErrorCode = 0
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
             Exit Sub
         End If
 
-        ' This relies on the column named "documenti" that LoadArchiveList adds.
-        EntryGrid.Sort(EntryGrid.Columns("documenti"), System.ComponentModel.ListSortDirection.Ascending)
+        ' Column 0 holds the archive names: LoadArchiveList adds it as "documenti", and the "?" button
+        ' renames it for the export, which a later opening of the same form keeps.
+        EntryGrid.Sort(EntryGrid.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         If EntryGrid.Rows.Count > 0 Then
             EntryGrid.Rows(0).Selected = True
         End If
