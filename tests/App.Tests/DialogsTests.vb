@@ -4,27 +4,6 @@
 ' first query, reported by the main window (a SqlException); nothing else may be reported.
 Public Class DialogsTests
 
-    ' Runs job on the program's thread (ProgramRun) with none of the forms that My.Forms keeps
-    ' (AppServices.Forms) left from an earlier job, and leaves none behind: a dialog that is closed
-    ' but not disposed is not among the open forms that ProgramRun disposes, and its next opening
-    ' would reuse it.
-    Private Shared Sub OnUiThreadAfresh(ByVal job As Action)
-        Dim dropForms As Action = Sub()
-                                      For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
-                                          Dim f As Form = TryCast(field.GetValue(AppServices.Forms), Form)
-                                          If f IsNot Nothing Then f.Dispose()
-                                      Next
-                                  End Sub
-        OnUiThread(Sub()
-                       dropForms()
-                       Try
-                           job()
-                       Finally
-                           dropForms()
-                       End Try
-                   End Sub)
-    End Sub
-
     ' Opens dialog through item of the main window's Forms menu, and once it is shown runs steps
     ' on it, the user's choices; answers answers the windows they open. Returns when the menu
     ' item's handler has returned, True if the steps left the dialog open (it is closed after five
@@ -83,7 +62,7 @@ Public Class DialogsTests
     ' fresh one.
     <Fact>
     Public Sub OptionDialogsHandTheirChoicesBackAndAreMadeAfreshForTheNextOpening()
-        OnUiThreadAfresh(Sub()
+        OnUiThread(Sub()
                              StartProgram()
                              Dim window As ibl = AppServices.Forms.ibl
 
@@ -143,7 +122,7 @@ Public Class DialogsTests
         Dim warned As New Answers()
         Try
             If File.Exists(archives) Then File.Delete(archives)
-            OnUiThreadAfresh(Sub()
+            OnUiThread(Sub()
                                  StartProgram()
                                  Dim list As EntryListForm = AppServices.Forms.EntryListForm
                                  Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
@@ -183,7 +162,7 @@ Public Class DialogsTests
         Dim answers As New Answers()
         Dim help As New List(Of String)
         Dim reported As Integer
-        OnUiThreadAfresh(Sub()
+        OnUiThread(Sub()
                              StartProgram()
                              Dim dialog As ModeSelectDialog = AppServices.Forms.ModeSelectDialog
                              Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
@@ -210,7 +189,7 @@ Public Class DialogsTests
         Dim fitted As AutoScaleMode
         Dim centre As Drawing.Point
         Dim spare As Boolean() = Nothing
-        OnUiThreadAfresh(Sub()
+        OnUiThread(Sub()
                              StartProgram()
                              Dim options As OptionsForm5 = AppServices.Forms.OptionsForm5
                              Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()

@@ -69,7 +69,7 @@ Module ProgramRun
                          Finally
                              ' The next test starts the program afresh. Every form is disposed here,
                              ' on its own thread: Mono's finalizer can't dispose a tool strip's text box.
-                             For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                             For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
                                  Dim f As Form = TryCast(field.GetValue(AppServices.Forms), Form)
                                  If f IsNot Nothing Then f.Dispose()
                              Next
