@@ -9,7 +9,7 @@ Partial Friend Class MainForm5
     ''' Builds the co-occurrence network, cuts it at the slider's percentile and saves it in the
     ''' format chosen by the radio buttons.
     ''' </summary>
-    Private Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles pic_Files.Click
         Dim extension As String = Nothing
         Dim formatIndex As Short
         Dim fileName As String = Nothing

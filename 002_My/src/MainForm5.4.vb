@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class MainForm5
 
     End Sub
 
-    Private Sub OnResetClick(ByVal mittente As Object, ByVal e As EventArgs)
+    Private Sub OnResetClick(ByVal mittente As Object, ByVal e As EventArgs) Handles cmd_new.Click
 
         ' At level 5 the temporary statistics data is dropped before the list is rebuilt.
         If AppUtilities.LevelIndex = 5 Then
@@ -368,7 +368,7 @@ Partial Friend NotInheritable Class MainForm5
         Close()
     End Sub
 
-    Private Sub OnClearClick(ByVal mittente As Object, ByVal e As EventArgs)
+    Private Sub OnClearClick(ByVal mittente As Object, ByVal e As EventArgs) Handles cmd_delete.Click
         If AppUtilities.LevelIndex = 5 Then
             Statistics.ClearTemporaryData()
         End If

@@ -126,11 +126,11 @@ Partial Friend NotInheritable Class MainForm5
     End Sub
 
 
-    Private Sub ShowAbout(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowAbout(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd_help.Click
         AppUtilities.ShowHelpTopic(EnvironmentProbe.GetText(-354100138), Me)
     End Sub
 
-    Private Sub ExportData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportData(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd_SaveAndClose.Click
         Dim line, outLine, separator, queryText As String
         Dim column As Long
         Dim exportDialog As SaveFileDialog, listDialog As SaveFileDialog
@@ -441,7 +441,7 @@ Partial Friend NotInheritable Class MainForm5
     End Sub
 
 
-    Private Sub ReloadItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ReloadItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim queryText As String
 
         If AppUtilities.LevelIndex = 5 Then Statistics.ClearResults()
@@ -503,7 +503,7 @@ Partial Friend NotInheritable Class MainForm5
     End Sub
 
 
-    Private Sub RunCalculation(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunCalculation(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBox_Tab_Doc1.Click
         Dim tableName As String, ready As Boolean
 
         If AppUtilities.LevelIndex = 3 And AppUtilities.InputLength <> 0 Then

@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class MainForm5
     Inherits Form
 
-    Private Sub OnRunClick(sender As Object, e As EventArgs)
+    Private Sub OnRunClick(sender As Object, e As EventArgs) Handles poctangle3.Click
         If AppUtilities.LevelIndex = 3 And AppUtilities.InputLength <> 0 Then MsgBox(EnvironmentProbe.GetString(-354228225)) : Exit Sub
 
         Dim esito As Boolean
@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class MainForm5
         GenerateReport()
     End Sub
 
-    Private Sub OnProcessClick(sender As Object, e As EventArgs)
+    Private Sub OnProcessClick(sender As Object, e As EventArgs) Handles poctangle2.Click
         If AppUtilities.LevelIndex = 3 And AppUtilities.InputLength <> 0 Then MsgBox(EnvironmentProbe.GetString(-354228225)) : Exit Sub
 
         If AppUtilities.ColumnCount = 6 And AppUtilities.LevelIndex = 3 Then
@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class MainForm5
         End If
     End Sub
 
-    Private Sub OnMode4Click(sender As Object, e As EventArgs)
+    Private Sub OnMode4Click(sender As Object, e As EventArgs) Handles poctangle4.Click
         If AppUtilities.LevelIndex = 3 And AppUtilities.InputLength <> 0 Then MsgBox(EnvironmentProbe.GetString(-354228225)) : Exit Sub
 
         Dim esito As Boolean
@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class MainForm5
         GenerateReport()
     End Sub
 
-    Private Sub OnSettingsClick(sender As Object, e As EventArgs)
+    Private Sub OnSettingsClick(sender As Object, e As EventArgs) Handles PicBox_Tab_Skl.Click
         AppUtilities.Labels(0) = EnvironmentProbe.GetString(-354030486)
         AppUtilities.IsSelectionLocked = False
 
@@ -138,7 +138,7 @@ Partial Friend NotInheritable Class MainForm5
         End If
     End Sub
 
-    Private Sub OnExportClick2(sender As Object, e As EventArgs)
+    Private Sub OnExportClick2(sender As Object, e As EventArgs) Handles poctangle1.Click
         Dim dlg As SelectionDialog
         Dim NUM_DFU As Integer
         ' Level 5 skips the warning check entirely. Otherwise the same 4, 0 or negative rule
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class MainForm5
         AppUtilities.Labels(0) = String.Empty
     End Sub
 
-    Private Sub OnParseClick(sender As Object, e As EventArgs)
+    Private Sub OnParseClick(sender As Object, e As EventArgs) Handles PicBox_Tab_Str.Click
         AppUtilities.Labels(0) = EnvironmentProbe.GetString(-354030486)
         ' The lock is held across the export or dendrogram and released at the end.
         AppUtilities.IsSelectionLocked = True
@@ -286,7 +286,7 @@ Partial Friend NotInheritable Class MainForm5
         AppUtilities.IsSelectionLocked = False
     End Sub
 
-    Private Sub OnLoadClick(sender As Object, e As EventArgs)
+    Private Sub OnLoadClick(sender As Object, e As EventArgs) Handles cmd_LoadExcel.Click
         AppUtilities.Labels(0) = EnvironmentProbe.GetString(-354026392)
         ' This flag picks the branch. The direct table view runs only while it is False.
         If Not AppUtilities.IsServerReachable Then
@@ -360,7 +360,7 @@ Partial Friend NotInheritable Class MainForm5
         End If
     End Sub
 
-    Private Sub OnReportClick(sender As Object, e As EventArgs)
+    Private Sub OnReportClick(sender As Object, e As EventArgs) Handles cmd_ExportExcel.Click
         Dim esito As Boolean
         esito = AppUtilities.TableExists(EnvironmentProbe.GetString(-354065724))
         If esito = True Then
