@@ -119,6 +119,7 @@ Partial Class MainForm6
         Me.LabelRiepilogoVDQ = New System.Windows.Forms.Label()
         Me.HeaderLabel = New System.Windows.Forms.Label()
         Me.SaveTableButton = New System.Windows.Forms.Button()
+        Me.ReportFileButton = New System.Windows.Forms.Button()
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GetGroupBox01().SuspendLayout()
         Me.GetGalleryHost().SuspendLayout()
@@ -1276,6 +1277,15 @@ Partial Class MainForm6
         Me.SaveTableButton.Text = "SaveTableButton"
         Me.SaveTableButton.UseVisualStyleBackColor = True
         '
+        'ReportFileButton
+        '
+        Me.ReportFileButton.Location = New System.Drawing.Point(1380, 750)
+        Me.ReportFileButton.Name = "ReportFileButton"
+        Me.ReportFileButton.Size = New System.Drawing.Size(120, 28)
+        Me.ReportFileButton.TabIndex = 131
+        Me.ReportFileButton.Text = "ReportFileButton"
+        Me.ReportFileButton.UseVisualStyleBackColor = True
+        '
         'AboutMenuItem
         '
         Me.AboutMenuItem.Name = "AboutMenuItem"
@@ -1302,6 +1312,7 @@ Partial Class MainForm6
         Me.Controls.Add(Me.LabelRiepilogoVDQ)
         Me.Controls.Add(Me.HeaderLabel)
         Me.Controls.Add(Me.SaveTableButton)
+        Me.Controls.Add(Me.ReportFileButton)
         Me.Icon = CType(resources.GetObject(EnvironmentProbe.GetString(-354030273)), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4)
         Me.Name = EnvironmentProbe.GetString(-353928507)
@@ -1397,6 +1408,7 @@ Partial Class MainForm6
     Friend WithEvents LabelRiepilogoVDQ As System.Windows.Forms.Label
     Friend WithEvents HeaderLabel As System.Windows.Forms.Label
     Friend WithEvents SaveTableButton As System.Windows.Forms.Button
+    Friend WithEvents ReportFileButton As System.Windows.Forms.Button
     Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Friend Function GetGroupBox01() As System.Windows.Forms.GroupBox

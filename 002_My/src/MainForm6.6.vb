@@ -3,7 +3,7 @@ Imports Gigasoft.ProEssentials.Enums
 Partial Friend NotInheritable Class MainForm6
     Inherits System.Windows.Forms.Form
 
-    Public Sub PlotDimensionMap()
+    Public Sub PlotDimensionMap() Handles Button34.Click
         MaxRange = AppUtilities.PageCount
 
         ' dimensions: they must be > than df rows number

@@ -487,7 +487,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button02.Click
 
         AppUtilities.StateCounts(16) = Val(ComboBox09.Text)
         AppUtilities.StateCounts(17) = _itemCount

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class MainForm6
     ''' <summary>
     ''' Each visible chart opens its own popup menu at (1, 1), so several menus can open in turn.
     ''' </summary>
-    Private Sub ShowPopupMenus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowPopupMenus(ByVal sender As Object, ByVal e As EventArgs) Handles Button12.Click
 
         If GetChartPesgo15().Visible = True Then
             GetChartPesgo15().PeFunction.Dialog.PopupMenu(1, 1)
@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class MainForm6
         AppUtilities.ShowHelpTopic("SEARCH HELP", Me)
     End Sub
 
-    Private Sub RunSetupDialog(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunSetupDialog(ByVal sender As Object, ByVal e As EventArgs) Handles Button40.Click
         ' TopMost is cleared so the modal selection form can appear above this window.
         TopMost = False
         My.Forms.SelectionForm.Text = "SELECT AN IMAGE"
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub ExportDataTable(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ExportDataTable(ByVal sender As Object, ByVal e As EventArgs) Handles SaveTableButton.Click
 
         Dim saveDialog As New SaveFileDialog
         saveDialog.Filter = "Excel file (*.xlsx)|*.xlsx|Access database (*.accdb)|*.accdb"
@@ -285,7 +285,7 @@ Partial Friend NotInheritable Class MainForm6
 
     End Sub
 
-    Private Sub GenerateReportFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub GenerateReportFile(ByVal sender As Object, ByVal e As EventArgs) Handles ReportFileButton.Click
 
         Dim maxItems As Integer = 20
         ' With maxItems = 20 these arrays have 21 slots, indexes 0 to 20; slots 0 to 2 are seeded,
