@@ -78,9 +78,6 @@ Public Class MainForm5And6Tests
         Dim help As New List(Of String)
         OnUiThread(Sub()
                        StartProgram()
-                       ' The program's start has no MainForm5 yet; one that an earlier test left
-                       ' (not disposed, as ProgramRun disposes only Application.OpenForms here) is let go.
-                       AppServices.Forms.MainForm5 = Nothing
                        Dim form As MainForm5 = AppServices.Forms.MainForm5
                        RunOnShown(form, answers, Sub() Click(AppServices.Forms.ibl.MainForm5MenuItem),
                                   Sub()
