@@ -169,9 +169,9 @@ Partial Friend NotInheritable Class ChartForm2
             Call UpdatePanel()
         End If
     End Sub
-    Private Sub OnContextMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub OnContextMenuClick(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles GraphSheet.PeCustomMenu
         ' The active view is identified by comparing the title text with the message strings.
-        If ViewTitle.Text = AppUtilities.Messages(672) Then
+        If GetTitleLabel().Text = AppUtilities.Messages(672) Then
             If e.MenuIndex = 3 Then
                 AppUtilities.Labels(62) = EnvironmentProbe.GetString(-354039647)
                 Call BuildChart()
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class ChartForm2
         End If
         ' In the view titled Messages(672), MenuIndex 2 and 3 are handled here and return early,
         ' so the general MenuIndex 2 handler further down never runs in that view.
-        If ViewTitle.Text = AppUtilities.Messages(672) Then
+        If GetTitleLabel().Text = AppUtilities.Messages(672) Then
             If e.MenuIndex = 2 Then
                 If e.SubmenuIndex = 1 Then
                     AppUtilities.IsChecked = True
@@ -193,10 +193,10 @@ Partial Friend NotInheritable Class ChartForm2
                 Exit Sub
             End If
         End If
-        If ViewTitle.Text = AppUtilities.Messages(1248) Or ViewTitle.Text = AppUtilities.Messages(672) Then
+        If GetTitleLabel().Text = AppUtilities.Messages(1248) Or GetTitleLabel().Text = AppUtilities.Messages(672) Then
             If e.MenuIndex = 0 Then
                 If e.SubmenuIndex = 1 Then
-                    If ViewTitle.Text = AppUtilities.Messages(1248) Then
+                    If GetTitleLabel().Text = AppUtilities.Messages(1248) Then
                         AppUtilities.EndIndex = 3 : My.Forms.SelectionDialog.Text = AppUtilities.Messages(1101)
                         My.Forms.SelectionDialog.meth.Visible = False
                         ' Drops the last character of Messages(1160), e.g. "ABCD" becomes "ABC".
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class ChartForm2
             End If
         End If
         If e.MenuIndex = 1 Then
-            If ViewTitle.Text <> AppUtilities.Messages(672) Then
+            If GetTitleLabel().Text <> AppUtilities.Messages(672) Then
                 If e.SubmenuIndex = 1 Then
                     AppUtilities.Labels(7) = EnvironmentProbe.GetString(-353999804)
                     Call RenderChart()

@@ -11,8 +11,6 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents Button18 As System.Windows.Forms.Button
     Friend WithEvents Button19 As System.Windows.Forms.Button
 
-    Dim _pairCounts(,) As Integer
-
     Private Sub UpdateChartData()
 
         Button19.Enabled = False
@@ -54,7 +52,7 @@ Partial Friend NotInheritable Class ChartForm2
                     For i_col = 0 To AppUtilities.FileIndex - 1
                         ' The count arrays are indexed from 1 and the chart from 0, hence the +1
                         ' on both axes.
-                        ChartControl.PeData.Y(_rowIndex, i_col) = _pairCounts(_rowIndex + 1, i_col + 1)
+                        ChartControl.PeData.Y(_rowIndex, i_col) = _cellCounts(_rowIndex + 1, i_col + 1)
 
                         If ChartControl.PeData.Y(_rowIndex, i_col) > MaxValue Then
                             MaxValue = ChartControl.PeData.Y(_rowIndex, i_col)

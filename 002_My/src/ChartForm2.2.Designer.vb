@@ -77,6 +77,10 @@ Partial Friend NotInheritable Class ChartForm2
     Friend WithEvents TableButton As System.Windows.Forms.Button
     Friend WithEvents ToolCommandButton As System.Windows.Forms.Button
     Friend WithEvents ViewButton As System.Windows.Forms.Button
+    Friend WithEvents CooccurrenceButton As System.Windows.Forms.Button
+    Friend WithEvents PositionalButton As System.Windows.Forms.Button
+    Friend WithEvents ExportButton As System.Windows.Forms.Button
+    Friend WithEvents HelpTopicButton As System.Windows.Forms.Button
     Friend WithEvents AnalysisCombo As System.Windows.Forms.ComboBox
     Friend WithEvents AnalysisUnitCombo As System.Windows.Forms.ComboBox
     Friend WithEvents AxisYCombo As System.Windows.Forms.ComboBox

@@ -450,7 +450,7 @@ Partial Class ChartForm2
     End Sub
 
     'executes words checkbox
-    Private Sub OnMainActionClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnMainActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button4.Click
 
         ' TimestampBuffer(13) = 3 is set once the user accepts the selection in RunCalculation;
         ' after that this action only warns and disables both buttons.
@@ -556,7 +556,7 @@ Partial Class ChartForm2
 
     'MULTI-COMPARISON ANALYSIS MENU ITEMS
     'Cooccorrences
-    Private Sub OnOpenClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnOpenClick(ByVal sender As Object, ByVal e As EventArgs) Handles CooccurrenceButton.Click
 
         'Set of temporary variables
         Dim ierror As Short
@@ -658,7 +658,7 @@ Partial Class ChartForm2
     End Sub
 
     'Positional analysis and bipartite graph
-    Private Sub OnMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles PositionalButton.Click
 
         If AppUtilities.IsDirty Then
             'HPP

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' cancelling one skips only that file, so the remaining exports still follow. Each written
     ''' file ends with its own success or failure message.
     ''' </summary>
-    Private Sub ExportButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
 
         Dim sheetstring As String
         Dim field As Object

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' LastErrorCode then works as the mode: 1 builds, 2 rebuilds the data tables, and 3 deletes.
     ''' Most exits jump to label 0 and skip the shared cleanup.
     ''' </summary>
-    Private Sub ProcessNextStep(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ProcessNextStep(ByVal sender As Object, ByVal e As EventArgs) Handles StepButton.Click
 
         ' BatchIndex is reset to 0 on every entry.
         AppUtilities.BatchIndex = 0

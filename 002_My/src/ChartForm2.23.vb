@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class ChartForm2
         AppServices.Forms.ProgressForm.Close()
     End Sub
 
-    Private Sub ResetChart(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim colIndex As Integer
 
         _isLoading = False

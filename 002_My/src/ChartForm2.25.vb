@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class ChartForm2
 
     End Sub
 
-    Private Sub OnViewChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnViewChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox7.SelectedIndexChanged
         If AppUtilities.IsTrialMode = False Then Exit Sub
         If AppUtilities.IsDirty = False Then
             GetButton17().Enabled = False
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class ChartForm2
         End If
     End Sub
 
-    Private Sub OnLayoutChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLayoutChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox8.SelectedIndexChanged
         If AppUtilities.IsTrialMode = False Then Exit Sub
         If AppUtilities.IsDirty = False Then
             GetButton17().Enabled = False
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class ChartForm2
     End Sub
 
 
-    Private Sub OnSearchBoxChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSearchBoxChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox9.SelectedIndexChanged
         If AppUtilities.IsTrialMode = False Then Exit Sub
         RunSearchDialog(GetComboBox9(), New System.EventArgs)
     End Sub
@@ -229,7 +229,7 @@ Partial Friend NotInheritable Class ChartForm2
         AppUtilities.IsReadOnly = False
     End Sub
 
-    Private Sub ExportToCsv(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportToCsv(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim indexText As String
         Dim rowIndex As Integer
         Dim lineText As String

@@ -116,7 +116,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' <summary>
     ''' ApplySelection is reapplied only when IsTrialMode is set. Otherwise nothing happens.
     ''' </summary>
-    Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If AppUtilities.IsTrialMode Then
             ApplySelection()
         End If

@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class ChartForm2
 
     End Sub
 
-    Private Sub ShowCellTooltip(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+    Private Sub ShowCellTooltip(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
         If AppUtilities.IsHighlighted = True Then Exit Sub
         If AppUtilities.IsDirty = True Then Exit Sub
 
@@ -228,7 +228,7 @@ Partial Friend NotInheritable Class ChartForm2
     End Sub
 
 
-    Private Sub OpenHelp(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenHelp(ByVal sender As Object, ByVal e As EventArgs) Handles HelpTopicButton.Click
 
         Dim dp As String
         If AppUtilities.IsDirty = True Then dp = EnvironmentProbe.dgh(-354158613) Else dp = EnvironmentProbe.dgh(-354347370)

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class ChartForm2
             Next columnIndex
         Next _rowIndex
     End Sub
-    Private Sub ToggleDataLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToggleDataLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GridViewRadio.CheckedChanged, VariablesRadio.CheckedChanged
         ' IsTrialMode works as a re-entrancy guard. It is False while this handler changes the
         ' radios and the grid, so any event raised by those changes returns here.
         If IsTrialMode = False Then Return

@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class ChartForm2
 
     End Sub
 
-    Private Sub OnRunClick(sender As Object, e As EventArgs)
+    Private Sub OnRunClick(sender As Object, e As EventArgs) Handles RunButton.Click
 
         If AppUtilities.TimestampBuffer(13) = 3 Then
             MsgBox(EnvironmentProbe.DecodeString(-354347313))

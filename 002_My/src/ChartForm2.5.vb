@@ -98,6 +98,7 @@ Partial Friend NotInheritable Class ChartForm2
         GetGalleryContextMenu().Items(2).Text = AppUtilities.Messages(1735)
         GetGalleryContextMenu().Items(3).Text = AppUtilities.Messages(1734)
         GetGalleryContextMenu().Items(4).Text = AppUtilities.Messages(1713)
+        GetVariableBox().Items.Add(Mid(AppUtilities.Messages(720), 4, Len(AppUtilities.Messages(720))))
         '...............................................................
         Select Case AppUtilities.FileTypeCode
             Case 1

@@ -139,6 +139,10 @@ Partial Friend NotInheritable Class ChartForm2
         Me.TableButton = New System.Windows.Forms.Button()
         Me.ToolCommandButton = New System.Windows.Forms.Button()
         Me.ViewButton = New System.Windows.Forms.Button()
+        Me.CooccurrenceButton = New System.Windows.Forms.Button()
+        Me.PositionalButton = New System.Windows.Forms.Button()
+        Me.ExportButton = New System.Windows.Forms.Button()
+        Me.HelpTopicButton = New System.Windows.Forms.Button()
         Me.AnalysisCombo = New System.Windows.Forms.ComboBox()
         Me.AnalysisUnitCombo = New System.Windows.Forms.ComboBox()
         Me.AxisYCombo = New System.Windows.Forms.ComboBox()
@@ -1009,7 +1013,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.GroupBox4.BackColor = System.Drawing.Color.FromArgb(CType(CType(101, Byte), Integer), CType(CType(152, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.GroupBox4.Controls.Add(Me.NavigateButton)
         Me.GroupBox4.Controls.Add(Me.GridViewRadio)
-        Me.GroupBox4.Controls.Add(Me.ListViewRadio)
+        Me.GroupBox4.Controls.Add(Me.VariablesRadio)
         Me.GroupBox4.Controls.Add(Me.FilterComboBox)
         Me.GroupBox4.Controls.Add(Me.ComboBox4)
         Me.GroupBox4.Controls.Add(Me.ComboBox3)
@@ -1063,7 +1067,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.ListViewRadio.AutoSize = True
         Me.ListViewRadio.Enabled = False
         Me.ListViewRadio.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Bold)
-        Me.ListViewRadio.Location = New System.Drawing.Point(11, 47)
+        Me.ListViewRadio.Location = New System.Drawing.Point(1365, 536)
         Me.ListViewRadio.Margin = New System.Windows.Forms.Padding(4)
         Me.ListViewRadio.Name = "ListViewRadio"
         Me.ListViewRadio.Size = New System.Drawing.Size(170, 18)
@@ -1661,6 +1665,42 @@ Partial Friend NotInheritable Class ChartForm2
         Me.ViewButton.Text = "ViewButton"
         Me.ViewButton.UseVisualStyleBackColor = True
         '
+        'CooccurrenceButton
+        '
+        Me.CooccurrenceButton.Location = New System.Drawing.Point(1245, 692)
+        Me.CooccurrenceButton.Name = "CooccurrenceButton"
+        Me.CooccurrenceButton.Size = New System.Drawing.Size(112, 22)
+        Me.CooccurrenceButton.TabIndex = 187
+        Me.CooccurrenceButton.Text = "CooccurrenceButton"
+        Me.CooccurrenceButton.UseVisualStyleBackColor = True
+        '
+        'PositionalButton
+        '
+        Me.PositionalButton.Location = New System.Drawing.Point(1245, 718)
+        Me.PositionalButton.Name = "PositionalButton"
+        Me.PositionalButton.Size = New System.Drawing.Size(112, 22)
+        Me.PositionalButton.TabIndex = 188
+        Me.PositionalButton.Text = "PositionalButton"
+        Me.PositionalButton.UseVisualStyleBackColor = True
+        '
+        'ExportButton
+        '
+        Me.ExportButton.Location = New System.Drawing.Point(1245, 744)
+        Me.ExportButton.Name = "ExportButton"
+        Me.ExportButton.Size = New System.Drawing.Size(112, 22)
+        Me.ExportButton.TabIndex = 189
+        Me.ExportButton.Text = "ExportButton"
+        Me.ExportButton.UseVisualStyleBackColor = True
+        '
+        'HelpTopicButton
+        '
+        Me.HelpTopicButton.Location = New System.Drawing.Point(1245, 770)
+        Me.HelpTopicButton.Name = "HelpTopicButton"
+        Me.HelpTopicButton.Size = New System.Drawing.Size(112, 22)
+        Me.HelpTopicButton.TabIndex = 190
+        Me.HelpTopicButton.Text = "HelpTopicButton"
+        Me.HelpTopicButton.UseVisualStyleBackColor = True
+        '
         'AnalysisCombo
         '
         Me.AnalysisCombo.Location = New System.Drawing.Point(1245, 666)
@@ -1800,7 +1840,7 @@ Partial Friend NotInheritable Class ChartForm2
         '
         'VariablesRadio
         '
-        Me.VariablesRadio.Location = New System.Drawing.Point(1365, 536)
+        Me.VariablesRadio.Location = New System.Drawing.Point(11, 47)
         Me.VariablesRadio.Name = "VariablesRadio"
         Me.VariablesRadio.Size = New System.Drawing.Size(112, 22)
         Me.VariablesRadio.TabIndex = 168
@@ -1990,6 +2030,10 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Controls.Add(Me.TableButton)
         Me.Controls.Add(Me.ToolCommandButton)
         Me.Controls.Add(Me.ViewButton)
+        Me.Controls.Add(Me.CooccurrenceButton)
+        Me.Controls.Add(Me.PositionalButton)
+        Me.Controls.Add(Me.ExportButton)
+        Me.Controls.Add(Me.HelpTopicButton)
         Me.Controls.Add(Me.AnalysisCombo)
         Me.Controls.Add(Me.AnalysisUnitCombo)
         Me.Controls.Add(Me.AxisYCombo)
@@ -2009,7 +2053,7 @@ Partial Friend NotInheritable Class ChartForm2
         Me.Controls.Add(Me.DocumentsRadio)
         Me.Controls.Add(Me.TableViewRadio)
         Me.Controls.Add(Me.UnitRadio)
-        Me.Controls.Add(Me.VariablesRadio)
+        Me.Controls.Add(Me.ListViewRadio)
         Me.Controls.Add(Me.CagesCheckBox)
         Me.Controls.Add(Me.ColumnNamesCheckBox)
         Me.Controls.Add(Me.OptionCheckBox)
