@@ -8,6 +8,9 @@ Partial Friend NotInheritable Class ChartForm4
         ' OnRunAnalysisClick holds IsTrialMode at False while its modal dialogs are open, so this
         ' handler does nothing until that flag is set back to True.
         If AppUtilities.IsTrialMode = False Then Exit Sub
+        ' The analysis run here (the gallery puts it on SettingToggle, then in this list) is the
+        ' mode that BuildGraph and BuildChart read from these labels.
+        Labely.Text = AnalysisComboBox.Text : GraphTitles.Text = AnalysisComboBox.Text
 
         Dim command As String = EnvironmentProbe.GetString(-354041672) : AppUtilities.RunConditionalUpdate(command)
         ' This method never re-enables ComputeButton.
@@ -78,7 +81,7 @@ Partial Friend NotInheritable Class ChartForm4
     End Sub
 
     '  SHOW HELP TOPIC
-    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Dim topic As String
         If AppUtilities.IsCollapsed = True Then
             topic = EnvironmentProbe.GetString(-354047651) : AppUtilities.ShowHelpTopic(topic, Me) : Exit Sub
@@ -100,7 +103,7 @@ Partial Friend NotInheritable Class ChartForm4
         IsOdd = value Mod 2 <> 0
     End Function
 
-    Private Sub OnCloseClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCloseClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnHome.Click
         Me.Close()
     End Sub
 
@@ -111,14 +114,14 @@ Partial Friend NotInheritable Class ChartForm4
         If AppUtilities.IsTrialMode = False Then Exit Sub
 
         ' The mode choice decides IsLocked before the shared run logic is reached.
-        If ModeComboBox.Text = AppUtilities.Messages(1495) Then AppUtilities.IsLocked = False Else AppUtilities.IsLocked = True
+        If type_segmentation.Text = AppUtilities.Messages(1495) Then AppUtilities.IsLocked = False Else AppUtilities.IsLocked = True
 
         ' OnRunClick never reads sender, so any control can be passed.
         OnRunClick(AnalysisComboBox, New System.EventArgs)
     End Sub
 
     ' CLEAR SCREEN
-    Private Sub OnClearClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnClearClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnReset.Click
         TablePanel.Visible = False
         MainChart.Visible = False
         SecondChart.Visible = False
@@ -266,7 +269,7 @@ Partial Friend NotInheritable Class ChartForm4
     End Sub
 
     '  EXPORT / PRINT
-    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportMenuItem.Click
         If AppUtilities.IsCollapsed = True Then
             ' The table text export runs only once per form instance, and ConnectFailureCode is
             ' 650 only while it runs.

@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class ChartForm4
     ''' Each call swaps between the two bitmaps and flips the flag, so two calls restore the first
     ''' image.
     ''' </summary>
-    Private Sub ToggleImage(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleImage(ByVal sender As Object, ByVal e As EventArgs) Handles ThumbnailBox.Click
         If _imageToggled = True Then
             Me.ThumbnailBox.Image = Resources2.ResourceBitmap14
             _imageToggled = False
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.TopGrid.Columns(0).Frozen = True
     End Sub
 
-    Private Sub ShowSettingsDialog2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowSettingsDialog2(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsItem.Click
         Dim frm As SelectionDialog = New SelectionDialog()
         frm.Text = EnvironmentProbe.GetString(-354050318)
         frm.HeadingLabel.Text = EnvironmentProbe.GetString(-354050422)

@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class ChartForm4
     ''' Recomputes only when at least one of the two panels is visible, so hidden views are not
     ''' refreshed.
     ''' </summary>
-    Private Sub RefreshSelection(sender As Object, e As EventArgs)
+    Private Sub RefreshSelection(sender As Object, e As EventArgs) Handles Combo_Top_Lista.SelectedIndexChanged
         If AppUtilities.IsTrialMode Then
             If PrimaryPanel.Visible Or SecondaryPanel.Visible Then
                 AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetText(-354041672))
@@ -79,7 +79,7 @@ Partial Friend NotInheritable Class ChartForm4
         End If
     End Sub
 
-    Private Sub RefreshVisibility(sender As Object, e As EventArgs)
+    Private Sub RefreshVisibility(sender As Object, e As EventArgs) Handles Combo_Uce_Context.SelectedIndexChanged
         If AppUtilities.IsTrialMode Then
             If PrimaryPanel.Visible Or SecondaryPanel.Visible Then
                 AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetText(-354041672))

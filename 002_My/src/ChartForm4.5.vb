@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class ChartForm4
 
     End Sub
 
-    Private Sub RouteMenuCommand(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs)
+    Private Sub RouteMenuCommand(ByVal sender As Object, ByVal e As Gigasoft.ProEssentials.EventArg.CustomMenuEventArgs) Handles F_GPF.PeCustomMenu
 
         If F_GPF.PeString.MainTitle = EnvironmentProbe.Txt(-354039569) Then
 

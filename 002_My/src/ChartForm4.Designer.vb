@@ -63,6 +63,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.GalleryItem34 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.GalleryItem35 = New Nevron.UI.WinForm.Controls.NGalleryItem()
         Me.ThumbnailBox = New System.Windows.Forms.PictureBox()
+        Me.PreviewBox = New System.Windows.Forms.PictureBox()
         Me.DataGridMeta_SelectedRows = New System.Windows.Forms.DataGridView()
         Me.LANGUAGE_type_segmentation = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -115,6 +116,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.HtmlDocuToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TextBoxContext = New System.Windows.Forms.ToolStripTextBox()
         Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.StatusLabel = New System.Windows.Forms.Label()
         Me.HelpButton = New System.Windows.Forms.Button()
         Me.AxPEGraph1 = New Gigasoft.ProEssentials.Pesgo()
         Me.ScatterGraph = New Gigasoft.ProEssentials.Pesgo()
@@ -228,6 +230,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.SettingsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChartOptionsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SortItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SummaryItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel_Tools_Onglet = New System.Windows.Forms.Panel()
         Me.Panel_Adv = New System.Windows.Forms.Panel()
         Me.Panel_Tools_Immissione_CTX = New System.Windows.Forms.Panel()
@@ -235,6 +238,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.Shape_Grafico.SuspendLayout()
         CType(Me.ItemPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ThumbnailBox, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PreviewBox, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridMeta_SelectedRows, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.LANGUAGE_type_segmentation.SuspendLayout()
         Me.PnlDesktop.SuspendLayout()
@@ -691,6 +695,13 @@ Partial Friend NotInheritable Class ChartForm4
         Me.ThumbnailBox.TabIndex = 127
         Me.ThumbnailBox.TabStop = False
         Me.ToolTipt.SetToolTip(Me.ThumbnailBox, "show lexicon")
+        'PreviewBox
+        Me.PreviewBox.Location = New System.Drawing.Point(1313, 391)
+        Me.PreviewBox.Margin = New System.Windows.Forms.Padding(4)
+        Me.PreviewBox.Name = "PreviewBox"
+        Me.PreviewBox.Size = New System.Drawing.Size(21, 20)
+        Me.PreviewBox.TabIndex = 323
+        Me.PreviewBox.TabStop = False
         'DataGridMeta_SelectedRows
         Me.DataGridMeta_SelectedRows.AllowUserToAddRows = False
         Me.DataGridMeta_SelectedRows.AllowUserToDeleteRows = False
@@ -1192,6 +1203,13 @@ Partial Friend NotInheritable Class ChartForm4
         Me.TitleLabel.TabIndex = 128
         Me.TitleLabel.Text = "non so cosa fare"
         Me.TitleLabel.Visible = False
+        'StatusLabel
+        Me.StatusLabel.AutoSize = True
+        Me.StatusLabel.Location = New System.Drawing.Point(1256, 318)
+        Me.StatusLabel.Name = "StatusLabel"
+        Me.StatusLabel.Size = New System.Drawing.Size(0, 16)
+        Me.StatusLabel.TabIndex = 324
+        Me.StatusLabel.Visible = False
         'HelpButton
         Me.HelpButton.BackColor = System.Drawing.SystemColors.Control
         Me.HelpButton.Cursor = System.Windows.Forms.Cursors.Default
@@ -1867,6 +1885,10 @@ Partial Friend NotInheritable Class ChartForm4
         Me.ToolStripContainer_TABLES.Items.Add(Me.SortItem)
         Me.SortItem.Name = "SortItem"
         Me.SortItem.Text = "SortItem"
+        'SummaryItem
+        Me.ToolStripContainer_TABLES.Items.Add(Me.SummaryItem)
+        Me.SummaryItem.Name = "SummaryItem"
+        Me.SummaryItem.Text = "SummaryItem"
         'ChartForm4
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -1877,7 +1899,9 @@ Partial Friend NotInheritable Class ChartForm4
         Me.Controls.Add(Me.Panel_Tools_Immissione_CTX)
         Me.Controls.Add(Me.HelpButton)
         Me.Controls.Add(Me.TitleLabel)
+        Me.Controls.Add(Me.StatusLabel)
         Me.Controls.Add(Me.ThumbnailBox)
+        Me.Controls.Add(Me.PreviewBox)
         Me.Controls.Add(Me.Shape_Grafico)
         Me.Controls.Add(Me.ToolStripContainer_TABLES)
         Me.Controls.Add(Me.btnMapsDiagnosi)
@@ -1896,6 +1920,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.Shape_Grafico.ResumeLayout(False)
         CType(Me.ItemPanel, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ThumbnailBox, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PreviewBox, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridMeta_SelectedRows, System.ComponentModel.ISupportInitialize).EndInit()
         Me.LANGUAGE_type_segmentation.ResumeLayout(False)
         Me.PnlDesktop.ResumeLayout(False)
@@ -2092,6 +2117,7 @@ Partial Friend NotInheritable Class ChartForm4
     Friend WithEvents SettingsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChartOptionsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SortItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SummaryItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel_Tools_Onglet As System.Windows.Forms.Panel
     Friend WithEvents Panel_Adv As System.Windows.Forms.Panel
     Friend WithEvents Panel_Tools_Immissione_CTX As System.Windows.Forms.Panel

@@ -219,7 +219,7 @@ Partial Friend Class ChartForm4
     End Sub
 
 
-    Private Sub ShowSummaryGrid(sender As Object, e As EventArgs)
+    Private Sub ShowSummaryGrid(sender As Object, e As EventArgs) Handles SummaryItem.Click
         Dim iT As String = String.Empty
         If Not AppUtilities.IsDirty Then
             iT = EnvironmentProbe.DecodeString(-354053233)

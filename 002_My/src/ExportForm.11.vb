@@ -172,7 +172,7 @@ Partial Public NotInheritable Class ExportForm
     ''' The help topic is chosen from Labels(12), with two PAT1 cases decided by TopMargin and
     ''' LevelIndex.
     ''' </summary>
-    Private Sub ShowHelpTopic(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowHelpTopic(ByVal sender As Object, ByVal e As System.EventArgs) Handles InfoButton.Click
         Dim topic As String
         Dim owner As System.Windows.Forms.Form
 
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ExportForm
     ''' <summary>
     ''' This writes the WordGrid ranking as HTML markup into a .txt file and then opens it.
     ''' </summary>
-    Private Sub ExportToFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportToFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles RankingButton.Click
 
         ' More than 500 rows ends the export before the wait cursor, the dialog or any file work.
         If Me.WordGrid.RowCount > 500 Then

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ExportForm
     ''' Exports depend on the label in Labels(12), the selected tab and other shared state. Each
     ''' file has its own save dialog and a success or failure message.
     ''' </summary>
-    Private Sub OnExportRequested(sender As Object, e As EventArgs)
+    Private Sub OnExportRequested(sender As Object, e As EventArgs) Handles ExportButton.Click
 
         Dim amax As Int16
 

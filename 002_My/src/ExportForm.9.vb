@@ -12,7 +12,7 @@ Partial Public NotInheritable Class ExportForm
     ''' shorter report. Both paths ask for the target file before touching any table and open the
     ''' finished file in the default viewer.
     ''' </summary>
-    Private Sub ExportReport(sender As Object, e As EventArgs)
+    Private Sub ExportReport(sender As Object, e As EventArgs) Handles OptionsButton.Click
         Dim valore_gruppo As Object
         Dim testo_contesto As String
         Dim nome_dominio As String

@@ -16,6 +16,7 @@ Partial Public NotInheritable Class ExportForm
         Me.HeadingsButton = New System.Windows.Forms.ToolStripButton()
         Me.BigramsButton = New System.Windows.Forms.ToolStripButton()
         Me.ActionButton = New System.Windows.Forms.ToolStripButton()
+        Me.RankingButton = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripTextBox1 = New System.Windows.Forms.ToolStripTextBox()
         Me.CaptionPanel = New System.Windows.Forms.Panel()
         Me.TitleLabel = New System.Windows.Forms.Label()
@@ -136,7 +137,7 @@ Partial Public NotInheritable Class ExportForm
         'StripBUTTONs
         '
         Me.StripBUTTONs.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.StripBUTTONs.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InfoButton, Me.ExportButton, Me.OptionsButton, Me.HeadingsButton, Me.BigramsButton, Me.ActionButton, Me.ToolStripTextBox1})
+        Me.StripBUTTONs.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InfoButton, Me.ExportButton, Me.OptionsButton, Me.HeadingsButton, Me.BigramsButton, Me.ActionButton, Me.RankingButton, Me.ToolStripTextBox1})
         Me.StripBUTTONs.Location = New System.Drawing.Point(0, 637)
         Me.StripBUTTONs.Name = "StripBUTTONs"
         Me.StripBUTTONs.Size = New System.Drawing.Size(1000, 25)
@@ -178,6 +179,12 @@ Partial Public NotInheritable Class ExportForm
         Me.ActionButton.Name = "ActionButton"
         Me.ActionButton.Size = New System.Drawing.Size(94, 22)
         Me.ActionButton.Text = "ActionButton"
+        '
+        'RankingButton
+        '
+        Me.RankingButton.Name = "RankingButton"
+        Me.RankingButton.Size = New System.Drawing.Size(98, 22)
+        Me.RankingButton.Text = "RankingButton"
         '
         'ToolStripTextBox1
         '
@@ -856,6 +863,7 @@ Partial Public NotInheritable Class ExportForm
     Friend WithEvents HeadingsButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents BigramsButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ActionButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RankingButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents CaptionPanel As System.Windows.Forms.Panel
     ' Declared without WithEvents: ExportForm.vb's field _titleLabel already has the name WithEvents would give it.
     Friend TitleLabel As System.Windows.Forms.Label
