@@ -302,7 +302,6 @@ Partial Friend NotInheritable Class ChartForm4
         'btnHelp
         Me.btnHelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnHelp.Cursor = System.Windows.Forms.Cursors.Default
-        Me.btnHelp.Enabled = False
         Me.btnHelp.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnHelp.ForeColor = System.Drawing.SystemColors.ControlText
         Me.btnHelp.Image = CType(resources.GetObject("btnHelp.Image"), System.Drawing.Image)
@@ -318,7 +317,6 @@ Partial Friend NotInheritable Class ChartForm4
         'btnHome
         Me.btnHome.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.btnHome.Cursor = System.Windows.Forms.Cursors.Default
-        Me.btnHome.Enabled = False
         Me.btnHome.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnHome.ForeColor = System.Drawing.SystemColors.ControlText
         Me.btnHome.Image = CType(resources.GetObject("btnHome.Image"), System.Drawing.Image)
