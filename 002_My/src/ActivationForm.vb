@@ -366,7 +366,9 @@ L0:
         ' The licence code is shown as four groups of five characters. For a 20-character
         ' BackupPath, the groups are characters 1-5, 6-10, 11-15 and 16-20. If the value is
         ' shorter, the Mid$ parts come back short or empty, and Right may repeat characters
-        ' already shown.
+        ' already shown. The key is read here as LoadButton_Click reads it: only the licence check
+        ' at the start sets it otherwise, and it does not run without a licence file.
+        AppUtilities.BackupPath = MachineKeyProvider.vx("SerialNumber")
         Dim Ds1 = Strings.Left(AppUtilities.BackupPath, 5)
         codePartOneTextBox.Text = Ds1
 

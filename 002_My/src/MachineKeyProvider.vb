@@ -10,17 +10,29 @@ Module MachineKeyProvider
     ''' <summary>
     ''' Reads the machine key: the named property (for example SerialNumber) of the computer's
     ''' base board, trimmed. Only the first board that gives a value counts; the key is empty when
-    ''' none does.
+    ''' none does. Where WMI can't be read (Mono has none), the key is what the system gives: the
+    ''' board's serial number where it can be read, else the machine's id, trimmed.
     ''' </summary>
     Public Function vx(ByVal propertyName As String) As String
         Dim machineKey As String = String.Empty
-        Dim mc As New ManagementClass("Win32_BaseBoard")
-        Dim moc As ManagementObjectCollection = mc.GetInstances()
-        For Each mo As ManagementObject In moc
-            If machineKey = String.Empty And mo.Properties(propertyName).Value IsNot Nothing Then
-                machineKey = Trim(mo.Properties(propertyName).Value.ToString())
-            End If
-        Next
+        Try
+            Dim mc As New ManagementClass("Win32_BaseBoard")
+            Dim moc As ManagementObjectCollection = mc.GetInstances()
+            For Each mo As ManagementObject In moc
+                If machineKey = String.Empty And mo.Properties(propertyName).Value IsNot Nothing Then
+                    machineKey = Trim(mo.Properties(propertyName).Value.ToString())
+                End If
+            Next
+        Catch
+            Try
+                machineKey = IO.File.ReadAllText("/sys/class/dmi/id/board_serial").Trim()
+            Catch
+            End Try
+            Try
+                If machineKey = String.Empty Then machineKey = IO.File.ReadAllText("/etc/machine-id").Trim()
+            Catch
+            End Try
+        End Try
         Return machineKey
     End Function
 
