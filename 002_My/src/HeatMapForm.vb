@@ -60,14 +60,12 @@ Public NotInheritable Class HeatMapForm
         Me.NComboBox4.Items.Add((Resource.cs3))
         Me.NComboBox4.Items.Add((Resource.cs4))
         Me.NComboBox4.Items.Add((Resource.cs5))
-        Me.NComboBox4.Text = Resource.cs2
         Me.NComboBox3.Items.Add((Resource.cs))
         Me.NComboBox3.Items.Add((Resource.cs1))
         Me.NComboBox3.Items.Add((Resource.cs2))
         Me.NComboBox3.Items.Add((Resource.cs3))
         Me.NComboBox3.Items.Add((Resource.cs4))
         Me.NComboBox3.Items.Add((Resource.cs5))
-        Me.NComboBox4.Text = Resource.cs2
         Me.ChartControl.Controller.Tools.Add(New NPanelSelectorTool())
         Me.ChartControl.Controller.Tools.Add(New NTrackballTool())
         ' CARICA LICENZA NECESSARIA PER EVITARE "nevron diagnostic window" NELLA VERSIONE DI VALUTAZIONE
@@ -406,6 +404,8 @@ Public NotInheritable Class HeatMapForm
         ChartControl.Controller.Tools.Add(New NDataCursorTool())
         ' These assignments raise the change handlers, which use both cursors, so they must stay
         ' after the cursors are created.
+        Me.NComboBox4.Text = Resource.cs2
+        Me.NComboBox4.Text = Resource.cs2
         DirectCast(Me.NCheckBox4, CheckBox).Checked = True
         NComboBox4.SelectedIndex = 0
         NComboBox3.SelectedIndex = 0
