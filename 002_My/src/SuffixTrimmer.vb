@@ -143,7 +143,7 @@ Public NotInheritable Class SuffixTrimmer
 
 			Dim index As Integer
 			For index = 0 To endings.Length - 1
-				If (endings(index) = word.Chars(lastIndex)) Then
+				If word.EndsWith(endings(index)) Then
 					word = word.Replace(endings(index), System.String.Empty)
 					RemoveLevel2Suffixes(word)
 					GoTo Finish
@@ -167,7 +167,7 @@ Finish:
 		}
 			Dim index As Integer
 			For index = 0 To suffixes.Length - 1
-				If (suffixes(index) = word.Chars(lastIndex)) Then
+				If word.EndsWith(suffixes(index)) Then
 					word = word.Replace(suffixes(index), System.String.Empty)
 					Exit Sub
 				End If
@@ -191,7 +191,7 @@ Finish:
 		}
 			Dim index As Integer
 			For index = 0 To suffixes.Length - 1
-				If (suffixes(index) = word.Chars(lastIndex)) Then
+				If word.EndsWith(suffixes(index)) Then
 					word = word.Replace(suffixes(index), System.String.Empty)
 					RemoveLevel2Suffixes(word)
 					Exit Sub
@@ -212,7 +212,7 @@ Finish:
 		}
 			Dim index As Integer
 			For index = 0 To suffixes.Length - 1
-				If (suffixes(index) = word.Chars(lastIndex)) Then
+				If word.EndsWith(suffixes(index)) Then
 					word = word.Replace(suffixes(index), System.String.Empty)
 					Exit Sub
 				End If
