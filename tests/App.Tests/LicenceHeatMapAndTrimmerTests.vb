@@ -43,34 +43,39 @@ Public Class LicenceHeatMapAndTrimmerTests
         Assert.Empty(Failures)
     End Sub
 
-    ' ChartForm3's gallery opens the heat map of the labels (paused, not recording) as a dialog.
-    ' Its load fills the lists and reads the labels from the database; with no database here the
-    ' label table is empty, and the load stops at the heat map's grid of no rows.
+    ' ChartForm3's gallery opens the heat map of the labels (paused, not recording) as a dialog,
+    ' once the program has started. Its load fills the lists and reads the labels from the
+    ' database; with no database here the label table is empty, and the load stops at the heat
+    ' map's grid of no rows. The dialog runs on a thread of its own: Mono leaves a dialog whose
+    ' showing failed as its thread's running dialog.
     <Fact>
     Public Sub HeatMapOpensAsChartForm3OpensItAndReadsTheDatabase()
         Dim answers As New Answers()
         Dim stopped As Exception = Nothing
         Dim refusal As String = Nothing
-        OnUiThread(Sub()
-                       StartProgram()
-                       Try
-                           AppUtilities.Connection.Open()
-                       Catch ex As SqlClient.SqlException
-                           refusal = ex.Message
-                       End Try
-                       answers.Keep.Add(AppServices.Forms.ibl)
-                       Dim answerer As Timer = StartAnswering(answers)
-                       AppUtilities.IsPaused = True
-                       AppUtilities.IsRecording = False
-                       Dim hb As New HeatMapForm
-                       Try
-                           hb.ShowDialog()
-                       Catch ex As Exception
-                           stopped = ex
-                       End Try
-                       answerer.Dispose()
-                       AppUtilities.IsPaused = False
-                   End Sub)
+        OnUiThread(Sub() StartProgram())
+        Dim worker As New Threading.Thread(Sub()
+                                               Try
+                                                   AppUtilities.Connection.Open()
+                                               Catch ex As SqlClient.SqlException
+                                                   refusal = ex.Message
+                                               End Try
+                                               Dim answerer As Timer = StartAnswering(answers)
+                                               AppUtilities.IsPaused = True
+                                               AppUtilities.IsRecording = False
+                                               Using hb As New HeatMapForm
+                                                   Try
+                                                       hb.ShowDialog()
+                                                   Catch ex As Exception
+                                                       stopped = ex
+                                                   End Try
+                                               End Using
+                                               answerer.Dispose()
+                                               AppUtilities.IsPaused = False
+                                           End Sub, 16 * 1024 * 1024)
+        worker.SetApartmentState(Threading.ApartmentState.STA)
+        worker.Start()
+        worker.Join()
         Assert.IsType(Of OverflowException)(stopped)
         Assert.NotNull(refusal)
         Assert.Equal(refusal.Split(ControlChars.Lf)(0), answers.Shown(0).Split(ControlChars.Lf)(0))
