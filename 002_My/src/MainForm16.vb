@@ -27,7 +27,7 @@ Public NotInheritable Class MainForm16
     Dim working_text_installed As String = String.Empty
 
     Private Sub Form2_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        MyBase.Dispose()
+        Me.BeginInvoke(New MethodInvoker(AddressOf MyBase.Dispose))
     End Sub
 
     Private Sub Form2_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
@@ -730,7 +730,7 @@ proc_end:
     ''' </summary>
     Private Sub Form2_LoadB(sender As Object, e As EventArgs) Handles Me.Load
         TextBox0.Visible = False
-        Me.Icon = My.Forms.MainForm3.Icon
+        Me.Icon = My.Forms.ibl.Icon
     End Sub
 
     ''' <summary>

@@ -156,7 +156,9 @@ Friend NotInheritable Class ibl
     End Sub
 
     Private Sub MainForm16MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm16MenuItem.Click
+        AppUtilities.IsSorted = True
         AppServices.Forms.MainForm16.ShowDialog()
+        AppUtilities.IsSorted = False
     End Sub
 
     Private Sub ModeSelectDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ModeSelectDialogMenuItem.Click
