@@ -443,11 +443,11 @@ Partial Friend NotInheritable Class MainForm13
         End Try
     End Sub
 
-    Private Sub HandleCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleCloseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
         Close()
     End Sub
 
-    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Dim myTab As String = "READ_VOC_STRING"
         Dim thisForm As Form = Me
         ShowHelpTopic(myTab, thisForm)

@@ -120,7 +120,7 @@ Partial Friend Class MainForm13
 
     End Sub
 
-    Private Sub OnSearchButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnSearchButtonClick(sender As Object, e As EventArgs) Handles ConfirmButton.Click
         ExportReport()
     End Sub
 
@@ -550,17 +550,17 @@ Partial Friend Class MainForm13
         Return "[Category_" & If(name, String.Empty).Replace("]", "]]") & "]"
     End Function
 
-    Private Sub UseFirstFilter(sender As Object, e As EventArgs)
+    Private Sub UseFirstFilter(sender As Object, e As EventArgs) Handles ModeRadioFour.Click
         AppUtilities.Labels(12) = ""
         RefreshSearchTerm()
     End Sub
 
-    Private Sub UseSecondFilter(sender As Object, e As EventArgs)
+    Private Sub UseSecondFilter(sender As Object, e As EventArgs) Handles ModeRadioThree.Click
         AppUtilities.Labels(12) = ""
         RefreshSearchTerm()
     End Sub
 
-    Private Sub OnResetClick(sender As Object, e As EventArgs)
+    Private Sub OnResetClick(sender As Object, e As EventArgs) Handles ModeRadioTwo.Click
         ' Cleared before RefreshSearchTerm runs, so the refresh sees the unverified state.
         AppUtilities.IsVerified = False
         RefreshSearchTerm()

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class MainForm13
 #Region "Declarations"
 #End Region
 #Region "macro & tools"
-    Private Sub OnLoginButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnLoginButtonClick(sender As Object, e As EventArgs) Handles ModeRadioOne.Click
         AppUtilities.IsVerified = True      ' passaggio di parametri
         Dim newForm As New MainForm17
         newForm.ShowDialog()
@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class MainForm13
             End If
         End If
     End Sub
-    Private Sub OnRangeValueChanged(sender As Object, e As EventArgs)
+    Private Sub OnRangeValueChanged(sender As Object, e As EventArgs) Handles ResetButton.Click
         _baseLimit = Convert.ToInt32(Me.NumericUpDownRows.Value)
         _currentRow = Convert.ToInt32(Me.HeightInput.Value)
         ' The height value must stay below the row limit; otherwise both are reset to 1 and 50.
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class MainForm13
 
         Call LayoutOnResize(Me, New EventArgs)
     End Sub
-    Private Sub OnExportGridClick(sender As Object, e As EventArgs)
+    Private Sub OnExportGridClick(sender As Object, e As EventArgs) Handles ApplyButton.Click
         Dim strVariable As String
         strVariable = ALL_TAGS
         AppUtilities.ExportGridToExcel(HistoryGrid, strVariable)    '   funzione esterna
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class MainForm13
     End Sub
 #End Region
 #Region "FILE"
-    Private Sub LoadDocumentAndCountWords(sender As Object, e As EventArgs)
+    Private Sub LoadDocumentAndCountWords(sender As Object, e As EventArgs) Handles DeleteButton.Click
         AppUtilities.IsTrialMode = False
         PrintButton.Enabled = False
         ImportButton.Enabled = False
@@ -110,23 +110,23 @@ Partial Friend NotInheritable Class MainForm13
                     Try  '                              word
                         Dim newReader As New Code7248.word_reader.TextExtractor(OpenFileDialog1.FileName) : strText_fixed_length = newReader.ExtractText()
                     Catch
-                        MessageBox.Show(AppUtilities.Labels(1308))
+                        MessageBox.Show(AppUtilities.Messages(1308))
                     End Try
                 End Try
             Else
                 Dim FILETYPE_PDF As Boolean = (FILETYPE.ToUpper = ".PDF")    '    x PDF
                 If FILETYPE_PDF = True Then  '   pdfFocus
-                    Dim f As New SautinSoft.PdfFocus : f.Serial = AppUtilities.Labels(2662)
+                    Dim f As New SautinSoft.PdfFocus : f.Serial = AppUtilities.Messages(2662)
                     f.OpenPdf(OpenFileDialog1.FileName)
                     Try
                         If f.PageCount > 0 Then
                             Dim strSource As String = f.ToText()
                             ' An empty PDF text ends the load before the editor or grid are
                             ' touched.
-                            If strSource = String.Empty Then MsgBox(AppUtilities.Labels(1798)) : Exit Sub
+                            If strSource = String.Empty Then MsgBox(AppUtilities.Messages(1798)) : Exit Sub
                             strText_fixed_length = strSource
                         Else
-                            MsgBox(AppUtilities.Labels(2391)) ' SE NON CI SONO DATI IN INPUT
+                            MsgBox(AppUtilities.Messages(2391)) ' SE NON CI SONO DATI IN INPUT
                             Exit Sub
                         End If
                     Catch
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class MainForm13
                 Dim strContent = From line In System.IO.File.ReadAllLines(OpenFileDialog1.FileName, System.Text.Encoding.Default)
                                  Where Not (line.StartsWith(heartmark))
                 System.IO.File.WriteAllLines(strTotal_FILE_PATH, strContent, System.Text.Encoding.UTF8)
-            Catch ex As System.Exception : MessageBox.Show(AppUtilities.Labels(487) & ex.Message)
+            Catch ex As System.Exception : MessageBox.Show(AppUtilities.Messages(487) & ex.Message)
             End Try
             _rowIndex = 1
             strVariable = strText_fixed_length
@@ -295,10 +295,10 @@ Partial Friend NotInheritable Class MainForm13
         Dim result As String = sb.ToString().TrimEnd()
         Return result
     End Function
-    Private Sub OnExitClick(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles RefreshButton.Click
         Me.Close()
     End Sub
-    Private Sub OnExportCountsClick(sender As Object, e As EventArgs)
+    Private Sub OnExportCountsClick(sender As Object, e As EventArgs) Handles ExportButton.Click
         Dim strVariable As String
         ' Export runs only when the grid has at least one row.
         If HistoryGrid.RowCount < 1 Then Exit Sub
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class MainForm13
 
 #End Region
 #Region "SEARCH REPLACE"
-    Private Sub OnFindNextClick(sender As Object, e As EventArgs)   '   cerca la prossima parola nel testo
+    Private Sub OnFindNextClick(sender As Object, e As EventArgs) Handles DownButton.Click   '   cerca la prossima parola nel testo
         ' Find returns -1 when nothing is found, so the next search starts again from position 1.
         _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)
         NotesBox.Focus() : NotesBox.ScrollToCaret()
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class MainForm13
             _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)
         Else : _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.WholeWord)
         End If
-        If _focusIndex < 0 Then MsgBox(AppUtilities.Labels(2226)) : Exit Sub    ' ATTENZIONE STRINGA NON TROVATA
+        If _focusIndex < 0 Then MsgBox(AppUtilities.Messages(2226)) : Exit Sub    ' ATTENZIONE STRINGA NON TROVATA
         Try
             NotesBox.Focus() : NotesBox.ScrollToCaret()
         Catch Ex As System.Exception : MessageBox.Show(Ex.Message)
@@ -339,14 +339,14 @@ Partial Friend NotInheritable Class MainForm13
             _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)
         Else : _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.WholeWord)
         End If
-        If _focusIndex < 0 Then MsgBox(AppUtilities.Labels(2226)) : Exit Sub   ' ATTENZIONE STRINGA NON TROVATA
+        If _focusIndex < 0 Then MsgBox(AppUtilities.Messages(2226)) : Exit Sub   ' ATTENZIONE STRINGA NON TROVATA
         Try
             NotesBox.Focus()
             NotesBox.ScrollToCaret()
         Catch Ex As System.Exception : MessageBox.Show(Ex.Message)
         End Try
     End Sub
-    Private Sub OnInsertSelectedClick(sender As Object, e As EventArgs)
+    Private Sub OnInsertSelectedClick(sender As Object, e As EventArgs) Handles AddButton.Click
         If HistoryGrid.RowCount < 1 Then Exit Sub
         Dim str_mvfgIndicationMoving As String
         ' Codes other than 1 to 4 leave the hint Nothing, which & joins as an empty string.
@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class MainForm13
         NotesBox.SelectedText = FilterBox.Text
         _isLoaded = True : _insertPending = True
     End Sub
-    Private Sub OnReplaceClick(sender As Object, e As EventArgs)
+    Private Sub OnReplaceClick(sender As Object, e As EventArgs) Handles RemoveButton.Click
         If HistoryGrid.RowCount < 1 Then Exit Sub
         Dim str_mvfgIndicationMoving As String
         Select Case AppUtilities.FileTypeCode
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class MainForm13
     Private Sub OnEditorTextChanged(sender As Object, e As EventArgs) Handles NotesBox.TextChanged
         If AppUtilities.IsAdvanced = True Then _isLoaded = True
     End Sub
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles PurgeButton.Click
         If NotesBox.Text = String.Empty Then Exit Sub
         Dim sfd As New SaveFileDialog : sfd.FileName = OUTPUT_NEW_MEMO : sfd.Filter = AppUtilities.Messages(233) : sfd.Title = TXTFILE_SAVING
         ' RichTextBox.Text uses LF line breaks; they become CRLF in the file. Encoding.UTF8 writes
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class MainForm13
     End Sub
 #End Region
 #Region "KWD_select"
-    Private Sub OnLoadTableClick(sender As Object, e As EventArgs)
+    Private Sub OnLoadTableClick(sender As Object, e As EventArgs) Handles PrintButton.Click
         If NotesBox.Text = String.Empty Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         Dim dt As New System.Data.DataTable() : Dim retValue As Boolean = AppUtilities.LoadFileIntoTable(dt)

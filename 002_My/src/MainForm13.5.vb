@@ -7,7 +7,7 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class MainForm13
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyReplacements(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyReplacements(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportButton.Click
         Dim replacements() As String
         Dim wordTable As New DataTable
         wordTable = TryCast(HistoryGrid().DataSource, DataTable)
@@ -66,7 +66,7 @@ Finished:
 
     End Sub
 
-    Private Sub ShowHelp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowHelp(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
 
         AppUtilities.ShowHelpTopic(EnvironmentProbe.dgh(-353955173), Me)
 
@@ -81,7 +81,7 @@ Finished:
         If isEmpty Then Exit Sub
         ' get start wordgroup
         Dim groupSize As Short
-        groupSize = Convert.ToInt16(NGramSizeInput().Value)
+        groupSize = Convert.ToInt16(DepthInput().Value)
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Dim wordGroup() As String
@@ -185,7 +185,7 @@ Finished:
 
     End Sub
 
-    Private Sub RefreshResults(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshResults(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnabledRadio.CheckedChanged
 
         ' EnabledRadio selects n-gram counting, and otherwise single words are counted.
         If EnabledRadio().Checked = True Then
@@ -270,7 +270,7 @@ Finished:
 
     End Sub
 
-    Private Sub ExportConcordance(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportConcordance(ByVal sender As Object, ByVal e As System.EventArgs) Handles SubmitButton.Click
         Dim wordCount, position, contextBefore, contextAfter As Integer
         Dim textContent As String
         Dim lineText As String

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class MainForm13
     ''' Writes a fixed header, one quoted line per result row, and a fixed footer, then opens the
     ''' file.
     ''' </summary>
-    Private Sub ExportReport(sender As Object, e As EventArgs)
+    Private Sub ExportReport(sender As Object, e As EventArgs) Handles SaveButton.Click
         Dim MyRowCount As Integer = ResultsGrid.RowCount
         Dim msg As String
 

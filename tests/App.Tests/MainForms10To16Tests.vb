@@ -13,6 +13,8 @@ Public Class MainForms10To16Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' MainForm13 leaves the text it counted as Nothing; the program's start wants it empty.
+        AppUtilities.ExportBuffer = String.Empty
         Directory.Delete(Folder, True)
     End Sub
 
@@ -32,35 +34,53 @@ Public Class MainForms10To16Tests
         Return AllControls(form).First(Function(c) c.Name = name)
     End Function
 
-    ' Starts the program, opens a form by clicking opener as the user does, and runs job on the
-    ' form once the program shows it, with the other windows answered as answers says. Returns
-    ' when the job has ended (for a dialog: when it is closed); a failure of the job is thrown.
-    ' Call it on the program's thread (OnUiThread).
-    Private Shared Sub RunOnShown(Of T As Form)(ByVal opener As Func(Of ibl, Object), ByVal answers As Answers, ByVal job As Action(Of T))
+    ' Starts the program, opens a form as open does (the user's click on a menu item, or its
+    ' caller's lines), and runs job on the form once the program shows it, with the other windows
+    ' answered as answers says. Returns when the job has ended (for a dialog: when it is closed);
+    ' a failure of the job is thrown. Call it on the program's thread (OnUiThread).
+    Private Shared Sub RunOnShown(Of T As Form)(ByVal open As Action(Of ibl), ByVal answers As Answers, ByVal job As Action(Of T))
         Dim done As Boolean = False
         Dim failure As Exception = Nothing
         Dim earlier As Func(Of Form, Boolean) = answers.Other
         answers.Other = Function(f As Form) As Boolean
                             If TypeOf f Is T AndAlso Not answers.Keep.Contains(f) Then
                                 answers.Keep.Add(f)
-                                f.BeginInvoke(New MethodInvoker(Sub()
-                                                                    Try
-                                                                        job(CType(f, T))
-                                                                    Catch ex As Exception
-                                                                        failure = ex
-                                                                    End Try
-                                                                    done = True
-                                                                End Sub))
+                                ' The user goes on once the messages of the form's load are answered:
+                                ' when no other window has been open for a few ticks.
+                                Dim quiet As Integer = 0
+                                Dim waiter As New Timer()
+                                waiter.Interval = 100
+                                AddHandler waiter.Tick, Sub()
+                                                            quiet = If(Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Visible AndAlso Not answers.Keep.Contains(o)), 0, quiet + 1)
+                                                            If quiet < 5 Then Return
+                                                            waiter.Dispose()
+                                                            f.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                Try
+                                                                                                    job(CType(f, T))
+                                                                                                Catch ex As Exception
+                                                                                                    ' A dialog left open would hold its opener for ever.
+                                                                                                    failure = ex
+                                                                                                    f.Close()
+                                                                                                End Try
+                                                                                                done = True
+                                                                                            End Sub))
+                                                        End Sub
+                                waiter.Start()
                                 Return True
                             End If
                             Return earlier IsNot Nothing AndAlso earlier(f)
                         End Function
         StartProgram()
-        answers.Keep.Add(AppServices.Forms.ibl)
+        Dim window As ibl = AppServices.Forms.ibl
+        answers.Keep.Add(window)
         Using answerer As Timer = StartAnswering(answers)
-            Click(opener(AppServices.Forms.ibl))
+            open(window)
             Pump(60, Function() done)
         End Using
+        ' A tool window that takes the main window off the taskbar makes Mono create its handle
+        ' again, and leave it out of Application.OpenForms, where OnUiThread disposes the windows:
+        ' it is disposed here (Mono's finalizer can't dispose its tool strip's text box).
+        window.Dispose()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -72,6 +92,30 @@ Public Class MainForms10To16Tests
             Return ex.GetType().Name
         End Try
         Return ""
+    End Function
+
+    ' Whether a click reaches the database: the stand-in's refusal (a SqlException) is thrown to
+    ' the main window, or shown by the program in a message box.
+    Private Shared Function ReachesDatabase(ByVal answers As Answers, ByVal click As Action) As Boolean
+        Dim shown As Integer = answers.Shown.Count
+        Dim reported As Integer = Failures.Count
+        Dim refusal As String = Nothing
+        Try
+            AppUtilities.Connection.Open()
+        Catch ex As SqlClient.SqlException
+            refusal = ex.Message
+        End Try
+        Try
+            click()
+        Catch ex As Exception
+            Return TypeOf ex.GetBaseException() Is SqlClient.SqlException
+        End Try
+        Return Failures.Skip(reported).Any(Function(f) f.Contains("System.Data.SqlClient.SqlException")) OrElse answers.Shown.Skip(shown).Contains(refusal)
+    End Function
+
+    ' The rows of a grid as "cell0=cell1".
+    Private Shared Function RowsOf(ByVal grid As DataGridView) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value) & "=" & CStr(r.Cells(1).Value)).ToArray()
     End Function
 
     ' Clicks a column header of a list, as the user does.
@@ -94,7 +138,7 @@ Public Class MainForms10To16Tests
         Dim loaded, sorted, errors As New List(Of String)
         Dim closed As Boolean
         OnUiThread(Sub()
-                       RunOnShown(Of MainForm10)(Function(window) window.MainForm10MenuItem, answers,
+                       RunOnShown(Of MainForm10)(Sub(window) Click(window.MainForm10MenuItem), answers,
                                                  Sub(form)
                                                      loaded.AddRange(Failures)
                                                      Dim list As ListView = form.ResultsListView
@@ -137,6 +181,166 @@ Public Class MainForms10To16Tests
         Assert.True(closed)
     End Sub
 
+    ' MainForm13 (counts of the items of a text, their groups, concordances) opened as its
+    ' callers open it. As MainForm3 opens it, with the text to count: the grid counts its lines;
+    ' the n-gram choice counts the groups of three that come at least three times, and the word
+    ' choice the words again; a word not in the text is reported, a word in it is found and found
+    ' again further on; replace changes every occurrence, insert puts the new text in place of the
+    ' selection; the counts are exported to the workbook the user names; the table load stops at
+    ' its hidden file-name check (so apply stays disabled), save, concordance and document stop
+    ' at their file dialogs' filters (blank or hidden texts); help reports its missing file; close
+    ' closes it. As MainForm7 opens it, for a word of the database: its load and the choices,
+    ' range, login reach the database; the report and the grid export write the files the user
+    ' names, the concordance report stops at its hidden filter; help and close as above.
+    <Fact>
+    Public Sub MainForm13CountsFindsReplacesAndExports()
+        Dim tags As String = Path.Combine(Folder, "expressions.txt")
+        File.WriteAllText(tags, "alfa beta")
+        Dim counts As String = Path.Combine(Folder, "counts.xlsx")
+        Dim answers As New Answers()
+        answers.Files.Enqueue(tags)
+        answers.Files.Enqueue(counts)
+        Dim text As String = String.Join(vbCrLf, {"alfa", "beta", "gamma", "alfa", "beta", "gamma", "alfa", "beta", "gamma", "delta"})
+        Dim grids As New List(Of String())
+        Dim found As New List(Of Integer)
+        Dim shown As New List(Of String)
+        Dim errors As New List(Of String)
+        Dim edited As New List(Of String)
+        Dim enabled As New List(Of Boolean)
+        Dim closed As Boolean
+        Dim opened As MainForm13 = Nothing
+        Dim focus As Reflection.FieldInfo = GetType(MainForm13).GetField("_focusIndex", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm13)(Sub(window)
+                                                     ' MainForm3.RunWaitingOperation
+                                                     AppUtilities.ExportBuffer = text
+                                                     AppUtilities.IsTrialMode = False
+                                                     AppUtilities.IsAdvanced = True
+                                                     Dim resultsForm As New MainForm13
+                                                     resultsForm.WindowState = FormWindowState.Minimized
+                                                     resultsForm.ShowDialog()
+                                                 End Sub, answers,
+                                                 Sub(form)
+                                                     opened = form
+                                                     grids.Add(RowsOf(form.HistoryGrid))
+                                                     enabled.AddRange({form.PrintButton.Enabled, form.ImportButton.Enabled})
+                                                     form.EnabledRadio.PerformClick()
+                                                     grids.Add(RowsOf(form.HistoryGrid))
+                                                     form.DisabledRadio.PerformClick()
+                                                     grids.Add(RowsOf(form.HistoryGrid))
+                                                     form.SearchBox.Text = "zebra"
+                                                     Click(form.FindButton)
+                                                     form.SearchBox.Text = "beta"
+                                                     Click(form.FindButton)
+                                                     found.Add(CInt(focus.GetValue(form)))
+                                                     Click(form.DownButton)
+                                                     found.Add(CInt(focus.GetValue(form)))
+                                                     form.SearchBox.Text = "gamma"
+                                                     form.FilterBox.Text = "omega"
+                                                     Click(form.RemoveButton)
+                                                     form.NotesBox.Select(0, 4)
+                                                     form.FilterBox.Text = "ALPHA"
+                                                     Click(form.AddButton)
+                                                     edited.Add(form.NotesBox.Text.TrimEnd())
+                                                     shown.AddRange(answers.Shown)
+                                                     answers.Shown.Clear()
+                                                     answers.Answered.Clear()
+                                                     Click(form.PrintButton)
+                                                     shown.Add(answers.Shown.Count.ToString())
+                                                     enabled.Add(form.ImportButton.Enabled)
+                                                     answers.Shown.Clear()
+                                                     answers.Answered.Clear()
+                                                     Click(form.ExportButton)
+                                                     shown.AddRange(answers.Shown)
+                                                     answers.Shown.Clear()
+                                                     For Each blocked As Button In {form.PurgeButton, form.SubmitButton, form.DeleteButton}
+                                                         errors.Add(ErrorOf(Sub() Click(blocked)))
+                                                     Next
+                                                     Click(form.CloseButton)
+                                                     shown.Add(answers.Shown.Count.ToString())
+                                                     Click(form.RefreshButton)
+                                                 End Sub)
+                       ' Closed, the form is disposed.
+                       Pump(5, Function() opened.IsDisposed)
+                       closed = opened.IsDisposed
+                   End Sub)
+        Assert.Empty(Failures)
+        Assert.Equal({True, False, False}, enabled)
+        Assert.Equal({"alfa=3", "beta=3", "gamma=3", "delta=1"}, grids(0))
+        Dim group As String = Assert.Single(grids(1))
+        Assert.StartsWith("alfa", group)
+        Assert.EndsWith("gamma=3", group)
+        Assert.Contains("beta", group)
+        Assert.Equal(grids(0), grids(2))
+        Assert.InRange(found(0), 0, found(1) - 1)
+        Assert.Equal("ALPHA" & vbLf & "beta" & vbLf & "omega" & vbLf & "alfa" & vbLf & "beta" & vbLf & "omega" & vbLf & "alfa" & vbLf & "beta" & vbLf & "omega" & vbLf & "delta", Assert.Single(edited))
+        ' Not found (zebra), replaced, the table's name refused, the counts exported, the help file missing.
+        Assert.Equal({AppUtilities.Messages(2226), AppUtilities.Messages(1709), "1", AppUtilities.Messages(1709), "1"}, shown)
+        Dim sheets As String() = Nothing
+        Dim back As DataTable = Nothing
+        Assert.True(AppUtilities.ReadWorksheetNames(counts, sheets, ""))
+        Assert.True(AppUtilities.ReadWorksheetTable(counts, back, sheets(0), ""))
+        Assert.Equal({"alfa=3", "beta=3", "gamma=3", "delta=1"}, back.Rows.Cast(Of DataRow)().Select(Function(r) r(0) & "=" & r(1)))
+        Assert.Equal({"ArgumentException", "ArgumentException", "ArgumentException"}, errors)
+        Assert.True(closed)
+        AppUtilities.ExportBuffer = String.Empty
+
+        ' As MainForm7 opens it, for the word "casa" of the database.
+        Dim report As String = Path.Combine(Folder, "report.txt")
+        Dim grid As String = Path.Combine(Folder, "tags.xlsx")
+        answers = New Answers()
+        answers.Files.Enqueue(report)
+        answers.Files.Enqueue(grid)
+        Dim loaded As New List(Of String)
+        Dim reached As New List(Of Boolean)
+        errors.Clear()
+        shown.Clear()
+        Dim mode As String = AppUtilities.Labels(12)
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm13)(Sub(window)
+                                                     ' MainForm7.HandleActionMenuClick
+                                                     AppUtilities.Labels(10) = "casa"
+                                                     AppUtilities.Labels(12) = "True"
+                                                     AppUtilities.IsAdvanced = False
+                                                     Dim implode As New MainForm13
+                                                     implode.WindowState = FormWindowState.Minimized
+                                                     implode.ShowDialog()
+                                                 End Sub, answers,
+                                                 Sub(form)
+                                                     opened = form
+                                                     loaded.AddRange(Failures)
+                                                     form.HeightInput.Value = 5
+                                                     form.NumericUpDownRows.Value = 60
+                                                     For Each choice As Control In {form.ModeRadioFour, form.ModeRadioThree, form.ModeRadioTwo, form.ResetButton}
+                                                         reached.Add(ReachesDatabase(answers, Sub() Click(choice)))
+                                                     Next
+                                                     answers.Shown.Clear()
+                                                     answers.Answered.Clear()
+                                                     errors.Add(ErrorOf(Sub() Click(form.ConfirmButton)))
+                                                     errors.Add(ErrorOf(Sub() Click(form.SaveButton)))
+                                                     answers.Answered.Clear()
+                                                     errors.Add(ErrorOf(Sub() Click(form.ApplyButton)))
+                                                     Click(form.CancelButton)
+                                                     shown.AddRange(answers.Shown)
+                                                     reached.Add(ReachesDatabase(answers, Sub() Click(form.ModeRadioOne)))
+                                                     Click(form.BrowseButton)
+                                                 End Sub)
+                       ' Closed, the form is disposed.
+                       Pump(5, Function() opened.IsDisposed)
+                       closed = opened.IsDisposed
+                   End Sub)
+        AppUtilities.Labels(12) = mode
+        Assert.Contains("System.Data.SqlClient.SqlException", Assert.Single(loaded))
+        Assert.Equal({True, True, True, True, True}, reached)
+        ' The report is opened with the program that the system has for it: this machine has none.
+        Assert.Equal({"Win32Exception", "ArgumentException", ""}, errors)
+        Assert.StartsWith("--", File.ReadAllText(report))
+        Assert.True(File.Exists(grid))
+        ' Written, exported, the help file missing.
+        Assert.Equal(3, shown.Count)
+        Assert.True(closed)
+    End Sub
+
     ' MainForm16 ("add a document to processing") from the Forms menu: the panel with its job
     ' controls is shown; Browse reads a text and an RTF document into the preview and takes their
     ' folder as the destination; the folder button chooses another destination; the unsegmented
@@ -161,7 +365,7 @@ Public Class MainForms10To16Tests
         answers.Other = Function(f) AnswerFolder(f, target)
         Dim disposed, fresh As Boolean
         OnUiThread(Sub()
-                       RunOnShown(Of MainForm16)(Function(window) window.MainForm16MenuItem, answers,
+                       RunOnShown(Of MainForm16)(Sub(window) Click(window.MainForm16MenuItem), answers,
                                                    Sub(form)
                                                        opened = form
                                                        seen.Add("panel " & form.MainPanel.Visible)
