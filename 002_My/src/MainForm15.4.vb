@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class MainForm15
     ''' through CallByName converts to True. The tail after that block runs in trial mode either
     ''' way.
     ''' </summary>
-    Private Sub HandleSearchClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSearchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles box_row_standard.CheckedChanged, box_row_grouped.CheckedChanged
         Dim matchCount As Long
         Dim searchText As String
         Dim totalCount As Long
@@ -88,7 +88,7 @@ Partial Friend NotInheritable Class MainForm15
     ''' Val reads only the leading number and gives 0 for empty or non-numeric text. An empty box
     ''' therefore never trips the 5000 limit, and "12abc" counts as 12.
     ''' </summary>
-    Private Sub ValidateAmountChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValidateAmountChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles box_text_rows.CheckedChanged, box_use_row_text.CheckedChanged
         If AppUtilities.IsTrialMode Then
             If CBool(CallByName(sender, EnvironmentProbe.GetString(-353904445), CallType.Get)) Then
                 AppUtilities.LastErrorCode = 0
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class MainForm15
     ''' Rebuilds the option controls after the analysis mode changes. It returns early for the
     ''' standard-row and grouped-row combinations.
     ''' </summary>
-    Private Sub HandleModeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleModeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles box_standard.CheckedChanged, box_weighting.CheckedChanged
         Dim searchText As String
         Dim resultTable As DataTable
         If AppUtilities.IsTrialMode Then

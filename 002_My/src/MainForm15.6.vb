@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class MainForm15
         ContextMenuStrip2.Show(CType(sender, Control), e.Location)
     End Sub
 
-    Private Sub SaveDataFiles(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles bt_SAVE.Click
 
         Dim exSep As String = Nothing
 
@@ -454,7 +454,7 @@ Partial Friend NotInheritable Class MainForm15
 
     End Sub
 
-    Private Sub CloseCurrentForm(sender As System.Object, e As System.EventArgs)
+    Private Sub CloseCurrentForm(sender As System.Object, e As System.EventArgs) Handles show_SepXL.Click
         AppUtilities.ShowHelpTopic(EnvironmentProbe.DecodeText(-353540245), Me)
     End Sub
 

@@ -5,7 +5,7 @@ Imports System.Drawing.Drawing2D
 Partial Friend NotInheritable Class MainForm15
     Inherits Form
 
-    Private Sub UpdateMenuItemStates(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub UpdateMenuItemStates(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles GroupBox_graphs_subdocuments_rows.Opening
         Dim cellvalue As String
         If CheckBox_text_indexing.Checked = True Then GroupBox_graphs_subdocuments_rows.Items(1).Enabled = False Else GroupBox_graphs_subdocuments_rows.Items(1).Enabled = True
         ' This must follow the text-indexing test so a disabled CheckBox_tb_selected always
@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class MainForm15
         End If
     End Sub
 
-    Private Sub ReloadGridData(sender As Object, e As EventArgs)
+    Private Sub ReloadGridData(sender As Object, e As EventArgs) Handles ReloadButton.Click
         DataGridView_1.Width = Panel_grid.Width
         Cursor.Current = Cursors.WaitCursor
         AppUtilities.CommandText2 = ""

@@ -155,6 +155,7 @@ Partial Friend NotInheritable Class MainForm15
         Me.AlternateKeywordBox = New System.Windows.Forms.TextBox()
         Me.CheckBox_tb_selected = New System.Windows.Forms.CheckBox()
         Me.CheckBox_text_indexing = New System.Windows.Forms.CheckBox()
+        Me.ReloadButton = New System.Windows.Forms.Button()
         Me.TIP_EDIT = New System.Windows.Forms.ToolTip(Me._components)
         Me.GroupBox_graphs_subdocuments_rows = New System.Windows.Forms.ContextMenuStrip(Me._components)
         ' The code reaches the grid menu and the button menu under these names as well, and fills
@@ -1652,6 +1653,15 @@ Partial Friend NotInheritable Class MainForm15
         Me.CheckBox_text_indexing.Text = "CheckBox_text_indexing"
         Me.CheckBox_text_indexing.UseVisualStyleBackColor = True
         '
+        'ReloadButton
+        '
+        Me.ReloadButton.Location = New System.Drawing.Point(1325, 295)
+        Me.ReloadButton.Name = "ReloadButton"
+        Me.ReloadButton.Size = New System.Drawing.Size(120, 23)
+        Me.ReloadButton.TabIndex = 277
+        Me.ReloadButton.Text = "ReloadButton"
+        Me.ReloadButton.UseVisualStyleBackColor = True
+        '
         'GroupBox_graphs_subdocuments_rows
         '
         Me.GroupBox_graphs_subdocuments_rows.Name = "GroupBox_graphs_subdocuments_rows"
@@ -1707,6 +1717,7 @@ Partial Friend NotInheritable Class MainForm15
         Me.Controls.Add(Me.AlternateKeywordBox)
         Me.Controls.Add(Me.CheckBox_tb_selected)
         Me.Controls.Add(Me.CheckBox_text_indexing)
+        Me.Controls.Add(Me.ReloadButton)
         Me.Controls.Add(Me.btnFormAction)
         Me.Controls.Add(Me.tsMain)
         Me.Controls.Add(Me.txtStatus)
@@ -1859,6 +1870,7 @@ Partial Friend NotInheritable Class MainForm15
     Friend WithEvents AlternateKeywordBox As System.Windows.Forms.TextBox
     Friend WithEvents CheckBox_tb_selected As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox_text_indexing As System.Windows.Forms.CheckBox
+    Friend WithEvents ReloadButton As System.Windows.Forms.Button
     Friend WithEvents GroupBox_graphs_subdocuments_rows As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip

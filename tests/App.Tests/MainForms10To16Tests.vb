@@ -89,7 +89,7 @@ Public Class MainForms10To16Tests
         Try
             click()
         Catch ex As Exception
-            Return ex.GetType().Name
+            Return ex.GetBaseException().GetType().Name
         End Try
         Return ""
     End Function
@@ -105,12 +105,13 @@ Public Class MainForms10To16Tests
         Catch ex As SqlClient.SqlException
             refusal = ex.Message
         End Try
+        Dim thrown As Boolean = False
         Try
             click()
         Catch ex As Exception
-            Return TypeOf ex.GetBaseException() Is SqlClient.SqlException
+            thrown = TypeOf ex.GetBaseException() Is SqlClient.SqlException
         End Try
-        Return Failures.Skip(reported).Any(Function(f) f.Contains("System.Data.SqlClient.SqlException")) OrElse answers.Shown.Skip(shown).Contains(refusal)
+        Return thrown OrElse Failures.Skip(reported).Any(Function(f) f.Contains("System.Data.SqlClient.SqlException")) OrElse answers.Shown.Skip(shown).Contains(refusal)
     End Function
 
     ' The rows of a grid as "cell0=cell1".
@@ -338,6 +339,54 @@ Public Class MainForms10To16Tests
         Assert.True(File.Exists(grid))
         ' Written, exported, the help file missing.
         Assert.Equal(3, shown.Count)
+        Assert.True(closed)
+    End Sub
+
+    ' MainForm15 (tables of counts and co-occurrences) from the Forms menu: its load reaches the
+    ' database and stops there, so the options' handlers, which act only once the load is done,
+    ' leave the choice as it is; with the state that a finished load leaves, each of the three
+    ' option groups (analysis mode, rows, limit of the text rows) reads its sender's property by a
+    ' hidden name, and stops there. Help reports its missing file; reload and the tables reach
+    ' the database; close closes the form.
+    <Fact>
+    Public Sub MainForm15OptionsHelpReloadAndTablesFromTheFormsMenu()
+        Dim answers As New Answers()
+        Dim loaded As New List(Of String)
+        Dim errors As New List(Of String)
+        Dim reached As New List(Of Boolean)
+        Dim shown As New List(Of String)
+        Dim closed As Boolean
+        Dim trial As Boolean = AppUtilities.IsTrialMode
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm15)(Sub(window) Click(window.MainForm15MenuItem), answers,
+                                                 Sub(form)
+                                                     loaded.AddRange(Failures)
+                                                     loaded.Add(AppUtilities.IsTrialMode.ToString())
+                                                     Dim groups As CheckBox() = {form.box_standard, form.box_row_grouped, form.box_text_rows}
+                                                     For Each box As CheckBox In groups
+                                                         errors.Add(ErrorOf(Sub() Click(box)))
+                                                     Next
+                                                     AppUtilities.IsTrialMode = True
+                                                     For Each box As CheckBox In groups
+                                                         errors.Add(ErrorOf(Sub() Click(box)))
+                                                     Next
+                                                     answers.Shown.Clear()
+                                                     Click(form.show_SepXL)
+                                                     shown.AddRange(answers.Shown)
+                                                     For Each job As Button In {form.ReloadButton, form.btnTables}
+                                                         reached.Add(ReachesDatabase(answers, Sub() ErrorOf(Sub() Click(job))))
+                                                     Next
+                                                     Click(form._firstButton)
+                                                     closed = form.IsDisposed
+                                                 End Sub)
+                   End Sub)
+        AppUtilities.IsTrialMode = trial
+        Assert.Equal(2, loaded.Count)
+        Assert.Contains("System.Data.SqlClient.SqlException", loaded(0))
+        Assert.Equal("False", loaded(1))
+        Assert.Equal({"", "", "", "MissingMemberException", "MissingMemberException", "MissingMemberException"}, errors)
+        Assert.Single(shown)
+        Assert.Equal({True, True}, reached)
         Assert.True(closed)
     End Sub
 
