@@ -42,17 +42,34 @@ Public Class MainForms10To16Tests
         Dim done As Boolean = False
         Dim failure As Exception = Nothing
         Dim earlier As Func(Of Form, Boolean) = answers.Other
+        Dim windows As New List(Of Form)
         answers.Other = Function(f As Form) As Boolean
+                            If Not windows.Contains(f) Then windows.Add(f)
                             If TypeOf f Is T AndAlso Not answers.Keep.Contains(f) Then
                                 answers.Keep.Add(f)
-                                ' The user goes on once the messages of the form's load are answered:
-                                ' when no other window has been open for a few ticks.
+                                ' The windows that the form's jobs opened and left (a file dialog's,
+                                ' a login), and the text boxes of its tool strips (Mono leaves those of
+                                ' an overflow undisposed), are disposed when it closes, while their
+                                ' owner is there: Mono's finalizer can't dispose them once it is gone.
+                                AddHandler f.FormClosing, Sub()
+                                                              For Each w As Form In windows
+                                                                  If w IsNot f AndAlso Not w.Visible Then w.Dispose()
+                                                              Next
+                                                              For Each strip As ToolStrip In AllControls(f).OfType(Of ToolStrip)().ToList()
+                                                                  For Each host As ToolStripControlHost In strip.Items.OfType(Of ToolStripControlHost)().Concat(strip.OverflowButton.DropDownItems.OfType(Of ToolStripControlHost)()).ToList()
+                                                                      host.Dispose()
+                                                                  Next
+                                                              Next
+                                                          End Sub
+                                ' The user goes on once the form is shown, its load over (Mono notes
+                                ' when it has raised Shown), and the messages are answered: when no
+                                ' other window has been open for a few ticks.
                                 Dim quiet As Integer = 0
                                 Dim waiter As New Timer()
                                 waiter.Interval = 100
                                 AddHandler waiter.Tick, Sub()
                                                             quiet = If(Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Visible AndAlso Not answers.Keep.Contains(o)), 0, quiet + 1)
-                                                            If quiet < 5 Then Return
+                                                            If quiet < 5 OrElse Not CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)) Then Return
                                                             waiter.Dispose()
                                                             f.BeginInvoke(New MethodInvoker(Sub()
                                                                                                 Try
@@ -72,6 +89,12 @@ Public Class MainForms10To16Tests
                         End Function
         StartProgram()
         Dim window As ibl = AppServices.Forms.ibl
+        ' The program's forms that an earlier run on this thread left (OnUiThread disposes those
+        ' in Application.OpenForms only) are disposed, so that the program makes them anew.
+        For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
+            Dim left As Form = TryCast(field.GetValue(AppServices.Forms), Form)
+            If left IsNot Nothing AndAlso left IsNot window Then left.Dispose()
+        Next
         answers.Keep.Add(window)
         Using answerer As Timer = StartAnswering(answers)
             open(window)
@@ -79,7 +102,7 @@ Public Class MainForms10To16Tests
         End Using
         ' A tool window that takes the main window off the taskbar makes Mono create its handle
         ' again, and leave it out of Application.OpenForms, where OnUiThread disposes the windows:
-        ' it is disposed here (Mono's finalizer can't dispose its tool strip's text box).
+        ' it is disposed here, so that the next start makes and loads it anew.
         window.Dispose()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
