@@ -89,21 +89,11 @@ Public Class MainForms10To16Tests
                         End Function
         StartProgram()
         Dim window As ibl = AppServices.Forms.ibl
-        ' The program's forms that an earlier run on this thread left (OnUiThread disposes those
-        ' in Application.OpenForms only) are disposed, so that the program makes them anew.
-        For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
-            Dim left As Form = TryCast(field.GetValue(AppServices.Forms), Form)
-            If left IsNot Nothing AndAlso left IsNot window Then left.Dispose()
-        Next
         answers.Keep.Add(window)
         Using answerer As Timer = StartAnswering(answers)
             open(window)
             Pump(60, Function() done)
         End Using
-        ' A tool window that takes the main window off the taskbar makes Mono create its handle
-        ' again, and leave it out of Application.OpenForms, where OnUiThread disposes the windows:
-        ' it is disposed here, so that the next start makes and loads it anew.
-        window.Dispose()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
