@@ -129,8 +129,6 @@ Public Class MainForm9Tests
                        StartProgram()
                        Dim failure As Exception = Nothing
                        Dim saved As Object() = {AppUtilities.ExportFormat, AppUtilities.ZoomLevel, AppUtilities.FilterText, AppUtilities.Fields(1)}
-                       ' Not logged in, as at the program's start (another job may have logged in).
-                       AppUtilities.IsLoggedIn = False
                        AppUtilities.IsTrialMode = True
                        AppUtilities.TopMargin = 13
                        AppUtilities.IsHighlighted = True

@@ -63,6 +63,7 @@ Module ProgramRun
             Work.Add(Sub()
                          Try
                              Failures.Clear()
+                             RestoreGlobals()
                              job()
                          Catch ex As Exception
                              failure = ex
@@ -86,6 +87,32 @@ Module ProgramRun
             done.Wait()
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ' The program's globals (the fields of its modules) as they were before its first start on
+    ' this thread: each job starts with them, as the program starts afresh, whatever an earlier
+    ' job left in them.
+    Private Globals As List(Of KeyValuePair(Of Reflection.FieldInfo, Object))
+
+    Private Function Copy(ByVal value As Object) As Object
+        Return If(TypeOf value Is Array, CType(value, Array).Clone(), value)
+    End Function
+
+    Private Sub RestoreGlobals()
+        If Globals Is Nothing Then
+            Globals = New List(Of KeyValuePair(Of Reflection.FieldInfo, Object))
+            For Each t As Type In GetType(AppUtilities).Assembly.GetTypes()
+                If Not t.IsDefined(GetType(CompilerServices.StandardModuleAttribute), False) OrElse t.Namespace = "My" Then Continue For
+                For Each f As Reflection.FieldInfo In t.GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                    If f.IsInitOnly OrElse f.IsLiteral OrElse f.IsDefined(GetType(ThreadStaticAttribute), False) Then Continue For
+                    Globals.Add(New KeyValuePair(Of Reflection.FieldInfo, Object)(f, Copy(f.GetValue(Nothing))))
+                Next
+            Next
+        Else
+            For Each g As KeyValuePair(Of Reflection.FieldInfo, Object) In Globals
+                g.Key.SetValue(Nothing, Copy(g.Value))
+            Next
+        End If
     End Sub
 
     ' Starts the program's main window as My.Application does, and returns the dialogs its start
