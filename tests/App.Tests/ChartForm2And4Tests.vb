@@ -27,27 +27,6 @@ Public Class ChartForm2And4Tests
         Directory.Delete(Folder, True)
     End Sub
 
-    ' Whether ex or one of the exceptions inside it is the stand-in server's refusal.
-    Private Shared Function ReachedDatabase(ByVal ex As Exception) As Boolean
-        Do While ex IsNot Nothing
-            If TypeOf ex Is System.Data.SqlClient.SqlException Then Return True
-            ex = ex.InnerException
-        Loop
-        Return False
-    End Function
-
-    ' The first line of the refusal's text, which the program shows where it catches it.
-    Private Shared Function Refusal() As String
-        Try
-            Using connection As New System.Data.SqlClient.SqlConnection(AppUtilities.Connection.ConnectionString)
-                connection.Open()
-            End Using
-        Catch ex As System.Data.SqlClient.SqlException
-            Return ex.Message.Split(ControlChars.Lf)(0)
-        End Try
-        Return Nothing
-    End Function
-
     ' Runs a click as the user's, lets the windows it opens be answered, and returns what it threw.
     Private Shared Function Run(ByVal job As Action) As Exception
         Dim thrown As Exception = Record.Exception(job)

@@ -4,15 +4,6 @@
 ' machine, so making either is as far as a job of theirs goes here (ProgramRun).
 Public Class ChartForm3Tests
 
-    ' Whether ex or one of the exceptions inside it is the stand-in server's refusal.
-    Private Shared Function ReachedDatabase(ByVal ex As Exception) As Boolean
-        Do While ex IsNot Nothing
-            If TypeOf ex Is System.Data.SqlClient.SqlException Then Return True
-            ex = ex.InnerException
-        Loop
-        Return False
-    End Function
-
     ' Forms › ChartForm3: the window asks for the level's working tables while it is made.
     <Fact>
     Public Sub ChartForm3FromTheFormsMenuReachesTheDatabase()

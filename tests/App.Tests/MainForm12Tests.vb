@@ -22,42 +22,6 @@ Public Class MainForm12Tests
 
     ' How a job ended: the exception that stopped it, if any, and the texts of the message boxes
     ' (and the names of the other windows) that it showed.
-    Private Class Outcome
-        Public Thrown As Exception
-        Public Shown As New List(Of String)
-    End Class
-
-    ' Does what the user does (a click, a choice in a list, typing) and waits for the job to end.
-    ' The program clears IsTrialMode while a job runs and sets it again when the job ends; a job
-    ' that the database stops midway leaves it cleared, so each job starts with it set.
-    Private Shared Function Run(ByVal answers As Answers, ByVal userAction As Action) As Outcome
-        Dim result As New Outcome()
-        AppUtilities.IsTrialMode = True
-        answers.Shown.Clear()
-        Try
-            userAction()
-        Catch ex As Reflection.TargetInvocationException
-            result.Thrown = ex.InnerException
-        Catch ex As Exception
-            result.Thrown = ex
-        End Try
-        Pump(0.3, Function() False)
-        result.Shown.AddRange(answers.Shown)
-        Return result
-    End Function
-
-    ' The first line of the error with which the stand-in refuses every connection.
-    Private Shared Function Refusal() As String
-        Try
-            Using probe As New SqlClient.SqlConnection(AppUtilities.Connection.ConnectionString)
-                probe.Open()
-            End Using
-        Catch ex As SqlClient.SqlException
-            Return ex.Message.Split(ControlChars.Lf)(0)
-        End Try
-        Return Nothing
-    End Function
-
     Private Shared Function ReachedDatabase(ByVal job As Outcome, ByVal refused As String) As Boolean
         Return TypeOf job.Thrown Is SqlClient.SqlException OrElse job.Shown.Any(Function(text) text IsNot Nothing AndAlso text.StartsWith(refused))
     End Function

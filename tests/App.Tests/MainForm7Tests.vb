@@ -8,41 +8,6 @@ Public Class MainForm7Tests
 
     ' How a job ended: the exception that stopped it, if any, and the texts of the message boxes
     ' (and the names of the other windows) that it showed.
-    Private Class Outcome
-        Public Thrown As Exception
-        Public Shown As New List(Of String)
-    End Class
-
-    ' Does what the user does and waits for the job to end. Each job starts with layout work
-    ' allowed, as the Load leaves it.
-    Private Shared Function Run(ByVal answers As Answers, ByVal userAction As Action) As Outcome
-        Dim result As New Outcome()
-        AppUtilities.IsTrialMode = True
-        answers.Shown.Clear()
-        Try
-            userAction()
-        Catch ex As Reflection.TargetInvocationException
-            result.Thrown = ex.InnerException
-        Catch ex As Exception
-            result.Thrown = ex
-        End Try
-        Pump(0.3, Function() False)
-        result.Shown.AddRange(answers.Shown)
-        Return result
-    End Function
-
-    ' The first line of the error with which the stand-in refuses every connection.
-    Private Shared Function Refusal() As String
-        Try
-            Using probe As New SqlClient.SqlConnection(AppUtilities.Connection.ConnectionString)
-                probe.Open()
-            End Using
-        Catch ex As SqlClient.SqlException
-            Return ex.Message.Split(ControlChars.Lf)(0)
-        End Try
-        Return Nothing
-    End Function
-
     ' The job's handler met the database: its SqlException came through that handler.
     Private Shared Function StoppedAtDatabase(ByVal job As Outcome, ByVal handler As String) As Boolean
         Return TypeOf job.Thrown Is SqlClient.SqlException AndAlso job.Thrown.StackTrace.Contains("MainForm7." & handler & " ")

@@ -78,7 +78,7 @@ Public Class MainForm9Tests
     <Fact>
     Public Sub JobsReachTheDatabase()
         OnMainForm9(Sub(form, answers)
-                        Dim answer As String = DatabaseAnswer()
+                        Dim answer As String = Refusal()
                         ' The tables of the analysis's new format; three columns, the first two
                         ' chosen for the chart; the report and clustering buttons enabled, as the
                         ' steps before leave them.
@@ -186,18 +186,5 @@ Public Class MainForm9Tests
         list.SelectedItem = item
         GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list, {EventArgs.Empty})
     End Sub
-
-    ' The answer of the database server's stand-in to the program's connection: the first line of
-    ' the message that the program shows where it catches the error.
-    Private Shared Function DatabaseAnswer() As String
-        Try
-            Using connection As New SqlClient.SqlConnection(AppUtilities.Connection.ConnectionString)
-                connection.Open()
-            End Using
-        Catch ex As SqlClient.SqlException
-            Return ex.Message.Split(ControlChars.Lf)(0)
-        End Try
-        Return Nothing
-    End Function
 
 End Class

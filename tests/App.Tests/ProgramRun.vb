@@ -184,6 +184,55 @@ Module ProgramRun
         Next
     End Sub
 
+    ' What a job left: the error it threw (the one inside a raised event's), and the texts of the
+    ' messages it showed.
+    Class Outcome
+        Public Thrown As Exception
+        Public Shown As New List(Of String)
+    End Class
+
+    ' Does what the user does (a click, a choice in a list, typing) and waits for the job to end.
+    ' The program clears IsTrialMode while a job runs and sets it again when the job ends; a job
+    ' that the database stops midway leaves it cleared, so each job starts with it set, as the
+    ' Load leaves it.
+    Function Run(ByVal answers As Answers, ByVal userAction As Action) As Outcome
+        Dim result As New Outcome()
+        AppUtilities.IsTrialMode = True
+        answers.Shown.Clear()
+        Try
+            userAction()
+        Catch ex As Reflection.TargetInvocationException
+            result.Thrown = ex.InnerException
+        Catch ex As Exception
+            result.Thrown = ex
+        End Try
+        Pump(0.3, Function() False)
+        result.Shown.AddRange(answers.Shown)
+        Return result
+    End Function
+
+    ' The first line of the error with which the database server's stand-in refuses every
+    ' connection, which the program shows where it catches it.
+    Function Refusal() As String
+        Try
+            Using probe As New SqlClient.SqlConnection(AppUtilities.Connection.ConnectionString)
+                probe.Open()
+            End Using
+        Catch ex As SqlClient.SqlException
+            Return ex.Message.Split(ControlChars.Lf)(0)
+        End Try
+        Return Nothing
+    End Function
+
+    ' Whether ex or one of the exceptions inside it is the stand-in server's refusal.
+    Function ReachedDatabase(ByVal ex As Exception) As Boolean
+        Do While ex IsNot Nothing
+            If TypeOf ex Is SqlClient.SqlException Then Return True
+            ex = ex.InnerException
+        Loop
+        Return False
+    End Function
+
     Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
