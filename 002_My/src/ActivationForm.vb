@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class ActivationForm
             Exit Sub
         End If
 
-        If UCase(Strings.Right(openFileDialog.FileName, 11)) = UCase("GalleFen-LabApp.th") Then
+        If UCase(Strings.Right(openFileDialog.FileName, 18)) = UCase("GalleFen-LabApp.th") Then
 
             Dim iniFile As New IniFile(openFileDialog.FileName)
             ' Missing keys read as "". Only element 0 feeds the checksum. All four elements stay
@@ -479,7 +479,7 @@ L0:
                 Exit Sub
             End If
 
-            If UCase(Strings.Right(openFileDialog.FileName, 16)) = UCase("Accessories.txt") Then
+            If UCase(Strings.Right(openFileDialog.FileName, 15)) = UCase("Accessories.txt") Then
                 Dim iniFile As New IniFile(openFileDialog.FileName)
                 checksum = ChecksumHelper.evn(AppUtilities.ErrorMessages(0), "<checksum-key>")
 
@@ -720,7 +720,7 @@ EventExitSub:
             Exit Sub
         End If
 
-        If UCase(Strings.Right(openFileDialog.FileName, 16)) = UCase("Accessories.txt") Then
+        If UCase(Strings.Right(openFileDialog.FileName, 15)) = UCase("Accessories.txt") Then
 
             Dim iniFile As New IniFile(openFileDialog.FileName)
             AppUtilities.ErrorMessages(0) = iniFile.hco("Section1", "Key1", "")

@@ -21,26 +21,66 @@ Public Class LicenceHeatMapAndTrimmerTests
         End Try
     End Sub
 
-    ' The activation form, opened twice from the Forms menu, shows the same machine code in its
-    ' four boxes each time.
+    ' Opens the activation form from the Forms menu, and runs job on it once it is shown, the other
+    ' windows answered as answers says; then closes it. Call it on the program's thread, once the
+    ' program has started.
+    Private Shared Sub OnActivationForm(ByVal answers As Answers, ByVal job As Action(Of ActivationForm))
+        Dim form As ActivationForm = AppServices.Forms.ActivationForm
+        answers.Keep.Add(AppServices.Forms.ibl)
+        answers.Keep.Add(form)
+        Dim shown As EventHandler = Sub() form.BeginInvoke(New MethodInvoker(Sub()
+                                                                               job(form)
+                                                                               form.Close()
+                                                                           End Sub))
+        AddHandler form.Shown, shown
+        Using answerer As Timer = StartAnswering(answers)
+            Click(AppServices.Forms.ibl.ActivationFormMenuItem)
+        End Using
+        RemoveHandler form.Shown, shown
+    End Sub
+
+    ' The activation form, opened twice from the Forms menu, stays open once shown (its text, one
+    ' of the program's data files, is there) and shows the same machine code in its four boxes
+    ' each time.
     <Fact>
     Public Sub ActivationFormShowsTheMachineCode()
         Dim codes As New List(Of String)
         OnUiThread(Sub()
                        StartProgram()
-                       Dim answers As New Answers()
-                       answers.Keep.Add(AppServices.Forms.ibl)
-                       Dim answerer As Timer = StartAnswering(answers)
                        For opening As Integer = 1 To 2
-                           Click(AppServices.Forms.ibl.ActivationFormMenuItem)
-                           Dim form As ActivationForm = AppServices.Forms.ActivationForm
-                           codes.Add(form.codePartOneTextBox.Text & form.codePartTwoTextBox.Text & form.codePartThreeTextBox.Text & form.codePartFourTextBox.Text)
+                           OnActivationForm(New Answers(), Sub(form) codes.Add(form.codePartOneTextBox.Text & form.codePartTwoTextBox.Text & form.codePartThreeTextBox.Text & form.codePartFourTextBox.Text))
                        Next
-                       answerer.Dispose()
                    End Sub)
+        Assert.Equal(2, codes.Count)
         Assert.NotEqual("", codes(0))
         Assert.Equal(codes(0), codes(1))
         Assert.Empty(Failures)
+    End Sub
+
+    ' A made-up licence file chosen in the activation form's install, once the user confirms, gets
+    ' the code's refusal: its message, the copy not licensed, nothing copied and no registry value.
+    <Fact>
+    Public Sub ActivationFormRefusesAMadeUpLicenceFile()
+        Dim madeUp As String = Path.Combine(Path.GetTempPath(), "GalleFen-LabApp.th")
+        File.WriteAllText(madeUp, "[Section1]" & vbCrLf & "Key1=ABCDE-FGHIJ-KLMNO-PQRST" & vbCrLf)
+        Dim licence As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\GALLEFEN\My_Registry\GalleFen-LabApp.th"
+        Dim install As Outcome = Nothing
+        Try
+            OnUiThread(Sub()
+                           StartProgram()
+                           Dim answers As New Answers()
+                           answers.Buttons.Enqueue("Yes")
+                           answers.Files.Enqueue(madeUp)
+                           OnActivationForm(answers, Sub(form) install = Run(answers, Sub() Click(form.loadButton)))
+                       End Sub)
+            Assert.Contains("Specified file is not valid", install.Shown)
+            Assert.False(AppUtilities.LicenseChecked)
+            Assert.False(File.Exists(licence))
+            Assert.True(File.Exists(madeUp))
+            Assert.Null(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\GALLEFEN\Licence", "PasswordKey", Nothing))
+        Finally
+            File.Delete(madeUp)
+        End Try
     End Sub
 
     ' ChartForm3's gallery opens the heat map of the labels (paused, not recording) as a dialog,
