@@ -157,12 +157,12 @@ Partial Friend NotInheritable Class MainForm15
         Me.CheckBox_text_indexing = New System.Windows.Forms.CheckBox()
         Me.ReloadButton = New System.Windows.Forms.Button()
         Me.TIP_EDIT = New System.Windows.Forms.ToolTip(Me._components)
-        Me.GroupBox_graphs_subdocuments_rows = New System.Windows.Forms.ContextMenuStrip(Me._components)
         ' The code reaches the grid menu and the button menu under these names as well, and fills
         ' the contexts table as dgC before it reads the same rows as TabellaCo.
         Me.dgC = Me.TabellaCo
         Me.page_TFD = Me.ctxGrid
         Me.ContextMenuStrip1 = Me.ctxGrid
+        Me.GroupBox_graphs_subdocuments_rows = Me.ctxGrid
         Me.page_TRI = Me.ctxButtonMenu
         Me.ContextMenuStrip2 = Me.ctxButtonMenu
         Me.ctxButtonMenu.SuspendLayout()
@@ -1661,11 +1661,6 @@ Partial Friend NotInheritable Class MainForm15
         Me.ReloadButton.TabIndex = 277
         Me.ReloadButton.Text = "ReloadButton"
         Me.ReloadButton.UseVisualStyleBackColor = True
-        '
-        'GroupBox_graphs_subdocuments_rows
-        '
-        Me.GroupBox_graphs_subdocuments_rows.Name = "GroupBox_graphs_subdocuments_rows"
-        Me.GroupBox_graphs_subdocuments_rows.Size = New System.Drawing.Size(61, 4)
         '
         'TabellaCo
         '

@@ -360,10 +360,12 @@ Public Class MainForms10To16Tests
     ' leave the choice as it is; with the state that a finished load leaves, each of the three
     ' option groups (analysis mode, rows, limit of the text rows) reads its sender's property by a
     ' hidden name, and stops there. Help reports its missing file; reload and the tables reach
-    ' the database; close closes the form.
+    ' the database; the grid's menu, opened, sets its items' states from the boxes and the first
+    ' header of the rows the database gives; close closes the form.
     <Fact>
     Public Sub MainForm15OptionsHelpReloadAndTablesFromTheFormsMenu()
         Dim answers As New Answers()
+        Dim menu As New List(Of String)
         Dim loaded As New List(Of String)
         Dim errors As New List(Of String)
         Dim reached As New List(Of Boolean)
@@ -389,6 +391,16 @@ Public Class MainForms10To16Tests
                                                      For Each job As Button In {form.ReloadButton, form.btnTables}
                                                          reached.Add(ReachesDatabase(answers, Sub() ErrorOf(Sub() Click(job))))
                                                      Next
+                                                     Dim failed As Integer = Failures.Count
+                                                     Dim rows As New DataTable()
+                                                     rows.Columns.Add("Posizione in tabella")
+                                                     form.DataGridView_1.DataSource = rows
+                                                     For Each header As String In {"Posizione in tabella", "Parola"}
+                                                         form.DataGridView_1.Columns(0).HeaderText = header
+                                                         menu.Add(ErrorOf(Sub() form.ctxGrid.Show(form.gridResults, New Drawing.Point(5, 5))) & String.Join(" ", form.ctxGrid.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Enabled)))
+                                                         form.ctxGrid.Close()
+                                                     Next
+                                                     menu.AddRange(Failures.Skip(failed))
                                                      Click(form._firstButton)
                                                      closed = form.IsDisposed
                                                  End Sub)
@@ -400,6 +412,7 @@ Public Class MainForms10To16Tests
         Assert.Equal({"", "", "", "MissingMemberException", "MissingMemberException", "MissingMemberException"}, errors)
         Assert.Single(shown)
         Assert.Equal({True, True}, reached)
+        Assert.Equal({"False False True True False", "False True True True False"}, menu)
         Assert.True(closed)
     End Sub
 
