@@ -29,12 +29,12 @@ Partial Friend NotInheritable Class MainForm13
         End If
     End Sub
     Private Sub OnRangeValueChanged(sender As Object, e As EventArgs) Handles ResetButton.Click
-        _baseLimit = Convert.ToInt32(Me.NumericUpDownRows.Value)
+        _baseLimit = Convert.ToInt32(Me.BottomInput.Value)
         _currentRow = Convert.ToInt32(Me.HeightInput.Value)
         ' The height value must stay below the row limit; otherwise both are reset to 1 and 50.
-        If Me.HeightInput.Value >= Me.NumericUpDownRows.Value Then
+        If Me.HeightInput.Value >= Me.BottomInput.Value Then
             MsgBox(ACTIVE_COLOR & AppUtilities.Messages(997))
-            Me.NumericUpDownRows.Value = 50
+            Me.BottomInput.Value = 50
             Me.HeightInput.Value = 1
         Else
             Call RefreshSearchTerm()

@@ -324,7 +324,7 @@ Public Class MainForms10To16Tests
                                                      opened = form
                                                      loaded.AddRange(Failures)
                                                      form.HeightInput.Value = 5
-                                                     form.NumericUpDownRows.Value = 60
+                                                     form.BottomInput.Value = 60
                                                      For Each choice As Control In {form.ModeRadioFour, form.ModeRadioThree, form.ModeRadioTwo, form.ResetButton}
                                                          reached.Add(ReachesDatabase(answers, Sub() Click(choice)))
                                                      Next
