@@ -64,9 +64,7 @@ Partial Public NotInheritable Class ExportForm
         Me.DetailGrid = New System.Windows.Forms.DataGridView()
         Me.ma_grid = New System.Windows.Forms.DataGridView()
         Me.WordGrid = New System.Windows.Forms.DataGridView()
-        Me.WordStatsGrid = New System.Windows.Forms.DataGridView()
         Me.ClusterGrid = New System.Windows.Forms.DataGridView()
-        Me.ClusterStatsGrid = New System.Windows.Forms.DataGridView()
         Me.TlDataGridView3 = New System.Windows.Forms.DataGridView()
         Me.d_grid_3 = New System.Windows.Forms.DataGridView()
         Me.d_grid_4 = New System.Windows.Forms.DataGridView()
@@ -108,9 +106,7 @@ Partial Public NotInheritable Class ExportForm
         CType(Me.DetailGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ma_grid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.WordGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.WordStatsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClusterGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ClusterStatsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.TlDataGridView3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.d_grid_3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.d_grid_4, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -479,9 +475,7 @@ Partial Public NotInheritable Class ExportForm
         Me.SecondPage.Controls.Add(Me.DetailGrid)
         Me.SecondPage.Controls.Add(Me.ma_grid)
         Me.SecondPage.Controls.Add(Me.WordGrid)
-        Me.SecondPage.Controls.Add(Me.WordStatsGrid)
         Me.SecondPage.Controls.Add(Me.ClusterGrid)
-        Me.SecondPage.Controls.Add(Me.ClusterStatsGrid)
         Me.SecondPage.Location = New System.Drawing.Point(4, 22)
         Me.SecondPage.Name = "SecondPage"
         Me.SecondPage.Padding = New System.Windows.Forms.Padding(3)
@@ -619,14 +613,6 @@ Partial Public NotInheritable Class ExportForm
         Me.WordGrid.Size = New System.Drawing.Size(205, 140)
         Me.WordGrid.TabIndex = 47
         '
-        'WordStatsGrid
-        '
-        Me.WordStatsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.WordStatsGrid.Location = New System.Drawing.Point(3, 435)
-        Me.WordStatsGrid.Name = "WordStatsGrid"
-        Me.WordStatsGrid.Size = New System.Drawing.Size(205, 140)
-        Me.WordStatsGrid.TabIndex = 48
-        '
         'ClusterGrid
         '
         Me.ClusterGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
@@ -634,14 +620,6 @@ Partial Public NotInheritable Class ExportForm
         Me.ClusterGrid.Name = "ClusterGrid"
         Me.ClusterGrid.Size = New System.Drawing.Size(205, 140)
         Me.ClusterGrid.TabIndex = 49
-        '
-        'ClusterStatsGrid
-        '
-        Me.ClusterStatsGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ClusterStatsGrid.Location = New System.Drawing.Point(423, 435)
-        Me.ClusterStatsGrid.Name = "ClusterStatsGrid"
-        Me.ClusterStatsGrid.Size = New System.Drawing.Size(205, 140)
-        Me.ClusterStatsGrid.TabIndex = 50
         '
         'TlDataGridView3
         '
@@ -806,6 +784,9 @@ Partial Public NotInheritable Class ExportForm
         Me.tb_contextualizz = Me.MainTabs
         Me.SecondTabPage = Me.SecondPage
         Me.ThirdTabPage = Me.ThirdPage
+        ' SizeGridColumns styles the two grids that RefreshGrids binds under these names.
+        Me.WordStatsGrid = Me.DataGridView6
+        Me.ClusterStatsGrid = Me.DataGridView7
         CType(Me.PictureBox9, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dgw, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ResultGrid, System.ComponentModel.ISupportInitialize).EndInit()
@@ -821,9 +802,7 @@ Partial Public NotInheritable Class ExportForm
         CType(Me.DetailGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ma_grid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.WordGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.WordStatsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ClusterGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ClusterStatsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.TlDataGridView3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.d_grid_3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.d_grid_4, System.ComponentModel.ISupportInitialize).EndInit()

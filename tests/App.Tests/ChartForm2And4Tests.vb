@@ -187,13 +187,16 @@ Public Class ChartForm2And4Tests
     ' ChartForm2's sentence search (OnSubmitClick) opens ExportForm with the settings below. Its
     ' closing runs its Load again, which the database stops, so it could not be closed here as a
     ' modal window: it is shown modeless and disposed at the end. The ranking table is written
-    ' from WordGrid, which the database has not filled: an empty table with its title.
+    ' from WordGrid, which the database has not filled: an empty table with its title. The
+    ' statistics grids are bound (RefreshGrids) behind queries that the database refuses: they get
+    ' tables as the database would give them, then are sized as RefreshGrids does next.
     <Fact>
     Public Sub ExportFormAsTheSentenceSearchOpensItRunsEachJob()
         Dim ranking As String = Path.Combine(Folder, "ranking.txt")
         Dim loadFailures As New List(Of String)
         Dim thrown As New Dictionary(Of String, Exception)
         Dim shown As New Dictionary(Of String, List(Of String))
+        Dim alignments As New List(Of DataGridViewContentAlignment)
         OnUiThread(Sub()
                        StartProgram()
                        Dim answers As New Answers()
@@ -219,6 +222,17 @@ Public Class ChartForm2And4Tests
                        form.TitleTextBox.Text = "Capitoli"
                        answers.Files.Enqueue(ranking)
                        press("ranking", Sub() Click(form.RankingButton))
+                       Dim stats As New DataTable()
+                       For Each column As String In {"parola", "occ", "doc", "z", "p"}
+                           stats.Columns.Add(column)
+                       Next
+                       stats.Rows.Add("casa", "3", "2", "1.5", "0.1")
+                       press("statistics", Sub()
+                                               form.DataGridView6.DataSource = stats
+                                               form.DataGridView7.DataSource = stats.Copy()
+                                               GetType(ExportForm).GetMethod("SizeGridColumns", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, Nothing)
+                                           End Sub)
+                       alignments.AddRange({form.DataGridView6.Columns(4).DefaultCellStyle.Alignment, form.DataGridView7.Columns(4).DefaultCellStyle.Alignment})
                        answerer.Dispose()
                    End Sub)
         Assert.Contains(loadFailures, Function(f) f.Contains("System.Data.SqlClient.SqlException"))
@@ -228,6 +242,8 @@ Public Class ChartForm2And4Tests
         Assert.Equal("<title>tabella_con_rankingCapitoli.txt</title>", lines(3))
         Assert.Contains("Capitoli", lines)
         Assert.Equal("</body>", lines.Last())
+        Assert.Null(thrown("statistics"))
+        Assert.Equal({DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.MiddleRight}, alignments.ToArray())
     End Sub
 
 End Class
