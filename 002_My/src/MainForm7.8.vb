@@ -104,7 +104,7 @@ QueryReady:
 
     End Sub
 
-    Private Sub OnGridSelectionChanged(sender As Object, e As EventArgs) Handles ResultGrid.SelectionChanged
+    Private Sub OnGridSelectionChanged(sender As Object, e As EventArgs) Handles ResultGrid.CellMouseClick
         Dim cellValue As String = ResultGrid.CurrentRow.Cells(0).Value
         MainContextMenu.Items(0).Text = AppUtilities.Messages(1718) + EnvironmentProbe.dgh(-354058393) + UCase(cellValue)
     End Sub

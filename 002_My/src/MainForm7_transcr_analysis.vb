@@ -273,7 +273,7 @@ Partial Friend NotInheritable Class MainForm7
 
     End Sub
 
-    Private Sub UpdateStatusFromRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainGrid.SelectionChanged
+    Private Sub UpdateStatusFromRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainGrid.CellMouseClick
 
         Dim cellText As String = MainGrid.CurrentRow.Cells(1).Value
         MainContextMenu.Items(0).Text = AppUtilities.Messages(1718) + EnvironmentProbe.GetString(-354058393) + UCase(cellText)

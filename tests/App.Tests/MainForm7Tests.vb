@@ -27,6 +27,16 @@ Public Class MainForm7Tests
         GetType(DataGridView).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(grid, {args})
     End Sub
 
+    ' Clicks a cell of a shown grid as the user does: the press makes its row the current one,
+    ' the click follows.
+    Private Shared Sub ClickCell(ByVal grid As DataGridView, ByVal column As Integer, ByVal row As Integer)
+        Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(column, row, False)
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)
+        For Each method As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            RaiseGridEvent(grid, method, mouse)
+        Next
+    End Sub
+
     ' Starts the program and opens MainForm7 from the Forms menu, answering the windows of its
     ' Load, and returns the shown form in the first mode, as its Load leaves it with an empty
     ' database. ChoiceDialog3 is confirmed and the grouping dialog answered "remove".
@@ -78,11 +88,13 @@ Public Class MainForm7Tests
                        Dim answerer As Timer = StartAnswering(answers)
                        Dim form As MainForm7 = OpenForm(answers)
 
+                       ' The grid is filled again while it shows the words, as each reading does.
                        Assert.Null(Run(answers, Sub() form.MainGrid.DataSource = Words()).Thrown)
-                       Assert.EndsWith("ALPHA", form.MainContextMenu.Items(0).Text)
+                       Assert.Null(Run(answers, Sub() form.MainGrid.DataSource = Words()).Thrown)
 
                        form.FirstRadio.Checked = True
-                       Assert.Null(Run(answers, Sub() RaiseGridEvent(form.MainGrid, "OnCellClick", New DataGridViewCellEventArgs(1, 1))).Thrown)
+                       Assert.Null(Run(answers, Sub() ClickCell(form.MainGrid, 1, 1)).Thrown)
+                       Assert.EndsWith("BETA", form.MainContextMenu.Items(0).Text)
                        Assert.Null(Run(answers, Sub() RaiseGridEvent(form.MainGrid, "OnCellClick", New DataGridViewCellEventArgs(1, 2))).Thrown)
                        Assert.Equal({"beta", "gamma"}, form.ItemList.Items.Cast(Of String)())
                        Assert.Equal("gamma", form.NameTextBox.Text)
@@ -113,8 +125,11 @@ Public Class MainForm7Tests
                        Dim results As New DataTable()
                        results.Columns.Add("WORD")
                        results.Rows.Add("delta")
-                       Assert.Null(Run(answers, Sub() form.ResultGrid.DataSource = results).Thrown)
-                       Assert.EndsWith("DELTA", form.MainContextMenu.Items(0).Text)
+                       results.Rows.Add("epsilon")
+                       form.MainTabs.SelectedTab = form.LogTab
+                       form.ResultGrid.DataSource = results
+                       Assert.Null(Run(answers, Sub() ClickCell(form.ResultGrid, 0, 1)).Thrown)
+                       Assert.EndsWith("EPSILON", form.MainContextMenu.Items(0).Text)
                        answerer.Dispose()
                    End Sub)
     End Sub
@@ -154,6 +169,14 @@ Public Class MainForm7Tests
                        Assert.True(form.AllCasesRadio.Checked)
                        Assert.True(StoppedAtDatabase(Run(answers, Sub() Click(form.AllCasesRadio)), "OnClearClick"))
                        Assert.False(form.PositiveCaseButton.Enabled)
+                       ' Computed again while the grid shows the results of an earlier run.
+                       For Each pass As Integer In {1, 2}
+                           Dim results As New DataTable()
+                           results.Columns.Add("WORD")
+                           results.Rows.Add("delta")
+                           form.ResultGrid.DataSource = results
+                           Assert.True(StoppedAtDatabase(Run(answers, Sub() Click(form.AllCasesRadio)), "OnClearClick"))
+                       Next
 
                        ' The modes: the list mode resets to it; its radio sets the list controls
                        ' and asks to leave with all words; the grid mode sets the detail controls.
