@@ -49,12 +49,8 @@ Public Class MainForm5And6Tests
     ' came out of handler (the user sees it reported by the main window), "handler refused" when
     ' the program showed the database server's refusal in a message box, "" otherwise.
     Private Shared Function Outcome(ByVal target As Object, ByVal handler As String, ByVal answers As Answers) As String
-        Dim refusal As String = Nothing
-        Try
-            AppUtilities.Connection.Open()
-        Catch ex As SqlClient.SqlException
-            refusal = ex.Message
-        End Try
+        ' The refusal's first line: the lines after it differ from one connection to the next.
+        Dim refused As String = Refusal()
         Dim shown As Integer = answers.Shown.Count
         Try
             Click(target)
@@ -63,7 +59,7 @@ Public Class MainForm5And6Tests
             Dim ex As Exception = If(TypeOf thrown Is Reflection.TargetInvocationException, thrown.InnerException, thrown)
             Return If(ex.StackTrace.Contains("." & handler & " ("), handler, "?") & " " & ex.GetType().Name
         End Try
-        Return If(answers.Shown.Skip(shown).Contains(refusal), handler & " refused", "")
+        Return If(answers.Shown.Skip(shown).Any(Function(s) s IsNot Nothing AndAlso s.StartsWith(refused)), handler & " refused", "")
     End Function
 
     ' MainForm5 from the Forms menu: its load, which fills the word list, reaches the database (the

@@ -112,19 +112,15 @@ Public Class MainForms10To16Tests
     Private Shared Function ReachesDatabase(ByVal answers As Answers, ByVal click As Action) As Boolean
         Dim shown As Integer = answers.Shown.Count
         Dim reported As Integer = Failures.Count
-        Dim refusal As String = Nothing
-        Try
-            AppUtilities.Connection.Open()
-        Catch ex As SqlClient.SqlException
-            refusal = ex.Message
-        End Try
+        ' The refusal's first line: the lines after it differ from one connection to the next.
+        Dim refused As String = Refusal()
         Dim thrown As Boolean = False
         Try
             click()
         Catch ex As Exception
             thrown = TypeOf ex.GetBaseException() Is SqlClient.SqlException
         End Try
-        Return thrown OrElse Failures.Skip(reported).Any(Function(f) f.Contains("System.Data.SqlClient.SqlException")) OrElse answers.Shown.Skip(shown).Contains(refusal)
+        Return thrown OrElse Failures.Skip(reported).Any(Function(f) f.Contains("System.Data.SqlClient.SqlException")) OrElse answers.Shown.Skip(shown).Any(Function(s) s IsNot Nothing AndAlso s.StartsWith(refused))
     End Function
 
     ' The rows of a grid as "cell0=cell1".
