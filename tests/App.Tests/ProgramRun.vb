@@ -145,6 +145,9 @@ Module ProgramRun
 
     ' Answers, on this thread, each window as answers says, until the returned timer is disposed.
     Function StartAnswering(ByVal answers As Answers) As Timer
+        ' The user's desktop folder, which Windows always has: Mono's file dialog shows an error box
+        ' of its own when the folder it last showed, "Desktop://", is missing.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim answerer As New Timer()
         answerer.Interval = 100
         AddHandler answerer.Tick, Sub() AnswerWindows(answers)
