@@ -42,8 +42,20 @@ Public Class Form1
         Dim fileIOPermission As New FileIOPermission(FileIOPermissionAccess.Write, targetFolder)
         permissionSet.AddPermission(fileIOPermission)
 
-        ' Check if the permission set is a subset of the app domain's permission set.
-        If Not permissionSet.IsSubsetOf(AppDomain.CurrentDomain.PermissionSet) Then
+        ' Check if the permission set is a subset of the app domain's permission set. In full trust
+        ' it always is, so a file is also made in the folder, and removed when it is closed.
+        Dim canWrite As Boolean = permissionSet.IsSubsetOf(AppDomain.CurrentDomain.PermissionSet)
+        If canWrite AndAlso Directory.Exists(targetFolder) Then
+            Try
+                Using probe As New FileStream(targetFolder & "\" & Path.GetRandomFileName(), FileMode.CreateNew, FileAccess.Write, FileShare.None, 1, FileOptions.DeleteOnClose)
+                End Using
+            Catch ex As UnauthorizedAccessException
+                canWrite = False
+            Catch ex As IOException
+                ' Any other failure to make the file is not a missing right; the steps below go on.
+            End Try
+        End If
+        If Not canWrite Then
             MsgBox("You don't have write permissions on" & vbCrLf & targetFolder & vbCrLf & vbCrLf & "GALLEFEN will be closed." & vbCrLf & vbCrLf & "Please contact support@vendor.example")
             End
         End If
@@ -251,6 +263,7 @@ Public Class Form1
                 End If
                 ' CreateSubKey opens the key, or creates it if missing. The key opened at 188 may
                 ' be Nothing, so it cannot be reused here.
+                If AccessRegistry IsNot Nothing Then AccessRegistry.Close()
                 AccessRegistry = Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Services\stornvme\Parameters\Device")
                 ' Written as a multi-string value with a single entry. It takes effect only after
                 ' a reboot, as the message at 232 says.
@@ -266,6 +279,8 @@ Public Class Form1
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+        Finally
+            If AccessRegistry IsNot Nothing Then AccessRegistry.Close()
         End Try
 
     End Sub
