@@ -108,6 +108,8 @@ Friend NotInheritable Class AboutDialog
                         fileName = "https://www.vendor.example/?q=de/article_example/scientific_articles_analysis.htm"
                     Case 4
                         fileName = "https://www.vendor.example/?q=sp/article_example/scientific_articles_analysis.htm"
+                    Case Else
+                        fileName = "https://www.vendor.example/?q=article_example/scientific_articles_analysis.htm"
                 End Select
                 Process.Start(fileName)
             End If
