@@ -586,7 +586,9 @@ Partial Module AppUtilities
         ' The last row is written apart from the others because it ends with a different closing
         ' part than the rows above it. It relies on i holding Rows.Count - 1 after the loop, so
         ' nothing may change i between the two lines.
-        ExportBuffer = ExportBuffer + EnvironmentProbe.dgh(-353395338) + Trim(table.Rows(i).Item(0)) + EnvironmentProbe.dgh(-353395452) + Str(table.Rows(i).Item(1)) + EnvironmentProbe.dgh(-353608313) + EnvironmentProbe.dgh(-354026867)
+        If table.Rows.Count > 0 Then
+            ExportBuffer = ExportBuffer + EnvironmentProbe.dgh(-353395338) + Trim(table.Rows(i).Item(0)) + EnvironmentProbe.dgh(-353395452) + Str(table.Rows(i).Item(1)) + EnvironmentProbe.dgh(-353608313) + EnvironmentProbe.dgh(-354026867)
+        End If
         ' Rows go after the header and before the footer. Keep this order, because the header, row
         ' and footer parts are built to follow one another.
         temp = temp & ExportBuffer
