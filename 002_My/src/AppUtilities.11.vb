@@ -243,8 +243,8 @@ Partial Friend Module AppUtilities
         Dim k As Long = 0
 
 
-        Dim pairUpper As Integer = lastIndex - 1
-        Dim tripleUpper As Integer = lastIndex - 2
+        Dim pairUpper As Integer = Math.Max(lastIndex - 1, -1)
+        Dim tripleUpper As Integer = Math.Max(lastIndex - 2, -1)
 
 
         Dim pairMatches As Double() = New Double(pairUpper) {}
@@ -355,10 +355,11 @@ Partial Friend Module AppUtilities
         If isroot Then
             ' 65536 is tested on its own before the >= branch, so that branch only sees larger
             ' sizes.
-            If bytesPerSector = 65536 Then
+            Dim clusterSize As UInt64 = CULng(sectorsPerCluster) * CULng(bytesPerSector)
+            If clusterSize = 65536 Then
                 label = EnvironmentProbe.dgh(-353395492)
-            ElseIf bytesPerSector >= 65536 Then
-                Dim sizeText As String = bytesPerSector.ToString
+            ElseIf clusterSize >= 65536 Then
+                Dim sizeText As String = clusterSize.ToString
                 label = EnvironmentProbe.dgh(-353395641) + sizeText + EnvironmentProbe.dgh(-353395597)
             ElseIf bytesPerSector = 4096 OrElse bytesPerSector = 512 Then
                 label = String.Empty
