@@ -12,7 +12,7 @@ Partial Module AppUtilities
     ''' </summary>
     Sub ValidateInstallFiles()
         Dim files(52) As String
-        files(1) = Application.StartupPath & "\Documents\Thesaurus.xml" '-- dictionary
+        files(0) = Application.StartupPath & "\Documents\Thesaurus.xml" '-- dictionary
         files(1) = Application.StartupPath & "\Documents\uivoc.xml" '-- dictionary
         files(2) = Application.StartupPath & "\Documents\Language.xml" '-- context nuances
         files(3) = Application.StartupPath & "\Documents\webFilter.xml" '-- text crawler filter
@@ -78,16 +78,16 @@ Partial Module AppUtilities
         files(51) = Application.StartupPath & "\Documents\Worldsitations_eng_sample.xml"
         files(52) = Application.StartupPath & "\Documents\Microsoft_Academic_eng_sample.xml"
 
-        ' Entries are checked from index 1 up to a. Slot 0 stays Nothing and is never tested.
-        Dim a As Byte = 51
+        ' Entries are checked from index 0 up to a.
+        Dim a As Byte = 52
         Dim b As Integer
         Dim exists As Boolean
-        For b = 1 To a
+        For b = 0 To a
             exists = System.IO.File.Exists(files(b))
             If exists = False Then
-                ' The test is case-sensitive. Both branches differ only in the message text, and
-                ' both end the process.
-                If files(b).Contains(".dict") Then
+                ' Files under DICTS get the milder text. Both branches differ only in the message
+                ' text, and both end the process.
+                If files(b).Contains("\DICTS\") Then
                     '-- files of dictionary can be deleted (warning,warning, ...)
                     MsgBox("File " & files(b) & " is not found." & vbNewLine &
                     "Default files are required for the smooth running of GALLEFEN," & vbNewLine &
@@ -569,10 +569,10 @@ Partial Module AppUtilities
         Try
             Using sourceConnection
                 Dim command As SqlCommand = sourceConnection.CreateCommand
-                Dim o As String = "ATTACH DATABASE ""{0}""  FOR ATTACH"
+                Dim o As String = "CREATE DATABASE ""{0}"" ON (FILENAME = '{1}') FOR ATTACH"
                 ' Embedded double quotes are doubled so the name stays one quoted identifier: a"b
-                ' becomes "a""b".
-                command.CommandText = String.Format(o, Replace(TP, """", """"""), PF3)
+                ' becomes "a""b". Single quotes in the file path are doubled the same way.
+                command.CommandText = String.Format(o, Replace(TP, """", """"""), Replace(PF3, "'", "''"))
                 command.ExecuteNonQuery()
             End Using
         Catch err As SqlException
