@@ -5,7 +5,7 @@ Partial Module AppUtilities
 
     ''' <summary>
     ''' Writes a header line and then one line per grid row as UTF-8 text, and shows the completion
-    ''' message whether or not the write succeeded.
+    ''' message when the write succeeds.
     ''' </summary>
     Public Sub ExportGridToDelimited(ByRef dataGrid As DataGridView, ByRef tableName As String)
         '*****************************************************
@@ -93,12 +93,11 @@ Partial Module AppUtilities
                 Next
                 objWriter.Close()
             End Using
+            ' Shown only when the whole file was written.
+            MessageBox.Show(Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            ' Finally runs after the Catch too, so after an error the user sees the error text and
-            ' then this message.
-            MessageBox.Show(Messages(1709))
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -240,9 +239,6 @@ Partial Module AppUtilities
         Dim gio As String = Resources2.ResourceString40()
         strLog &= "" & gio & ""
         strLog &= ExportBuffer
-        ' Emptied once copied into the report. Cancelling the dialog returns earlier and keeps the
-        ' buffer, but from here on it is gone even if the write below fails.
-        ExportBuffer = String.Empty
 
         Dim text As String = Resources2.ResourceString09()
         strLog &= "" & text
@@ -254,6 +250,9 @@ Partial Module AppUtilities
             Using objWriter As New System.IO.StreamWriter(SaveFileDialog1.FileName, True)
                 objWriter.WriteLine(strLog)
                 objWriter.Close()
+                ' Emptied only once the report is written; a cancelled dialog or a failed write
+                ' keeps the buffer.
+                ExportBuffer = String.Empty
                 Cursor.Current = Cursors.Default
                 ' This runs after Close so the file is complete before it is opened. The shell
                 ' opens it with whatever program is associated with the chosen extension.
@@ -302,9 +301,6 @@ Partial Module AppUtilities
         strLog &= ""
         strLog &= ""
         strLog &= ExportBuffer
-        ' The same rule as in ExportSystemReport applies: the buffer is kept on cancel and emptied
-        ' from here on.
-        ExportBuffer = String.Empty
         '
         Dim text As String = Resources2.ResourceString16()
         strLog &= "" & text
@@ -314,6 +310,8 @@ Partial Module AppUtilities
             Using objWriter As New System.IO.StreamWriter(SaveFileDialog1.FileName, True)
                 objWriter.WriteLine(strLog)
                 objWriter.Close()
+                ' As in ExportSystemReport, the buffer is emptied only once the report is written.
+                ExportBuffer = String.Empty
                 Cursor.Current = Cursors.Default
                 Process.Start(SaveFileDialog1.FileName)
             End Using
@@ -359,9 +357,6 @@ Partial Module AppUtilities
         Dim info As String = Resources2.ResourceString59()
         strLog &= "" & info & ""
         strLog &= ExportBuffer
-        ' The same rule as in ExportSystemReport applies: the buffer is kept on cancel and emptied
-        ' from here on.
-        ExportBuffer = String.Empty
         Dim text As String = Resources2.ResourceString30()
         strLog &= "" & text
         '
@@ -370,6 +365,8 @@ Partial Module AppUtilities
             Using objWriter As New System.IO.StreamWriter(SaveFileDialog1.FileName, True)
                 objWriter.WriteLine(strLog)
                 objWriter.Close()
+                ' As in ExportSystemReport, the buffer is emptied only once the report is written.
+                ExportBuffer = String.Empty
                 Cursor.Current = Cursors.Default
                 Process.Start(SaveFileDialog1.FileName)
             End Using
@@ -411,23 +408,22 @@ Partial Module AppUtilities
                         ' This is a value comparison, not Is Nothing: a cell 0 holding an empty
                         ' string counts as empty, and that row is skipped.
                         If dataGrid.Rows(CInt(nTotRows)).Cells(0).Value <> Nothing Then   '   there is the ID of dic 
-                            m_Record = Trim(UCase(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value.ToString))
+                            m_Record = Trim(UCase(Convert.ToString(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value)))
                             objWriter.WriteLine(m_Record)
                         End If
                     Else
                         ' Outside diagnostic mode every row is written, untrimmed. An empty cell 1
-                        ' makes ToString throw; the Catch ends the export there, and rows already
-                        ' written stay in the file.
-                        m_Record = UCase(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value.ToString)
+                        ' is written as an empty line.
+                        m_Record = UCase(Convert.ToString(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value))
                         objWriter.WriteLine(m_Record)
                     End If
                 Next
                 objWriter.Close()
             End Using
+            MessageBox.Show(Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            MessageBox.Show(Messages(1709))
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -456,16 +452,16 @@ Partial Module AppUtilities
                     m_Record = String.Empty
                     ' Column 1 comes first, then column 0, with nothing between them: cells " 12"
                     ' and "ab " give "AB12".
-                    m_Record = Trim(UCase(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value.ToString)) & ""     ' I change the positions of columns that are inverted in DataGridview
-                    m_Record &= Trim(dataGrid.Rows(CInt(nTotRows)).Cells(0).Value.ToString)
+                    m_Record = Trim(UCase(Convert.ToString(dataGrid.Rows(CInt(nTotRows)).Cells(1).Value))) & ""     ' I change the positions of columns that are inverted in DataGridview
+                    m_Record &= Trim(Convert.ToString(dataGrid.Rows(CInt(nTotRows)).Cells(0).Value))
                     objWriter.WriteLine(m_Record)
                 Next
                 objWriter.Close()
             End Using
+            MessageBox.Show(Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            MessageBox.Show(Messages(1709))
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -603,7 +599,8 @@ Partial Module AppUtilities
             wb.SaveAs(fileName)
             Return True       ' operation completed 
         Catch ex As Exception
-            ' Any failure returns False without setting mistake.
+            ' Any failure returns False and leaves the exception text in mistake.
+            mistake = ex.Message
             Return False
         Finally
             eng.Dispose()
