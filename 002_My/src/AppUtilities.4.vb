@@ -405,6 +405,8 @@ Partial Friend Module AppUtilities
             MessageBox.Show(ex.Message)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            Connection.Close()
         End Try
 
 
@@ -484,6 +486,8 @@ Partial Friend Module AppUtilities
             End Using
         Catch ex As Exception
             found = False
+        Finally
+            conn.Dispose()
         End Try
         Return found
     End Function
