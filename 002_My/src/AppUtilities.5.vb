@@ -74,6 +74,8 @@ Partial Module AppUtilities
          sr.Close()
       Catch e As Exception
          MessageBox.Show(e.ToString())
+      Finally
+         sr.Close()
       End Try
       ' The second pass runs only if no marked line was rejected.
       If ksys = 0 Then Return False
@@ -165,8 +167,8 @@ Partial Module AppUtilities
       cmd.CommandType = CommandType.Text
 
       ' CloseConnection makes closing the reader also close the shared connection.
-      reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
       Try
+         reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
          If reader.HasRows Then
             While reader.Read()
                ' The query must return at least three columns, because columns 1 and 2 are read.
@@ -195,8 +197,8 @@ Partial Module AppUtilities
       End If
       cmd = New SqlCommand(gets, Connection)
       cmd.CommandType = CommandType.Text
-      reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
       Try
+         reader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
          If reader.HasRows Then
             While reader.Read()
                ' Columns 0 and 1 are read, and the whole entry, separators included, is
