@@ -140,7 +140,7 @@ Partial Module AppUtilities
     Dim script As String
     script = EnvironmentProbe.dgh(-353601534) + SecondaryText + EnvironmentProbe.dgh(-353601520)
     Dim index, lastIndex As Int16
-    lastIndex = table.Columns.Count - 1
+    lastIndex = table.Columns.Count - 2
     For index = 1 To lastIndex
       script = script + EnvironmentProbe.dgh(-354077902) + Trim(table.Columns.Item(index).ColumnName.ToString) + EnvironmentProbe.dgh(-353600566) + Trim(table.Columns.Item(index).ColumnName.ToString) + EnvironmentProbe.dgh(-353601488)
     Next
@@ -177,6 +177,8 @@ Partial Module AppUtilities
     Finally
       Connection.Close()
     End Try
+    ' With no value there is no query to build: the caller's earlier query is not left in result.
+    If values.Count = 0 Then result = String.Empty : Exit Sub
     result = EnvironmentProbe.dgh(-353600665)
     For index = 0 To count - 2
       result = result + EnvironmentProbe.dgh(-354077902) + values(index) + EnvironmentProbe.dgh(-353600733)
@@ -220,7 +222,11 @@ Partial Module AppUtilities
       MessageBox.Show(ex.Message)
     End Try
 
-    GetPagedTable = dataSet.Tables(0)
+    If dataSet.Tables.Count > 0 Then
+      GetPagedTable = dataSet.Tables(0)
+    Else
+      GetPagedTable = New DataTable
+    End If
   End Function
 
   Public Sub AddNumberedColumns(ByVal table As System.Data.DataTable, ByRef count As Int32, ByRef code As String)
@@ -345,6 +351,7 @@ Partial Module AppUtilities
 
     text = reader.ReadLine()
     text += reader.ReadLine()
+    reader.Close()
 
     Dim asciiCount As Integer = Encoding.ASCII.GetByteCount(text)
     Dim utf8Count As Integer = Encoding.UTF8.GetByteCount(text)
@@ -398,6 +405,7 @@ Partial Module AppUtilities
     process.StartInfo.RedirectStandardOutput = True
     process.StartInfo.CreateNoWindow = True ' do not show a command window
     process.Start()
+    process.StandardOutput.ReadToEnd()
     process.WaitForExit() ' waits for the exit of the external program
     Cursor.Current = Cursors.Default
   End Function
