@@ -432,7 +432,7 @@ Partial Module AppUtilities
 
                 ' The reader is reopened for every check, so each line number in filter(t, j, 1)
                 ' counts from the start of the file, not from the previous check.
-                Dim mysr As New StreamReader(DatabaseFilePath)
+                Using mysr As New StreamReader(DatabaseFilePath)
 
                 ' This skips Val(line number) - 1 lines so that the next ReadLine returns the
                 ' wanted line. For example, "3" skips 2 lines and compares the third. A number of
@@ -458,6 +458,7 @@ Partial Module AppUtilities
                     Return False
                 End If
 
+                End Using
 
             Next
         End If
