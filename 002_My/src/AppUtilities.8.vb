@@ -283,11 +283,13 @@ Partial Module AppUtilities
         ElseIf bom(0) = &HFE AndAlso bom(1) = &HFF Then
             enc = System.Text.Encoding.BigEndianUnicode
         ElseIf bom(0) = 0 AndAlso bom(1) = 0 AndAlso bom(2) = &HFE AndAlso bom(3) = &HFF Then
-            enc = System.Text.Encoding.UTF32
+            enc = New System.Text.UTF32Encoding(True, True)
         ElseIf bom(0) = &H2B AndAlso bom(1) = &H2F AndAlso bom(2) = &H76 Then
             enc = System.Text.Encoding.UTF7
         ElseIf bom(0) = &HFE AndAlso bom(1) = &HFF Then
             enc = System.Text.Encoding.GetEncoding(1201)
+        ElseIf bom(0) = &HFF AndAlso bom(1) = &HFE AndAlso bom(2) = 0 AndAlso bom(3) = 0 Then
+            enc = System.Text.Encoding.UTF32
         ElseIf bom(0) = &HFF AndAlso bom(1) = &HFE Then
             enc = System.Text.Encoding.GetEncoding(1200)
         End If
@@ -462,7 +464,7 @@ Partial Module AppUtilities
                 ' count in N. Column 0 is skipped. Cells are flattened row by row, and the
                 ' colouring loop below walks the same order, so id_dx_prv points back at the same
                 ' cell.
-                If IsDBNull(grid.Rows(uu).Cells(nx).Value) Or grid.Rows(uu).Cells(nx).Value < 0 Then
+                If IsDBNull(grid.Rows(uu).Cells(nx).Value) OrElse grid.Rows(uu).Cells(nx).Value < 0 Then
                     id_ry_tsp(id_dx_prv) = 0
                 Else
                     id_ry_tsp(id_dx_prv) = CDbl(grid.Rows(uu).Cells(nx).Value)
@@ -553,7 +555,7 @@ Partial Module AppUtilities
             For nx = 1 To rsp_lmnz
                 ' Only cells above zero are recoloured. Cells in band 1, and cells at or below
                 ' zero, keep their current back colour.
-                If grid.Rows(uu).Cells(nx).Value > 0 Then
+                If Not IsDBNull(grid.Rows(uu).Cells(nx).Value) AndAlso grid.Rows(uu).Cells(nx).Value > 0 Then
                     If id_dh_BstM_rs1(id_dx_prv) = 7 Then
                         grid.Rows(uu).Cells(nx).Style.BackColor = Color.RoyalBlue
                     ElseIf id_dh_BstM_rs1(id_dx_prv) = 6 Then

@@ -438,6 +438,28 @@ Public Class AnalysisJobsTests
         Assert.Equal(3499211612.0 / 4294967296.0, New MersenneTwister(5489UL).NextDouble(), 15)
     End Sub
 
+    ' The z-score colouring of a result grid (MainForm9, ChartForm3 and the other result forms
+    ' colour theirs so): counts 1, 2, 9 and a cell the database left empty, which counts as 0.
+    ' Mean 3, deviation 3.54: 9 falls in the top band of seven, 2 in the second, 1 in the first
+    ' (no colour); the empty cell keeps its colour.
+    <Fact>
+    Public Sub GridWithAnEmptyCellIsColouredByZScore()
+        Dim table As New DataTable()
+        table.Columns.Add("WORD")
+        table.Columns.Add("COUNT", GetType(Double))
+        table.Rows.Add("casa", 1)
+        table.Rows.Add("mare", 2)
+        table.Rows.Add("gatto", DBNull.Value)
+        table.Rows.Add("sole", 9)
+        Using grid As New DataGridView()
+            grid.AllowUserToAddRows = False
+            grid.BindingContext = New BindingContext()
+            grid.DataSource = table
+            AppUtilities.ColorizeCellsByZScore(grid)
+            Assert.Equal({Drawing.Color.Empty, Drawing.Color.FromArgb(217, 247, 247), Drawing.Color.Empty, Drawing.Color.RoyalBlue}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Style.BackColor))
+        End Using
+    End Sub
+
     ' Inputs the jobs turn away or pass by: more medoids than points, one unit to cluster, an
     ' empty transition table, an empty k-means file.
     <Fact>
