@@ -134,6 +134,7 @@ Partial Module AppUtilities
 
         Dim tempi As Integer = 0
         Dim myStreamReader As New StreamReader(TraceOfServerResponse)
+        Try
         Dim Array_Words() As String = Nothing
         Dim tempArrWord() As String = Nothing
         Dim iii As Integer
@@ -195,11 +196,10 @@ Partial Module AppUtilities
 
             tempArrWord = Nothing
             If Not Char_Separator = "#TAB" Then
-                ' The separator is used as part of a regular-expression pattern, so regex
-                ' metacharacters in it are not matched literally.
-                tempArrWord = Regex.Split(myStreamReader.ReadLine, Char_Separator & Chr(44))
+                ' Data lines are split as the header line is.
+                tempArrWord = myStreamReader.ReadLine.Split(lig)
             Else
-                tempArrWord = Regex.Split(myStreamReader.ReadLine, Chr(44))
+                tempArrWord = myStreamReader.ReadLine.Split(ControlChars.Tab)
             End If
 
             iii = 0
@@ -223,6 +223,9 @@ Partial Module AppUtilities
         End While
 
         LoadDelimitedFile = (dt)
+        Finally
+            myStreamReader.Close()
+        End Try
     End Function
 
     Public Function LoadFixedWidthFile(TraceOfServerResponse As String) As System.Data.DataTable
@@ -233,6 +236,7 @@ Partial Module AppUtilities
         Dim Array_header() As String = Nothing
         Dim tempi As Integer = 0
         Dim myStreamReader As New StreamReader(TraceOfServerResponse)
+        Try
         Dim Array_Words() As String = Nothing
         Dim sUpdateName As String
 
@@ -276,7 +280,7 @@ Partial Module AppUtilities
                 If i = 0 Then
                     NewRowToAdd(i) = Array_Words(i)
                 Else
-                    Array_Words(i) = Replace(Array_Words(i), ".", ".", 1)
+                    Array_Words(i) = Replace(Array_Words(i), ",", ".", 1)
                     ' The invariant culture means the decimal separator is always a dot, whatever
                     ' the user's locale.
                     NewRowToAdd(i) = Double.Parse(Array_Words(i), Globalization.CultureInfo.InvariantCulture)
@@ -289,6 +293,9 @@ Partial Module AppUtilities
         End While
 
         LoadFixedWidthFile = (dt)
+        Finally
+            myStreamReader.Close()
+        End Try
 
     End Function
 
@@ -338,15 +345,17 @@ Partial Module AppUtilities
             ExportBuffer = "<x:DataF>Nothing:String</x:DataF>"
 
             ' The last row is written after the loop with a different closing tag. After the For,
-            ' temp_Counter equals Rows.Count - 1, so the table needs at least one row. With zero
-            ' rows the loop is skipped and dt.Rows(0) throws outside the Try.
+            ' temp_Counter equals Rows.Count - 1 when there are rows. With zero
+            ' rows the loop is skipped and no row is written.
             For temp_Counter = 0 To dt.Rows.Count - 2
                 ' Only columns 0 and 1 are exported. Column 0 is lower-cased, and Str gives
                 ' non-negative numbers a leading space, so 5 becomes " 5".
                 ExportBuffer += "<Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & Str(dt.Rows(temp_Counter)(1)) & "</x:Cell>" & vbCrLf
             Next ' temp_Counter
 
-            ExportBuffer += "<Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & Str(dt.Rows(temp_Counter)(1)) & "</Cell>" & vbCrLf
+            If dt.Rows.Count > 0 Then
+                ExportBuffer += "<Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & Str(dt.Rows(temp_Counter)(1)) & "</Cell>" & vbCrLf
+            End If
 
             strSQL = strSQL + ExportBuffer
             ExportBuffer = String.Empty
@@ -429,7 +438,9 @@ Partial Module AppUtilities
                 ExportBuffer += "<ss:Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & dt.Rows(temp_Counter)(1) & "</x:Cell>" & vbCrLf
             Next ' temp_Counter
 
-            ExportBuffer += "<ss:Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & dt.Rows(temp_Counter)(1) & "</Cell>" & vbCrLf
+            If dt.Rows.Count > 0 Then
+                ExportBuffer += "<ss:Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & dt.Rows(temp_Counter)(1) & "</Cell>" & vbCrLf
+            End If
 
             strSQL = strSQL + ExportBuffer
             ExportBuffer = String.Empty

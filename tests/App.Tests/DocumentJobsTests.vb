@@ -175,6 +175,19 @@ Public Class DocumentJobsTests
         Assert.Equal({"beta", "2"}, back.Rows(1).ItemArray)
     End Sub
 
+    ' A data file of the import (MainForm3's text choice), its values separated by semicolons: the
+    ' header line names the columns, and each line below is a row.
+    <Fact>
+    Public Sub DelimitedTextFileIsReadIntoATable()
+        Dim fileName As String = Path.Combine(Folder, "survey.txt")
+        File.WriteAllText(fileName, "name;age;town" & vbCrLf & "Anna;34;Roma" & vbCrLf & "Marco;27;Bari" & vbCrLf)
+        Dim table As DataTable = AppUtilities.LoadDelimitedFile(fileName, ";")
+        Assert.Equal({"name", "age", "town"}, table.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName))
+        Assert.Equal(2, table.Rows.Count)
+        Assert.Equal({"Anna", "34", "Roma"}, table.Rows(0).ItemArray)
+        Assert.Equal({"Marco", "27", "Bari"}, table.Rows(1).ItemArray)
+    End Sub
+
     ' The writer takes a name that ends in "/" for a folder and gives the workbook its default
     ' name there; where it can't write, it answers False.
     <Fact>
