@@ -333,7 +333,7 @@ ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, By
 
     Public Function GetDaytimeFromHost(ByVal host As String) As DateTime
         Dim response As String = Nothing
-        Dim reader As StreamReader
+        Dim reader As StreamReader = Nothing
         Dim result As DateTime = Nothing
         Try
             Dim year, month, day, hour, minute, second As Integer
@@ -345,8 +345,14 @@ ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, By
                 reader.Close()
             Catch ex As SocketException
                 MessageBox.Show(ex.ToString())
+                Return result
             Catch ex As Exception
                 MessageBox.Show(ex.ToString())
+                Return result
+            Finally
+                If reader IsNot Nothing Then
+                    reader.Close()
+                End If
             End Try
             ' The parsed value is discarded. This parse only makes a non-numeric field here throw,
             ' which sends control to the outer catch.
