@@ -29,7 +29,7 @@ Public NotInheritable Class BarChartForm
         Dim sStr As String = "COMPARISONS"
         AppUtilities.RunConditionalUpdate(sStr)
 
-        AppUtilities.CommandText = "SELECT term1 , term2 FROM xTabCoTerms WHERE Abstract = " & Replace(AppUtilities.Labels(30), "'", "''") & " and count = " & Replace(AppUtilities.Labels(31), "'", "''") & " group by term1 "
+        AppUtilities.CommandText = "SELECT term1 , term2 FROM xTabCoTerms WHERE Abstract = '" & Replace(AppUtilities.Labels(30), "'", "''") & "' and count = '" & Replace(AppUtilities.Labels(31), "'", "''") & "' group by term1 "
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
         AppUtilities.CommandText = "INITIALIZE"
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -57,21 +57,24 @@ Public NotInheritable Class BarChartForm
             AppUtilities.Labels(31) = String.Empty
             AppUtilities.RetryCount = 0
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            Me.Close()
         Else
             i = 0
             'create the Tables to be used for the two charts-----------------
-            AppUtilities.CommandText = "select Term1 , count(*) from xTabCoTerms where Abstract = " & Replace(AppUtilities.Labels(30), "'", "''") & " group by term1 "
+            AppUtilities.CommandText = "select Term1 , count(*) from xTabCoTerms where Abstract = '" & Replace(AppUtilities.Labels(30), "'", "''") & "' group by term1 "
             Dim table9 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
             XABS(0) = 1
             For i = 0 To table9.Rows.Count - 1
-                XABS(table9.Rows(i)(1)) = Math.Log(table9.Rows(i)(2), 3)
+                Dim idx9 As Integer = Array.IndexOf(terms, CStr(table9.Rows(i)(0)))
+                If idx9 > 0 Then XABS(idx9) = Math.Log(CDbl(table9.Rows(i)(1)), 3)
             Next
-            AppUtilities.CommandText = "select Term1 , count(*) from xTabCoTerms where Abstract = " & Replace(AppUtilities.Labels(31), "'", "''") & " group by term1 "
+            AppUtilities.CommandText = "select Term1 , count(*) from xTabCoTerms where Abstract = '" & Replace(AppUtilities.Labels(31), "'", "''") & "' group by term1 "
             Dim table8 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
             i = 0
             XREC(0) = 1
             For i = 0 To table8.Rows.Count - 1
-                XREC(table8.Rows(i)(1)) = Math.Log(table8.Rows(i)(2), 3)
+                Dim idx8 As Integer = Array.IndexOf(terms, CStr(table8.Rows(i)(0)))
+                If idx8 > 0 Then XREC(idx8) = Math.Log(CDbl(table8.Rows(i)(1)), 3)
             Next
             i = 0
             'create the panels for each chart ------------
