@@ -169,6 +169,7 @@ Partial Class BubbleChartForm
         Me.SidePanel.Controls.Add(Me.LabelHeight)
         Me.SidePanel.Controls.Add(Me.LabelWidth)
         Me.SidePanel.Controls.Add(Me.LabelSize)
+        Me.SidePanel.AutoScroll = True
         Me.SidePanel.Dock = System.Windows.Forms.DockStyle.Right
         Me.SidePanel.Location = New System.Drawing.Point(982, 0)
         Me.SidePanel.Name = "Panel1"
