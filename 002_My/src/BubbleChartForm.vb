@@ -9,6 +9,7 @@ Public NotInheritable Class BubbleChartForm
     Private nCkLabelDataRow As Nevron.Chart.NDataLabelStyle
     Private sNsubtitle As NTextStyle = New NTextStyle()
     Private sNsubtitleVerdana As NTextStyle = Nothing
+    Private Shared ReadOnly bubbleColorRandom As New Random()
 
     Private Sub NChartControlDataTableStyleCK(ByVal sender As Object, ByVal e As EventArgs)
         Dim m_Chart As Nevron.Chart.NChart
@@ -348,7 +349,7 @@ Public NotInheritable Class BubbleChartForm
         ElseIf ArNx = 17 Then
             NcolorBubble = Color.MediumVioletRed
         Else
-            rd = New Random
+            rd = bubbleColorRandom
             ' Random.Next excludes its upper bound, so each channel is 0 to 254.
             Dim Rborder As Integer = rd.Next(0, 255)
             Dim Gborder As Integer = rd.Next(0, 255)
@@ -616,7 +617,6 @@ Public NotInheritable Class BubbleChartForm
         DataGrid.Rows.Clear()
         DataGrid.DataSource = s
         AppUtilities.ExportGridToExcel(DataGrid, "Bubble Chart Data")
-        DataGrid.Dispose()
 
     End Sub
 
