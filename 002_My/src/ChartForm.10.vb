@@ -11,8 +11,8 @@ Partial Public NotInheritable Class ChartForm
         AppUtilities.LastErrorCode = 0
 
         Dim i As Integer
-        ' Data rows fill indices 1 to Rows_Count and index 0 stays unused, so at most 300 rows fit
-        ' these arrays.
+        ' Data rows fill indices 1 to Rows_Count and index 0 stays unused; these arrays are
+        ' enlarged below when more than 300 rows are read.
         Dim ValX(300) As Double
         Dim ValY(300) As Double
         Dim Labels(300) As String
@@ -46,6 +46,12 @@ Partial Public NotInheritable Class ChartForm
         ' ReDim drops the empty strings, but every index that is read gets assigned in the loop.
         If Rows_Count > 50 Then
             ReDim Word(Rows_Count)
+        End If
+        If Rows_Count > 300 Then
+            ReDim Preserve ValX(Rows_Count)
+            ReDim Preserve ValY(Rows_Count)
+            ReDim Preserve Labels(Rows_Count)
+            ReDim Preserve Freq(Rows_Count)
         End If
         For i = 1 To Rows_Count
             ' Column 1 holds the word, columns 2 and 3 the X and Y values, and column 4 the count.
