@@ -144,9 +144,9 @@ Partial Public NotInheritable Class ChartForm
                         newRow(EnvironmentProbe.GetText(-354121106)) = data.Rows(i)(0)
                         newRow(EnvironmentProbe.GetText(-354283882)) = columnNames(j)
                         newRow(EnvironmentProbe.GetText(-354084187)) = data.Rows(i)(j)
-                        newRow(EnvironmentProbe.GetText(-354283867)) = zValues(j, i)
+                        newRow(EnvironmentProbe.GetText(-354283867)) = zValues(j, i + 1)
                         ' Exponent is -z²/2. For example, z = 2 gives -2.
-                        exponent = Math.Pow(zValues(j, i), 2) * -1 / 2
+                        exponent = Math.Pow(zValues(j, i + 1), 2) * -1 / 2
                         newRow(EnvironmentProbe.GetText(-354283864)) = 1 / (2 * piValue) * Math.Exp(exponent) * 2.15
                         resultTable.Rows.Add(newRow)
                     Next j
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class ChartForm
             TitledChart.PeString.YAxisLabel = EnvironmentProbe.GetText(-354032587)
             TitledChart.PeColor.QuickStyle = QuickStyle.MediumInset
             TitledChart.PeGrid.LineControl = GridLineControl.None
-            CustomMenuChart.PeUserInterface.Cursor.PromptTracking = False
+            TitledChart.PeUserInterface.Cursor.PromptTracking = False
             TitledChart.PeGrid.InFront = False
             TitledChart.PeFunction.ReinitializeResetImage()
 
