@@ -244,6 +244,7 @@ Partial Public Class ChartForm
                 If Val(AppUtilities.SearchTerms(i)) < 0 Then MsgBox(EnvironmentProbe.GetString(-354050191)) : Call PlotComparisonData() : Exit Sub ' Procedure terminates
 
             Next
+            If tmp_val2 = 0 Then MsgBox(EnvironmentProbe.GetString(-354050191)) : Call PlotComparisonData() : Exit Sub
             PepcoChart.PeData.Points = dim_2
             m = 0
 
