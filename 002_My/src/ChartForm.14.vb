@@ -14,10 +14,11 @@ Partial Public NotInheritable Class ChartForm
         Dim i, intX As Integer
         Dim intNumberOfRecords As Integer
         Dim dtaSUPP As DataTable
-        ' Values are stored from index 1, so this holds at most 50 points (indexes 1 to 50); index
-        ' 0 is never read.
-        Dim Ytvector(50) As Single
-        ' Labels also start at index 1, so this holds AppUtilities.FileIndex labels.
+        ' Values are stored from index 1, so this holds 50 points, or AppUtilities.FileIndex points
+        ' when there are more, unless resized below; index 0 is never read.
+        Dim Ytvector(Math.Max(50, AppUtilities.FileIndex)) As Single
+        ' Labels also start at index 1, so this holds AppUtilities.FileIndex labels unless resized
+        ' below.
         Dim arrLabels(AppUtilities.FileIndex) As String
 
         '     change cursor
@@ -35,6 +36,9 @@ Partial Public NotInheritable Class ChartForm
 
             AppUtilities.CommandText = EnvironmentProbe.GetString(-353503777)
             dtaSUPP = AppUtilities.FillDataTable(AppUtilities.CommandText)
+            ' Both arrays must hold every row and every point read by the plotting loop.
+            ReDim Ytvector(Math.Max(dtaSUPP.Rows.Count, AppUtilities.FileIndex))
+            ReDim arrLabels(Math.Max(dtaSUPP.Rows.Count, AppUtilities.FileIndex))
             For i = 0 To dtaSUPP.Rows.Count - 1
 
                 ' Row i goes to slot i + 1 because the plotting loop reads both arrays from index
