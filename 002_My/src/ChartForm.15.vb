@@ -55,7 +55,7 @@ Partial Public NotInheritable Class ChartForm
         Next
 
 
-        TitledChart.PeData.Subsets = 0
+        TitledChart.PeData.Subsets = 1
         ' There is one point per plotted column. Point index cont always equals ad - 1, because ad
         ' is 1-based over columns and cont is 0-based over points.
         TitledChart.PeData.Points = numero_colonne - 1
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class ChartForm
         Dim ad, numero_colonne, contatore_frequenze As Integer
         Dim intero1 As Single
         Dim perc As Single
-        Dim SOMMA_RIPET As Integer
+        Dim SOMMA_RIPET As Single
 
         ExportButton.Visible = False
         StatusLabel.Left = 280
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class ChartForm
             If DatoAttuale.Rows(0)(ad) > 0 Then
                 contatore_frequenze = contatore_frequenze + 1
             End If
-            ' The sum is held as an Integer, so each addition is rounded back to a whole number.
+            ' The sum is held as a Single, so fractional averages are kept as they are added.
             SOMMA_RIPET = SOMMA_RIPET + DatoAttuale.Rows(0)(ad)
 
         Next
