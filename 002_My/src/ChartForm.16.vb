@@ -56,7 +56,7 @@ Partial Public NotInheritable Class ChartForm
 
         If AppUtilities.LastErrorCode <> 333 Then
 
-            AppUtilities.CommandText = "SELECT ord_table FROM prp2 WHERE v1 = " & TableName & ""
+            AppUtilities.CommandText = "SELECT ord_table FROM prp2 WHERE v1 = '" & Replace(TableName, "'", "''") & "'"
 
             Dim SA As New SqlDataAdapter(AppUtilities.CommandText, AppUtilities.Connection)
             dt_sing_word = New DataTable()
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class ChartForm
             N = dt_sing_word.Columns.Count - 1
             row_count = dt_sing_word.Rows.Count
         Else
-            AppUtilities.CommandText = "SELECT ord_table FROM prp2 WHERE v1 = " & TableName & ""
+            AppUtilities.CommandText = "SELECT ord_table FROM prp2 WHERE v1 = '" & Replace(TableName, "'", "''") & "'"
 
             Dim SA_R As New SqlDataAdapter(AppUtilities.CommandText, AppUtilities.Connection)
             dt_row = New DataTable()
@@ -72,10 +72,11 @@ Partial Public NotInheritable Class ChartForm
             SA_R.Fill(dt_row)
             N = dt_row.Columns.Count - 1
 
-            AppUtilities.CommandText = "SELECT par1 FROM PRP2 WHERE v1 = " & TableName & ""
+            AppUtilities.CommandText = "SELECT par1 FROM PRP2 WHERE v1 = '" & Replace(TableName, "'", "''") & "'"
             AppUtilities.FileSizeBytes = 0
             Call AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
             row_count = AppUtilities.FileSizeBytes
+            AppUtilities.CommandText = "SELECT ord_table FROM prp2 WHERE v1 = '" & Replace(TableName, "'", "''") & "'"
         End If
 
         ' This runs whatever CommandText holds at this point, as last set in the branch above.
@@ -118,7 +119,7 @@ Partial Public NotInheritable Class ChartForm
 
         c_row = 0
         r_row = 0
-        Do
+        Do While c_row < N - 2
             c_row = c_row + 1
 
 
@@ -137,7 +138,11 @@ Partial Public NotInheritable Class ChartForm
 
             ' Only row 0 of dt_al is read. Column c_row feeds bar r_row, which always equals c_row
             ' - 1, so column 0 is never plotted.
-            Sing_W = dt_al.Rows(0)(c_row)
+            If IsDBNull(dt_al.Rows(0)(c_row)) Then
+                Sing_W = 0
+            Else
+                Sing_W = dt_al.Rows(0)(c_row)
+            End If
 
             Dim cum_W As Single
             cum_W = Sing_W
@@ -164,7 +169,7 @@ Partial Public NotInheritable Class ChartForm
 
             r_row = r_row + 1
 
-        Loop Until c_row = N - 2
+        Loop
         TitledChart.Visible = True
 
 
