@@ -50,8 +50,8 @@ Partial Public NotInheritable Class ChartForm
 
 			' The value read back after CountRows is used as the number of items to plot.
 			Num_caratteristici = CInt(AppUtilities.FileSizeBytes)
-			ReDim ZS(50)
-			' The arrays hold indices 0 to 50 and are filled from 1, so at most 50 items fit.
+			ReDim ZS(Math.Max(50, Num_caratteristici)), YC(Math.Max(50, Num_caratteristici)), Y(Math.Max(50, Num_caratteristici)), Dim3D_db(Math.Max(300, Num_caratteristici))
+			' The arrays hold indices 0 to at least 50 and are filled from 1, so every item fits.
 			For K = 1 To 50
 				YC(K) = 0
 				Y(K) = 0
@@ -85,9 +85,10 @@ Partial Public NotInheritable Class ChartForm
 				' needs it.
 				di = YC(popo)
 
-				' Math.Cos and Math.Sin take radians, so item n sits at an angle of n*18 radians.
-				YC(popo) = YC(popo) * Math.Cos(Z_index * 18)
-				Y(popo) = di * Math.Sin(Z_index * 18)
+				' Math.Cos and Math.Sin take radians, so item n sits at an angle of n*18 degrees
+				' converted to radians.
+				YC(popo) = YC(popo) * Math.Cos(Z_index * 18 * Math.PI / 180)
+				Y(popo) = di * Math.Sin(Z_index * 18 * Math.PI / 180)
 
 				If YC(popo) <> 0 Then
 					If Math.Abs(YC(popo)) > minx Then minx = Math.Abs(YC(popo))
