@@ -140,7 +140,7 @@ Partial Public Class ChartForm
                     ' an offset of 20 allows n up to 29, which writes slot 50.
                     If CumplessID_off_Set + n >= 50 Then Exit For
                     labs(CumplessID_off_Set + n + 1) = TAB.Rows(n).Item(0)
-                    TOP = TOP & " " & labs(CumplessID_off_Set + n)
+                    TOP = TOP & " " & labs(CumplessID_off_Set + n + 1)
                 Next
             End If
         Catch ex As SqlException
@@ -191,7 +191,7 @@ Partial Public Class ChartForm
 
 
         TitledChart.PeGrid.Configure.ManualScaleControlY = ManualScaleControl.Max
-        TitledChart.PeGrid.Configure.ManualScaleControlY = ManualScaleControl.Min
+        TitledChart.PeGrid.Configure.ManualScaleControlY = ManualScaleControl.MinMax
         TitledChart.PeGrid.Configure.ManualMinY = 0.0
         ' The axis maximum matches the remainder logic: the total count, or just under 1 for
         ' fractions.
