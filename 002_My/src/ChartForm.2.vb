@@ -111,7 +111,7 @@ Partial Public NotInheritable Class ChartForm
         TitledChart.PeColor.QuickStyle = CType(4, QuickStyle)
         TitledChart.PeGrid.LineControl = CType(1, GridLineControl)
 
-        CustomMenuChart.PeUserInterface.Cursor.PromptTracking = False
+        TitledChart.PeUserInterface.Cursor.PromptTracking = False
         TitledChart.PeGrid.InFront = False
 
         TitledChart.PeFunction.ReinitializeResetImage()
@@ -142,7 +142,7 @@ Partial Public NotInheritable Class ChartForm
         TitledChart.PePlot.Option.GradientBars = 8
 
         TitledChart.PePlot.DataShadows = CType(2, DataShadows)
-        TitledChart.PeGrid.Configure.ManualScaleControlY = CType(2, ManualScaleControl)
+        TitledChart.PeGrid.Configure.ManualScaleControlY = CType(0, ManualScaleControl)
         TitledChart.PeGrid.Configure.ManualMaxY = 0.99
 
         TitledChart.PeFont.MainTitle.Font = EnvironmentProbe.GetString(-354030512)
