@@ -93,7 +93,11 @@ Partial Public NotInheritable Class ChartForm
 					If Not IsDBNull(DT7.Rows(K1 - 1)(K2)) Then
 						' This is the cell's share of its row total; for example, 3 out of a total
 						' of 8 gives 0.375. Null cells are skipped and leave the point unset.
-						Ris = DT7.Rows(K1 - 1)(K2) / Ris2(K1)
+						If Ris2(K1) <> 0 Then
+							Ris = DT7.Rows(K1 - 1)(K2) / Ris2(K1)
+						Else
+							Ris = 0
+						End If
 						TitledChart.PeData.Y(K2 - 1, K1 - 1) = Ris
 					End If
 				Next
@@ -137,7 +141,7 @@ Partial Public NotInheritable Class ChartForm
 			TitledChart.PeColor.QuickStyle = QuickStyle.LightNoBorder
 			TitledChart.PeGrid.LineControl = GridLineControl.None
 
-			CustomMenuChart.PeUserInterface.Cursor.PromptTracking = False
+			TitledChart.PeUserInterface.Cursor.PromptTracking = False
 			TitledChart.PeGrid.InFront = False
 
 			TitledChart.PeFunction.ReinitializeResetImage()
@@ -232,6 +236,7 @@ Partial Public NotInheritable Class ChartForm
 
 			Catch ex As Exception
 				MessageBox.Show(ex.Message)
+				Return
 			End Try
 
 			' Removing the overlap from each measure keeps items from being counted twice. For
