@@ -232,6 +232,7 @@ Partial Public NotInheritable Class ChartForm
         SecondButton.Visible = False
         ExportButton.Visible = False
         TitledChart.Visible = True
+        TitledChart.PeFunction.ReinitializeResetImage()
         TitledChart.Refresh()
     End Sub
 
