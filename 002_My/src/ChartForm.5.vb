@@ -269,6 +269,7 @@ Partial Public NotInheritable Class ChartForm
             MessageBox.Show(ex.ToString)
         End Try
 
+        cont = cont + 1
         TitledChart.PeAnnotation.Graph.X(cont) = 0
         TitledChart.PeAnnotation.Graph.Y(cont) = median
         TitledChart.PeAnnotation.Graph.Type(cont) = 110
