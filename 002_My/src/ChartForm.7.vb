@@ -52,11 +52,11 @@ Partial Public NotInheritable Class ChartForm
 
         For si = 1 To ni
             partialSum = partialSum + values(si)
-            values(si) = values(si) / totalCount
+            If totalCount <> 0 Then values(si) = values(si) / totalCount
         Next si
 
 
-        values(ni + 1) = (totalCount - partialSum) / totalCount
+        If totalCount <> 0 Then values(ni + 1) = (totalCount - partialSum) / totalCount
 
         TitledChart.Visible = False
 
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class ChartForm
 
         TitledChart.PeColor.QuickStyle = CType(4, QuickStyle)
         TitledChart.PeGrid.LineControl = CType(3, GridLineControl)
-        CustomMenuChart.PeUserInterface.Cursor.PromptTracking = False
+        TitledChart.PeUserInterface.Cursor.PromptTracking = False
         TitledChart.PeGrid.InFront = False
         TitledChart.PeFunction.ReinitializeResetImage()
         Dim rt As System.Drawing.Rectangle
