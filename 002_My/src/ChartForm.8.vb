@@ -68,7 +68,7 @@ Partial Public NotInheritable Class ChartForm
 
         PepcoChart.Visible = False
         TitledChart.Visible = False
-        TitledChart.PeData.Subsets = 0
+        TitledChart.PeData.Subsets = 1
         TitledChart.PeData.Points = maxb
         a1 = 0
 
