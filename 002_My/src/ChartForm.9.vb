@@ -103,10 +103,10 @@ Partial Public NotInheritable Class ChartForm
                 ' The unrotated radius is kept in inv because yka is overwritten on the next line
                 ' and xka still needs it.
                 inv = yka(n)
-                ' Math.Cos and Math.Sin take radians, so step i uses the angle i*18 radians; for
-                ' example, i = 1 gives cos ≈ 0.66 and sin ≈ -0.75.
-                yka(n) = yka(n) * Math.Cos(i * 18)
-                xka(n) = inv * Math.Sin(i * 18)
+                ' Math.Cos and Math.Sin take radians, so step i uses the angle i*18 degrees converted
+                ' to radians; for example, i = 5 gives cos ≈ 0 and sin = 1.
+                yka(n) = yka(n) * Math.Cos(i * 18 * Math.PI / 180)
+                xka(n) = inv * Math.Sin(i * 18 * Math.PI / 180)
                 ' The maxima are taken before zeros become 0.03 and before the aspect scaling, so
                 ' neither affects ymax or xmax.
                 If yka(n) <> 0 Then
