@@ -234,6 +234,12 @@ Partial Public NotInheritable Class ChartForm
                 Exit Sub
             End If
 
+            AppUtilities.CommandText = "" & UCase(AppUtilities.Labels(4)) & ""
+            table = AppUtilities.FillDataTable(AppUtilities.CommandText)
+            If table.Rows.Count = 0 Then
+                Exit Sub
+            End If
+
             AppUtilities.DeleteFileIfExists(dialog.FileName)
 
             ' The writer appends, so the delete above is what keeps an older export from staying
@@ -242,9 +248,7 @@ Partial Public NotInheritable Class ChartForm
             Using writer As New StreamWriter(dialog.FileName, True)
                 writer.WriteLine("")
                 writer.WriteLine("" & fileName & "")
-                AppUtilities.CommandText = "" & UCase(AppUtilities.Labels(4)) & ""
-                table = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                ' The query must return at least one row, because row 0 is read before the loop.
+                ' The query above returned at least one row, so row 0 can be read before the loop.
                 ' With 3 rows, lastRow is 2 and i runs 0 to 2.
                 lastRow = table.Rows.Count - 1
                 writer.WriteLine("")
