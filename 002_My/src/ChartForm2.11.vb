@@ -63,6 +63,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         Dim dialog As New ChoiceDialog4
         dialog.ShowDialog()
+        dialog.Dispose()
         ' The dialog reports its outcome through LastErrorCode: 3 cancels, 1 opens the chart form,
         ' 2 builds the result table. Any other value does nothing.
         If AppUtilities.LastErrorCode = 3 Then Exit Sub
