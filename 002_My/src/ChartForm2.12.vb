@@ -56,25 +56,27 @@ Partial Friend NotInheritable Class ChartForm2
             ' value after any loop carries no meaning. _xValues and _yValues are indexed from 1,
             ' so they need at least rowCount + 1 elements, and index 0 is never written.
             For _rowIndex = 1 To Me._rowCount2
-                ' A row whose third column is empty is skipped and its array slot is not written
-                ' in this pass. Only column 2 is checked; an empty column 3 in an otherwise filled
-                ' row reaches the Single assignment below.
+                ' A row whose third column is empty is skipped and takes no array slot, so the
+                ' loaded points stay contiguous. Only column 2 is checked; an empty column 3 in an
+                ' otherwise filled row reaches the Single assignment below.
                 If Not (Tab_Graph.Rows(_rowIndex - 1).Item(2).ToString = String.Empty) Then
-                    _xValues(_rowIndex) = Tab_Graph.Rows(_rowIndex - 1).Item(2)
-                    _yValues(_rowIndex) = Tab_Graph.Rows(_rowIndex - 1).Item(3)
+                    La += 1
+                    _xValues(La) = Tab_Graph.Rows(_rowIndex - 1).Item(2)
+                    _yValues(La) = Tab_Graph.Rows(_rowIndex - 1).Item(3)
 
                     If (hasHeader = 1) Then 'header
                         ' Val reads only the leading number, and text with no number gives 0. Str
                         ' then adds a leading space, so "12abc" becomes " 12".
-                        Me.GetGraphSheet().PeString.PointLabels(_rowIndex - 1) = Str(Val(Tab_Graph.Rows(_rowIndex - 1).Item(0)))
+                        Me.GetGraphSheet().PeString.PointLabels(La - 1) = Str(Val(Tab_Graph.Rows(_rowIndex - 1).Item(0)))
                     End If
 
                     ' An exact 0 becomes 0.001 before the min/max scan. A point at the origin
                     ' therefore counts as 0.001 in the axis limits.
-                    If (_xValues(_rowIndex) = 0) Then _xValues(_rowIndex) = 0.001
-                    If (_yValues(_rowIndex) = 0) Then _yValues(_rowIndex) = 0.001
+                    If (_xValues(La) = 0) Then _xValues(La) = 0.001
+                    If (_yValues(La) = 0) Then _yValues(La) = 0.001
                 End If
             Next _rowIndex
+            Me._rowCount2 = La
 
         Else
             '****************************************************************************************************************
@@ -309,8 +311,8 @@ Partial Friend NotInheritable Class ChartForm2
         ' riempimento tabella di dati
         '*****************************
         For _rowIndex = 0 To La - 1
-            ' Shifts the 1-based arrays onto 0-based chart positions. Rows skipped above still
-            ' take a position here.
+            ' Shifts the 1-based arrays onto 0-based chart positions. Rows skipped above take no
+            ' position here.
             Me.GetGraphSheet().PeData.X(0, _rowIndex) = _xValues(_rowIndex + 1)
             Me.GetGraphSheet().PeData.Y(0, _rowIndex) = _yValues(_rowIndex + 1)
         Next _rowIndex
