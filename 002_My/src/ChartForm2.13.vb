@@ -84,8 +84,8 @@ Partial Friend NotInheritable Class ChartForm2
             '
             _rowCount2 = table1.Rows.Count
             For _rowIndex = 1 To _rowCount2
-                If Len(Str(table1.Rows(_rowIndex - 1).Item(2))) <> 0 Then  'esto es por si  es nulo
-                    Dim id As Short = CType(Val(table1.Rows(_rowIndex - 1).Item(2)), Int16)
+                If Not IsDBNull(table1.Rows(_rowIndex - 1).Item(2)) Then  'esto es por si  es nulo
+                    Dim id As Integer = CType(Val(table1.Rows(_rowIndex - 1).Item(2)), Int32)
                     If var16 = 1 Then
                         AppUtilities.CommandText = EnvironmentProbe.dgh(-354389843) + CStr(id) + EnvironmentProbe.dgh(-354390005)
                         AppUtilities.FileSizeBytes = 0
@@ -291,9 +291,11 @@ Partial Friend NotInheritable Class ChartForm2
             _baseOffsets(_rowIndex) = 0
         Next
         _baseIndices(1) = 1
-        Dim cks As String
-        cks = table2.Rows(0).Item(2)
-        cks = table2.Rows(0).Item(2)
+        Dim cks As String = String.Empty
+        If rowTotal > 0 Then
+            cks = table2.Rows(0).Item(2)
+            cks = table2.Rows(0).Item(2)
+        End If
         Dim pp As Short
         pp = 1
         For _rowIndex = 1 To rowTotal
