@@ -640,6 +640,7 @@ Partial Friend NotInheritable Class ChartForm2
                     outFile.WriteLine(EnvironmentProbe.DecodeString(-354119672))
 
                     FileClose(3)
+                    outFile.Close()
 
                     AppServices.Forms.ProgressForm.Close()
 
