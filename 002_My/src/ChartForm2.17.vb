@@ -268,7 +268,7 @@ Partial Class ChartForm2
                     ' Maps frequency linearly onto font sizes from 0.9 at the smallest frequency
                     ' to 3.0 at the largest. With a minimum of 2, a maximum of 10 and a frequency
                     ' of 6, the size is 0.5 * 2.1 + 0.9 = 1.95.
-                    fontScale = ((subsetTable.Rows(column)(4) - minFrequency) / (maxFrequency - minFrequency)) * 2.1 + 0.9
+                    fontScale = If(maxFrequency > minFrequency, CDbl((subsetTable.Rows(column)(4) - minFrequency) / (maxFrequency - minFrequency)), 0.0) * 2.1 + 0.9
                     GetGraphSheet().PeAnnotation.Graph.Type(annotationIndex) = 37
                     GetGraphSheet().PeAnnotation.Graph.Text(annotationIndex) = UCase(subsetTable.Rows(column)(1))
                     GetGraphSheet().PeAnnotation.Graph.InFront(annotationIndex) = AnnotationInFront.Top
