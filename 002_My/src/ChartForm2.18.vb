@@ -271,8 +271,8 @@ Partial Friend NotInheritable Class ChartForm2
         nextColumn = Val(Trim(txtOutVr_Al.Text)) + 2
         If resultTable.Rows.Count > AppUtilities.FileIndex Then AppUtilities.IsTemplateLoaded = True
 
-        ' If a row fails, its message is shown and processing goes on. _rowIndex then holds the
-        ' failing row, not Rows.Count + 1, and the arrays are only partly filled.
+        ' If a row fails, its message is shown and the analysis stops before the chart opens.
+        ' The arrays are then only partly filled.
         Try
 
             For _rowIndex = 1 To resultTable.Rows.Count
@@ -299,6 +299,7 @@ Partial Friend NotInheritable Class ChartForm2
         Catch ex As Exception
 
             MessageBox.Show(ex.Message)
+            Exit Sub
         Finally
 
         End Try
