@@ -449,6 +449,7 @@ Partial Class ChartForm2
             ' Mid from position 4 drops the first three characters of the message. For example,
             ' "abcdefg" becomes "defg".
             GroupCombo.Items.Add(Mid(AppUtilities.Messages(720), 4, Len(AppUtilities.Messages(720))))
+            r = GroupCombo.Items(0)
             GroupCombo.Text = CStr(r)
         Else
             GroupCombo.Items.Clear()
