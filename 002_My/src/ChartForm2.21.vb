@@ -173,9 +173,8 @@ Partial Friend NotInheritable Class ChartForm2
             AppUtilities.FileSizeBytes = 0
             AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
 
-            ' This is 25 percent of the count, truncated. For example, 1000 gives 250. Counts
-            ' above 131071 push the result past Short and raise OverflowException.
-            Dim PerCento As Short = Int(AppUtilities.FileSizeBytes * 25 / 100)
+            ' This is 25 percent of the count, truncated. For example, 1000 gives 250.
+            Dim PerCento As Integer = Int(AppUtilities.FileSizeBytes * 25 / 100)
             wc = EnvironmentProbe.GetString(-354413116)
             AppUtilities.RunConditionalUpdate(wc)
 
@@ -426,7 +425,7 @@ Partial Friend NotInheritable Class ChartForm2
                     ' capital, the text is rebuilt with the inserted string and that character
                     ' upper-cased. Accented capitals also count as not A to Z.
                     Dim point As Integer = InStr(1, wc, EnvironmentProbe.GetString(-354028877), CompareMethod.Binary)
-                    If point > 0 And Len(wc) > point Then
+                    If point > 0 And Len(LTrim(Mid(wc, point + 1))) > 0 Then
                         Dim ItemPlus = AscW(Mid(LTrim(Mid(wc, point + 1)), 1, 1))
                         If ItemPlus < Asc("A") Or
                         ItemPlus > Asc("Z") Then
