@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' Str puts a leading space before positive numbers, so record 5 appears as " 5".
                 GetChartControl().PeAnnotation.Table.Text(0, 0) = EnvironmentProbe.GetString(-354415957) & Str(i) & EnvironmentProbe.GetString(-354025432) & Str(_rowCount2) & EnvironmentProbe.GetString(-354052025) & _categories(i)
                 GetChartControl().PeAnnotation.Table.Text(1, 0) = _xLabels(i)
-                GetChartControl().PeAnnotation.Table.Text(1, 1) = _yLabels(i)
+                GetChartControl().PeAnnotation.Table.Text(2, 0) = _yLabels(i)
                 ' The per-category table is drawn only for up to 20 categories; column 0 is left
                 ' blank as a label column, so it needs FileIndex + 1 columns.
                 If AppUtilities.FileIndex <= 20 Then
@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class ChartForm2
                     GetChartControl().PeAnnotation.Table.Columns = AppUtilities.FileIndex + 1
                     GetChartControl().PeAnnotation.Table.Show = True
                     GetChartControl().PeAnnotation.Table.BackColor = Color.FromArgb(255, 255, 255, 255)
-                    GetChartControl().PeAnnotation.Table.ForeColor = Color.FromArgb(255, 255, 255, 255)
+                    GetChartControl().PeAnnotation.Table.ForeColor = Color.FromArgb(255, 0, 0, 0)
                     GetChartControl().PeAnnotation.Table.Color(0, 0) = Color.FromArgb(255, 0, 0, 0)
                     GetChartControl().PeAnnotation.Table.Color(1, 0) = Color.FromArgb(255, 0, 127, 255)
                     GetChartControl().PeAnnotation.Table.Color(0, 1) = Color.FromArgb(255, 255, 255, 255)
