@@ -334,7 +334,7 @@ Partial Friend NotInheritable Class ChartForm2
                                     ' Math.Round rounds halves to even, so 12.5 first gives 12;
                                     ' this step raises it to 13, while 12.7 rounds to 13 and stays
                                     ' 13.
-                                    If Val(resultTable.Rows(rowIndex).Item(1)) - score >= 0.5 Then score += 1
+                                    If score < 999 And Val(resultTable.Rows(rowIndex).Item(1)) - score >= 0.5 Then score += 1
 
                                     lineText &= Trim(Str(score))
                                     writer.WriteLine(lineText)
@@ -434,6 +434,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' Shown on both success and failure.
                 MessageBox.Show(AppUtilities.Messages(1709))
             End Try
+            AppUtilities.BulkCopyValue(lessico_unita, EnvironmentProbe.GetString(-354416787))
         End If
 
         fileName = EnvironmentProbe.GetString(-353996046)
