@@ -91,6 +91,7 @@ Partial Friend NotInheritable Class ChartForm2
         Dim riga2 As String : riga2 = "Doc. = " & DocPar2 & " / Par. " & docPar
         Dim nr As Short = 5 : Dim FOut As StreamWriter
         Dim c0 As Boolean = False
+        Dim c1 As Boolean = False
         Dim NomeFile_output As String
         Dim Riga As String = UCase(AppUtilities.Messages(499)) & " = " & address
 
@@ -106,7 +107,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         dt2 = AppUtilities.FillDataTable(AppUtilities.CommandText)
         nr = 5
-        If dt2.Rows.Count < nr Then nr = dt2.Rows.Count Else c0 = True
+        If dt2.Rows.Count < nr Then nr = dt2.Rows.Count Else c1 = True
         For _rowIndex = 0 To nr - 1
             v2 &= EnvironmentProbe.dgh(-354032587) + dt2.Rows(_rowIndex).Item(2)
         Next _rowIndex
@@ -132,7 +133,7 @@ Partial Friend NotInheritable Class ChartForm2
                 If c0 = True Then .WriteLine(EnvironmentProbe.dgh(-354159562))
                 .WriteLine(EnvironmentProbe.dgh(-354159489)) : .WriteLine(riga2)
                 .WriteLine(EnvironmentProbe.dgh(-354159592)) : .WriteLine(v2)
-                If c0 = True Then .WriteLine(EnvironmentProbe.dgh(-354159562))
+                If c1 = True Then .WriteLine(EnvironmentProbe.dgh(-354159562))
                 .WriteLine("</p>") : .WriteLine("</p>") : .WriteLine(EnvironmentProbe.dgh(-354110256))
                 .WriteLine("</p>") : .WriteLine("</p>")
                 .WriteLine(EnvironmentProbe.dgh(-354119672))
