@@ -104,9 +104,9 @@ Partial Friend NotInheritable Class ChartForm2
             End If
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-            ' The second argument True means append. Saving over an existing file adds this report
-            ' after its old content instead of replacing it.
-            FileN = New System.IO.StreamWriter(oSaveFileDialog1.FileName, True)
+            ' The second argument False means overwrite. Saving over an existing file replaces its
+            ' old content with this report.
+            FileN = New System.IO.StreamWriter(oSaveFileDialog1.FileName, False)
 
             ' Finally disposes the writer even if a write throws. With no Catch, the exception
             ' still propagates, and the saved file is then not opened.
