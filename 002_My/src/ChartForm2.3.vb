@@ -77,8 +77,9 @@ Partial Friend NotInheritable Class ChartForm2
         ' If you activate the search button you remain at the textbook level -- text
         AppUtilities.IsTrialMode = False
 
-        Dim form As New ExportForm
-        form.ShowDialog()
+        Using form As New ExportForm
+            form.ShowDialog()
+        End Using
 
         AppUtilities.IsTrialMode = True
 
@@ -291,9 +292,13 @@ Partial Friend NotInheritable Class ChartForm2
                 ' is sqrt(9+16) = 5.
                 m(_rowIndex, j) = Math.Sqrt(m(_rowIndex, j))
                 If m(_rowIndex, j) > max Then max = m(_rowIndex, j)
-                ' max is the largest distance seen so far in loop order, not over all pairs, so
-                ' the pair that raises max scores 0. Distances 2 then 1 give 0 and then 0.5. If
-                ' every distance so far is 0, 0/0 yields NaN, which fails the 0.09 test below.
+            Next j
+        Next
+
+        ' max is the largest distance over all pairs, found before any pair is scaled. If
+        ' every distance is 0, 0/0 yields NaN, which fails the 0.09 test below.
+        For _rowIndex = 1 To imax - 1
+            For j = _rowIndex + 1 To imax
                 m(_rowIndex, j) = 1 - (m(_rowIndex, j) / max)
             Next j
         Next
@@ -323,7 +328,7 @@ Partial Friend NotInheritable Class ChartForm2
 
 
         For _rowIndex = 1 To imax
-            For j = 2 To imax - 1
+            For j = 2 To imax
                 ' Cells on or below the diagonal keep the 0 from ReDim, so the threshold skips
                 ' them and each pair is written at most once.
                 If m(_rowIndex, j) >= 0.09 Then
