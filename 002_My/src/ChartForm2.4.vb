@@ -685,6 +685,7 @@ Partial Class ChartForm2
                         ' Mid from position 4 drops the first three characters of message 720
                         ' before using it as a list entry.
                         GetFilterCombo1().Items.Add(Mid(AppUtilities.Messages(720), 4, Len(AppUtilities.Messages(720))))
+                        corpusText = GetFilterCombo1().Items(0)
                         GetFilterCombo1().Text = CStr(corpusText)
                     Else
                         GetFilterCombo1().Items.Clear()
@@ -743,9 +744,8 @@ Partial Class ChartForm2
                     Case 5
                         NewStep = 10
                 End Select
-                ' The doubled step is written back. A value already at 6 or more matches no case
-                ' next time and becomes 0.
-                AppUtilities.TimestampBuffer(16) = NewStep
+                ' The undoubled step is written back, so a later pass sees the same 1 to 5 again.
+                AppUtilities.TimestampBuffer(16) = NewStep \ 2
 
                 instinst = ("!     *** LOADING PHASE")
                 AppUtilities.RunConditionalUpdate(instinst)
@@ -1016,6 +1016,9 @@ Partial Class ChartForm2
                 Next
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                My.Forms.TDManager.Close()
+                Exit Sub
             End Try
             ' End sentinel for the last document: with 5 rows it is 6, so rows 3 to 5 belong to
             ' document 2. It is written after the loop, so any startPos recorded for document id
