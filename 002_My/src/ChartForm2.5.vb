@@ -632,6 +632,7 @@ Partial Friend NotInheritable Class ChartForm2
                             ' so "abcdef" becomes "def". A length past the end returns the
                             ' remainder.
                             GetComboBox6().Items.Add(Mid(AppUtilities.Messages(720), 4, Len(AppUtilities.Messages(720))))
+                            selectedItem = GetComboBox6().Items(0)
                             GetComboBox6().Text = CStr(selectedItem)
                         Else
                             GetComboBox6().Items.Clear()
@@ -666,10 +667,9 @@ Partial Friend NotInheritable Class ChartForm2
                     End If
                     sqlText = EnvironmentProbe.GetString(-354040336)
                     AppUtilities.RunConditionalUpdate(sqlText)
-                    ' In this mode the level is doubled, so 1 to 5 become 2 to 10, and the result
-                    ' is stored back into TimestampBuffer(16). A later pass through either mapping
-                    ' sees the doubled value: 2 and 4 match cases again, while 6, 8 and 10 match
-                    ' none and leave measureLevel at 0.
+                    ' In this mode the level is doubled, so 1 to 5 become 2 to 10. The undoubled
+                    ' level is stored back into TimestampBuffer(16), so a later pass through either
+                    ' mapping sees the same 1 to 5 again.
                     Select Case AppUtilities.TimestampBuffer(16)
                         Case 1
                             measureLevel = 2
@@ -682,7 +682,7 @@ Partial Friend NotInheritable Class ChartForm2
                         Case 5
                             measureLevel = 10
                     End Select
-                    AppUtilities.TimestampBuffer(16) = measureLevel
+                    AppUtilities.TimestampBuffer(16) = measureLevel \ 2
                     sqlText = EnvironmentProbe.GetString(-354351020)
                     AppUtilities.RunConditionalUpdate(sqlText)
                     AppUtilities.CommandText = EnvironmentProbe.GetString(-354351013)
@@ -749,7 +749,7 @@ Partial Friend NotInheritable Class ChartForm2
                     saveDialog.Title = EnvironmentProbe.GetString(-354084517)
                     saveDialog.InitialDirectory = AppUtilities.DataFolderPath
                     If Not AppUtilities.IsDirty Then
-                        If saveDialog.ShowDialog() = DialogResult.OK Or saveDialog.FileName <> String.Empty Then
+                        If saveDialog.ShowDialog() = DialogResult.OK AndAlso saveDialog.FileName <> String.Empty Then
                             Try
                                 ' The old file is deleted first, so the writer opened in append
                                 ' mode still produces a file holding only this export.
@@ -773,7 +773,7 @@ Partial Friend NotInheritable Class ChartForm2
                     Else
                         AppUtilities.CommandText = EnvironmentProbe.GetString(-354350008)
                         exportTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                        If saveDialog.ShowDialog() = DialogResult.OK Or saveDialog.FileName <> String.Empty Then
+                        If saveDialog.ShowDialog() = DialogResult.OK AndAlso saveDialog.FileName <> String.Empty Then
                             Try
                                 AppUtilities.DeleteFileIfExists((saveDialog.FileName))
                                 Using writer As New System.IO.StreamWriter(saveDialog.FileName, True)
@@ -795,7 +795,7 @@ Partial Friend NotInheritable Class ChartForm2
                     secondSaveDialog.Filter = EnvironmentProbe.GetString(-354084530)
                     secondSaveDialog.Title = EnvironmentProbe.GetString(-354084517)
                     secondSaveDialog.InitialDirectory = AppUtilities.DataFolderPath
-                    If secondSaveDialog.ShowDialog() = DialogResult.OK Or secondSaveDialog.FileName <> String.Empty Then
+                    If secondSaveDialog.ShowDialog() = DialogResult.OK AndAlso secondSaveDialog.FileName <> String.Empty Then
                         If Not AppUtilities.IsDirty Then
                             AppUtilities.CommandText = EnvironmentProbe.GetString(-354349094)
                         Else
@@ -991,6 +991,8 @@ Partial Friend NotInheritable Class ChartForm2
                 ' A FileIndex of 0 or 1 after the run is treated as failure. The form closes, and
                 ' the rest of the work sits in the Else branch, so none of it runs.
                 If AppUtilities.FileIndex <= 1 Then
+                    System.Windows.Forms.Cursor.Current = Cursors.Default
+                    My.Forms.WaitForm.Close()
                     MsgBox(EnvironmentProbe.GetString(-354355621), MsgBoxStyle.Exclamation)
                     Me.Close()
                 Else
