@@ -90,6 +90,14 @@ Partial Friend NotInheritable Class ChartForm2
                 End If
             Next
 
+            ' A group still open after the loop is closed by the final row, which supplies its key.
+            If Len(sequenceText) > 5 Then
+                newRow = groupTable.NewRow()
+                newRow(EnvironmentProbe.GetString(-354353728)) = sourceTable.Rows(sourceTable.Rows.Count - 1)(0)
+                newRow(EnvironmentProbe.GetString(-354353708)) = sequenceText
+                groupTable.Rows.Add(newRow)
+            End If
+
             AppUtilities.BulkCopyValue(groupTable, EnvironmentProbe.GetString(-354354227))
         End If
 
