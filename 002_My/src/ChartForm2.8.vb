@@ -102,13 +102,13 @@ Partial Friend NotInheritable Class ChartForm2
                 AppUtilities.CommandText = "INSERT INTO gTest IN '' [Text;] SELECT gTestTable.*, '" & scoreColumn & "' FROM gTestTable"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 If useBaseCodes Then
-                    AppUtilities.CommandText = "UPDATE gTest SET gTest.ZCodes = gTestTable.SCodes"
+                    AppUtilities.CommandText = "UPDATE gTest INNER JOIN gTestTable ON gTest.IdNum = gTestTable.IdNum SET gTest.ZCodes = gTestTable.SCodes"
                 Else
-                    AppUtilities.CommandText = "UPDATE gTest SET gTest.ZCodes = gTestTable.SCodes & ' +' & Str([Score])"
+                    AppUtilities.CommandText = "UPDATE gTest INNER JOIN gTestTable ON gTest.IdNum = gTestTable.IdNum SET gTest.ZCodes = gTestTable.SCodes & ' +' & Str([Score])"
                 End If
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             Else
-                AppUtilities.CommandText = "UPDATE gTestTable SET gTestTable.dClass = Contexts.dClass"
+                AppUtilities.CommandText = "UPDATE gTestTable INNER JOIN Contexts ON gTestTable.IdNum = Contexts.IdNum SET gTestTable.dClass = Contexts.dClass"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 AppUtilities.CommandText = "UPDATE gTestTable SET gTestTable.zClass = ' '"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -118,9 +118,9 @@ Partial Friend NotInheritable Class ChartForm2
                               "gTestTable.IdNum = Contexts.IdNum"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 If useBaseCodes Then
-                    AppUtilities.CommandText = "UPDATE gTest SET gTest.ZCodes = gTestTable.SCodes"
+                    AppUtilities.CommandText = "UPDATE gTest INNER JOIN gTestTable ON gTest.IdNum = gTestTable.IdNum SET gTest.ZCodes = gTestTable.SCodes"
                 Else
-                    AppUtilities.CommandText = "UPDATE gTest SET gTest.ZCodes = gTestTable.SCodes & ' +' & Str([Score])"
+                    AppUtilities.CommandText = "UPDATE gTest INNER JOIN gTestTable ON gTest.IdNum = gTestTable.IdNum SET gTest.ZCodes = gTestTable.SCodes & ' +' & Str([Score])"
                 End If
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             End If
@@ -284,6 +284,9 @@ Partial Friend NotInheritable Class ChartForm2
             w.WriteLine(" Items            Measures        Scores")
             w.WriteLine("")
             w.WriteLine("----------------------------------------")
+            For Each reportRow As DataRow In measuresTable.Rows
+                w.WriteLine((" " & CStr(reportRow("Items"))).PadRight(18) & CStr(reportRow("Measures")).PadRight(16) & CStr(reportRow("Scores")))
+            Next
             w.WriteLine("")
             w.WriteLine("")
             w.WriteLine("")
