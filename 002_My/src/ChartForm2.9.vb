@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         Dim prefix As String
         If AppUtilities.Labels(1) <> "TEXT" Then
-            prefix = Microsoft.VisualBasic.Left(CStr(listTable.Rows(lastRowIndex).Item(0)), 3)
+            If lastRowIndex >= 0 Then prefix = Microsoft.VisualBasic.Left(CStr(listTable.Rows(lastRowIndex).Item(0)), 3)
         Else
             If scalarResult = 1 Then
                 tableName = "TOTAL $$$"
@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class ChartForm2
                 Dim codeTable As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
                 For labelIndex As Integer = 0 To codeTable.Rows.Count - 1
-                    GetGraphControl().PeString.SubsetLabels(labelIndex) = CStr(codeTable.Rows(labelIndex).Item(1))
+                    GetGraphControl().PeString.SubsetLabels(labelIndex) = CStr(codeTable.Rows(labelIndex).Item(0))
                 Next
 
             Else
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class ChartForm2
             End If
             sw.WriteLine("</P>")
             sw.WriteLine("</P>")
-            sw.WriteLine("<TABLE")
+            sw.WriteLine("<TABLE>")
             AppUtilities.CommandText = "SELECT " & Str(nameLength) & " PIECE " & tableName & "[]"
             Dim exportTable As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
             rowCount = exportTable.Rows.Count
@@ -223,6 +223,7 @@ Partial Friend NotInheritable Class ChartForm2
             hasCodes = 0
             If AppUtilities.TableExists(_filePaths(1)) Then hasCodes = 1
             sw.WriteLine("<THEAD>")
+            sw.WriteLine("<TR>")
             If hasCodes = 1 Then
                 If Not AppUtilities.IsDirty Then
                     AppUtilities.CommandText = "SELECT DISTINCT [KODE] FROM [VAROBDEFNIZION]"
@@ -240,6 +241,7 @@ Partial Friend NotInheritable Class ChartForm2
                 Next
             End If
 
+            sw.WriteLine("</TR>")
             sw.WriteLine("</THEAD>")
 
             Dim rowSums() As Integer
@@ -247,6 +249,7 @@ Partial Friend NotInheritable Class ChartForm2
             Dim grandTotal As Integer = 0
             Dim rowLabel As String
             For _rowIndex = 1 To rowCount
+                sw.WriteLine("<TR>")
                 rowLabel = Mid(CStr(exportTable.Rows(_rowIndex - 1).Item(0)), 2)
                 sw.WriteLine("<TD>" & rowLabel & "</TD>")
                 For columnIndex = 1 To columnCount - 1
@@ -258,10 +261,11 @@ Partial Friend NotInheritable Class ChartForm2
                     End If
                 Next
                 sw.WriteLine("<TD>" & Str(rowSums(_rowIndex)) & "</TD>")
+                sw.WriteLine("</TR>")
 
                 grandTotal = grandTotal + rowSums(_rowIndex)
             Next
-            sw.WriteLine("</TR>")
+            sw.WriteLine("<TR>")
 
             For columnIndex = 1 To columnCount - 1
                 AppUtilities.CommandText = "SELECT COUNT(" & Trim(Str(columnIndex)) & ") FROM [Table'] WHERE [Name] =''''" & Str(nameLength) & " OR [Name] DOES NOT " & Str(nameLength) & "NotThisWord" & tableName & "[]"
@@ -271,13 +275,15 @@ Partial Friend NotInheritable Class ChartForm2
             Next
             sw.WriteLine("<TD>" & Str(grandTotal) & "</TD>")
             sw.WriteLine("</TR>")
+            sw.WriteLine("</TABLE>")
             sw.WriteLine("</P>")
 
-            sw.WriteLine("<TABLE")
+            sw.WriteLine("<TABLE>")
 
             hasCodes = 0
             If AppUtilities.TableExists(_filePaths(1)) Then hasCodes = 1
             sw.WriteLine("<THEAD>")
+            sw.WriteLine("<TR>")
             If hasCodes = 1 Then
                 If AppUtilities.IsDirty Then
                     AppUtilities.CommandText = "SELECT DISTINCT [CODICE] FROM [CODICE]"
@@ -295,35 +301,40 @@ Partial Friend NotInheritable Class ChartForm2
                 Next
             End If
 
+            sw.WriteLine("</TR>")
             sw.WriteLine("</THEAD>")
 
             For _rowIndex = 1 To rowCount
+                sw.WriteLine("<TR>")
                 rowLabel = Mid(CStr(exportTable.Rows(_rowIndex - 1).Item(0)), 2)
                 sw.WriteLine("<TD>" & rowLabel & "</TD>")
                 For columnIndex = 1 To columnCount - 1
                     If rowSums(_rowIndex) = 0 Then rowSums(_rowIndex) = 1
                     If Not IsDBNull(exportTable.Rows(_rowIndex - 1).Item(columnIndex)) Then
-                        sw.WriteLine("<TD>" & Str(CDbl(Format(exportTable.Rows(_rowIndex - 1).Item(columnIndex) / rowSums(_rowIndex) * 100, "%.2f"))) & "</TD>")
+                        sw.WriteLine("<TD>" & Str(CDbl(Format(exportTable.Rows(_rowIndex - 1).Item(columnIndex) / rowSums(_rowIndex) * 100, "0.00"))) & "</TD>")
                     Else
-                        sw.WriteLine("<TD>" & Str(CDbl(Format(0 / rowSums(_rowIndex) * 100, "%.2f"))) & "</TD>")
+                        sw.WriteLine("<TD>" & Str(CDbl(Format(0 / rowSums(_rowIndex) * 100, "0.00"))) & "</TD>")
                     End If
                 Next
                 sw.WriteLine("<TD>" & Str(100) & "</TD>")
+                sw.WriteLine("</TR>")
             Next
 
-            sw.WriteLine("</TR>")
+            sw.WriteLine("<TR>")
             For columnIndex = 1 To columnCount - 1
                 AppUtilities.CommandText = "SELECT COUNT(" & Trim(Str(columnIndex)) & ") FROM [Table'] WHERE [Name] =''''" & Str(nameLength) & " OR [Name] DOES NOT " & Str(nameLength) & "NotThisWord" & tableName & "[]"
                 Dim countTable2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 Dim lastIndex2 As Short = CShort(countTable2.Rows.Count - 1)
-                sw.WriteLine("<TD>" & Str(CDbl(Format(countTable2.Rows(lastIndex2).Item(0) / grandTotal * 100, "%.2f"))) & "</TD>")
+                If grandTotal = 0 Then grandTotal = 1
+                sw.WriteLine("<TD>" & Str(CDbl(Format(countTable2.Rows(lastIndex2).Item(0) / grandTotal * 100, "0.00"))) & "</TD>")
             Next
             sw.WriteLine("<TD>" & Str(100) & "</TD>")
             sw.WriteLine("</TR>")
+            sw.WriteLine("</TABLE>")
             sw.WriteLine("</P>")
 
-            System.Diagnostics.Process.Start(saveDialog.FileName)
         End Using
+        System.Diagnostics.Process.Start(saveDialog.FileName)
         AppUtilities.StartIndex = 3
     End Sub
 End Class
