@@ -80,10 +80,10 @@ Partial Friend NotInheritable Class ChartForm3
             ' _lineSpacing keeps the unrotated radius, because the next line overwrites xValues
             ' before yValues is computed from it.
             For _columnIndex = 1 To _displayCount : _lineSpacing = xValues(_pointIndex)
-                ' Math.Cos and Math.Sin take radians, so point k sits at an angle of 18*k radians,
-                ' not 18*k degrees.
-                xValues(_pointIndex) = xValues(_pointIndex) * Math.Cos(_columnIndex * 18)
-                yValues(_pointIndex) = _lineSpacing * Math.Sin(_columnIndex * 18)
+                ' Math.Cos and Math.Sin take radians, so the angle of 18*k degrees for point k
+                ' is converted to radians first.
+                xValues(_pointIndex) = xValues(_pointIndex) * Math.Cos(_columnIndex * 18 * Math.PI / 180)
+                yValues(_pointIndex) = _lineSpacing * Math.Sin(_columnIndex * 18 * Math.PI / 180)
                 ' The maxima are taken before the 0.03 substitution and before the aspect scaling
                 ' below. After normalising, y reaches ±1 while x reaches only
                 ' ±chartHeight/chartWidth, e.g. ±0.6 for a 1000 by 600 chart.
