@@ -63,8 +63,10 @@ Partial Friend NotInheritable Class ChartForm3
                 AppUtilities.CommandText = "SELECT * FROM VIEW_GRAPHS_1 ORDER BY ITEMS "
             End If
         Catch ex As Exception
-            ' After an error the method goes on with whatever CommandText was last set.
+            ' After an error the method stops here and leaves both charts hidden.
             MessageBox.Show(ex.Message)
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return
         End Try
 
         AppUtilities.FileSizeBytes = 0
@@ -260,7 +262,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' differs from message 322.
         If SortBox.Text <> SortBox.Items(5).ToString And FormatBox.Text <> UCase(AppUtilities.Messages(322)) Then
             SecondaryChart.PeGrid.Configure.ManualScaleControlY = Gigasoft.ProEssentials.Enums.ManualScaleControl.Max
-            SecondaryChart.PeGrid.Configure.ManualScaleControlY = Gigasoft.ProEssentials.Enums.ManualScaleControl.Min
+            SecondaryChart.PeGrid.Configure.ManualScaleControlY = Gigasoft.ProEssentials.Enums.ManualScaleControl.MinMax
             SecondaryChart.PeGrid.Configure.ManualMinY = 0
             SecondaryChart.PeGrid.Configure.ManualMaxY = 0.999
         End If
