@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         AppUtilities.Labels(10) = LCase(dt.Rows(0).Item(0))
         ' Store to the first array the original words corresponding to normalized lemmas 
-        For _rowIndex = 0 To dt.Rows.Count - 1
+        For _rowIndex = 0 To Math.Min(dt.Rows.Count, 50) - 1
             _pointLabels(_rowIndex + 1) = LCase(dt.Rows(_rowIndex).Item(0))
 
             firstValues(_rowIndex + 1) = dt.Rows(_rowIndex).Item(1) - dt.Rows(_rowIndex).Item(3)
@@ -200,10 +200,9 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.Labels(8) = EnvironmentProbe.GetString(-354080545)
             AppUtilities.Labels(5) = NextButton2.Text
             AppUtilities.Labels(6) = PreviousButton.Text
-            AppServices.AppHost.SimilarityForm.Height = 250
-            AppServices.AppHost.SimilarityForm.GetResultList.Height = 200
-
             Dim dialog As New SimilarityForm
+            dialog.Height = 250
+            dialog.GetResultList.Height = 200
 
             dialog.ShowDialog() : dialog.Close() : dialog.Dispose()
             If AppUtilities.Labels(8) = EnvironmentProbe.GetString(-354080532) Then
