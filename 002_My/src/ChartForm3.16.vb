@@ -432,6 +432,7 @@ Partial Friend Class ChartForm3
             '
         Catch sqlError As SqlClient.SqlException
             MessageBox.Show(sqlError.Message)
+            Exit Sub
         End Try
         '
         'select the first entry
