@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class ChartForm3
             End Select
         Else
             Dim dgv As DataGridView = ResultsGrid
-            Dim currentValue As String = dgv.CurrentRow.Cells(1).Value
+            Dim currentValue As String = If(dgv.CurrentRow Is Nothing, Nothing, dgv.CurrentRow.Cells(1).Value)
             If dgv.RowCount < 10 Then MsgBox(EnvironmentProbe.dgh(-354084450)) : Exit Sub
             RowMenu.Hide()
             Dim file_save_dialog As New SaveFileDialog() : Dim table_name As String
@@ -59,10 +59,9 @@ Partial Friend NotInheritable Class ChartForm3
                             Next
                             output_file_sw.Close()
                         End Using
+                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     Catch ex As Exception
                         System.Windows.Forms.MessageBox.Show(ex.Message)
-                    Finally
-                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     End Try
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 Case EnvironmentProbe.dgh(-354084389)
@@ -104,10 +103,9 @@ Partial Friend NotInheritable Class ChartForm3
                             Next
                             output_file_sw.Close()
                         End Using
+                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     Catch ex As Exception
                         System.Windows.Forms.MessageBox.Show(ex.Message)
-                    Finally
-                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     End Try
                 Case AppUtilities.Messages(1728)
                     file_save_dialog.FileName = EnvironmentProbe.dgh(-354083958)
@@ -138,10 +136,9 @@ Partial Friend NotInheritable Class ChartForm3
                             Next
                             output_file_sw.Close()
                         End Using
+                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     Catch ex As Exception
                         System.Windows.Forms.MessageBox.Show(ex.Message)
-                    Finally
-                        System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     End Try
                 Case AppUtilities.Messages(1729)
                     If AppUtilities.LevelIndex <> 4 Then
@@ -208,10 +205,9 @@ Partial Friend NotInheritable Class ChartForm3
                                     Next
                                 End If
                             End Using
+                            System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                         Catch ex As Exception
                             System.Windows.Forms.MessageBox.Show(ex.Message)
-                        Finally
-                            System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                         End Try
                     Else
                         file_save_dialog.FileName = EnvironmentProbe.dgh(-354083448)
@@ -242,10 +238,9 @@ Partial Friend NotInheritable Class ChartForm3
                                 Next
                                 output_file_sw.Close()
                             End Using
+                            System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                         Catch ex As Exception
                             System.Windows.Forms.MessageBox.Show(ex.Message)
-                        Finally
-                            System.Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                         End Try
                     End If
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
