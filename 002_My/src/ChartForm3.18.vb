@@ -46,7 +46,7 @@ Partial Class ChartForm3
             dialog.ApplyButton.Text = AppUtilities.Messages(1489) : dialog.ExtraButton.Text = AppUtilities.Messages(1255)
             dialog.DismissButton.Visible = True : dialog.ApplyButton.Visible = True : dialog.ExtraButton.Visible = True
             dialog.HelpIcon.Visible = False : dialog.MarkerBox.Visible = False
-            dialog.ShowDialog(Me)
+            dialog.ShowDialog(Me) : dialog.Dispose()
             AppUtilities.TimeSourceName = EnvironmentProbe.DecodeString(-354082895)
             ' The dialog's choice comes back through LastErrorCode: 3 closes the main window, 1
             ' opens export, anything else reloads the summary grid.
@@ -56,7 +56,7 @@ Partial Class ChartForm3
                 ' Trial mode is off only while the modal export window is open, and is set back to
                 ' True afterwards whatever it was before.
                 AppUtilities.IsTrialMode = False
-                Dim exportForm As New ExportForm : exportForm.ShowDialog()
+                Dim exportForm As New ExportForm : exportForm.ShowDialog() : exportForm.Dispose()
                 AppUtilities.IsTrialMode = True
                 ' Resets state after export so the old choice code is not read again.
                 AppUtilities.EndIndex = 9 : AppUtilities.Labels(12) = String.Empty : AppUtilities.LastErrorCode = 1111
@@ -66,7 +66,7 @@ Partial Class ChartForm3
 
         Else
             AppUtilities.IsTrialMode = False
-            Dim exportForm2 As New ExportForm : exportForm2.ShowDialog()
+            Dim exportForm2 As New ExportForm : exportForm2.ShowDialog() : exportForm2.Dispose()
             AppUtilities.IsTrialMode = True
             AppUtilities.EndIndex = 9 : AppUtilities.Labels(12) = String.Empty : AppUtilities.LastErrorCode = 1111
         End If
