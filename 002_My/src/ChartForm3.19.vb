@@ -193,10 +193,10 @@ Partial Friend NotInheritable Class ChartForm3
                 For _columnIndex = 1 To trova1
                     '
                     cv2 = CA(_columnIndex)
-                    CA(_columnIndex) = CA(_columnIndex) * Math.Cos(_columnIndex * 9)
+                    CA(_columnIndex) = CA(_columnIndex) * Math.Cos(_columnIndex * 9 * Math.PI / 180)
                     If CA(_columnIndex) > 0 Then CA(_columnIndex) = CA(_columnIndex) * -1
                     '
-                    SA(_columnIndex) = cv2 * Math.Sin(_columnIndex * 9)
+                    SA(_columnIndex) = cv2 * Math.Sin(_columnIndex * 9 * Math.PI / 180)
                     If SA(_columnIndex) > 0 Then SA(_columnIndex) = SA(_columnIndex) * -1
                     '
                     If Math.Abs(CA(_columnIndex)) > _maxAbsX Then _maxAbsX = Math.Abs(CA(_columnIndex))
@@ -253,10 +253,10 @@ Partial Friend NotInheritable Class ChartForm3
                 For _columnIndex = 1 To trova1
                     '
                     cv2 = CA(_columnIndex)
-                    CA(_columnIndex) = CA(_columnIndex) * Math.Cos(_columnIndex * 9)
+                    CA(_columnIndex) = CA(_columnIndex) * Math.Cos(_columnIndex * 9 * Math.PI / 180)
                     If CA(_columnIndex) < 0 Then CA(_columnIndex) = CA(_columnIndex) * -1
                     '
-                    SA(_columnIndex) = cv2 * Math.Sin(_columnIndex * 9)
+                    SA(_columnIndex) = cv2 * Math.Sin(_columnIndex * 9 * Math.PI / 180)
                     If SA(_columnIndex) < 0 Then SA(_columnIndex) = SA(_columnIndex) * -1
                     '
                     If Math.Abs(CA(_columnIndex)) > _maxAbsX Then _maxAbsX = Math.Abs(CA(_columnIndex))
