@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class ChartForm3
         For _rowIndex = 0 To i1
             s = s + "CO_0" + Trim(Str(_rowIndex)) + ","
         Next
-        s = Strings.Left(s, Len(s) - 2)
+        s = Strings.Left(s, Len(s) - 1)
         AppUtilities.CommandText = "SELECT " + s + ",OCCUR_3 FROM CO_OCCUR_3 ORDER BY OCCUR_3 DESC"
         Dim mytable1 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
         AppUtilities.CommandText = "SELECT SUM(OCCUR_3) FROM CO_OCCUR_3"
@@ -281,12 +281,12 @@ Partial Friend NotInheritable Class ChartForm3
         End If
         DataGrid.Columns(mytable.Columns.Count - 1).HeaderText = "Words list"
         DataGrid.Columns(mytable.Columns.Count - 2).Width = 250
-        DataGrid.Columns(mytable.Columns.Count).Width = 250
+        DataGrid.Columns(mytable.Columns.Count - 1).Width = 250
         Dim iCMinusOne As Int16
 
         Dim sTemp, sTtemp As String
         For _rowIndex = 0 To DataGrid.Columns.Count - 1
-            sTemp = Strings.Left(DataGrid.Columns(_rowIndex).HeaderText, 8)
+            sTemp = Strings.Left(DataGrid.Columns(_rowIndex).HeaderText, 4)
             sTtemp = Strings.Right(DataGrid.Columns(_rowIndex).HeaderText, 2)
             If Strings.Left(sTtemp, 1) = "0" Then
                 sTtemp = Strings.Right(sTtemp, Len(sTtemp) - 1)
@@ -294,7 +294,8 @@ Partial Friend NotInheritable Class ChartForm3
             Dim iTemp As Integer = Val(sTtemp)
             iTemp = iTemp + 1
 
-            If sTemp = "CO_0" Then DataGrid.Columns(_rowIndex).HeaderText = "CO_" + Trim(Str(iTemp))
+            ' Column 0 keeps the header set above.
+            If sTemp = "CO_0" And _rowIndex > 0 Then DataGrid.Columns(_rowIndex).HeaderText = "CO_" + Trim(Str(iTemp))
 
             If DataGrid.Columns(_rowIndex).HeaderText = "Words list" Then
                 ' If no header reads "Words list", iCMinusOne stays 0 and the word search below
@@ -307,7 +308,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         ' This runs after the loop so that it overrides the right alignment the loop gave every
         ' column.
-        DataGrid.Columns(mytable.Columns.Count).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+        DataGrid.Columns(mytable.Columns.Count - 1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGrid.Rows(0).Cells(mytable.Columns.Count - 2).Style.BackColor = Color.LightGreen
         ' Rows are sorted by OCCUR_3 descending, so a row is highlighted wherever the value
         ' differs from the row above, marking where a new group starts. For values 5, 5, 3, rows 0
