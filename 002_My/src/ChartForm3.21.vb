@@ -189,15 +189,16 @@ Partial Friend NotInheritable Class ChartForm3
             bar = e.CellBounds
             ' The division is floating-point and rounded back; width 200, value 30, max 120 gives
             ' 50.
-            bar.Width = bar.Width * cellValue / maxValue
+            bar.Width = If(maxValue = 0, 0, bar.Width * cellValue / maxValue)
             If bar.Width > 0 Then
                 ' At 90 degrees the gradient runs from WhiteSmoke at the top to Blue at the
                 ' bottom.
-                Dim brush = New Drawing2D.LinearGradientBrush(bar, Color.WhiteSmoke, Color.Blue, 90.0F)
+                Using brush = New Drawing2D.LinearGradientBrush(bar, Color.WhiteSmoke, Color.Blue, 90.0F)
 
-                ' Default painting is suppressed, so the background is filled before the bar.
-                e.Graphics.FillRectangle(Brushes.WhiteSmoke, e.CellBounds)
-                e.Graphics.FillRectangle(brush, bar)
+                    ' Default painting is suppressed, so the background is filled before the bar.
+                    e.Graphics.FillRectangle(Brushes.WhiteSmoke, e.CellBounds)
+                    e.Graphics.FillRectangle(brush, bar)
+                End Using
             End If
         End If
     End Sub
