@@ -85,6 +85,8 @@ Partial Friend NotInheritable Class ChartForm3
                     AppUtilities.CommandText = "DT $DE=IDOCC $WHERE=IDS $Z=OCC SUBTOT=IDS $IDS=IDOCC "
                     TabBase_Y = AppUtilities.FillDataTable(AppUtilities.CommandText)
                     Ndati = TabBase_Y.Rows.Count
+                    ReDim MAXY_X(Math.Max(Ndati, 50))
+                    ReDim MINY_Y(Math.Max(Ndati, 50))
                     If Ndati > 0 Then
                         code = 1
                         For _rowIndex = 0 To Ndati - 1
@@ -112,13 +114,14 @@ Partial Friend NotInheritable Class ChartForm3
                         ' Keeps the unrotated radius, because MAXY_X is overwritten before the Sin
                         ' step needs it.
                         xGGG = MAXY_X(_pointIndex)
-                        ' Math.Cos and Math.Sin take radians, so point k sits at angle 9k radians.
-                        ' The sign flips below fold every point into x <= 0, y >= 0.
-                        MAXY_X(_pointIndex) = MAXY_X(_pointIndex) * Math.Cos(_columnIndex * 9)
+                        ' Math.Cos and Math.Sin take radians, so the angle of 9k degrees for point k
+                        ' is converted to radians first. The sign flips below fold every point into
+                        ' x <= 0, y >= 0.
+                        MAXY_X(_pointIndex) = MAXY_X(_pointIndex) * Math.Cos(_columnIndex * 9 * Math.PI / 180)
                         If MAXY_X(_pointIndex) > 0 Then
                             MAXY_X(_pointIndex) = -1 * MAXY_X(_pointIndex)
                         End If
-                        MINY_Y(_pointIndex) = xGGG * Math.Sin(_columnIndex * 9)
+                        MINY_Y(_pointIndex) = xGGG * Math.Sin(_columnIndex * 9 * Math.PI / 180)
                         If MINY_Y(_pointIndex) < 0 Then
                             MINY_Y(_pointIndex) = MINY_Y(_pointIndex) * -1
                         End If
@@ -161,6 +164,8 @@ Partial Friend NotInheritable Class ChartForm3
                     AppUtilities.CommandText = "DT $DE=IDOCC $WHERE=IDS $Z=OCC SUBTOT=IDS $IDS=IDOCC "
                     _column = AppUtilities.FillDataTable(AppUtilities.CommandText)
                     TotCodes = _column.Rows.Count
+                    ReDim MAXY_X(Math.Max(TotCodes, 50))
+                    ReDim MINY_Y(Math.Max(TotCodes, 50))
                     If TotCodes > 0 Then
                         ' code is still 0 here, so this always starts filling at index 1, as case
                         ' 1 does.
@@ -183,13 +188,13 @@ Partial Friend NotInheritable Class ChartForm3
                     _pointIndex = 1
                     For _columnIndex = 1 To TotCodes
                         xGGG = MAXY_X(_pointIndex)
-                        MAXY_X(_pointIndex) = MAXY_X(_pointIndex) * Math.Cos(_columnIndex * 9)
+                        MAXY_X(_pointIndex) = MAXY_X(_pointIndex) * Math.Cos(_columnIndex * 9 * Math.PI / 180)
                         ' Mirror of case 1: x >= 0 and y <= 0, the lower right quadrant, matching
                         ' the axis ranges set below.
                         If MAXY_X(_pointIndex) < 0 Then
                             MAXY_X(_pointIndex) = MAXY_X(_pointIndex) * -1
                         End If
-                        MINY_Y(_pointIndex) = xGGG * Math.Sin(_columnIndex * 9)
+                        MINY_Y(_pointIndex) = xGGG * Math.Sin(_columnIndex * 9 * Math.PI / 180)
                         If MINY_Y(_pointIndex) > 0 Then
                             MINY_Y(_pointIndex) = MINY_Y(_pointIndex) * -1
                         End If
