@@ -27,6 +27,7 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.CommandText = "Rs_ChiFirst"
             table = AppUtilities.FillDataTable(AppUtilities.CommandText)
             rowCount = table.Rows.Count : AppUtilities.TabIndex = rowCount
+            If rowCount > 500 Then rowCount = 500
             maxValue = -999999
             For _rowIndex = 0 To rowCount - 1
                 If table.Rows(_rowIndex).Item(4) > maxValue Then maxValue = table.Rows(_rowIndex).Item(4)
@@ -46,6 +47,7 @@ Partial Friend NotInheritable Class ChartForm3
             Next
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Return
         End Try
 
         Dim seriesFlag As Short, minWeight As Single, maxWeight As Single
@@ -87,6 +89,8 @@ Partial Friend NotInheritable Class ChartForm3
             Dim fontSize As Single
             If AppUtilities.LevelIndex = 3 Then
                 fontSize = CSng(1)
+            ElseIf maxWeight = minWeight Then
+                fontSize = CSng(9)
             Else
                 ' Font sizes range from 9 to 11.1 points. With weights from 10 to 50, a weight of
                 ' 30 gives 20 / 40 * 2.1 + 9 = 10.05.
