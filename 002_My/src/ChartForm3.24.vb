@@ -496,7 +496,11 @@ Partial Friend NotInheritable Class ChartForm3
                 Else
                     PrimaryChart.PeAnnotation.Graph.X(_rowIndex - 1) = xValues(_rowIndex)
                     PrimaryChart.PeAnnotation.Graph.Y(_rowIndex - 1) = yValues(_rowIndex)
-                    fontSize = (sizes(_rowIndex) - minSize) / (maxSize - minSize) * 2.1 + 0.9
+                    If maxSize > minSize Then
+                        fontSize = (sizes(_rowIndex) - minSize) / (maxSize - minSize) * 2.1 + 0.9
+                    Else
+                        fontSize = 0.9
+                    End If
                     PrimaryChart.PeAnnotation.Graph.Type(_rowIndex - 1) = 37
                     PrimaryChart.PeAnnotation.Graph.Text(_rowIndex - 1) = labels(_rowIndex).ToUpper
                     PrimaryChart.PeAnnotation.Graph.InFront(_rowIndex - 1) = CType(2, AnnotationInFront)
