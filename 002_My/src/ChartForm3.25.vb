@@ -368,6 +368,7 @@ Partial Friend NotInheritable Class ChartForm3
                                 dialog_circular_inclusion.MarkerBox.Visible = False
 
                                 dialog_circular_inclusion.ShowDialog(Me)
+                                dialog_circular_inclusion.Dispose()
 
                                 AppUtilities.TimeSourceName = EnvironmentProbe.DecodeString(-354100138)
 
