@@ -56,6 +56,13 @@ Partial Friend NotInheritable Class ChartForm3
             wrdTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
             wrdRows = wrdTable.Rows.Count
             AppUtilities.TabIndex = wrdRows
+            If wrdRows > 500 Then
+                ReDim n1(0 To wrdRows)
+                ReDim n2(0 To wrdRows)
+                ReDim nlabels(0 To wrdRows)
+                ReDim corr(0 To wrdRows)
+                If UBound(_pointLabels) < wrdRows Then ReDim Preserve _pointLabels(0 To wrdRows)
+            End If
 
             Dim sumX As Single = 0
             Dim sumY As Single = 0
@@ -80,7 +87,7 @@ Partial Friend NotInheritable Class ChartForm3
             kk = 0
 
             ' Arrays are filled from index 1, so table row r-1 lands at slot r and slot 0 is
-            ' unused. Slots run only to 500.
+            ' unused. Slots run to at least 500, and further when there are more rows.
             For _rowIndex = 1 To wrdRows
                 nlabels(_rowIndex) = CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetText(-354037125), New Object() {wrdTable.Rows(_rowIndex - 1)(0)}, Nothing, Nothing, Nothing))
                 _pointLabels(_rowIndex) = nlabels(_rowIndex)
@@ -398,8 +405,10 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.CommandText = EnvironmentProbe.GetText(-354106840)
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
-        ' Only ZoomBox is cleared before refilling; the other two boxes keep any earlier items.
+        ' All three boxes are cleared before refilling.
         ZoomBox.Items.Clear()
+        ColumnBox.Items.Clear()
+        PageSizeBox.Items.Clear()
         ' Str puts a leading space before positive numbers, so the items read " 1", " 2" and so on
         ' up to ZoomLevel.
         For _rowIndex = 1 To AppUtilities.ZoomLevel
