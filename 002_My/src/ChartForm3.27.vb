@@ -97,8 +97,8 @@ Partial Friend NotInheritable Class ChartForm3
         maxX = -999999 : maxY = -999999 : pointIndex = 1
         For _columnIndex = 1 To pointTotal
             pointValue = xValues(pointIndex)    'Drawing in Polar Coordinates
-            xValues(pointIndex) = xValues(pointIndex) * Math.Cos(_columnIndex * 18)
-            yValues(pointIndex) = pointValue * Math.Sin(_columnIndex * 18)
+            xValues(pointIndex) = xValues(pointIndex) * Math.Cos(_columnIndex * 18 * Math.PI / 180)
+            yValues(pointIndex) = pointValue * Math.Sin(_columnIndex * 18 * Math.PI / 180)
 
             If Not xValues(pointIndex) = 0 Then
                 If Math.Abs(xValues(pointIndex)) > maxX Then maxX = Math.Abs(xValues(pointIndex))
