@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class ChartForm3
             sw = New StreamWriter(fd.FileName, True)
             Try
                 sw.WriteLine("")
-                sw.WriteLine("File: " & ftx & " ")
+                sw.WriteLine("File: " & Path.GetFileName(fd.FileName) & " ")
                 sw.WriteLine(String.Empty)
                 sw.WriteLine(String.Empty)
                 sw.WriteLine("Date: " & Today & "  Time: " & TimeOfDay)
@@ -188,16 +188,14 @@ Partial Friend NotInheritable Class ChartForm3
                 sw.WriteLine("")
                 Windows.Forms.Cursor.Current = Cursors.Default
             Finally
-                ' Disposing flushes and closes the file before the outer Finally opens it.
+                ' Disposing flushes and closes the file before it is opened below.
                 CType(sw, IDisposable).Dispose()
             End Try
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        Finally
-            ' The outer Finally also runs after an error, so the message is shown and the file is
-            ' opened either way.
+            ' The message is shown and the file is opened only when the report was written.
             MessageBox.Show(AppUtilities.Messages(1709))
             Process.Start(fd.FileName)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         HelpBrowser().Navigate(fd.FileName)
