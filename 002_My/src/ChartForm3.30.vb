@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If e.RowIndex < 0 Then
                     Exit Sub
                 End If
-                Dim sampleText As String = DataGrid.Rows(2).Cells(1).Value
+                Dim sampleText As String = DataGrid.Rows(e.RowIndex).Cells(1).Value
                 If IsDBNull(DataGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                     Exit Sub
                 End If
