@@ -257,13 +257,13 @@ Partial Class ChartForm3
                 End If
                 previousKey = NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {table.Rows(_rowIndex)(0)}, Nothing, Nothing, Nothing)
                 ' For the last row there is no next row, so nextKey is its own key and previousKey
-                ' becomes the key of the row before.
+                ' becomes the key of the row before, when there is one.
                 current = _rowIndex
                 If current < lastIndex Then
                     nextKey = NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {table.Rows(_rowIndex + 1)(0)}, Nothing, Nothing, Nothing)
                 ElseIf current = lastIndex Then
                     nextKey = NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {table.Rows(_rowIndex)(0)}, Nothing, Nothing, Nothing)
-                    previousKey = NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {table.Rows(_rowIndex - 1)(0)}, Nothing, Nothing, Nothing)
+                    If _rowIndex > 0 Then previousKey = NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.GetString(-354037125), New Object() {table.Rows(_rowIndex - 1)(0)}, Nothing, Nothing, Nothing)
                 End If
                 ' A row followed by one with the same key gets the continuing line form. The last
                 ' row of a group, and always the final row, gets the closing form. For A, A, B:
