@@ -165,6 +165,7 @@ Partial Friend NotInheritable Class ChartForm3
             '---
             AppUtilities.RunConditionalUpdate(logs(8, 96))
             '----
+            objWriter.Close()
             Process.Start(SaveFileDialog1.FileName)                   'apre il file
             Cursor.Current = Cursors.Default
         End Using
@@ -176,7 +177,7 @@ Partial Friend NotInheritable Class ChartForm3
         Dim isnumber As Boolean
 
         AppUtilities.RunConditionalUpdate(logs(8, 96))
-        AppUtilities.CommandText = "SELECT * FROM ex_classifica WHERE CLUSTER = "
+        AppUtilities.CommandText = "SELECT * FROM ex_classifica"
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
         Dim key As String = String.Empty
         AppUtilities.LoadColumnValues(AppUtilities.FooterText, key)
@@ -293,9 +294,9 @@ Partial Friend NotInheritable Class ChartForm3
         SecondaryChart.Visible = False
         PrimaryChart.Visible = False
         AppUtilities.RunConditionalUpdate(logs(8, 96))
-        AppUtilities.CommandText = "SELECT * FROM ex_classifica WHERE CLUSTER = "
+        AppUtilities.CommandText = "SELECT * FROM ex_classifica"
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
-        AppUtilities.CommandText = "SELECT COUNT(*) FROM ex_classifica WHERE CLUSTER = "
+        AppUtilities.CommandText = "SELECT COUNT(*) FROM ex_classifica"
         ' The count is reset to 0 first, so if the scalar query fails the message is shown and no
         ' grid is built.
         AppUtilities.FileSizeBytes = 0
