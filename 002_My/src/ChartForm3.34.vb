@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class ChartForm3
                             ' Only the column at index 2 goes through the format string, and the
                             ' others are written as stored.
                             If _columnIndex <> 2 Then
-                                line = line + dTable.Rows(_rowIndex).Item(_columnIndex) & type_of_file
+                                line = line & dTable.Rows(_rowIndex).Item(_columnIndex) & type_of_file
                             Else
                                 line = line & Format(dTable.Rows(_rowIndex).Item(_columnIndex), EnvironmentProbe.DecryptString(-354028890)) & type_of_file
                             End If
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class ChartForm3
                     For _rowIndex = 0 To dTable.Rows.Count - 1
                         line = Nothing
                         For _columnIndex = 0 To dTable.Columns.Count - 1
-                            line = line + dTable.Rows(_rowIndex).Item(_columnIndex) & type_of_file
+                            line = line & dTable.Rows(_rowIndex).Item(_columnIndex) & type_of_file
                         Next
                         writer.WriteLine(line)
                     Next
