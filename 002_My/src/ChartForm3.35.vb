@@ -137,16 +137,16 @@ Partial Friend NotInheritable Class ChartForm3
         ' With "pre", counts under 5 are zeroed and the rows are kept. Otherwise, rows under 20
         ' are deleted.
         If AppUtilities.Labels(1) = "pre" Then
-            AppUtilities.CommandText = "update tabCoStat set Count1 = 0 where Count1 < 5"
+            AppUtilities.CommandText = "update tabCoStat set frequenze = 0 where frequenze < 5"
         Else
-            AppUtilities.CommandText = "delete * from tabCoStat where Count1 < 20"
+            AppUtilities.CommandText = "delete * from tabCoStat where frequenze < 20"
         End If
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
         AppUtilities.CommandText = "CREATE UNIQUE INDEX Parola3 ON Temp (Parola)"
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
-        AppUtilities.CommandText = "select * from tabcoStat order by Parola"
+        AppUtilities.CommandText = "select count(*) from tabcoStat"
         AppUtilities.FileSizeBytes = 0
         AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
         ' elplet sizes the first dimension of salgio and the arrmax arrays. Only indexes 1 to
@@ -336,6 +336,7 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.RunConditionalUpdate("MTBS4")
             AppUtilities.RunConditionalUpdate("ll5_2_cor_tmp3")
 
+            frmMessaggiSplash.Close()
             Exit Sub
         End If
 
