@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class ChartForm3
                     numcodici = 0
                     ' Single quotes are doubled so that the code stays inside the SQL string
                     ' literal.
-                    AppUtilities.CommandText = "SELECT * FROM CATEGORIE, INFO_DOCU, DOCU_CODI WHERE ((([CATEGORIE].[CODICATE]) = [DOCU_CODI].[CODICE]) AND (([DOCU_CODI].[CODIDOCU]) = '" & Replace(rowDoc & "", "'", "''") & "'))"
+                    AppUtilities.CommandText = "SELECT * FROM CATEGORIE, DOCU_CODI WHERE ((([CATEGORIE].[CODICATE]) = [DOCU_CODI].[CODICE]) AND (([DOCU_CODI].[CODIDOCU]) = '" & Replace(rowDoc & "", "'", "''") & "'))"
                     dgCate = AppUtilities.FillDataTable(AppUtilities.CommandText)
                     numcodici = dgCate.Rows.Count
 
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class ChartForm3
 
                             ' The "." to ":" replacement covers cultures that format the time
                             ' separator as a dot.
-                            fileIMP.WriteLine("" & Replace(Format(dgCate.Rows(_columnIndex).Item(1), "dd/MM/yy   hh:mm:ss"), ".", ":") & "")
+                            fileIMP.WriteLine("" & Replace(Format(dgCate.Rows(_columnIndex).Item(1), "dd/MM/yy   HH:mm:ss"), ".", ":") & "")
                             fileIMP.WriteLine(" ")
 
                             fileIMP.WriteLine("")
@@ -203,6 +203,7 @@ Partial Friend NotInheritable Class ChartForm3
 
                 fileIMP.WriteLine("======================================================       END")
 
+                fileIMP.Close()
                 Process.Start(SaveFileDialog1.FileName)
             Finally
                 fileIMP.Dispose()
@@ -611,6 +612,7 @@ Partial Friend NotInheritable Class ChartForm3
         If va = 1 Then
             AppUtilities.CommandText = "SELECT COUNT (*) FROM X_CODI;"
             AppUtilities.FileSizeBytes = 0
+            AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
             GD1 = AppUtilities.FileSizeBytes ' CONTEGGIO
         End If
 
@@ -664,7 +666,7 @@ Partial Friend NotInheritable Class ChartForm3
             If AppUtilities.LastErrorCode = 1 Then
 
                 va = 0
-                ert = "SELECT * FROM X_CODI WHERE MAIN='"
+                ert = "X_CODI"
                 If AppUtilities.TableExists(ert) = True Then va = 1
 
                 If va = 1 Then
