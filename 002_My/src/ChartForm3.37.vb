@@ -384,14 +384,11 @@ Partial Friend NotInheritable Class ChartForm3
                     End If
                     FileClose(1)
                 End Using
+                ' This runs only after the whole file has been written.
+                MessageBox.Show(AppUtilities.Messages(1709))
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-
-            Finally
-                ' This runs after success and after failure alike, so an error message is followed
-                ' by this one.
-                MessageBox.Show(AppUtilities.Messages(1709))
 
             End Try
 
