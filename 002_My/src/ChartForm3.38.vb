@@ -44,12 +44,12 @@ Partial Friend NotInheritable Class ChartForm3
 
         AppUtilities.CommandText = EnvironmentProbe.GetText(-354135183)
         dt = AppUtilities.FillDataTable(AppUtilities.CommandText)
-        lastRow = dt.Rows.Count - 1
+        lastRow = dt.Rows.Count
         ' CShort overflows above 32767 rows.
         AppUtilities.TabIndex = CShort(lastRow)
 
         SecondaryChart.Visible = False
-        ' Slot n holds table row n-1, so only rows 0 through Count-2 are plotted.
+        ' Slot n holds table row n-1, so rows 0 through Count-1 are plotted.
         For _rowIndex = 1 To lastRow
             _pointLabels(_rowIndex) = CStr(dt.Rows(_rowIndex - 1).Item(1))
             xs(_rowIndex) = CDbl(dt.Rows(_rowIndex - 1).Item(2)) 'cs
@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         PrimaryChart.PeString.MainTitle = AppUtilities.Messages(701) & Replace(Format(AppUtilities.Threshold, EnvironmentProbe.GetText(-354028890)), EnvironmentProbe.GetText(-354028885), EnvironmentProbe.GetText(-354028877))
         PrimaryChart.PeFont.MainTitle.Bold = False
-        PrimaryChart.PeFont.MainTitle.Font = "Time New Roman"
+        PrimaryChart.PeFont.MainTitle.Font = "Times New Roman"
         PrimaryChart.PeFont.SizeTitleCntl = 0.8F
         PrimaryChart.PeFont.MainTitle.Bold = True
         PrimaryChart.PeUserInterface.Menu.ShowLegend = MenuControl.Hide
@@ -177,9 +177,9 @@ Partial Friend NotInheritable Class ChartForm3
 
     Private Sub ShowErrorIfAny()
 
-        On Error Resume Next
-
         If Err.Number <> 0 Then : MsgBox(EnvironmentProbe.GetText(-354135466)) : End If
+
+        On Error Resume Next
         On Error GoTo 0
 
     End Sub
