@@ -18,13 +18,13 @@ Partial Friend NotInheritable Class ChartForm3
             CODES_Matrix = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
             row_custom_list = T.NewRow
-            row_custom_list(rs_Concepts) = CODES_Matrix.Rows(_rowIndex)(0)
+            row_custom_list(rs_Concepts) = CODES_Matrix.Rows(0)(0)
 
 
             For _columnIndex = 0 To CODES_Matrix.Rows.Count - 1
-                ' Each sentence gets its number padded to five characters with zeros turned into
-                ' spaces, e.g. 42 becomes "00042" then "   42", followed by a blank line.
-                row_custom_list(rs_Sentences) += LCase(CODES_Matrix.Rows(_columnIndex)(1)) & ": " & Replace(Format(CODES_Matrix.Rows(_columnIndex)(2), "00000"), "0", " ", 1, -1) & vbCrLf & vbCrLf
+                ' Each sentence gets its number padded on the left with spaces to five
+                ' characters, e.g. 42 becomes "   42", followed by a blank line.
+                row_custom_list(rs_Sentences) += LCase(CODES_Matrix.Rows(_columnIndex)(1)) & ": " & Format(CODES_Matrix.Rows(_columnIndex)(2), "0").PadLeft(5) & vbCrLf & vbCrLf
             Next
 
             T.Rows.Add(row_custom_list)
