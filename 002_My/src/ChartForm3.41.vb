@@ -479,8 +479,12 @@ Partial Friend NotInheritable Class ChartForm3
                 AppUtilities.TotalBytes = 0
                 AppUtilities.ExecuteScalarInt(AppUtilities.CommandText, AppUtilities.TotalBytes)
                 Dim featureCount As Integer = CInt(AppUtilities.TotalBytes)
-                Dim synn(featureCount) As Double
-                Dim pli(featureCount, featureCount) As Double
+                Dim maxTextId As Integer = 0
+                For _rowIndex = 1 To arithmoslek
+                    If apr(_rowIndex) > maxTextId Then maxTextId = apr(_rowIndex)
+                Next
+                Dim synn(maxTextId) As Double
+                Dim pli(maxTextId, maxTextId) As Double
                 For _rowIndex = 1 To arithmoslek
                     For _columnIndex = 1 To featureCount
                         ' Only positive weights add to a text's sum of squares. Weights 2, -1 and
