@@ -153,6 +153,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If Not saveDialog.ShowDialog() = DialogResult.OK Or saveDialog.FileName = "" Then Exit Sub
 
                 line = Nothing
+                Dim writeFailed As Boolean = False
                 Try
                     Try
                         Dim targetFile As String = saveDialog.FileName
@@ -201,12 +202,15 @@ Partial Friend NotInheritable Class ChartForm3
                             writer.Close()
                         End Using
                     Catch ex As Exception
+                        writeFailed = True
                         MessageBox.Show(ex.Message)
                     End Try
                 Finally
-                    ' This runs after every write attempt, including one that failed and has
-                    ' already shown its error.
-                    MessageBox.Show(AppUtilities.Messages(1709))
+                    ' This runs after every write attempt; the completion message is shown only
+                    ' when the write did not fail.
+                    If Not writeFailed Then
+                        MessageBox.Show(AppUtilities.Messages(1709))
+                    End If
                 End Try
 
                 ' The buffers and the shared matrix are shrunk to one element so the large arrays
@@ -332,15 +336,15 @@ Partial Friend NotInheritable Class ChartForm3
         PrimaryChart.PePlot.PointSize = PointSize.Micro
         SecondaryChart.Visible = False
         PrimaryChart.PeFont.FontSize = FontSize.Large
-        ' The property changes above take effect only after this call, so it has to come before
-        ' the refresh.
-        PrimaryChart.PeFunction.ReinitializeResetImage()
-        PrimaryChart.Refresh()
         If AppUtilities.IsAnimated Then
             PrimaryChart.PeColor.Desk = Color.White
             PrimaryChart.PeColor.GraphBackground = Color.White
             PrimaryChart.PeConfigure.BorderTypes = TABorder.NoBorder
         End If
+        ' The property changes above take effect only after this call, so it has to come before
+        ' the refresh.
+        PrimaryChart.PeFunction.ReinitializeResetImage()
+        PrimaryChart.Refresh()
         PrimaryChart.Visible = True
         ExportButton.Enabled = True
         DragButton.Enabled = False
