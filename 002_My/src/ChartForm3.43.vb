@@ -25,6 +25,7 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.CommandText = de.dgh(-354143981)
         Dim NameTB As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
         Dim RowsN As Integer = NameTB.Rows.Count
+        If RowsN = 0 Then Exit Sub
 
         Dim myDocuments As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.CommonApplicationData)
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -44,8 +45,8 @@ Partial Friend NotInheritable Class ChartForm3
         For _rowIndex = 0 To RowsN - 1
             tx = tx & de.dgh(-354144067) & UCase(NameTB.Rows(_rowIndex)(0)) & """"c & de.dgh(-354144183) & """"c & UCase(NameTB.Rows(_rowIndex)(2)) & """"c & de.dgh(-354144158) & de.dgh(-354026867)
         Next
-        ' Rows(0) needs at least one row. An empty table throws here, outside the Try, so the
-        ' error goes to the caller.
+        ' Rows(0) needs at least one row. An empty table has already exited above, so this
+        ' line always has a row to read.
         tx = tx & de.dgh(-354144067) & UCase(es) & de.dgh(-354144149) & UCase(NameTB.Rows(0)(3)) & """"c & de.dgh(-354032519) & de.dgh(-354026867)
         '+++ DATA ROWS
         tx = tx & de.dgh(-354144242)
