@@ -372,8 +372,10 @@ Partial Friend NotInheritable Class ChartForm3
                 Percentiles(_rowIndex) = dt_Pairs.Rows(_rowIndex)(2)
             Next
 
+            Dim Scores As Single() = CType(Percentiles.Clone(), Single())
+
             For _rowIndex = 0 To dt_Pairs.Rows.Count - 1
-                Percentiles(_rowIndex) = Convert.ToSingle(Statistics.PercentileRank(Percentiles, Percentiles(_rowIndex)))
+                Percentiles(_rowIndex) = Convert.ToSingle(Statistics.PercentileRank(Scores, Scores(_rowIndex)))
             Next
 
             _annotationIndex = Net_POINT_NUMBER_as_specifiedTo_MDS_PESGO - 1
