@@ -376,8 +376,9 @@ Partial Friend NotInheritable Class ChartForm3
         Next
 
 
+        Dim rawFreqs() As Single = CType(relFreqs.Clone(), Single())
         For _rowIndex = 0 To linkTable.Rows.Count - 1
-            relFreqs(_rowIndex) = Convert.ToSingle(Statistics.PercentileRank(relFreqs, relFreqs(_rowIndex)))
+            relFreqs(_rowIndex) = Convert.ToSingle(Statistics.PercentileRank(rawFreqs, rawFreqs(_rowIndex)))
         Next
 
         ' Each link advances the index three times but fills only two slots. With wordCount 30,
@@ -500,8 +501,12 @@ Partial Friend NotInheritable Class ChartForm3
             PrimaryChart.PeAnnotation.Graph.Type(_rowIndex - 1) = 37
             ' Font sizes run linearly from 1.2 at the lowest weight to 3.0 at the highest. For
             ' example, with min 2 and max 10, a weight of 6 gives 4/8 × 1.8 + 1.2 = 2.1. If all
-            ' weights are equal, max - min is 0 and the result is NaN.
-            fontSize = (weights(_rowIndex) - minValue) / (maxValue - minValue) * 1.8 + 1.2
+            ' weights are equal, max - min is 0 and every label gets 1.2.
+            If maxValue > minValue Then
+                fontSize = (weights(_rowIndex) - minValue) / (maxValue - minValue) * 1.8 + 1.2
+            Else
+                fontSize = 1.2
+            End If
             PrimaryChart.PeAnnotation.Graph.FontSize(_rowIndex - 1) = CSng(fontSize)
             ' The "A) " prefix marks a label above the x axis and "B) " a label below it, whatever
             ' the sign of x. The two dimension words have y = 0, so they match none of these tests
