@@ -216,9 +216,10 @@ Partial Friend NotInheritable Class ChartForm3
                 PrimaryChart.PeAnnotation.Graph.X(_rowIndex - 1) = xValues(_rowIndex)
                 PrimaryChart.PeAnnotation.Graph.Y(_rowIndex - 1) = yValues(_rowIndex)
                 ' Maps frequencies onto sizes 0.9 to 3.0. With min 0.01, max 0.05 and a value of
-                ' 0.03: 0.5 * 2.1 + 0.9 = 1.95. If every frequency is equal this is 0/0 and gives
-                ' NaN.
-                Dim fontSize As Double = (frequencies(_rowIndex) - minFrequency) / (maxFrequency - minFrequency) * 2.1 + 0.9
+                ' 0.03: 0.5 * 2.1 + 0.9 = 1.95. If every frequency is equal the range is 0 and the
+                ' smallest size, 0.9, is used.
+                Dim frequencyRange As Double = maxFrequency - minFrequency
+                Dim fontSize As Double = If(frequencyRange > 0, (frequencies(_rowIndex) - minFrequency) / frequencyRange, 0) * 2.1 + 0.9
                 PrimaryChart.PeAnnotation.Graph.Type(_rowIndex - 1) = 37
                 PrimaryChart.PeAnnotation.Graph.Text(_rowIndex - 1) = words(_rowIndex).ToUpper
                 PrimaryChart.PeAnnotation.Graph.InFront(_rowIndex - 1) = CType(2, AnnotationInFront)
