@@ -44,12 +44,15 @@ Partial Friend NotInheritable Class ChartForm3
             ' wide and 12 high, starting 2 below the item top.
             Dim R As New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height, e.Bounds.Height - 4)
 
-            e.Graphics.FillRectangle(New SolidBrush(clr), R)
+            Dim B As New SolidBrush(clr)
+            e.Graphics.FillRectangle(B, R)
+            B.Dispose()
             Dim F As New Font(FF, FontSiz, FontStyle.Bold)
 
             ' The text starts 5 pixels past the marker. With a 16-pixel item that is Bounds.X +
             ' 21. It is always black, also on a selected row.
             e.Graphics.DrawString(Txt, F, Brushes.Black, New RectangleF(e.Bounds.X + R.Width + 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            F.Dispose()
             ' The focus rectangle is drawn last so it stays visible over the marker and the text.
             e.DrawFocusRectangle()
 
@@ -93,10 +96,13 @@ Partial Friend NotInheritable Class ChartForm3
             e.DrawBackground()
             Dim R As New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height, e.Bounds.Height - 4)
 
-            e.Graphics.FillRectangle(New SolidBrush(clr), R)
+            Dim B As New SolidBrush(clr)
+            e.Graphics.FillRectangle(B, R)
+            B.Dispose()
             Dim F As New Font(FF, FontSiz, FontStyle.Bold)
 
             e.Graphics.DrawString(Txt, F, Brushes.Black, New RectangleF(e.Bounds.X + R.Width + 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            F.Dispose()
             e.DrawFocusRectangle()
 
         End If
@@ -151,10 +157,13 @@ Partial Friend NotInheritable Class ChartForm3
             e.DrawBackground()
             Dim R As New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height, e.Bounds.Height - 4)
 
-            e.Graphics.FillRectangle(New SolidBrush(clr), R)
+            Dim B As New SolidBrush(clr)
+            e.Graphics.FillRectangle(B, R)
+            B.Dispose()
             Dim F As New Font(FF, FontSiz, FontStyle.Bold)
 
             e.Graphics.DrawString(Txt, F, Brushes.Black, New RectangleF(e.Bounds.X + R.Width + 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            F.Dispose()
             e.DrawFocusRectangle()
 
         End If
@@ -215,10 +224,13 @@ Partial Friend NotInheritable Class ChartForm3
             e.DrawBackground()
             Dim R As New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height, e.Bounds.Height - 4)
 
-            e.Graphics.FillRectangle(New SolidBrush(clr), R)
+            Dim B As New SolidBrush(clr)
+            e.Graphics.FillRectangle(B, R)
+            B.Dispose()
             Dim F As New Font(FF, FontSiz, FontStyle.Bold)
 
             e.Graphics.DrawString(Txt, F, Brushes.Black, New RectangleF(e.Bounds.X + R.Width + 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            F.Dispose()
             e.DrawFocusRectangle()
 
         End If
