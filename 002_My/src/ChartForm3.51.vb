@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class ChartForm3
                 LoadChart2()
 
             ElseIf selection = AppUtilities.Messages(1309) Then
-                If AppUtilities.LevelIndex = 1 Then
+                If AppUtilities.LevelIndex = 3 Then
 
                     tableName = EnvironmentProbe.GetString(-354041672)
                     AppUtilities.RunConditionalUpdate(tableName)
@@ -455,7 +455,7 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.FileSizeBytes = 0
             AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
 
-            Dim rowCount As Int16 = 0 : AppUtilities.CommandText = EnvironmentProbe.GetString(-353898127)
+            Dim rowCount As Integer = 0 : AppUtilities.CommandText = EnvironmentProbe.GetString(-353898127)
             AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, rowCount)
 
             If AppUtilities.FileSizeBytes <> rowCount Then
@@ -495,7 +495,8 @@ Partial Friend NotInheritable Class ChartForm3
                     MsgBox(EnvironmentProbe.GetString(-353897481), MsgBoxStyle.OkOnly)
 
                     AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354067612))
-                    AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354067612))
+                    AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-353898085))
+                    AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-353898058))
 
                 Else
                     AppUtilities.CommandText = EnvironmentProbe.GetString(-353897692)
@@ -505,7 +506,8 @@ Partial Friend NotInheritable Class ChartForm3
                     If rowCount > 0 Then
                         MsgBox(EnvironmentProbe.GetString(-353897481), MsgBoxStyle.OkOnly)
                         AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354067612))
-                        AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354067612))
+                        AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-353898085))
+                        AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-353898058))
 
                     Else
                         AppUtilities.CommandText = EnvironmentProbe.GetString(-353897820)
