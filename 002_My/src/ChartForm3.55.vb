@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class ChartForm3
         arr_lengt = CInt(arr_lengt + arr_lengt + AppUtilities.FileSizeBytes)
         ReDim words(arr_lengt)
         ReDim word_codes(arr_lengt)
-        For _rowIndex = 0 To TOt_arr
+        For _rowIndex = 0 To TOt_arr - 1
             If tabs_K.Rows(_rowIndex)(0) Is DBNull.Value Then
                 Exit For
             End If
@@ -354,6 +354,14 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.DeleteFileIfExists(linkage_test)
         Catch Exception As hierarchical_clustering_error
             Console.WriteLine("ERROR: " & Exception.ToString())
+            AppUtilities.ExportBuffer = String.Empty
+            ada_multidendrograms_pkg.adafinal()
+            ada_multidendrograms_pkg.adainit()
+            AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354068574))
+            AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-353901553))
+            Windows.Forms.Cursor.Current = Cursors.Default
+            MessageBox.Show(Exception.Message)
+            Exit Sub
         End Try
         ada_multidendrograms_pkg.adafinal()
         ada_multidendrograms_pkg.adainit()
