@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             Labels(20) = String.Empty : CommandText = EnvironmentProbe.GetString(-354061104)
             Dim questionTable As DataTable = FillDataTable(CommandText) : FileIndex = questionTable.Rows.Count
-            ConnectFailureCode = 335 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog()
+            ConnectFailureCode = 335 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog() : choiceDialog.Dispose()
             ' In a single-line If every colon-separated statement belongs to the Then part, so
             ' state is cleared and the handler exits only when LastErrorCode is 3.
             If LastErrorCode = 3 Then ConnectFailureCode = 0 : FileIndex = 0 : Exit Sub
@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             Labels(20) = String.Empty : CommandText = EnvironmentProbe.GetString(-354061104)
             Dim questionTable As DataTable = FillDataTable(CommandText) : FileIndex = questionTable.Rows.Count
-            ConnectFailureCode = 332 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog()
+            ConnectFailureCode = 332 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog() : choiceDialog.Dispose()
             If LastErrorCode = 3 Then ConnectFailureCode = 0 : FileIndex = 0 : Exit Sub
 
             If Labels(19) <> String.Empty Then
@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class ChartForm3
             CommandText = EnvironmentProbe.GetString(-354061164) : FileSizeBytes = 0 : TryExecuteScalarInt(CommandText, FileSizeBytes)
             Dim deleteAll As Boolean = False : Labels(20) = String.Empty : CommandText = EnvironmentProbe.GetString(-354061104)
             Dim questionTable As DataTable = FillDataTable(CommandText) : FileIndex = questionTable.Rows.Count
-            ConnectFailureCode = 333 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog()
+            ConnectFailureCode = 333 : Dim choiceDialog As New ChoiceDialog4 : choiceDialog.ShowDialog() : choiceDialog.Dispose()
             If LastErrorCode = 3 Then ConnectFailureCode = 0 : FileIndex = 0 : Exit Sub
 
             If Labels(19) <> String.Empty Then
@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If FormatBox.Text = EnvironmentProbe.GetString(-354061252) Then
                     If Not PrimaryChart.Visible Then BuildChart3()
                     Labels(30) = NextButton2.Text : Labels(31) = PreviousButton.Text
-                    Dim barChart As New BarChartForm : barChart.ShowDialog() : Labels(30) = String.Empty : Labels(31) = String.Empty
+                    Dim barChart As New BarChartForm : barChart.ShowDialog() : barChart.Dispose() : Labels(30) = String.Empty : Labels(31) = String.Empty
 
                 ElseIf FormatBox.Text = Messages(595) Then
 
