@@ -142,7 +142,6 @@ Partial Class ChartForm3
             Dim Cancel As Boolean = e.Cancel
             Dim CloseReason As System.Windows.Forms.CloseReason = e.CloseReason
             Cancel = False
-            AppUtilities.EndIndex = 0
             AppUtilities.ColumnCount = 0
 
             If AppUtilities.EndIndex Then
@@ -170,6 +169,7 @@ Partial Class ChartForm3
                     End If
                 End If
             End If
+            AppUtilities.EndIndex = 0
 
             ' This is the common list for every level other than 5. It runs before the level 4
             ' extras, the StateCodes reset and the level 3 extras, in that order.
