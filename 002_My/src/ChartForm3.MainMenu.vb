@@ -360,7 +360,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         ' The extra sort captions are offered only when InputLength is 0 and the table exists.
         If AppUtilities.InputLength = 0 And tableFound = 1 Then
-            If Me.SortBox.Items.Count < 5 Then
+            If Me.SortBox.Items.Count <= 5 Then
                 Me.SortBox.Items.Add(UCase(ButtonCaptions(3)))
                 Me.SortBox.Items.Add(UCase(ButtonCaptions(12)))
                 Me.SortBox.Items.Add(UCase(ButtonCaptions(4)))
@@ -491,11 +491,14 @@ Partial Friend NotInheritable Class ChartForm3
             Me.ResultsGrid.DataSource = v_table
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
+            AppServices.Forms.ibe().Dispose()
+            AppUtilities.IsTrialMode = True
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
         End Try
 
-        ' Needs at least one row in the grid; after an empty result or a caught SqlException there
-        ' is no row 0.
-        AppUtilities.Labels(4) = Me.ResultsGrid.Rows(0).Cells(0).Value.ToString()
+        ' Takes the first cell of row 0; after an empty result Labels(4) is set to an empty string.
+        AppUtilities.Labels(4) = If(Me.ResultsGrid.Rows.Count > 0, Convert.ToString(Me.ResultsGrid.Rows(0).Cells(0).Value), "")
         Me.LayoutPanel.Visible = True
         Me.DetailPanel.Visible = True
         Me.SearchBox.Visible = True
