@@ -167,8 +167,9 @@ Partial Friend NotInheritable Class ChartForm4
 
         ' ShowDialog blocks until the chart closes, so the shared arrays must stay filled until
         ' then.
-        Dim Graph1 As New BubbleChartForm()
-        Graph1.ShowDialog()
+        Using Graph1 As New BubbleChartForm()
+            Graph1.ShowDialog()
+        End Using
 
         Sc.Visible = True
         Sc.Refresh()
