@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class ChartForm4
 
 			_rowIndex = 0
 			While _rowIndex < m_tmp.GetLength(0)
-				Dim array_tmp(m_tmp.GetLength(0) - 1) As Double
+				Dim array_tmp(m_tmp.GetLength(1) - 1) As Double
 				Dim colNum As Integer = 0
 				While colNum < n_Cols
 					array_tmp(colNum) = m_tmp(_rowIndex, colNum)
@@ -226,11 +226,17 @@ Partial Friend NotInheritable Class ChartForm4
 		dt_MDS = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
 		_rowCount = dt_MDS.Rows.Count
+		If _rowCount > UBound(valore_orizzontale) Then
+			ReDim Preserve valore_orizzontale(_rowCount)
+			ReDim Preserve valore_verticale(_rowCount)
+			ReDim Preserve nomi_etichette(_rowCount)
+			ReDim Preserve dimensioni_etichette(_rowCount)
+		End If
 
 		'--['][num_parola][x][y]
 		_firstMarkerRow = 0
-		' Rows are stored from index 1, so index 0 of the four arrays is never filled. With bounds
-		' of 300, the stored table must hold no more than 300 rows.
+		' Rows are stored from index 1, so index 0 of the four arrays is never filled. The bounds
+		' start at 300 and grow to the row count of the stored table when it is larger.
 		For _rowIndex = 1 To _rowCount
 			' recupera le due coordinate
 			nomi_etichette(_rowIndex) = dt_MDS.Rows(_rowIndex - 1)(1)
@@ -321,6 +327,9 @@ Partial Friend NotInheritable Class ChartForm4
 		' the side they exceed.
 		max_count = -99999
 		min_count = 99999
+		If freq_table.Rows.Count > UBound(dimensioni_etichette) Then
+			ReDim Preserve dimensioni_etichette(freq_table.Rows.Count)
+		End If
 		For _rowIndex = 0 To freq_table.Rows.Count - 1
 			' Frequencies go to index _rowIndex + 1 so they line up with the 1-based label arrays.
 			' freq_table must list words in the same order as the stored coordinates.
@@ -343,7 +352,11 @@ Partial Friend NotInheritable Class ChartForm4
 			ChartControl.PeAnnotation.Graph.Text(ann_id) = nomi_etichette(_rowIndex).ToUpper
 			' This maps frequency linearly onto 0.9 to 3.0. For example, with min 2 and max 10, a
 			' count of 6 gives (4 / 8) * 2.1 + 0.9 = 1.95.
-			ann_scale = ((dimensioni_etichette(_rowIndex) - min_count) / (max_count - min_count) * 2.1) + 0.9
+			If max_count <> min_count Then
+				ann_scale = ((dimensioni_etichette(_rowIndex) - min_count) / (max_count - min_count) * 2.1) + 0.9
+			Else
+				ann_scale = 0.9
+			End If
 			ChartControl.PeAnnotation.Graph.InFront(ann_id) = CType(2, Gigasoft.ProEssentials.Enums.AnnotationInFront)
 			ChartControl.PeAnnotation.Graph.FontSize(ann_id) = ann_scale
 			ChartControl.PeAnnotation.Graph.Bold(ann_id) = True
