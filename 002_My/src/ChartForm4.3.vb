@@ -30,6 +30,10 @@ Partial Friend NotInheritable Class ChartForm4
             If ThresholdBox.Text = String.Empty Then
                 Exit Sub
             End If
+            state = 0
+            If AppUtilities.TableExists(EnvironmentProbe.GetText(-354028110)) Then
+                state = 1
+            End If
             If AppUtilities.IsReadOnly Then
                 AppUtilities.ApplicationTitle = AppUtilities.ReportTitle
                 If Not (state = 1) Then
@@ -39,10 +43,6 @@ Partial Friend NotInheritable Class ChartForm4
                 If Not (state = 1) And Not PrimaryPanel.Visible Then
                     CheckSelectionChanged()
                 End If
-            End If
-            state = 0
-            If AppUtilities.TableExists(EnvironmentProbe.GetText(-354028110)) Then
-                state = 1
             End If
             ' Slots 15 to 17 of StateCounts and slot 12 of Labels are filled before ShowDialog, so
             ' they already hold this form's values when the dialog opens.
