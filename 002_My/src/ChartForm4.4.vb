@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class ChartForm4
                 Me.Text = Messages(1027) & " - " & UCase(Messages(324)) & " [" & UCase(TITOLO_BARRA) & "]"
             Else
                 TITOLO_BARRA = DomainName
-                Me.Text = Messages(1027) & " - " & UCase(Messages(324)) & " [" & UCase(TITOLO_BARRA) & " (" & UCase(Messages(979)) & " [" & Labels(3) & "]"
+                Me.Text = Messages(1027) & " - " & UCase(Messages(324)) & " [" & UCase(TITOLO_BARRA) & " (" & UCase(Messages(979)) & " [" & Labels(3) & "])]"
             End If
         Else
             TITOLO_BARRA = DomainName
