@@ -90,6 +90,12 @@ Partial Friend NotInheritable Class ChartForm4
                 minY = yValues(i + 1)
             End If
         Next
+        If _rowIndex = 0 Then
+            maxX = 0
+            minX = 0
+            maxY = 0
+            minY = 0
+        End If
 
         AxPEGraph1.PePlot.Option.AllowDataLabels = AllowDataLabels.PointLabels
         AxPEGraph1.PePlot.Option.GraphDataLabels = True
@@ -149,6 +155,7 @@ Partial Friend NotInheritable Class ChartForm4
         AxPEGraph1.PeGrid.Configure.ManualMinX = minX - 0.25
         AxPEGraph1.PeGrid.Configure.ManualMaxY = maxY + 0.25
         AxPEGraph1.PeGrid.Configure.ManualMinY = minY - 0.25
+        AxPEGraph1.PeGrid.Configure.ManualScaleControlX = ManualScaleControl.MinMax
         AxPEGraph1.PeGrid.Configure.ManualScaleControlY = ManualScaleControl.MinMax
         AxPEGraph1.PeAnnotation.Show = True
         AxPEGraph1.PeFont.LineAnnotationTextSize = 100
