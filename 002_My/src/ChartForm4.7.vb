@@ -119,8 +119,8 @@ Partial Friend NotInheritable Class ChartForm4
             End If
         End If
 
-        ' The arrays are used from index 1, and index 0 is never filled. They hold at most 300 map
-        ' rows.
+        ' The arrays are used from index 1, and index 0 is never filled. They hold 300 map rows,
+        ' and are enlarged below when the map table returns more.
         ReDim xCoords(300)
         ReDim yCoords(300)
         ReDim labelNames(300)
@@ -139,6 +139,12 @@ Partial Friend NotInheritable Class ChartForm4
         Dim mapTable As DataTable
         mapTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
         _rowCount = mapTable.Rows.Count
+        If _rowCount > 300 Then
+            ReDim xCoords(_rowCount)
+            ReDim yCoords(_rowCount)
+            ReDim labelNames(_rowCount)
+            ReDim weights(_rowCount)
+        End If
 
 
         ' A value of 0 means no marker row has been found yet.
@@ -277,7 +283,7 @@ Partial Friend NotInheritable Class ChartForm4
                     ' Maps each weight linearly onto a font size from 0.9 to 3. For example, with
                     ' a minimum of 2 and a maximum of 10, a weight of 6 gives 0.5 * 2.1 + 0.9 =
                     ' 1.95.
-                    Dim fontScale As Double = ((weights(_rowIndex) - minWeight) / (maxWeight - minWeight)) * (3 - 0.9) + 0.9
+                    Dim fontScale As Double = If(maxWeight = minWeight, 0.9, ((weights(_rowIndex) - minWeight) / (maxWeight - minWeight)) * (3 - 0.9) + 0.9)
 
                     MapChart.PeAnnotation.Graph.InFront(annotationIndex) = AnnotationInFront.State_3D
                     MapChart.PeAnnotation.Graph.FontSize(annotationIndex) = fontScale
