@@ -388,12 +388,13 @@ Partial Friend NotInheritable Class ChartForm4
         ' Each row gives a label in column 1, x in column 2 and y in column 3; column 0 marks the
         ' first annotation row.
         _rowCount = pointTable.Rows.Count
+        If _rowCount > 300 Then ReDim xValues(_rowCount), yValues(_rowCount), labels(_rowCount), zValues(_rowCount)
 
         Dim index As Integer
         '
         _firstMarkerRow = 0 ' 7.2.2017
-        ' The arrays are filled from index 1 and sized 0 to 300. Index 0 stays unused, and more
-        ' than 300 rows throws IndexOutOfRangeException.
+        ' The arrays are filled from index 1 and sized 0 to 300, or 0 to _rowCount when more
+        ' rows arrive. Index 0 stays unused.
         For _rowIndex = 1 To _rowCount
             labels(_rowIndex) = CStr(pointTable.Rows(_rowIndex - 1).Item(1))
             xValues(_rowIndex) = pointTable.Rows(_rowIndex - 1).Item(2)
