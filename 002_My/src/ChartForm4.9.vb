@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class ChartForm4
                         AppUtilities.ImportTemplate = EnvironmentProbe.GetText(-354039756) + Str(I1 - 1) + EnvironmentProbe.GetText(-354038844) + Str(I2 - 1) + EnvironmentProbe.GetText(-354048911) + Str(I3 - 1)
                         ' The shared values above are set before the modal dialog opens;
                         ' ShowDialog blocks until it closes, and only then are they reset.
-                        AppUtilities.IsTemplateLoaded = True : AppUtilities.ProcessedCount = 1 : PW.Visible = True : PW.Refresh() : Dim bubbleForm = New BubbleChartForm : bubbleForm.ShowDialog() : PW.Visible = True : PW.Refresh()
+                        AppUtilities.IsTemplateLoaded = True : AppUtilities.ProcessedCount = 1 : PW.Visible = True : PW.Refresh() : Dim bubbleForm = New BubbleChartForm : bubbleForm.ShowDialog() : bubbleForm.Dispose() : PW.Visible = True : PW.Refresh()
                         ' Each shared array is shrunk back to a single element and the flags are
                         ' cleared, so no data from this run survives the dialog.
                         ReDim AppUtilities.ReportHeaders(0) : ReDim AppUtilities.MeanValues(0) : ReDim AppUtilities.DeviationValues(0) : ReDim AppUtilities.MinimumValues(0) : ReDim AppUtilities.MaximumValues(0) : ReDim AppUtilities.CategoryNames(0)
@@ -161,8 +161,9 @@ Partial Friend NotInheritable Class ChartForm4
                 End If
                 Dim dt As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
-                ' Index 0 is unused and rows fill from 1, so the table can hold at most 300 rows.
-                ReDim X(300), Y(300), LABEL(300), Z(300)
+                ' Index 0 is unused and rows fill from 1; the arrays keep at least 300 slots and grow
+                ' with the table.
+                ReDim X(Math.Max(300, dt.Rows.Count)), Y(Math.Max(300, dt.Rows.Count)), LABEL(Math.Max(300, dt.Rows.Count)), Z(Math.Max(300, dt.Rows.Count))
                 For _rowIndex = 1 To dt.Rows.Count
                     ' Dimension n sits in column n+1 because column 0 holds the label.
                     i1 = 1 + Val(Trim(TextBox1.Text)) : i2 = 1 + Val(Trim(TextBox2.Text))
@@ -192,7 +193,7 @@ Partial Friend NotInheritable Class ChartForm4
                 Next _rowIndex
                 ReDim color_list(50)
                 color_list(0) = Color.Fuchsia : color_list(1) = Color.Lime : color_list(2) = Color.Red
-                color_list(3) = Color.Blue : color_list(4) = Color.Bisque : color_list(4) = Color.Black
+                color_list(3) = Color.Blue : color_list(4) = Color.Bisque : color_list(5) = Color.Black
                 For _rowIndex = 6 To 50
                     color_list(_rowIndex) = Color.Gray
                 Next _rowIndex
@@ -208,11 +209,11 @@ Partial Friend NotInheritable Class ChartForm4
                     num_minus = LABEL(_rowIndex + 1) : num_minus = String.Concat(num_minus.TakeWhile(Function(C) C <> "_"c))
                     If i_calcj1 <> num_minus Then
                         ChartHelpers.PickUniqueRandomValues(_pointCount2, i3, i4, i5)
-                        PW.PeAnnotation.Graph.Type(_rowIndex) = VET(ii) : PW.PeAnnotation.Graph.Color(_rowIndex) = color_list(ii)
+                        PW.PeAnnotation.Graph.Type(_rowIndex) = VET(Math.Min(ii, 50)) : PW.PeAnnotation.Graph.Color(_rowIndex) = color_list(Math.Min(ii, 50))
                         ii = ii + 1
                     Else
                         If _rowIndex <> 0 And i_calcj1 = num_minus Then
-                            PW.PeAnnotation.Graph.Type(_rowIndex) = VET(ii - 1) : PW.PeAnnotation.Graph.Color(_rowIndex) = color_list(ii - 1)
+                            PW.PeAnnotation.Graph.Type(_rowIndex) = VET(Math.Min(ii - 1, 50)) : PW.PeAnnotation.Graph.Color(_rowIndex) = color_list(Math.Min(ii - 1, 50))
                         End If
                     End If
                     PW.PeAnnotation.Graph.InFront(_rowIndex) = CType(2, AnnotationInFront)
@@ -225,7 +226,7 @@ Partial Friend NotInheritable Class ChartForm4
                 ' xmin and ymin end up holding the largest values and xmax and ymax the smallest;
                 ' the assignments below use them in that crossed sense.
                 xmin = -9999 : xmax = 9999 : ymin = -9999 : ymax = 9999
-                For i_calcj = 0 To _pointCount2
+                For i_calcj = 0 To _pointCount2 - 1
                     If X(i_calcj + 1) > xmin Then xmin = X(i_calcj + 1)
                     If Y(i_calcj + 1) > ymin Then ymin = Y(i_calcj + 1)
                     If X(i_calcj + 1) < xmax Then xmax = X(i_calcj + 1)
