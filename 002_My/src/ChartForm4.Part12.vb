@@ -57,7 +57,7 @@ Partial Friend Class ChartForm4
                 '*****************************************************************
                 'sort RowVocaMATRIX: all row's link and value 
                 '*****************************************************************
-                Dim iMaxLinksPerRow As Integer = 19
+                Dim iMaxLinksPerRow As Integer = Math.Min(19, iRowsCount - 1)
                 Dim aPosition(iRowsCount, iMaxLinksPerRow) As Integer
                 For _rowIndex = 1 To iRowsCount
 
@@ -113,9 +113,9 @@ Partial Friend Class ChartForm4
                 '+++++++++++++++++++++++++++++++
                 Dim aGRAPHlabels(iRowsCount + 1) As String
                 For _rowIndex = 1 To iRowsCount
-                    ' Only positions 0 to 18 are written here, so each word gets 19 link rows even
-                    ' though 20 positions were ranked. For example, 50 words give 950 rows in the
-                    ' link table.
+                    ' Only positions 0 to iMaxLinksPerRow - 1 are written here, so each word gets
+                    ' one link row fewer than the positions ranked (19 of 20 when there are enough
+                    ' words). For example, 50 words give 950 rows in the link table.
                     For _columnIndex = 0 To iMaxLinksPerRow - 1
                         Dim row As DataRow
                         row = pt.NewRow
