@@ -58,7 +58,7 @@ Public Class ChartForm5
             col12 = Color.Lime
             col13 = Color.Teal
             col14 = Color.AntiqueWhite
-            col15 = Color.Aquamarine
+            col15 = Color.SaddleBrown
             col16 = Color.Olive
             col17 = Color.Silver
             col18 = Color.Gold
@@ -379,9 +379,13 @@ Public Class ChartForm5
 
         Dim nomeX As String
 
-        If AppUtilities.Labels(14) = "Basic" Then
+        If AppUtilities.Labels(14) = "Basic" Or AppUtilities.LastErrorCode = 5555 Then
 
-            AppUtilities.CommandText = "Distinctive_Words"
+            If AppUtilities.LastErrorCode = 5555 Then
+                AppUtilities.CommandText = "Associations_Words"
+            Else
+                AppUtilities.CommandText = "Distinctive_Words"
+            End If
             Dim tavola_extra As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
             ' DataSource is cleared before Rows.Clear, because a DataGridView does not allow its

@@ -246,4 +246,38 @@ Public Class ChartForm2And4Tests
         Assert.Equal({DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.MiddleRight}, alignments.ToArray())
     End Sub
 
+    ' Forms › ChartForm5 in association mode (LastErrorCode 5555, as its caller sets it): the chart
+    ' draws the association tables, and its export (NButton2) takes the same words from the
+    ' database, not the report table of the other mode.
+    <Fact>
+    Public Sub ChartForm5InAssociationModeExportsTheAssociationWords()
+        Dim refused As String = Nothing
+        Dim thrown As Exception = Nothing
+        Dim shown As List(Of String) = Nothing
+        OnUiThread(Sub()
+                       StartProgram()
+                       refused = Refusal()
+                       Dim answers As New Answers()
+                       Dim form As ChartForm5 = AppServices.Forms.ChartForm5
+                       answers.Keep.AddRange({AppServices.Forms.ibl, form})
+                       Dim answerer As Timer = StartAnswering(answers)
+                       AppUtilities.LastErrorCode = 5555
+                       AppUtilities.ReportTable = New DataTable()
+                       AppUtilities.ReportTable.Columns.Add("parola")
+                       AppUtilities.ReportTable.Columns.Add("valore")
+                       AppUtilities.ReportTable.Rows.Add("casa", "1.5")
+                       AppUtilities.Labels(60) = "Parole, cluster"
+                       Dim loaded As Boolean = False
+                       AddHandler form.Shown, Sub() loaded = True
+                       Click(AppServices.Forms.ibl.ChartForm5MenuItem)
+                       Pump(10, Function() loaded)
+                       Dim count As Integer = answers.Shown.Count
+                       thrown = Run(Sub() Click(AllControls(form).First(Function(c) c.Name = "NButton2")))
+                       shown = answers.Shown.Skip(count).ToList()
+                       answerer.Dispose()
+                   End Sub)
+        Assert.Null(thrown)
+        Assert.Contains(shown, Function(m) m.StartsWith(refused))
+    End Sub
+
 End Class
