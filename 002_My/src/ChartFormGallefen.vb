@@ -70,9 +70,9 @@ Partial Public NotInheritable Class ChartForm
                 ' back into the number, so the cell is compared with i itself.
                 If rsm.Rows(z - 1)(L) = Val(Trim(Str(i))) Then k += 1
             Next
-            ' For example, 3 of 12 rows in category 2 gives perc(2) = 25. With no rows this is
-            ' 0/0, which gives NaN for every category.
-            perc(i) = (k / numT) * 100
+            ' For example, 3 of 12 rows in category 2 gives perc(2) = 25. With no rows every
+            ' category gets 0.
+            perc(i) = If(numT = 0, 0, (k / numT) * 100)
         Next
 
         'legenda frequenze
@@ -152,9 +152,9 @@ Partial Public NotInheritable Class ChartForm
 
             If myFileDialog.ShowDialog <> Windows.Forms.DialogResult.OK Or myFileDialog.FileName = String.Empty Then Exit Sub
 
-            ' The file is opened for append, so choosing an existing file adds a second document
-            ' after the old content.
-            Using oFile As New StreamWriter(myFileDialog.FileName, True)
+            ' The file is opened for overwrite, so choosing an existing file replaces its old
+            ' content.
+            Using oFile As New StreamWriter(myFileDialog.FileName, False)
                 With oFile
                     .WriteLine("<html>")
                     .WriteLine("<head><p style=""text-align:center""><strong>ASSOCIATION MEASUREMENT DATA" & UCase(AppUtilities.Messages(1474)) & "<strong></strong></strong></p></head>")
@@ -173,18 +173,6 @@ Partial Public NotInheritable Class ChartForm
 
                     For i = 0 To numDB - 1
 
-                        .WriteLine("<td align=""left""><font face=""Courier New"" style=""font-size: 8pt"">  " _
-                                   & Trim(rsm.Rows(i).Item(0)) _
-                                   & EnvironmentProbe.dgh(-353502422) _
-                                   & Trim(rsm.Rows(i).Item(1)) & "</font></td> " _
-                                   & "</font><td><font face=""Courier New"" style=""font-size: 8pt"">" _
-                                   & Str((Val(Trim(rsm.Rows(i).Item(2))))) & "</font></td> " _
-                                   & "</font><td><font face=""Courier New"" style=""font-size: 8pt"">   " _
-                                   & Format(rsm.Rows(i).Item(3), "0.00") _
-                                   & "</font></td><td><font face=""Courier New"" style=""font-size: 8pt"">   " _
-                                   & Format(rsm.Rows(i).Item(4), "0.00") _
-                                   & "</font><td></tr>")
-
                         ' Column 3 is the Z score. Its value is shaded when it lies beyond ±1.96,
                         ' the two-tailed 5% critical value.
                         Dim dx As Object = rsm.Rows(i).Item(3)
@@ -196,6 +184,17 @@ Partial Public NotInheritable Class ChartForm
                         Else
                             .WriteLine("<tr>")
                         End If
+                        .WriteLine("<td align=""left""><font face=""Courier New"" style=""font-size: 8pt"">  " _
+                                   & Trim(rsm.Rows(i).Item(0)) _
+                                   & EnvironmentProbe.dgh(-353502422) _
+                                   & Trim(rsm.Rows(i).Item(1)) & "</font></td> " _
+                                   & "</font><td><font face=""Courier New"" style=""font-size: 8pt"">" _
+                                   & Str((Val(Trim(rsm.Rows(i).Item(2))))) & "</font></td> " _
+                                   & "</font><td><font face=""Courier New"" style=""font-size: 8pt"">   " _
+                                   & Format(rsm.Rows(i).Item(3), "0.00") _
+                                   & "</font></td><td><font face=""Courier New"" style=""font-size: 8pt"">   " _
+                                   & Format(rsm.Rows(i).Item(4), "0.00") _
+                                   & "</font></td>")
                         .WriteLine("</tr>")
 
                     Next i
@@ -236,7 +235,7 @@ Partial Public NotInheritable Class ChartForm
 
         If myFileDialog.ShowDialog <> Windows.Forms.DialogResult.OK Or myFileDialog.FileName = String.Empty Then Exit Sub
 
-        Using oFile As New StreamWriter(myFileDialog.FileName, True)
+        Using oFile As New StreamWriter(myFileDialog.FileName, False)
             With oFile
                 .WriteLine("<html>")
                 .WriteLine("<head><p style=""text-align:center""><strong>ASSOCIATION MEASUREMENT DATA" & UCase(AppUtilities.Messages(1474)) & "<strong></strong></strong></p></head>")
