@@ -25,7 +25,7 @@ Partial Module ChartHelpers
 
         If AppUtilities.SortColumn >= 1 Then AppUtilities.TabIndex = 20
 
-        ' Pairs are stored from index 1, so at most 50 pairs fit.
+        ' Pairs are stored from index 1; the arrays are sized again once the pairs are read back.
         ReDim cod1(50)
         ReDim cod2(50)
         ReDim IDpar(50)
@@ -99,10 +99,13 @@ Partial Module ChartHelpers
         ' the chain.
         AppUtilities.CommandText = "SELECT t1.q1, t1.q2 from coworddata as t1 order by t1.row,t1.col"
         dtPar = AppUtilities.FillDataTable(AppUtilities.CommandText)
+        ReDim cod1(Math.Max(Math.Max(dtPar.Rows.Count, CInt(nItems)), 1))
+        ReDim cod2(Math.Max(Math.Max(dtPar.Rows.Count, CInt(nItems)), 1))
+        ReDim IDpar(Math.Max(Math.Max(dtPar.Rows.Count, CInt(nItems)), 1))
 
         For k = 0 To dtPar.Rows.Count - 1
-            cod1(k + 1) = CShort(dtPar.Rows(k).Item("id")) 'PARTETION NUMBER
-            cod2(k + 1) = CShort(dtPar.Rows(k).Item("weight"))
+            cod1(k + 1) = CShort(dtPar.Rows(k).Item("q1")) 'PARTETION NUMBER
+            cod2(k + 1) = CShort(dtPar.Rows(k).Item("q2"))
         Next
         For k = 1 To nItems
             IDpar(k) = 0
@@ -122,7 +125,7 @@ Partial Module ChartHelpers
         Do
             j1 = 0
             For i = 1 To nItems
-                If cod1(i) = k2 Then
+                If cod1(i) = k2 And (IDpar(i) = 0 Or k1 = 1) Then
                     j1 = 1
                     IDpar(i) = 1
                     ' Each linked partition is pushed as a two-character right-aligned field, so
