@@ -68,8 +68,8 @@ Partial Module ChartHelpers
         attributeTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
         rowCount = attributeTable.Rows.Count
         For i = 1 To rowCount
-            If Not IsDBNull(attributeTable.Rows(i - 1).Item(2)) Then
-                attributeNumber = Val(attributeTable.Rows(i - 1).Item(2))
+            If Not IsDBNull(attributeTable.Rows(i - 1).Item(1)) Then
+                attributeNumber = Val(attributeTable.Rows(i - 1).Item(1))
                 If hasSyllables = 1 Then
                     AppUtilities.CommandText = "SELECT item FROM ANA_ATTRIBUTI WHERE num_att=" + CStr(attributeNumber) + ""
                     ' This is cleared on every row so the previous attribute's label is not what
@@ -78,7 +78,7 @@ Partial Module ChartHelpers
                     AppUtilities.QuerySecondColumn(AppUtilities.CommandText, attributeLabel)
                     attributeLabels(i) = attributeLabel
                 Else
-                    attributeLabels(i) = "item " + Trim(attributeTable.Rows(i - 1).Item(2))
+                    attributeLabels(i) = "item " + Trim(attributeTable.Rows(i - 1).Item(1))
                 End If
             Else
                 ' A null value still takes its slot, labelled "NA", so label i stays aligned with
@@ -421,10 +421,12 @@ Partial Module ChartHelpers
                         'CALCOLO E STAMPO L'ANALISI DELLE CORRISPONDENZE
                         writer.WriteLine("<BR>")
                         writer.WriteLine("")
-                        ' Unlike the overall map, this call has no itemCount >= 3 test. It reuses
+                        ' Like the overall map, this call needs at least three items. It reuses
                         ' the arrays sized for the overall analysis, and cellFlags is not cleared
                         ' between groups.
-                        Statistics.CorrespondenceAnalysis(coocc, total, analysisMatrix, dimensions, rowCoordinates, columnCoordinates, cellFlags, chiSquare)
+                        If itemCount >= 3 Then
+                            Statistics.CorrespondenceAnalysis(coocc, total, analysisMatrix, dimensions, rowCoordinates, columnCoordinates, cellFlags, chiSquare)
+                        End If
                         'STAMPO SCRATCH MAP
                         writer.WriteLine("<BR> <TABLE BORDER=" + ChrW(34) + "4" + ChrW(34) + " CELLPADDING=" + ChrW(34) + "4" + ChrW(34) + ">")
                         writer.WriteLine("<TR BGCOLOR=" + ChrW(34) + "white" + ChrW(34) + ">")
