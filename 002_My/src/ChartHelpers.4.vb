@@ -2,7 +2,7 @@ Partial Module ChartHelpers
 
     ''' <summary>
     ''' Builds a transition report from the state and item tables. All arrays are 1-based and index
-    ''' 0 is never used. The caller must size itemStates to at least itemCount + 1, and stateNames,
+    ''' 0 is never used. The caller must size itemStates to at least itemCount, and stateNames,
     ''' transitionCounts and BaselineMatrix to cover stateCount.
     ''' </summary>
     Function WriteTransitionReport(ByRef useAlternateFiles As Boolean,
@@ -71,9 +71,9 @@ Partial Module ChartHelpers
         ' Only 1..stateCount are reported.
         ReDim coint(stateCount + 1, stateCount + 1)
 
-        For i = 1 To itemCount
-            ' Items are paired in file order, item i with item i + 1. The last item reads
-            ' itemStates(itemCount + 1), which this loop does not set.
+        For i = 1 To itemCount - 1
+            ' Items are paired in file order, item i with item i + 1. The last item has no
+            ' following item, so it only ends the previous pair.
             coint(itemStates(i), itemStates(i + 1)) = coint(itemStates(i), itemStates(i + 1)) + 1
             ' This receives the running count, so after the loop each cell holds that pair's
             ' total.
