@@ -76,17 +76,18 @@ Partial Friend Module ChartHelpers
 
     ''' <summary>
     ''' Draws three values, each redrawn until it differs from the first count entries of its own
-    ''' list. count is only read here, even though it is passed ByRef. Each list has 501 entries
-    ''' (indexes 0 to 500), so a count above 501 can throw IndexOutOfRangeException while checking.
-    ''' With a count of 0 or less the check loop is skipped and the first draw is kept.
+    ''' list, which keeps the values of the earlier calls. count is only read here, even though it
+    ''' is passed ByRef. Each list has 501 entries (indexes 0 to 500), so a count above 501 can
+    ''' throw IndexOutOfRangeException while checking. With a count of 0 or less the check loop is
+    ''' skipped and the first draw is kept.
     ''' </summary>
     Public Sub PickUniqueRandomValues(ByRef count As Integer, ByRef first As Short, ByRef second As Short, ByRef third As Short)
-        Dim slot As Integer
+        Static slot As Integer
         Dim counter As Integer
         Dim i As Short
-        Dim usedFirst(500) As Short
-        Dim usedSecond(500) As Short
-        Dim usedThird(500) As Short
+        Static usedFirst(500) As Short
+        Static usedSecond(500) As Short
+        Static usedThird(500) As Short
         Dim repeated As Boolean
 
         counter = 0
@@ -154,6 +155,10 @@ Partial Friend Module ChartHelpers
             Next
         End If
         usedThird(slot) = third
+        ' The next call writes the next entry. At most 198 entries are written, so at least one of
+        ' the 200 values is always left to draw.
+        slot += 1
+        If slot > count - 1 Or slot > 197 Then slot = 0
     End Sub
 
 End Module
