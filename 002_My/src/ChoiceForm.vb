@@ -85,7 +85,7 @@ Friend NotInheritable Class ChoiceForm
                 Case 2
                     MsgBox("Empotifier une nouvelle langue sur GALLEFEN ?")
                 Case 3
-                    MsgBox("Inserire una nuova lingua in GALLEFEN ?")
+                    MsgBox("Eine neue Sprache in GALLEFEN installieren ?")
                 Case 4
                     MsgBox("GALLEFEN dans eine neue Sprache plug-in?")
             End Select
