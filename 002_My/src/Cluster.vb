@@ -273,7 +273,7 @@ Public NotInheritable Class WordVectors
             Return Nothing
         End If
 
-        Return AppUtilities.SensorReadings(embedding)
+        Return vectors(embedding)
 
     End Function
 
@@ -488,8 +488,8 @@ Module SomTrainer
 
         stepCount = 0
         totalError = 0
-        ' From here to the end of the sub, any runtime error, including in the file and database
-        ' steps, moves on to the next statement instead of stopping the sub.
+        ' From here until the labels are made, any runtime error moves on to the next statement
+        ' instead of stopping the sub.
         On Error Resume Next
         epoch = 0
         Do
@@ -594,16 +594,18 @@ Module SomTrainer
         Next
 
         For row = 1 To numRecords
-            ' The label joins the two coordinates as text: cell (3,5) gives "35", which is written
-            ' as "035" to the output file and stored as 35 in the table.
-            labels(row) = winnerXs(row) & winnerYs(row)
+            ' The label puts the column after the row, padded to the digits of the map side: cell
+            ' (3,5) gives "35", which is written as "035" to the output file and stored as 35 in
+            ' the table.
+            labels(row) = CStr(winnerXs(row) * CInt(10 ^ Len(CStr(mapRows))) + winnerYs(row))
         Next
 
+        On Error GoTo 0
         FileClose(2)
         FileOpen(2, AppUtilities.NetworkTimeText & "\som_output.txt", OpenMode.Output)
         row = 0
         For row = 1 To numRecords
-            outputLine = Right("00" & labels(row), 3)
+            outputLine = Right("00" & labels(row), Math.Max(3, Len(labels(row))))
             Print(2, outputLine)
             PrintLine(2, ",")
         Next
