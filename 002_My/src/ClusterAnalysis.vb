@@ -179,10 +179,10 @@ Friend Module ClusterAnalysis
             Next
         Next
 
-        ' totals(i) sums the variances of clusters 1 to FileIndex on row i.
+        ' totals(i) sums the variances of clusters 1 to FileIndex + 1 on row i.
         totals = New Double(AppUtilities.FileIndex) {}
         For i = 1 To AppUtilities.FileIndex
-            For j = 1 To AppUtilities.FileIndex
+            For j = 1 To AppUtilities.FileIndex + 1
                 totals(i) = totals(i) + clusterVariances(i, j)
             Next
         Next
@@ -223,6 +223,7 @@ Friend Module ClusterAnalysis
                     ' span grows only up to FileIndex - 1, which keeps centroids(k + 1, …) within
                     ' the array. groupCount has already been restored to the full count here.
                     For k = 1 To span
+                        distance = 0
                         For n = 1 To groupCount
                             distance += (centroids(k, n) - centroids(k + 1, n)) ^ 2
                         Next
@@ -596,11 +597,11 @@ Friend Module ClusterAnalysis
         positiveNormMean = 0
         negativeNormMean = 0
         For u = 0 To itemCount - 1
-            ' Here the split is by the sign of the score, not by sideByItem.
-            If scores(u) > 0 Then
+            ' Here the split is by sideByItem, matching the side counts.
+            If sideByItem(u) = 1 Then
                 positiveVariance += (scores(u) - positiveMean) ^ 2
-                ' Positive scores are divided by the largest, so they fall in (0, 1]. Negative
-                ' scores are divided by the most negative and then negated. With a minimum of -4,
+                ' Side-one scores are divided by the largest, so they fall in (0, 1]. Side-two
+                ' scores are divided by the smallest and then negated. With a minimum of -4,
                 ' a score of -2 becomes 0.5 and then -0.5.
                 scores(u) = scores(u) / maxScore
                 positiveNormMean += scores(u)
