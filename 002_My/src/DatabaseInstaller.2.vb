@@ -372,6 +372,8 @@ Iniz_1:
         Catch ex As Exception
             ' After an exception the run continues with the segments collected so far.
             MsgBox(ex.ToString)
+        Finally
+            inpr_txt.Dispose()
         End Try
         '——————————————————————————————————————————————————————————
         r3 = r3 + 1
@@ -508,6 +510,7 @@ Iniz_1:
                                             If Left(Trim(rr0(i)), 1) = vbTab Then
                                                 rr0(i) = Chr(46)
                                             End If
+                                            rr0(i) = Replace(rr0(i), vbTab, " ")
                                             str1 = Trim(rr0(i)) + vbTab & res.Rows(r33)(0)
                                             SR6.WriteLine(str1)
                                         End If
