@@ -1,7 +1,7 @@
 Partial Module DatabaseInstaller
 
     ''' <summary>
-    ''' Warns and sets LastErrorCode to 9 when a file is missing, and to 0 when it is present.
+    ''' Warns and sets LastErrorCode to 9 when a file is missing, and to 0 when both are present.
     ''' </summary>
     Sub CheckRequiredFiles()
 
@@ -19,7 +19,7 @@ Partial Module DatabaseInstaller
         If Not (System.IO.File.Exists(secondFilePath)) Then
             MsgBox(EnvironmentProbe.dgh(-353473601))
             AppUtilities.LastErrorCode = 9
-        Else
+        ElseIf AppUtilities.LastErrorCode <> 9 Then
             AppUtilities.LastErrorCode = 0
         End If
 
