@@ -7,9 +7,9 @@ Partial Module DatabaseInstaller
     ''' Runs the whole database setup as a fixed series of stages, chosen by edition (OffsetX) and
     ''' by mode (TimestampBuffer(5), 1 or 2). Most statement groups sit in their own Try, so a
     ''' failure there is shown in a message box and the next group still runs. The steps outside a
-    ''' Try pass any exception to the caller and end the routine there: the network block that
-    ''' builds the word groups, the question dialog, the stem build, the counts, the threshold, the
-    ''' cleanup and the size log.
+    ''' Try pass any exception to the caller and end the routine there: a first connection open
+    ''' that the user cancels, the network block that builds the word groups, the question dialog,
+    ''' the stem build, the counts, the threshold, the cleanup and the size log.
     ''' </summary>
     Public Sub InstallDatabase()
         Dim databasePath As String
@@ -84,8 +84,8 @@ Partial Module DatabaseInstaller
             ' connection string is then prefix, source and a closing fragment, in that order.
             connectionSource = EnvironmentProbe.DecodeText(-354318494) & databasePath & EnvironmentProbe.DecodeText(-354084397)
             connection = New SqlConnection(connectionPrefix & connectionSource & EnvironmentProbe.DecodeText(-353470850))
-            ' Open is retried until the state is Open. A failed attempt is closed first, so the
-            ' next pass starts from a closed connection.
+            ' Open is retried until the state is Open or the user cancels. A failed attempt is
+            ' closed first, so the next pass starts from a closed connection.
             Do
                 Try
                     If connection.State <> ConnectionState.Open Then
@@ -93,6 +93,9 @@ Partial Module DatabaseInstaller
                     End If
                 Catch ex As Exception
                     connection.Close()
+                    If MsgBox(ex.Message, MsgBoxStyle.RetryCancel Or MsgBoxStyle.Critical) <> MsgBoxResult.Retry Then
+                        Throw
+                    End If
                 End Try
             Loop Until connection.State = ConnectionState.Open
 
@@ -1112,6 +1115,7 @@ Partial Module DatabaseInstaller
                     AppUtilities.Labels(20) = EnvironmentProbe.DecodeText(-354192946)
                     Dim setupDialog As New MainForm2()
                     setupDialog.ShowDialog()
+                    setupDialog.Dispose()
                     AppUtilities.Labels(20) = savedLabel
                 Else
                     AppUtilities.ElapsedSeconds = 1
@@ -1121,6 +1125,7 @@ Partial Module DatabaseInstaller
                     AppUtilities.Labels(20) = EnvironmentProbe.DecodeText(-354192946)
                     Dim setupDialog As New MainForm2()
                     setupDialog.ShowDialog()
+                    setupDialog.Dispose()
                     AppUtilities.Labels(20) = savedLabel
                 End If
             End If
@@ -1355,10 +1360,10 @@ Partial Module DatabaseInstaller
             rowCount = countTable.Rows.Count
             ' Above 10000 rows the scan is skipped and the threshold is fixed at 10.
             If rowCount <= 10000 Then
-                ' The scan walks up from the second-to-last row and compares each row with the one
+                ' The scan walks up from the last row and compares each row with the one
                 ' above it. The first drop of two or more between neighbours ends the scan. The
                 ' last row is only ever the lower side of a pair.
-                For i = rowCount - 2 To 0 Step -1
+                For i = rowCount - 1 To 0 Step -1
                     ' Reaching the first row without finding a gap ends the routine with code 991.
                     ' None of the later steps run, including closing windows, the size log and the
                     ' final call.
