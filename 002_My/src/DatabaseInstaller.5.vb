@@ -49,7 +49,7 @@ Partial Module DatabaseInstaller
                 ' partCount is ByRef, so the caller sees the number of parts written, including
                 ' the remainder part added below.
                 partCount = ns
-                Dim rs As Long = tdim - (ns * partSize)
+                Dim rs As Long = tdim - (CLng(ns) * partSize)
                 ' targetDir is ByRef, so an empty value is replaced for the caller too, with the
                 ' source file's own folder.
                 If targetDir = String.Empty Then targetDir = Directory.GetParent(tbb).ToString
