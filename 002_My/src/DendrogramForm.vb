@@ -132,7 +132,7 @@ Public NotInheritable Class DendrogramForm
                     newRow(EnvironmentProbe.GetText(-354054006)) = sourceTable.Rows(row)(0)
                     cueTable.Rows.Add(newRow)
                 Next
-                AppUtilities.BulkCopyValue(sourceTable, EnvironmentProbe.GetText(-354067798))
+                AppUtilities.BulkCopyValue(cueTable, EnvironmentProbe.GetText(-354067798))
                 AppUtilities.CommandText = EnvironmentProbe.GetText(-353513258)
                 Dim pairTable As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 itemCount = pairTable.Rows.Count
@@ -470,13 +470,15 @@ Public NotInheritable Class DendrogramForm
                 Dim rowSums() As Double
                 ReDim rowSums(upperIndex)
                 ReDim rowSums(maxItems)
-                ' Link indices are 1-based item numbers and the matrix is 0-based, so every index
-                ' must lie between 1 and maxItems.
+                ' Link indices are 1-based item numbers and the matrix is 0-based, so links to
+                ' items above maxItems are skipped.
                 For i = 1 To CInt(linkCount)
-                    distanceMatrix(CInt(firstIndices(i) - 1), CInt(secondIndices(i) - 1)) = similarities(i)
+                    If firstIndices(i) <= maxItems And secondIndices(i) <= maxItems Then
+                        distanceMatrix(CInt(firstIndices(i) - 1), CInt(secondIndices(i) - 1)) = similarities(i)
+                    End If
                 Next
-                ' Only the first maxItems rows and columns are mirrored and normalised. Any link
-                ' index above maxItems would already have failed in the loop above.
+                ' Only the first maxItems rows and columns are mirrored and normalised. Links to
+                ' items above maxItems were skipped in the loop above.
                 For i = 0 To maxItems - 1
                     For j = 0 To maxItems - 1
                         ' Mirroring copies each (i, j) into (j, i) in row order, so for any pair
@@ -559,9 +561,9 @@ Public NotInheritable Class DendrogramForm
                 positionsTable.Columns.Add(EnvironmentProbe.GetText(-354029726))
                 positionsTable.Columns.Add(EnvironmentProbe.GetText(-354051408))
                 positionsTable.Columns.Add(EnvironmentProbe.GetText(-354051515))
-                ' Labels are reloaded when the loaded label array is shorter than the number of
-                ' positions to write.
-                If maxItems > itemLabels.Length Then
+                ' Labels are reloaded when the 1-based label array has no entry for the last
+                ' position to write.
+                If maxItems >= itemLabels.Length Then
                     AppUtilities.CommandText = EnvironmentProbe.GetText(-353511717)
                     Dim labelTable As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                     Dim labelCount As Integer = labelTable.Rows.Count
@@ -738,6 +740,7 @@ Public NotInheritable Class DendrogramForm
             ' Cancelling the dialog returns before any clustering and leaves exportRequested set.
             If Not (saveDialog.ShowDialog() = DialogResult.OK) Or saveDialog.FileName = String.Empty Then
                 Windows.Forms.Cursor.Current = Cursors.Default
+                ada_multidendrograms_pkg.adafinal()
                 Exit Sub
             End If
             Try
@@ -752,7 +755,7 @@ Public NotInheritable Class DendrogramForm
                 Next
                 nodes = multidendrograms_pkg.hierarchical_clustering(proximities, proximities.Length, maxIndex, similarityType, methodCode, precision, weight)
                 ' LicenseFlags is set to 0 here and to 3 after the table is saved. If clustering
-                ' throws, it stays 0.
+                ' throws, it is left as it was and the export stops.
                 AppUtilities.LicenseFlags = 0
                 table = New ItemTable(nodeTotal, nodeLabels, nodeFlags)
                 For n As Integer = 0 To nodes.Length - 1
@@ -769,9 +772,13 @@ Public NotInheritable Class DendrogramForm
                 AppUtilities.DeleteFileIfExists(tempFile)
             Catch ex As hierarchical_clustering_error
                 Console.WriteLine(EnvironmentProbe.GetText(-353899395) & ex.ToString())
+                ada_multidendrograms_pkg.adafinal()
+                Windows.Forms.Cursor.Current = Cursors.Default
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
-            ' The library is finalised and initialised again so the plot call below runs inside a
-            ' fresh adainit / adafinal pair.
+            ' The library is finalised and initialised again so the rest of the export runs inside
+            ' a fresh adainit / adafinal pair.
             ada_multidendrograms_pkg.adafinal()
             ada_multidendrograms_pkg.adainit()
             report &= AppUtilities.ExportBuffer
@@ -795,6 +802,8 @@ Public NotInheritable Class DendrogramForm
             End Try
             exportRequested = False
             Close()
+            ada_multidendrograms_pkg.adafinal()
+            Exit Sub
         End If
 
         ' Records of kind 1 are line segments with two positions and two heights, and records of
@@ -1054,8 +1063,8 @@ Public NotInheritable Class DendrogramForm
             MatrixGraph.PeAnnotation.Graph.Y(n - 1) = yValues(n)
             ' Weights are mapped linearly onto label sizes from 0.9 to 3.0. With a minimum of 10
             ' and a maximum of 50, a weight of 30 gives 0.5 * 2.1 + 0.9 = 1.95. When all weights
-            ' are equal the division is 0 / 0 and the result is NaN.
-            labelSize = CSng((weights(n) - minWeight) / (maxWeight - minWeight) * 2.1 + 0.9)
+            ' are equal the range is 0 and the smallest size, 0.9, is used.
+            labelSize = CSng(If(maxWeight > minWeight, (weights(n) - minWeight) / (maxWeight - minWeight), 0) * 2.1 + 0.9)
             MatrixGraph.PeAnnotation.Graph.Type(n - 1) = 37
             MatrixGraph.PeAnnotation.Graph.Text(n - 1) = names(n).ToUpper()
             MatrixGraph.PeAnnotation.Graph.InFront(n - 1) = CType(2, AnnotationInFront)
