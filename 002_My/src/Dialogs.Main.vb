@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class ChartForm2
                 If [byref](0) Then Dt1.Rows(_rowIndex - 1)(c) = param(0)
                 ' Each bar is its cell's share of the row total: cells 2, 3 and 5 give a total of
                 ' 10 and bars of 0.2, 0.3 and 0.5.
-                GetGraphControl().PeData.Y(c - 2, _rowIndex - 1) = CDbl(sum / s1)
+                GetGraphControl().PeData.Y(c - 2, _rowIndex - 1) = If(s1 = 0, 0.0, CDbl(sum / s1))
             Next
 
         Next _rowIndex
