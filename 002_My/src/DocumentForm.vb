@@ -290,6 +290,9 @@ Public NotInheritable Class DocumentForm
                 Case "XML"
                     Dim os As Icon = Resources2.ResourceIcon05
                     Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
+                Case "PDF"
+                    Dim os As Icon = Resources2.ResourceIcon01
+                    Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
                 Case "DOCX"
                     Dim os As Icon = Resources2.ResourceIcon03
                     Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
@@ -301,6 +304,9 @@ Public NotInheritable Class DocumentForm
                     Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
                 Case "CSV"
                     Dim os As Icon = Resources2.ResourceIcon09
+                    Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
+                Case "EXE"
+                    Dim os As Icon = Resources2.ResourceIcon08
                     Me.EntryGrid.Rows(i).Cells("COL_1").Value = CType(os, Object)
             End Select
 
@@ -405,8 +411,9 @@ Public NotInheritable Class DocumentForm
                 Me.StatusLabel.Refresh()
                 ' Encoding.Default is the system ANSI code page on .NET Framework; a byte order
                 ' mark at the start of the file still overrides it.
-                Dim strmRdr As New System.IO.StreamReader(filePath, System.Text.Encoding.Default)
-                Master_Text = strmRdr.ReadToEnd()
+                Using strmRdr As New System.IO.StreamReader(filePath, System.Text.Encoding.Default)
+                    Master_Text = strmRdr.ReadToEnd()
+                End Using
             End If
             ' Prompts when the text holds U+FFFD (the replacement character left by failed
             ' decoding), a semicolon or a carriage return. Windows line breaks contain a CR, so
@@ -701,6 +708,7 @@ Public NotInheritable Class DocumentForm
                         Catch se As Exception
                             MessageBox.Show(newFolder1 + "\" + Me.NameBox.Text.Trim + " cannot be emptied. " + Local_Language("Close the files in use and try again.", "Chiudere i file in uso e riprovare."))
                             Me.Close()
+                            Exit Sub
                         End Try
                     End If
 
@@ -733,6 +741,7 @@ Public NotInheritable Class DocumentForm
 
                 Catch fwEx As Exception
                     MessageBox.Show("GALLEFEN" & vbCrLf & fwEx.Message)
+                    Exit Sub
                 End Try
                 ' The file just written is read back with code page 1252 as the fallback.
                 ' StreamReader still honours a byte order mark, and the UTF-8 writer above puts
@@ -998,6 +1007,7 @@ Public NotInheritable Class DocumentForm
         ElseIf Strings.Right(Me.FolderBox.Text, 7) = ":\.Txt" Or Me.FolderBox.Text = String.Empty Then
             MsgBox("Unidentified folder ")
         Else
+            AppUtilities.IsConnected = False
             AppUtilities.PendingText = "BY_LINE"
             AppUtilities.DetectDelimiter(Me.NameBox.Text.Trim(), AppUtilities.PendingText, AppUtilities.IsConnected)
             Dim strInvalid As String = Nothing
@@ -1049,6 +1059,7 @@ Public NotInheritable Class DocumentForm
                         Catch se As Exception
                             MessageBox.Show(newFolder1 + "\" + Me.NameBox.Text.Trim + " cannot be emptied. " + Local_Language("Close the files in use and try again.", "Chiudere i file in uso e riprovare."))
                             Me.Close()
+                            Exit Sub
                         End Try
                     End If
 

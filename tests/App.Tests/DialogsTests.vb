@@ -155,6 +155,37 @@ Public Class DialogsTests
         End Try
     End Sub
 
+    ' The texts window (DocumentForm) with its saving panel shown (IsSorted): Save refuses the name
+    ' "1corpus" for its leading digit, and its check of that digit leaves IsConnected set (here the
+    ' database check before it stops Save, so the check is made as Save makes it). The save-folder
+    ' button, which allows such a name, then saves the text under it.
+    <Fact>
+    Public Sub SaveFolderKeepsNoRefusalLeftBySave()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "tdlg_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim answers As New Answers()
+        Try
+            OnUiThread(Sub()
+                                 StartProgram()
+                                 AppUtilities.IsSorted = True
+                                 Dim texts As DocumentForm = AppServices.Forms.DocumentForm
+                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.DocumentFormMenuItem, texts, answers, Sub()
+                                                                                                                            texts.ContentBox.Text = "Una riga di testo."
+                                                                                                                            texts.FolderBox.Text = folder
+                                                                                                                            Dim name As Control = AllControls(texts).First(Function(c) c.Name = "NameBox")
+                                                                                                                            name.Text = "1corpus"
+                                                                                                                            AppUtilities.TryParseByte(Strings.Left(name.Text, 1), AppUtilities.IsConnected)
+                                                                                                                            Click(AllControls(texts).First(Function(c) c.Name = "SaveFolderButton"))
+                                                                                                                            texts.Close()
+                                                                                                                        End Sub))
+                             End Sub)
+            Assert.DoesNotContain(answers.Shown, Function(m) m.StartsWith("Invalid character"))
+            Assert.Equal("Una riga di testo.", File.ReadAllText(Path.Combine(folder, "1corpus", "1corpus.TXT")))
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     ' HELP... shows the help (its file is not on this machine: the message says so), then asks the
     ' database for the alternative mode; CLOSE & REPEAT hands the threshold back.
     <Fact>
