@@ -391,9 +391,9 @@ ComputeFrequencies:
         Me.Label78.Left = 1
 
         Me.ComboBox7.Top = 40
-        ' Left moves relative to its current value, so each call shifts ComboBox7 further right by
-        ' its width plus 10. LoadSummaryGrid resets it to 1.
-        Me.ComboBox7.Left = Me.ComboBox7.Left + Me.ComboBox7.Width + 10
+        ' Left is measured from 1, the value LoadSummaryGrid resets it to, so ComboBox7 sits its
+        ' width plus 10 to the right of that position on every call.
+        Me.ComboBox7.Left = 1 + Me.ComboBox7.Width + 10
 
         Cursor.Current = Cursors.Default
     End Sub
