@@ -270,7 +270,7 @@ Partial Public NotInheritable Class ExportForm
                     AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
                     rowCount = CInt(AppUtilities.FileSizeBytes)
                     listTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                    For _pointIndex = 0 To CShort(rowCount - 1)
+                    For _pointIndex = 0 To rowCount - 1
                         _currentLine = CStr(listTable.Rows(_pointIndex).Item(EnvironmentProbe.DecodeString(-354110175)))
                         sw.WriteLine(EnvironmentProbe.DecodeString(-354110956))
                         For _columnIndex = 0 To Pri - 1
@@ -310,11 +310,10 @@ Partial Public NotInheritable Class ExportForm
                     Next
                     sw.WriteLine(EnvironmentProbe.DecodeString(-354110956))
                 End Using
-            Catch Ex As Exception
-                MessageBox.Show(Ex.Message)
-            Finally
                 MessageBox.Show(AppUtilities.Messages(1709))
                 System.Diagnostics.Process.Start(sfDlgx.FileName)
+            Catch Ex As Exception
+                MessageBox.Show(Ex.Message)
             End Try
             Cursor.Current = Cursors.Default
         End If

@@ -42,7 +42,7 @@ Partial Public NotInheritable Class ExportForm
 
     'INSTANCE FIELDS ___________________________________________________________________
     Private _rowIndex As Integer
-    Private _pointIndex As Short
+    Private _pointIndex As Integer
     Private _reportTitle As String
     Private _defaultFileName As String
     Private _currentLine As String
