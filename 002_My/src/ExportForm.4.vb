@@ -123,11 +123,10 @@ Partial Public NotInheritable Class ExportForm
                                 writer.WriteLine(EnvironmentProbe.dgh(-354111763))
                                 FileClose(3)
                             End Using
-                        Catch ex As Exception
-                            MessageBox.Show(ex.Message)
-                        Finally
                             MessageBox.Show(AppUtilities.Messages(1709))
                             Diagnostics.Process.Start(saveDialog.FileName)
+                        Catch ex As Exception
+                            MessageBox.Show(ex.Message)
                         End Try
                         Windows.Forms.Cursor.Current = Cursors.Default
                     End If
@@ -278,11 +277,10 @@ Partial Public NotInheritable Class ExportForm
                                 Windows.Forms.Cursor.Current = Cursors.Default
                                 AppUtilities.EndIndex = 711
                             End Using
-                        Catch ex As Exception
-                            MessageBox.Show(ex.Message)
-                        Finally
                             MessageBox.Show(AppUtilities.Messages(1709))
                             Diagnostics.Process.Start(saveDialog.FileName)
+                        Catch ex As Exception
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
                 End If
@@ -313,7 +311,7 @@ Partial Public NotInheritable Class ExportForm
                         Exit Sub
                     End If
                 End If
-                If AppUtilities.LastErrorCode = 0 Then
+                If AppUtilities.LastErrorCode <= 2 Then
                     Select Case AppUtilities.LastErrorCode
                         Case 1
                             answer = MsgBox(AppUtilities.Messages(1207) + EnvironmentProbe.dgh(-354026867) + AppUtilities.Messages(507) + EnvironmentProbe.dgh(-353513699) + UCase(AppUtilities.Labels(4)) + EnvironmentProbe.dgh(-353513693) + firstList + EnvironmentProbe.dgh(-353513673) + AppUtilities.Messages(969), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
@@ -462,6 +460,7 @@ Partial Public NotInheritable Class ExportForm
                                 End If
                                 AppUtilities.FileSizeBytes = 0 : AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes) : pageCount = AppUtilities.FileSizeBytes
                                 Dim contextTable As System.Data.DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
+                                rowCount = contextTable.Rows.Count
                                 If pageCount > 1 Then
                                     writer.WriteLine(EnvironmentProbe.dgh(-354110398))
                                     If AppUtilities.PendingFiles.Count > 1 Then
@@ -484,11 +483,10 @@ Partial Public NotInheritable Class ExportForm
                             writer.WriteLine(EnvironmentProbe.dgh(-354110956))
                             Windows.Forms.Cursor.Current = Cursors.Default
                         End Using
-                    Catch ex As Exception
-                        MessageBox.Show(ex.Message)
-                    Finally
                         MessageBox.Show(AppUtilities.Messages(1709))
                         Diagnostics.Process.Start(saveDialog.FileName)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
                     Windows.Forms.Cursor.Current = Cursors.Default
                 End If
