@@ -503,10 +503,9 @@ Partial Public NotInheritable Class ExportForm
                     rowA0(2) = 0
                     DT0.Rows.Add(rowA0)
 
-                    ' The loop stops at Count - 2, so the last row of DT2 is never copied. With
-                    ' zero or one rows in DT2, nothing is copied and DT0 ends with the two added
-                    ' rows.
-                    For _rowIndex = 0 To DT2.Rows.Count - 2
+                    ' Every row of DT2 is copied after the two added rows. With zero rows in DT2,
+                    ' nothing is copied and DT0 ends with the two added rows.
+                    For _rowIndex = 0 To DT2.Rows.Count - 1
                         Dim row As DataRow = DT0.NewRow
                         row(0) = DT2.Rows(_rowIndex)(0)
                         row(1) = DT2.Rows(_rowIndex)(1)
