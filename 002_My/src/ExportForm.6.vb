@@ -310,6 +310,7 @@ Partial Public NotInheritable Class ExportForm
         For Me._rowIndex = 0 To dt_section.Rows.Count - 1
             dt_section.Rows.Item(_rowIndex).Item(2) = Format(dt_section.Rows.Item(_rowIndex).Item(2), EnvironmentProbe.GetText(-354025613))
         Next
+        Me.dgw.DataSource = dt_section
 
     End Sub
 
