@@ -26,7 +26,7 @@ Partial Public NotInheritable Class ExportForm
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-354390717)
                 Dim xtd2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 '
-                For _rowIndex = 1 To Val(ValueTextBox.Text)
+                For _rowIndex = 1 To If(Val(ValueTextBox.Text) > xtd2.Rows.Count, 0, Val(ValueTextBox.Text))
                     xxx = xtd2.Rows(_rowIndex - 1).Item(1)
                 Next
                 '
@@ -54,7 +54,7 @@ Partial Public NotInheritable Class ExportForm
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-354388513)
                 Dim xtd2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 '
-                For _rowIndex = 1 To Val(ValueTextBox.Text)
+                For _rowIndex = 1 To If(Val(ValueTextBox.Text) > xtd2.Rows.Count, 0, Val(ValueTextBox.Text))
                     xxx = xtd2.Rows(_rowIndex - 1).Item(1)
                 Next
                 '
@@ -143,9 +143,9 @@ Partial Public NotInheritable Class ExportForm
                 AppUtilities.StateCounts(16) = Val(ValueTextBox.Text)
                 RefreshView()
             Case EnvironmentProbe.dgh(-354115373)
-                ' Unlike Val in the other cases, CInt throws on non-numeric text. It also rounds
+                ' As in the other cases, Val reads non-numeric text as 0. CInt then rounds
                 ' fractions to even, so 2.5 becomes 2.
-                AppUtilities.StateCounts(16) = CInt(ValueTextBox.Text)
+                AppUtilities.StateCounts(16) = CInt(Val(ValueTextBox.Text))
                 BuildDistributionReport()
             Case EnvironmentProbe.dgh(-354346553)
                 AppUtilities.StateCounts(16) = Val(ValueTextBox.Text)
