@@ -122,7 +122,7 @@ Partial Public NotInheritable Class ExportForm
         d_grid_4.Visible = False
         d_grid_3.DataSource = dt_npt
         d_grid_3.Width = mtb_main.Width - (mtb_main.Width * 3 / 100)
-        d_grid_3.Columns(3).Width = d_grid_1.Width * 15 / 100
+        d_grid_3.Columns(3).Width = d_grid_3.Width * 15 / 100
         d_grid_3.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         ' The ranges assume grid rows keep the table order: original rows, then dt_list, then
@@ -360,10 +360,10 @@ Partial Public NotInheritable Class ExportForm
             d_grid_3.Width = _columnWidths(2)
             d_grid_4.Width = _columnWidths(2)
             d_grid_4.Left = _columnWidths(1)
-            d_grid_3.Columns(0).Width = d_grid_1.Width * 55 / 100
-            d_grid_3.Columns(1).Width = d_grid_1.Width * 35 / 100
-            d_grid_4.Columns(0).Width = d_grid_2.Width * 55 / 100
-            d_grid_4.Columns(1).Width = d_grid_2.Width * 35 / 100
+            d_grid_3.Columns(0).Width = d_grid_3.Width * 55 / 100
+            d_grid_3.Columns(1).Width = d_grid_3.Width * 35 / 100
+            d_grid_4.Columns(0).Width = d_grid_4.Width * 55 / 100
+            d_grid_4.Columns(1).Width = d_grid_4.Width * 35 / 100
             d_grid_3.Refresh()
             d_grid_4.Refresh()
         End If
