@@ -24,8 +24,10 @@ Partial Friend NotInheritable Class SelectionDialog
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.Up Then
             KeyCode = 0
+            eventArgs.Handled = True
         ElseIf KeyCode = System.Windows.Forms.Keys.Down Then
             KeyCode = 0
+            eventArgs.Handled = True
         End If
     End Sub
 
@@ -102,7 +104,7 @@ Partial Friend NotInheritable Class SelectionDialog
 		If AppUtilities.LastErrorCode = 561 Then 'SET CHARACTER NUMBER per la tag cloud
 
 			Dim letto As String = VB.Right(ValueBox.Text, 1)
-            AppUtilities.ConnectFailureCode = CShort(Val(VB.Right(ValueBox.Text, 1)))
+            AppUtilities.ConnectFailureCode = CShort(Val(ValueBox.Text))
             AppUtilities.LastErrorCode = 2
             Me.Close()
 
