@@ -352,7 +352,7 @@ Public NotInheritable Class HeatMapForm
         oldRange = New NRange1DD(0, kk)
         a2.View = New NRangeAxisView(oldRange, True, True)
 
-        Dim l1 As New NLinearScaleConfigurator()
+        Dim l1 As NLinearScaleConfigurator = DirectCast(chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator, NLinearScaleConfigurator)
         chart.Axis(StandardAxis.PrimaryX).ScaleConfigurator = l1
 
         chart.Axis(StandardAxis.PrimaryX).ScrollBar.ResetButton.Visible = False
@@ -521,16 +521,25 @@ Public NotInheritable Class HeatMapForm
         If (DirectCast(Me.NCheckBox2, CheckBox).Checked) Then
             minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction Or CType(1, MouseAction)
             majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction Or CType(1, MouseAction)
+        Else
+            minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction And Not CType(1, MouseAction)
+            majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction And Not CType(1, MouseAction)
         End If
 
         If (DirectCast(Me.NCheckBox3, CheckBox).Checked) Then
             minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction Or CType(2, MouseAction)
             majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction Or CType(2, MouseAction)
+        Else
+            minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction And Not CType(2, MouseAction)
+            majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction And Not CType(2, MouseAction)
         End If
 
         If (DirectCast(Me.NCheckBox4, CheckBox).Checked) Then
             minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction Or CType(4, MouseAction)
             majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction Or CType(4, MouseAction)
+        Else
+            minorCursor.SynchronizeOnMouseAction = minorCursor.SynchronizeOnMouseAction And Not CType(4, MouseAction)
+            majorCursor.SynchronizeOnMouseAction = majorCursor.SynchronizeOnMouseAction And Not CType(4, MouseAction)
         End If
     End Sub
 
@@ -602,6 +611,7 @@ Public NotInheritable Class HeatMapForm
 #Region "NCheckBox1_CheckedChanged"
 
     Private Sub NCheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles NCheckBox1.CheckedChanged
+        ch = Me.ChartControl.Charts(0)
         ch.Enable3D = DirectCast(Me.NCheckBox1, CheckBox).Checked
         If ch.Enable3D Then
             ch.BoundsMode = BoundsMode.Fit
@@ -770,6 +780,7 @@ Public NotInheritable Class HeatMapForm
     ''' the view becomes 100..200 and q becomes 200.
     ''' </summary>
     Private Sub PreviousPageButton_Click(sender As Object, e As EventArgs) Handles PreviousPageButton.Click
+        If q <= 100 Then Return
         Dim val As Integer
         val = q
         Dim ay As Integer
