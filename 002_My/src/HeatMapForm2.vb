@@ -1511,9 +1511,9 @@ Public NotInheritable Class HeatMapForm2
                 ' Example: maximum 70 and VAR_INPUT 5 give a start of 65.
                 If Gr(0) > NUpDownASP.Maximum Then
                     NUpDownASP.Value = NUpDownASP.Maximum - VAR_INPUT
-                    NUpDownASI.Value = Gr(1)
                     l_min = Convert.ToInt32(NUpDownASP.Maximum - VAR_INPUT)
-                    l_max = Gr(1)
+                    l_max = If(Gr(1) > NUpDownASI.Maximum, Convert.ToInt32(NUpDownASI.Maximum - VAR_INPUT), Gr(1))
+                    NUpDownASI.Value = l_max
                 Else
                     NUpDownASP.Value = Gr(0)
                     NUpDownASI.Value = NUpDownASP.Maximum - VAR_INPUT
@@ -1681,7 +1681,7 @@ Public NotInheritable Class HeatMapForm2
                         ' denominator is 16+9+4+1+0+1+4+9+16+25 = 85.
                         Dim center As Single = tailLength / 2.0F
                         For t As Integer = 0 To tailLength - 1
-                            trend += (t + 1 - center) * (diagonalRates(t) - tailMean)
+                            trend += (t + 1 - center) * (diagonalRates(diagonalRates.Length - tailLength + t) - tailMean)
                             denominator += (t + 1 - center) * (t + 1 - center)
                         Next
                         ' The slope is scaled by 1000 before it is divided.
