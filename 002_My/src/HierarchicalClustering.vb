@@ -482,9 +482,8 @@ Module HierarchicalClustering
             drMerge(EnvironmentProbe.GetString(-353404295)) = iVariable1
             drMerge(EnvironmentProbe.GetString(-353404408)) = sNames(NewCluster1(iVariable1))
             drMerge(EnvironmentProbe.GetString(-353404387)) = sNames(NewCluster2(iVariable1))
-            ' Writes the sum of this level and the one before. MergeLevel(0) stays 0, so the first
-            ' merge keeps its own level. Levels 0.2, 0.5, 0.9 are written as 0.2, 0.7, 1.4.
-            drMerge(EnvironmentProbe.GetString(-353404372)) = MergeLevel(iVariable1) + MergeLevel(iVariable1 - 1)
+            ' Writes the level of this merge. Levels 0.2, 0.5, 0.9 are written as 0.2, 0.5, 0.9.
+            drMerge(EnvironmentProbe.GetString(-353404372)) = MergeLevel(iVariable1)
             drMerge(EnvironmentProbe.GetString(-353404366)) = MemberCount(iVariable1)
             drMerge(EnvironmentProbe.GetString(-353403451)) = sMembers(iVariable1)
             dtMerges.Rows.Add(drMerge)
@@ -753,9 +752,9 @@ Module HierarchicalClustering
       sChild(2) = EnvironmentProbe.GetString(-353939602)
       iNext = 3
       dtPairs = New DataTable()
-      ' Compares adjacent cluster counts from (2, 3) up to (NumProc - 2, NumProc - 1). Only pairs
+      ' Compares adjacent cluster counts from (2, 3) up to (NumProc - 1, NumProc). Only pairs
       ' whose two labels differ become links.
-      For iVariable1 = 2 To NumProc - 2
+      For iVariable1 = 2 To NumProc - 1
          AppUtilities.CommandText = EnvironmentProbe.GetString(-353939688) & Trim(Str(iVariable1)) & EnvironmentProbe.GetString(-353939671) &
             Trim(Str(iVariable1 + 1)) & EnvironmentProbe.GetString(-353409793) & Trim(Str(iVariable1)) &
             EnvironmentProbe.GetString(-353939671) & Trim(Str(iVariable1 + 1)) & EnvironmentProbe.GetString(-354117844)
