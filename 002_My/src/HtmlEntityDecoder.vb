@@ -308,9 +308,10 @@ Public NotInheritable Class HtmlEntityDecoder
             ' Substring(2, Length - 3) drops two leading characters and one trailing character of
             ' the match; a 6-character match yields the 3 characters at positions 2 to 4. A number
             ' above Integer.MaxValue makes Integer.Parse throw OverflowException, and a value
-            ' above 65535 makes Convert.ToChar throw, so code points beyond the Basic Multilingual
-            ' Plane cannot be produced as one Char.
-            result = result.Substring(0, matches(decimalIndex).Index) & Convert.ToChar(Integer.Parse(matchValue.Substring(2, matchValue.Length - 3))) & result.Substring(matches(decimalIndex).Index + matches(decimalIndex).Length)
+            ' above 65535 is produced as a surrogate pair, since code points beyond the Basic
+            ' Multilingual Plane cannot be held in one Char.
+            Dim codePoint As Integer = Integer.Parse(matchValue.Substring(2, matchValue.Length - 3))
+            result = result.Substring(0, matches(decimalIndex).Index) & If(codePoint > &HFFFF, Char.ConvertFromUtf32(codePoint), Convert.ToChar(codePoint)) & result.Substring(matches(decimalIndex).Index + matches(decimalIndex).Length)
         Next
 
         ' Sostituzione caratteri esadecimali con x con punto e virgola alla fine
@@ -322,7 +323,8 @@ Public NotInheritable Class HtmlEntityDecoder
             ' AllowHexSpecifier parses the rest as hexadecimal with no prefix, so the digits E9
             ' give 233. Eight digits with the top bit set, such as FFFFFFFF, parse to a negative
             ' Integer and make Convert.ToChar throw.
-            result = result.Substring(0, matches(hexIndex).Index) & Convert.ToChar(Integer.Parse(matchValue.Substring(3, matchValue.Length - 4), System.Globalization.NumberStyles.AllowHexSpecifier)) & result.Substring(matches(hexIndex).Index + matches(hexIndex).Length)
+            Dim codePoint As Integer = Integer.Parse(matchValue.Substring(3, matchValue.Length - 4), System.Globalization.NumberStyles.AllowHexSpecifier)
+            result = result.Substring(0, matches(hexIndex).Index) & If(codePoint > &HFFFF, Char.ConvertFromUtf32(codePoint), Convert.ToChar(codePoint)) & result.Substring(matches(hexIndex).Index + matches(hexIndex).Length)
         Next
 
         ' Sostituzione entità con nome
