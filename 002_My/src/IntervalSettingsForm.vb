@@ -98,7 +98,7 @@ Friend NotInheritable Class IntervalSettingsForm
             nudThresholdMode1Correlation.Maximum = RightNumber
             nudThresholdMode1Correlation.Minimum = 3
             nudThresholdMode1Correlation.Increment = 1
-            nudThresholdMode1Correlation.Value = LeftNumber
+            nudThresholdMode1Correlation.Value = Math.Min(CDec(LeftNumber), nudThresholdMode1Correlation.Maximum)
 
             Label6.Visible = False
         Else

@@ -28,6 +28,32 @@ Public Class MainWindowTests
         Assert.Empty(notOpened)
     End Sub
 
+    ' IntervalSettingsForm, opened from the Forms menu: choosing MDS with a lexicon of fewer than 20
+    ' elements (none here, as the database is not on this machine) sets the threshold inside its
+    ' range, which is then 3 to 3.
+    <Fact>
+    Public Sub IntervalSettingsMdsChoiceWithASmallLexiconKeepsTheThresholdInRange()
+        Dim choice As Outcome = Nothing
+        Dim threshold As Decimal = -1
+        OnUiThread(Sub()
+                       StartProgram()
+                       Dim form As IntervalSettingsForm = AppServices.Forms.IntervalSettingsForm
+                       Dim answers As New Answers()
+                       answers.Keep.Add(AppServices.Forms.ibl)
+                       answers.Keep.Add(form)
+                       AddHandler form.Shown, Sub() form.BeginInvoke(New MethodInvoker(Sub()
+                                                                                             choice = Run(answers, Sub() Click(form.optMDS))
+                                                                                             threshold = form.nudThresholdMode1Correlation.Value
+                                                                                             form.Close()
+                                                                                         End Sub))
+                       Using answerer As Timer = StartAnswering(answers)
+                           Click(AppServices.Forms.ibl.IntervalSettingsFormMenuItem)
+                       End Using
+                   End Sub)
+        Assert.Null(choice.Thrown)
+        Assert.Equal(3D, threshold)
+    End Sub
+
     Private Sub OpenEveryToolForm(ByVal notOpened As List(Of String))
         StartProgram()
         Dim window As ibl = AppServices.Forms.ibl
