@@ -138,7 +138,7 @@ Friend NotInheritable Class ItemManagerForm
         testoVuoto = String.Empty
         exporter = New ListViewExporter
         exporter.LoadFromSql(SourceList, AppUtilities.CommandText, testoVuoto)
-        SourceList.Items(0).Checked = True
+        If SourceList.Items.Count > 0 Then SourceList.Items(0).Checked = True
 
         ViewComboBox.Items.Clear()
         ViewComboBox.Items.Add(AppUtilities.Messages(1166))
@@ -152,8 +152,10 @@ Friend NotInheritable Class ItemManagerForm
             ResultListBox.Enabled = False
         End If
 
-        AppUtilities.Labels(2) = SourceList.Items(0).Text
-        SourceList.Items(0).Checked = True
+        If SourceList.Items.Count > 0 Then
+            AppUtilities.Labels(2) = SourceList.Items(0).Text
+            SourceList.Items(0).Checked = True
+        End If
 
         segnoSEL = AppUtilities.Labels(2)
         AppUtilities.CommandText = ""
@@ -853,6 +855,7 @@ Friend NotInheritable Class ItemManagerForm
 
         FileClose(1)
         FileOpen(1, SaveDialog.FileName, OpenMode.Output)
+        Try
 
         Print(1, "REMARK" + SIGLA_4)
         For quanti = 1 To numColonne
@@ -869,7 +872,9 @@ Friend NotInheritable Class ItemManagerForm
             Next
             PrintLine(1, String.Empty)
         Next
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
 
     End Sub
 
