@@ -87,7 +87,7 @@ Public NotInheritable Class KMedoidsClusterer
             Me.UpdateMedoids(data, k)
             i += 1
             ' Stops when sse moves by less than tol between passes, or after maxIterations passes;
-            ' sse changes only in SwapMedoid.
+            ' sse changes in SwapMedoid and UpdateMedoids.
             If System.Math.Abs(curSse - Me.sse) < tol OrElse Not (i < maxIterations) Then
                 Exit While
             End If
@@ -140,7 +140,14 @@ Public NotInheritable Class KMedoidsClusterer
 
         For h As Integer = 0 To k - 1
             Dim bestIndex As Integer = Me.medoids(h)
-            Dim minCost As Double = Double.MaxValue
+            Dim minCost As Double = 0
+            For j As Integer = 0 To n - 1
+                Dim curDist As Double = Double.MaxValue
+                For m As Integer = 0 To k - 1
+                    curDist = System.Math.Min(curDist, data(Me.medoids(m))(j))
+                Next
+                minCost += curDist
+            Next
             For i As Integer = 0 To n - 1
                 If Not current.Contains(i) Then
                     Dim curCost As Double = 0
@@ -148,10 +155,10 @@ Public NotInheritable Class KMedoidsClusterer
                         ' data(i)(j) is read as the distance between instances i and j, so data
                         ' must be the square n by n matrix that ComputeDistanceMatrix returns.
                         Dim minDist As Double = data(i)(j)
-                        ' The cost counts every current medoid, including the one at position h
+                        ' The cost counts every current medoid except the one at position h
                         ' being replaced.
                         For m As Integer = 0 To k - 1
-                            minDist = System.Math.Min(minDist, data(Me.medoids(m))(j))
+                            If m <> h Then minDist = System.Math.Min(minDist, data(Me.medoids(m))(j))
                         Next
                         curCost += minDist
                     Next
@@ -163,11 +170,12 @@ Public NotInheritable Class KMedoidsClusterer
                     End If
                 End If
             Next
-            ' Remove comes before Add because, when no non-medoid was found, bestIndex equals the
+            ' Remove comes before Add because, when no better non-medoid was found, bestIndex equals the
             ' old medoid, and this order keeps it in the set instead of dropping it.
             current.Remove(Me.medoids(h))
             current.Add(bestIndex)
             Me.medoids(h) = bestIndex
+            Me.sse = minCost
         Next
     End Sub
 

@@ -168,6 +168,18 @@ Public Class AnalysisJobsTests
         Assert.Equal(labels(3), labels(6))
     End Sub
 
+    ' K-medoids on units 0, 1, 10 and 11 of a line: the start puts a medoid in each pair, and no
+    ' update pass moves it to the other pair, so each pair is a cluster of its own.
+    <Fact>
+    Public Sub KMedoidsSplitsFourUnitsOnALineInTwoPairs()
+        Dim points()() As Double = {New Double() {0}, New Double() {1}, New Double() {10}, New Double() {11}}
+        Dim distances()() As Double = New KMedoidsClusterer(points, 2).ComputeDistanceMatrix(points, DistanceMetric.Euclidean)
+        Dim labels() As Integer = New KMedoidsClusterer(distances, 2).Cluster()
+        Assert.Equal(labels(0), labels(1))
+        Assert.Equal(labels(2), labels(3))
+        Assert.NotEqual(labels(0), labels(2))
+    End Sub
+
     ' ReportExporter2.RunClustering, hierarchical branch: Ward's method on units 0, 1, 10 and 11 of
     ' a line. The two tied pairs join first, the lower one before the other, and the last merge
     ' costs 2 * 1 * 10^2 = 200 in squared distances.
