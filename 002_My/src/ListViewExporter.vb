@@ -19,7 +19,7 @@ Public NotInheritable Class ListViewExporter
 			Dim cellIndex As Integer
 			Dim target As String = fileName
 			AppUtilities.DeleteFileIfExists(target)
-			Dim writer As New System.IO.StreamWriter(fileName)
+			Using writer As New System.IO.StreamWriter(fileName)
 			For columnIndex = 0 To view.Columns.Count - 1
 				' Headers and cells use the same wrapping and the same replacement inside the
 				' text, so every line has one field per column.
@@ -32,7 +32,7 @@ Public NotInheritable Class ListViewExporter
 				Next cellIndex
 				writer.WriteLine()
 			Next rowIndex
-			writer.Close()
+			End Using
 		Catch ex As Exception
 			Return False
 		End Try
