@@ -422,6 +422,7 @@ Friend NotInheritable Class MainForm
 
                 counter = counter + 1
             End If
+            Exit While
         End While
     End Sub
 
@@ -475,7 +476,7 @@ Friend NotInheritable Class MainForm
                     total = total + totals.Rows(index)(1)
                 Next
             Else
-                Dim selectedValue As Integer = CInt(TargetCombo.SelectedItem)
+                Dim selectedValue As Integer = TargetCombo.SelectedIndex
                 TargetCombo.Items.Remove(EnvironmentProbe.dgh(-354208741))
                 TargetCombo.Refresh()
                 Exit Sub
@@ -935,7 +936,8 @@ Friend NotInheritable Class MainForm
         Dim scoreRow As DataRow
         Dim similarity(,) As Double
         Dim sum As Double
-        Dim highest, highestIndex As Integer
+        Dim highest As Double
+        Dim highestIndex As Integer
         Dim distance(,) As Double
         Dim normalize As Boolean
 
@@ -1018,7 +1020,7 @@ Friend NotInheritable Class MainForm
             highestIndex = 0
             For index = 1 To columnCount - 2
                 If scores(index) > highest Then
-                    highest = CInt(scores(index))
+                    highest = scores(index)
                     highestIndex = index
                 End If
             Next
@@ -1256,7 +1258,9 @@ Friend NotInheritable Class MainForm
 
                 chart = New ChartForm2
                 chart.ShowDialog(Me)
-                MyBase.Dispose()
+                If AppUtilities.LastErrorCode <> 69 Then
+                    MyBase.Dispose()
+                End If
 
                 If AppUtilities.LastErrorCode = 69 Then
                     AppUtilities.IsDirty = False
@@ -1479,8 +1483,6 @@ Friend NotInheritable Class MainForm
                     outputPath = saveDialog.FileName
                     AppUtilities.DeleteFileIfExists(outputPath)
                     Using writer As New StreamWriter(saveDialog.FileName, True, Encoding.UTF8)
-                        FileClose(1)
-                        FileOpen(1, fileName, OpenMode.Output)
                         threshold = 3.84F
                         AppUtilities.CommandText = EnvironmentProbe.dgh(-353978750)
                         Dim scores As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
@@ -1601,8 +1603,9 @@ Friend NotInheritable Class MainForm
             If extension.ToUpper = ".DOC" OrElse extension.ToUpper = ".DOCX" Then
                 Try
                     'Load an existing Word document into DocIO instance
-                    Dim document As New WordDocument(fileName)
-                    content = document.GetText
+                    Using document As New WordDocument(fileName)
+                        content = document.GetText
+                    End Using
                 Catch
                     Try
                         Dim extractor As New Code7248.word_reader.TextExtractor(fileName)
@@ -1632,6 +1635,9 @@ Friend NotInheritable Class MainForm
                     End If
                 Catch ex As Exception
                     content = ""
+                    MessageBox.Show(ex.Message)
+                Finally
+                    pdfFocus.ClosePdf()
                 End Try
 
             ElseIf extension.ToUpper = ".RTF" Then
@@ -1640,8 +1646,9 @@ Friend NotInheritable Class MainForm
                     Dim sample As String = System.IO.File.ReadAllText(fileName)
                     rich.Rtf = sample
                     content = rich.Text
-                Catch
+                Catch ex As Exception
                     content = ""
+                    MessageBox.Show(ex.Message)
                 End Try
 
             ElseIf extension.ToUpper = EnvironmentProbe.dgh(-353916248) Then

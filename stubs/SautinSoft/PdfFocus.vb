@@ -53,6 +53,12 @@ Namespace SautinSoft
             Return text
         End Function
 
+        ' Closes the open PDF: PageCount is 0 and ToText empty until the next OpenPdf.
+        Public Sub ClosePdf()
+            m_pdf = Nothing
+            m_pageCount = 0
+        End Sub
+
     End Class
 
 End Namespace

@@ -8,6 +8,7 @@ Imports NPOI.XWPF.UserModel
 Namespace Syncfusion.DocIO.DLS
 
     Public Class WordDocument
+        Implements IDisposable
 
         Private ReadOnly m_document As XWPFDocument
 
@@ -24,6 +25,10 @@ Namespace Syncfusion.DocIO.DLS
             Dim extractor As New XWPFWordExtractor(m_document)
             Return extractor.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         End Function
+
+        ' No file is held open: there is nothing to release.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
     End Class
 
