@@ -583,7 +583,9 @@ Partial Public NotInheritable Class RecordEditorForm
                     fillColor = Color.Yellow
                 End If
             End If
-            g.FillRectangle(New SolidBrush(fillColor), e.Bounds)
+            Dim fillBrush As New SolidBrush(fillColor)
+            g.FillRectangle(fillBrush, e.Bounds)
+            fillBrush.Dispose()
             g.DrawString(itemText, e.Font, If(isSelected, Brushes.White, Brushes.Black), ListBox1.GetItemRectangle(index).Location)
         End If
 
@@ -645,7 +647,9 @@ Partial Public NotInheritable Class RecordEditorForm
                     fillColor = Color.White
                 End If
 
-                g.FillRectangle(New SolidBrush(fillColor), e.Bounds)
+                Dim fillBrush As New SolidBrush(fillColor)
+                g.FillRectangle(fillBrush, e.Bounds)
+                fillBrush.Dispose()
                 g.DrawString(itemText, e.Font, If(isSelected, Brushes.White, Brushes.Black), ListBox2.GetItemRectangle(index).Location)
             End If
 
