@@ -72,6 +72,7 @@ Partial Friend NotInheritable Class MainForm12
             filetesto.WriteLine(EnvironmentProbe.GetString(-354111763))
             filetesto.WriteLine(EnvironmentProbe.GetString(-354111763))
             filetesto.WriteLine(EnvironmentProbe.GetString(-354119672))
+            filetesto.Close()
             Process.Start(querysave.FileName)
         End Using
         Cursor.Current = Cursors.Default
@@ -243,6 +244,7 @@ Partial Friend NotInheritable Class MainForm12
             filetesto.WriteLine(EnvironmentProbe.GetString(-354111763))
             filetesto.WriteLine(EnvironmentProbe.GetString(-354119672))
             Cursor.Current = Cursors.Default
+            filetesto.Close()
             Process.Start(querysave.FileName)
         End Using
         AppServices.Forms.GetStatusForm().Close()

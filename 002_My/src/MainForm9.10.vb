@@ -495,6 +495,7 @@ Partial Friend NotInheritable Class MainForm9
                         End If
                         writer.WriteLine(EnvironmentProbe.DecryptString(-354111763))
                         writer.WriteLine(EnvironmentProbe.DecryptString(-354119672))
+                        writer.Close()
                         Process.Start(saveDialog.FileName)
                     End Using
                 End If

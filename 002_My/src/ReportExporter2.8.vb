@@ -99,7 +99,7 @@ Partial Module ReportExporter2
                 sw.WriteLine(dcm_t) : sw.WriteLine(EnvironmentProbe.dgh(-354110956)) : sw.WriteLine(dcm) : sw.WriteLine(EnvironmentProbe.dgh(-354110956))
             Next k_dcm
             sw.WriteLine(EnvironmentProbe.dgh(-354110956)) : dcd_t = EnvironmentProbe.dgh(-354069012) : AppUtilities.RunConditionalUpdate(dcd_t) : sw.WriteLine(EnvironmentProbe.dgh(-354119672))
-            Cursor.Current = Cursors.Default : Process.Start(dialog.FileName)
+            sw.Close() : Cursor.Current = Cursors.Default : Process.Start(dialog.FileName)
         End Using : Exit Sub
     End Sub
 
@@ -173,7 +173,7 @@ Partial Module ReportExporter2
                 End If
                 sw.WriteLine(dcm_t) : sw.WriteLine(EnvironmentProbe.dgh(-354110956)) : sw.WriteLine(controllo) : sw.WriteLine(EnvironmentProbe.dgh(-354110956))
             Next : sw.WriteLine(EnvironmentProbe.dgh(-354110956)) : dcd_t = EnvironmentProbe.dgh(-354069012) : AppUtilities.RunConditionalUpdate(dcd_t) : sw.WriteLine(EnvironmentProbe.dgh(-354119672))
-            Cursor.Current = Cursors.Default : Process.Start(dialog.FileName)
+            sw.Close() : Cursor.Current = Cursors.Default : Process.Start(dialog.FileName)
         End Using : Exit Sub
     End Sub
 
