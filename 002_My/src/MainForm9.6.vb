@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class MainForm9
                     SurfaceChart.PeAnnotation.Graph.Type(AnnotationIndex) = 37
                     SurfaceChart.PeAnnotation.Graph.Text(AnnotationIndex) = pointLabels(_rowIndex).ToUpper
 
-                    Dim fontScale As Double = (weights(_rowIndex) - minWeight) / (maxWeight - minWeight) * 2.1 + 0.9
+                    Dim fontScale As Double = If(maxWeight > minWeight, (weights(_rowIndex) - minWeight) / (maxWeight - minWeight), 0.0) * 2.1 + 0.9
 
                     SurfaceChart.PeAnnotation.Graph.InFront(AnnotationIndex) = 2
                     SurfaceChart.PeAnnotation.Graph.FontSize(AnnotationIndex) = fontScale
