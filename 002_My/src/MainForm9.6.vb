@@ -183,6 +183,12 @@ Partial Friend NotInheritable Class MainForm9
 
         pointTable = FillDataTable(CommandText)
         _intSetting12 = pointTable.Rows.Count
+        If _intSetting12 > 300 Then
+            ReDim xValues(_intSetting12)
+            ReDim yValues(_intSetting12)
+            ReDim pointLabels(_intSetting12)
+            ReDim weights(_intSetting12)
+        End If
         _intSetting06 = 0
         For _rowIndex = 1 To _intSetting12
             pointLabels(_rowIndex) = pointTable.Rows(_rowIndex - 1)(1)
@@ -249,6 +255,7 @@ Partial Friend NotInheritable Class MainForm9
 
                 CommandText = GetText(-353973640)
                 Dim weightTable As DataTable = FillDataTable(CommandText)
+                If weightTable.Rows.Count > UBound(weights) Then ReDim Preserve weights(weightTable.Rows.Count)
                 Dim maxWeight As Double = -99999
                 Dim minWeight As Double = 99999
                 For _rowIndex = 0 To weightTable.Rows.Count - 1
