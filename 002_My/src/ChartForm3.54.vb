@@ -517,6 +517,12 @@ Partial Friend NotInheritable Class ChartForm3
                 AppUtilities.DeleteFileIfExists(fileTemp)
             Catch ex As hierarchical_clustering_error
                 Console.WriteLine(EnvironmentProbe.dgh(-353899395) & ex.ToString())
+                AppUtilities.ExportBuffer = String.Empty
+                ada_multidendrograms_pkg.adafinal()
+                ada_multidendrograms_pkg.adainit()
+                Cursor.Current = Cursors.Default
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
             ada_multidendrograms_pkg.adafinal()
             ada_multidendrograms_pkg.adainit()
