@@ -139,7 +139,7 @@ Partial Public NotInheritable Class ChartForm
 
         ' Points must be set before PointLabels and Y are filled. Chart indices start at 0 while
         ' the arrays start at 1, and b carries the offset.
-        TitledChart.PeData.Subsets = 0
+        TitledChart.PeData.Subsets = 1
         TitledChart.PeData.Points = counter
         b = 0
         For c = 1 To counter
