@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class MainForm13
             If FILETYPE_WORD = True Then
                 Try      '                              word 
                     ' Syncfusion is tried first; the second extractor runs only if it throws.
-                    Dim document As New Syncfusion.DocIO.DLS.WordDocument(OpenFileDialog1.FileName) : strText_fixed_length = document.GetText()
+                    Dim document As New Syncfusion.DocIO.DLS.WordDocument(OpenFileDialog1.FileName) : strText_fixed_length = document.GetText() : document.Dispose()
                 Catch
                     Try  '                              word
                         Dim newReader As New Code7248.word_reader.TextExtractor(OpenFileDialog1.FileName) : strText_fixed_length = newReader.ExtractText()
@@ -129,8 +129,11 @@ Partial Friend NotInheritable Class MainForm13
                             MsgBox(AppUtilities.Messages(2391)) ' SE NON CI SONO DATI IN INPUT
                             Exit Sub
                         End If
-                    Catch
+                    Catch ex As Exception
                         strText_fixed_length = String.Empty
+                        MessageBox.Show(ex.Message)
+                    Finally
+                        f.ClosePdf()
                     End Try
                 Else
                     Dim FILETYPE_RTF As Boolean = (FILETYPE.ToUpper = ".RTF")
@@ -141,8 +144,9 @@ Partial Friend NotInheritable Class MainForm13
                             ' The RichTextBox parses the RTF markup and keeps only the plain text.
                             funReader.Rtf = strFileContent  ' il contenuto viene passato direttamente alla RichTextBox
                             strText_fixed_length = funReader.Text
-                        Catch
+                        Catch ex As Exception
                             strText_fixed_length = String.Empty
+                            MessageBox.Show(ex.Message)
                         End Try
                     Else
                         Dim FILETYPE_TXT As Boolean = (FILETYPE.ToUpper = ".TXT")

@@ -186,6 +186,7 @@ Public NotInheritable Class MainForm16
                     TextBox0.Visible = True
                     TextBox0.Refresh()
                     file_text = document.GetText()
+                    document.Dispose()
 
                 Catch
                     Try
@@ -223,14 +224,17 @@ Public NotInheritable Class MainForm16
 
                         Exit Sub
                     End If
-                Catch
+                Catch ex As Exception
                     file_text = String.Empty
+                    MessageBox.Show(ex.Message)
+                Finally
+                    pdfToText.ClosePdf()
                 End Try
 
             ElseIf ext.ToUpper = ".RTF" Then
 
-                ' The RichTextBox turns the RTF markup into plain text. Any failure gives an empty
-                ' text.
+                ' The RichTextBox turns the RTF markup into plain text. Any failure is shown and
+                ' gives an empty text.
                 Dim rich As New RichTextBox
                 Try
                     TextBox0.Text = AppUtilities.Messages(425)    '"Apertura del file in corso..."
@@ -241,8 +245,9 @@ Public NotInheritable Class MainForm16
                     rich.Rtf = RTextBox
                     file_text = rich.Text
 
-                Catch
+                Catch ex As Exception
                     file_text = String.Empty
+                    MessageBox.Show(ex.Message)
                 End Try
 
             ElseIf ext.ToUpper = ".TXT" Then

@@ -186,8 +186,9 @@ Public NotInheritable Class TextImportForm
             If estensi.ToUpper = ".DOC" OrElse estensi.ToUpper = ".DOCX" Then
 
                 Try
-                    Dim document As New WordDocument(singlefile)
-                    d = document.GetText
+                    Using document As New WordDocument(singlefile)
+                        d = document.GetText
+                    End Using
                 Catch ex As Exception
                     Try
                         r = New TextExtractor(singlefile)
@@ -226,6 +227,8 @@ Public NotInheritable Class TextImportForm
                     End If
                 Catch
                     d = String.Empty
+                Finally
+                    doc5.ClosePdf()
                 End Try
 
             ElseIf estensi.ToUpper = ".RTF" Then
