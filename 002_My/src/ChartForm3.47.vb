@@ -443,11 +443,9 @@ Partial Friend NotInheritable Class ChartForm3
                     f.WriteLine(line)
                 Next
             End Using
+            MessageBox.Show(Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            ' Because this is in Finally, the message always appears, even after an error message.
-            MessageBox.Show(Messages(1709))
         End Try
 
         Cursor.Current = Cursors.Default

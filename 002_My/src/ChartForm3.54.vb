@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.CommandText = EnvironmentProbe.dgh(-353901012)
         rs1 = AppUtilities.FillDataTable(AppUtilities.CommandText)
         ' pc has kk+1 slots. Ids 1..kk mark slots 0..kk-1, so the last slot stays 0 and isolati is
-        ' 1 when no word is isolated. That is why the Finally block tests isolati <= 1.
+        ' 1 when no word is isolated. That is why the completion message tests isolati <= 1.
         ReDim pc(kk)
         For _rowIndex = 0 To rs1.Rows.Count - 1
             pc(rs1.Rows(_rowIndex).Item(0) - 1) = 1
@@ -199,10 +199,6 @@ Partial Friend NotInheritable Class ChartForm3
                 Next
                 objWriter.Close()
             End Using
-        Catch Except As Exception
-            MessageBox.Show(Except.Message)
-        Finally
-            ' Finally runs even when writing fails, so the isolated-word list is still offered.
             If isolati <= 1 Then
                 MessageBox.Show(AppUtilities.Messages(1709))
             Else
@@ -219,6 +215,8 @@ Partial Friend NotInheritable Class ChartForm3
                     Clipboard.SetText(elenco)
                 End If
             End If
+        Catch Except As Exception
+            MessageBox.Show(Except.Message)
         End Try
         Cursor.Current = Cursors.Default
         ch = EnvironmentProbe.dgh(-353901444)

@@ -305,14 +305,14 @@ Partial Public NotInheritable Class ExportForm
                 FileClose(3)
                 sw.Close()
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            ' Finally also runs after a failed write, so this message and Process.Start come right
-            ' after the error box. An exception from Process.Start, such as for a file that was
-            ' never created, escapes this method.
-            MessageBox.Show(AppUtilities.Messages(1709))
+            ' Finally also runs after a failed write, so Process.Start comes right after the error
+            ' box. An exception from Process.Start, such as for a file that was never created,
+            ' escapes this method.
             Process.Start(saveDialog.FileName)
         End Try
 

@@ -448,11 +448,10 @@ Partial Friend NotInheritable Class MainForm12
                 FileClose(1)
                 '
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
         '
         ' ......................

@@ -432,13 +432,13 @@ Partial Friend NotInheritable Class MainForm13
                 FileClose(3)
                 strWr1.Close()
             End Using
+            MessageBox.Show(Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message())
         Finally
-            ' Finally also runs after a caught error, so the confirmation message and the opening
-            ' of the file happen either way.
-            MessageBox.Show(Messages(1709))
+            ' Finally also runs after a caught error, so the opening of the file happens either
+            ' way.
             Process.Start(sfd.FileName)
         End Try
     End Sub

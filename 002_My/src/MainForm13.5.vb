@@ -387,11 +387,11 @@ Finished:
                             Next
                             Windows.Forms.Cursor.Current = Cursors.Default : writer.Close()
                         End Using
+                        Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     Catch ex As Exception
                         Windows.Forms.MessageBox.Show(ex.Message)
                     End Try
                 Finally
-                    Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
                     ' Clearing TopMost lets the program that Process.Start opens show above this
                     ' form.
                     Me.TopMost = False

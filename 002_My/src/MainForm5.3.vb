@@ -501,13 +501,10 @@ Partial Friend Class MainForm5
                             Next
                             writer.Close()
                         End Using
+                        MessageBox.Show(Messages(1709))
 
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
-                    Finally
-                        ' The completion message is shown after an error message as well as after
-                        ' a successful write.
-                        MessageBox.Show(Messages(1709))
                     End Try
 
             End Select
@@ -523,10 +520,9 @@ Partial Friend Class MainForm5
                         writer.WriteLine(content)
                         writer.Close()
                     End Using
+                    MessageBox.Show(Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    MessageBox.Show(Messages(1709))
                 End Try
 
             End If

@@ -256,11 +256,9 @@ Partial Friend NotInheritable Class MainForm5
                     Next _rowIndex
                     objWriter.Close()
                 End Using
+                MessageBox.Show(AppUtilities.Messages(1709))
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-            Finally
-                ' Finally shows this message after an error message too.
-                MessageBox.Show(AppUtilities.Messages(1709))
             End Try
 
             ' These run after a save whether or not the write failed.
@@ -424,10 +422,9 @@ Partial Friend NotInheritable Class MainForm5
                         Next _rowIndex
                         objWriter.Close()
                     End Using
+                    MessageBox.Show(AppUtilities.Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    MessageBox.Show(AppUtilities.Messages(1709))
                 End Try
 
                 queryText = EnvironmentProbe.GetText(-353901444)

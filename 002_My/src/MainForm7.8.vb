@@ -390,11 +390,10 @@ QueryReady:
                 Next
                 writer.Close()
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
         Catch ex As Exception
 
             MessageBox.Show(ex.Message)
-        Finally
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
 
         AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354196474))

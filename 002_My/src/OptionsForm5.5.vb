@@ -39,11 +39,9 @@ Partial Friend NotInheritable Class OptionsForm5
                 writer.Close()
                 fileReader.Close()
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            ' Shown whether or not the copy succeeded.
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
         ' '' ''-------------------------------------------------------------------------
         sTexSource = sTexSource & EnvironmentProbe.DecodeString(-353943775)
@@ -119,11 +117,9 @@ Partial Friend NotInheritable Class OptionsForm5
             Dim objExists As Boolean = System.IO.File.Exists(sTexSource)
             ' File.Move throws if the destination exists, so the source is removed first.
             If objExists = True Then System.IO.File.Delete(sTexSource) ''' Elimino il file se esistente
+            MessageBox.Show(AppUtilities.Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
-        Finally
-            ' This message is shown even when the delete failed.
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
         ' '' ''-------------------------------------------------------------------------
         System.IO.File.Move(sPath1, sTexSource)

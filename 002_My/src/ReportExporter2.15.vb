@@ -207,16 +207,15 @@ Partial Module ReportExporter2
 
                 s.Close()
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
 
         Finally
 
-            ' This runs even after a write error, so the message appears and the file is opened
-            ' with its associated program either way.
-            MessageBox.Show(AppUtilities.Messages(1709))
-
+            ' This runs even after a write error, so the file is opened with its associated
+            ' program either way.
             System.Diagnostics.Process.Start(saveFile1.FileName)
 
         End Try
