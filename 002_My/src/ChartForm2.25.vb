@@ -352,13 +352,10 @@ Partial Friend NotInheritable Class ChartForm2
                         End If
                     Next
                 End Using
+                MessageBox.Show(AppUtilities.Messages(1709))
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-            Finally
-                ' Runs after both success and failure, so this message follows any error message
-                ' shown above.
-                MessageBox.Show(AppUtilities.Messages(1709))
             End Try
             ' Runs even when writing failed, and copies only the rows gathered up to that point.
             AppUtilities.BulkCopyValue(lessico, EnvironmentProbe.GetString(-354416787))
@@ -428,11 +425,9 @@ Partial Friend NotInheritable Class ChartForm2
                         End If
                     Next
                 End Using
+                MessageBox.Show(AppUtilities.Messages(1709))
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-            Finally
-                ' Shown on both success and failure.
-                MessageBox.Show(AppUtilities.Messages(1709))
             End Try
             AppUtilities.BulkCopyValue(lessico_unita, EnvironmentProbe.GetString(-354416787))
         End If
@@ -462,11 +457,10 @@ Partial Friend NotInheritable Class ChartForm2
                     writer.WriteLine(Trim(CStr(InvokeTextFunction(EnvironmentProbe.GetString(-354037125), listTable.Rows(rowIndex).Item(0)))))
                 Next
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
     End Sub
 

@@ -287,11 +287,9 @@ Partial Friend NotInheritable Class ChartForm2
                         matrixWriter.WriteLine(outputText)
                         matrixWriter.Close()
                     End Using
+                    MessageBox.Show(AppUtilities.Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    ' This message also follows an error message, because Finally always runs.
-                    MessageBox.Show(AppUtilities.Messages(1709))
                 End Try
             End If
 
@@ -420,10 +418,9 @@ Partial Friend NotInheritable Class ChartForm2
                         End Select
                         formatWriter.WriteLine(outputText)
                     End Using
+                    MessageBox.Show(AppUtilities.Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    MessageBox.Show(AppUtilities.Messages(1709))
                 End Try
             End If
 
