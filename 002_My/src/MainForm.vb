@@ -1498,7 +1498,7 @@ Friend NotInheritable Class MainForm
                                         Else
                                             rounded = CShort(Int(Math.Round(Val(scores.Rows(j)(i)))))
                                         End If
-                                        If scores.Rows(j)(i) - rounded >= 0.5 Then
+                                        If rounded < 999 And scores.Rows(j)(i) - rounded >= 0.5 Then
                                             rounded = CShort(rounded + 1)
                                         End If
                                         line &= Trim(Str(rounded))
