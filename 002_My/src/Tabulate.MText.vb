@@ -38,13 +38,16 @@ Partial Public NotInheritable Class MainForm3
         ElseIf buffer(0) = &HFE AndAlso buffer(1) = &HFF Then
             encoding = System.Text.Encoding.Unicode
         ElseIf buffer(0) = 0 AndAlso buffer(1) = 0 AndAlso buffer(2) = &HFE AndAlso buffer(3) = &HFF Then
-            encoding = System.Text.Encoding.UTF32
+            encoding = New System.Text.UTF32Encoding(True, True)
 
         ElseIf buffer(0) = &H2B AndAlso buffer(1) = &H2F AndAlso buffer(2) = &H76 Then
             encoding = System.Text.Encoding.UTF7
 
         ElseIf buffer(0) = &HFE AndAlso buffer(1) = &HFF Then
             encoding = System.Text.Encoding.GetEncoding(1201) ' unicodeFFFE
+
+        ElseIf buffer(0) = &HFF AndAlso buffer(1) = &HFE AndAlso buffer(2) = 0 AndAlso buffer(3) = 0 Then
+            encoding = System.Text.Encoding.UTF32
 
         ElseIf buffer(0) = &HFF AndAlso buffer(1) = &HFE Then
             encoding = System.Text.Encoding.GetEncoding(1200) ' utf-16
