@@ -1091,6 +1091,9 @@ Partial Friend NotInheritable Class MainForm5
                     AppUtilities.DeleteFileIfExists(tempFile)
                 Catch ex As hierarchical_clustering_error
                     Console.WriteLine(EnvironmentProbe.dgh(-353899395) & ex.ToString())
+                    ' The outer Catch shows the error and the working tables are dropped; the report
+                    ' is not written.
+                    Throw
                 End Try
 
                 ' The runtime is finalised and then initialised again, so it is left initialised
