@@ -334,7 +334,7 @@ Partial Friend NotInheritable Class ChartForm2
                                     ' Math.Round rounds halves to even, so 12.5 first gives 12;
                                     ' this step raises it to 13, while 12.7 rounds to 13 and stays
                                     ' 13.
-                                    If Val(resultTable.Rows(rowIndex).Item(1)) - score >= 0.5 Then score += 1
+                                    If score < 999 And Val(resultTable.Rows(rowIndex).Item(1)) - score >= 0.5 Then score += 1
 
                                     lineText &= Trim(Str(score))
                                     writer.WriteLine(lineText)
@@ -352,13 +352,10 @@ Partial Friend NotInheritable Class ChartForm2
                         End If
                     Next
                 End Using
+                MessageBox.Show(AppUtilities.Messages(1709))
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-            Finally
-                ' Runs after both success and failure, so this message follows any error message
-                ' shown above.
-                MessageBox.Show(AppUtilities.Messages(1709))
             End Try
             ' Runs even when writing failed, and copies only the rows gathered up to that point.
             AppUtilities.BulkCopyValue(lessico, EnvironmentProbe.GetString(-354416787))
@@ -428,12 +425,11 @@ Partial Friend NotInheritable Class ChartForm2
                         End If
                     Next
                 End Using
+                MessageBox.Show(AppUtilities.Messages(1709))
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-            Finally
-                ' Shown on both success and failure.
-                MessageBox.Show(AppUtilities.Messages(1709))
             End Try
+            AppUtilities.BulkCopyValue(lessico_unita, EnvironmentProbe.GetString(-354416787))
         End If
 
         fileName = EnvironmentProbe.GetString(-353996046)
@@ -461,11 +457,10 @@ Partial Friend NotInheritable Class ChartForm2
                     writer.WriteLine(Trim(CStr(InvokeTextFunction(EnvironmentProbe.GetString(-354037125), listTable.Rows(rowIndex).Item(0)))))
                 Next
             End Using
+            MessageBox.Show(AppUtilities.Messages(1709))
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            MessageBox.Show(AppUtilities.Messages(1709))
         End Try
     End Sub
 

@@ -90,6 +90,14 @@ Partial Friend NotInheritable Class ChartForm2
                 End If
             Next
 
+            ' A group still open after the loop is closed by the final row, which supplies its key.
+            If Len(sequenceText) > 5 Then
+                newRow = groupTable.NewRow()
+                newRow(EnvironmentProbe.GetString(-354353728)) = sourceTable.Rows(sourceTable.Rows.Count - 1)(0)
+                newRow(EnvironmentProbe.GetString(-354353708)) = sequenceText
+                groupTable.Rows.Add(newRow)
+            End If
+
             AppUtilities.BulkCopyValue(groupTable, EnvironmentProbe.GetString(-354354227))
         End If
 
@@ -279,11 +287,9 @@ Partial Friend NotInheritable Class ChartForm2
                         matrixWriter.WriteLine(outputText)
                         matrixWriter.Close()
                     End Using
+                    MessageBox.Show(AppUtilities.Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    ' This message also follows an error message, because Finally always runs.
-                    MessageBox.Show(AppUtilities.Messages(1709))
                 End Try
             End If
 
@@ -412,10 +418,9 @@ Partial Friend NotInheritable Class ChartForm2
                         End Select
                         formatWriter.WriteLine(outputText)
                     End Using
+                    MessageBox.Show(AppUtilities.Messages(1709))
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
-                Finally
-                    MessageBox.Show(AppUtilities.Messages(1709))
                 End Try
             End If
 

@@ -183,6 +183,12 @@ Partial Friend NotInheritable Class MainForm9
 
         pointTable = FillDataTable(CommandText)
         _intSetting12 = pointTable.Rows.Count
+        If _intSetting12 > 300 Then
+            ReDim xValues(_intSetting12)
+            ReDim yValues(_intSetting12)
+            ReDim pointLabels(_intSetting12)
+            ReDim weights(_intSetting12)
+        End If
         _intSetting06 = 0
         For _rowIndex = 1 To _intSetting12
             pointLabels(_rowIndex) = pointTable.Rows(_rowIndex - 1)(1)
@@ -249,6 +255,7 @@ Partial Friend NotInheritable Class MainForm9
 
                 CommandText = GetText(-353973640)
                 Dim weightTable As DataTable = FillDataTable(CommandText)
+                If weightTable.Rows.Count > UBound(weights) Then ReDim Preserve weights(weightTable.Rows.Count)
                 Dim maxWeight As Double = -99999
                 Dim minWeight As Double = 99999
                 For _rowIndex = 0 To weightTable.Rows.Count - 1
@@ -268,7 +275,7 @@ Partial Friend NotInheritable Class MainForm9
                     SurfaceChart.PeAnnotation.Graph.Type(AnnotationIndex) = 37
                     SurfaceChart.PeAnnotation.Graph.Text(AnnotationIndex) = pointLabels(_rowIndex).ToUpper
 
-                    Dim fontScale As Double = (weights(_rowIndex) - minWeight) / (maxWeight - minWeight) * 2.1 + 0.9
+                    Dim fontScale As Double = If(maxWeight > minWeight, (weights(_rowIndex) - minWeight) / (maxWeight - minWeight), 0.0) * 2.1 + 0.9
 
                     SurfaceChart.PeAnnotation.Graph.InFront(AnnotationIndex) = 2
                     SurfaceChart.PeAnnotation.Graph.FontSize(AnnotationIndex) = fontScale

@@ -168,6 +168,18 @@ Public Class AnalysisJobsTests
         Assert.Equal(labels(3), labels(6))
     End Sub
 
+    ' K-medoids on units 0, 1, 10 and 11 of a line: the start puts a medoid in each pair, and no
+    ' update pass moves it to the other pair, so each pair is a cluster of its own.
+    <Fact>
+    Public Sub KMedoidsSplitsFourUnitsOnALineInTwoPairs()
+        Dim points()() As Double = {New Double() {0}, New Double() {1}, New Double() {10}, New Double() {11}}
+        Dim distances()() As Double = New KMedoidsClusterer(points, 2).ComputeDistanceMatrix(points, DistanceMetric.Euclidean)
+        Dim labels() As Integer = New KMedoidsClusterer(distances, 2).Cluster()
+        Assert.Equal(labels(0), labels(1))
+        Assert.Equal(labels(2), labels(3))
+        Assert.NotEqual(labels(0), labels(2))
+    End Sub
+
     ' ReportExporter2.RunClustering, hierarchical branch: Ward's method on units 0, 1, 10 and 11 of
     ' a line. The two tied pairs join first, the lower one before the other, and the last merge
     ' costs 2 * 1 * 10^2 = 200 in squared distances.
@@ -436,6 +448,28 @@ Public Class AnalysisJobsTests
         Dim seeded As New MersenneTwister(5489UL)
         Assert.Equal(New ULong() {3499211612UL, 581869302UL, 3890346734UL, 3586334585UL, 545404204UL}, Enumerable.Range(1, 5).Select(Function(k) seeded.NextRaw()).ToArray())
         Assert.Equal(3499211612.0 / 4294967296.0, New MersenneTwister(5489UL).NextDouble(), 15)
+    End Sub
+
+    ' The z-score colouring of a result grid (MainForm9, ChartForm3 and the other result forms
+    ' colour theirs so): counts 1, 2, 9 and a cell the database left empty, which counts as 0.
+    ' Mean 3, deviation 3.54: 9 falls in the top band of seven, 2 in the second, 1 in the first
+    ' (no colour); the empty cell keeps its colour.
+    <Fact>
+    Public Sub GridWithAnEmptyCellIsColouredByZScore()
+        Dim table As New DataTable()
+        table.Columns.Add("WORD")
+        table.Columns.Add("COUNT", GetType(Double))
+        table.Rows.Add("casa", 1)
+        table.Rows.Add("mare", 2)
+        table.Rows.Add("gatto", DBNull.Value)
+        table.Rows.Add("sole", 9)
+        Using grid As New DataGridView()
+            grid.AllowUserToAddRows = False
+            grid.BindingContext = New BindingContext()
+            grid.DataSource = table
+            AppUtilities.ColorizeCellsByZScore(grid)
+            Assert.Equal({Drawing.Color.Empty, Drawing.Color.FromArgb(217, 247, 247), Drawing.Color.Empty, Drawing.Color.RoyalBlue}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Style.BackColor))
+        End Using
     End Sub
 
     ' Inputs the jobs turn away or pass by: more medoids than points, one unit to cluster, an
