@@ -1072,8 +1072,8 @@ Partial Friend NotInheritable Class MainForm5
                 precision = 8
                 minSize = 0
 
-                ' Only hierarchical_clustering_error is caught, and it is written to the console.
-                ' The page is still built and saved afterwards.
+                ' Only hierarchical_clustering_error is caught. It is written to the console and
+                ' shown, and the page is neither built nor saved: the working tables are dropped.
                 Try
                     dendrogram = multidendrograms_pkg.hierarchical_clustering(proximities, proximities.Length, maxIndex, linkage, similarity, precision, minSize)
                     items = New ItemTable(totalNodes, labelArray, freqArray)
@@ -1091,9 +1091,9 @@ Partial Friend NotInheritable Class MainForm5
                     AppUtilities.DeleteFileIfExists(tempFile)
                 Catch ex As hierarchical_clustering_error
                     Console.WriteLine(EnvironmentProbe.dgh(-353899395) & ex.ToString())
-                    ' The outer Catch shows the error and the working tables are dropped; the report
-                    ' is not written.
-                    Throw
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(ex.Message)
+                    GoTo DropTables
                 End Try
 
                 ' The runtime is finalised and then initialised again, so it is left initialised
@@ -1180,7 +1180,8 @@ Partial Friend NotInheritable Class MainForm5
         End Try
 
         ' These working tables are dropped after the write on both the success and the error path,
-        ' because the Catch does not leave the method.
+        ' because the Catch does not leave the method, and after a clustering error.
+DropTables:
         tableName = EnvironmentProbe.dgh(-354089534)
         AppUtilities.RunConditionalUpdate(tableName)
         tableName = EnvironmentProbe.dgh(-354090775)
