@@ -451,7 +451,7 @@ Partial Friend NotInheritable Class MainForm10
         Dim iX As Short
         For iX = 0 To ResultsListView.Columns.Count - 1
             If Not col.Index = iX Then
-                If Microsoft.VisualBasic.Left(ResultsListView.Columns(iX).Text, 2) = "▲" Or Microsoft.VisualBasic.Left(ResultsListView.Columns(iX).Text, 2) = "▼" Then
+                If Microsoft.VisualBasic.Left(ResultsListView.Columns(iX).Text, 1) = "▲" Or Microsoft.VisualBasic.Left(ResultsListView.Columns(iX).Text, 1) = "▼" Then
                     ResultsListView.Columns(iX).Text = Microsoft.VisualBasic.Right(ResultsListView.Columns(iX).Text, Len(ResultsListView.Columns(iX).Text) - 2)
                 End If
             End If
@@ -1035,9 +1035,9 @@ Partial Friend NotInheritable Class MainForm10
 
         Catch exc As Exception
             MessageBox.Show(exc.Message)
-        Finally
-            Process.Start(SJCmain1.FileName)
+            Exit Sub
         End Try
+        Process.Start(SJCmain1.FileName)
 
     End Sub
 
