@@ -77,8 +77,8 @@ Friend NotInheritable Class TreeNode
                 ' THIS OVERWRITES THE LABEL FIELD ITSELF, KEEPING ONLY ITS LAST TWO CHARACTERS IN
                 ' UPPER CASE. LATER WRITES OF THIS NODE SEE THE SHORTENED LABEL.
                 If (AppUtilities.LicenseFlags = 3 Or AppUtilities.LicenseFlags = 5) And Left(label, 6) = "<word>" Then label = UCase(Right(label, 2))
-                Call strum_out.WriteLine(LINE & "<li class=""implied"">" & label & "</span>")
-                AppUtilities.ExportBuffer &= LINE & "<li class=""implied"">" & label & "</span>"
+                Call strum_out.WriteLine(LINE & "<li class=""implied""><span>" & label & "</span>")
+                AppUtilities.ExportBuffer &= LINE & "<li class=""implied""><span>" & label & "</span>"
                 Call strum_out.WriteLine(LINE & "<div>")
                 AppUtilities.ExportBuffer &= LINE & "<div>"
             End If
@@ -100,6 +100,8 @@ Friend NotInheritable Class TreeNode
             AppUtilities.ExportBuffer &= LINE & "</div>"
             Call strum_out.WriteLine(LINE & "</li>")
             AppUtilities.ExportBuffer &= LINE & "</li>"
+            Call strum_out.WriteLine(LINE & "</ul>")
+            AppUtilities.ExportBuffer &= LINE & "</ul>"
             Call Interlocked.Decrement(n_level)
         Else
             ' STR$ ADDS A LEADING SPACE FOR A NON-NEGATIVE NUMBER, SO 7 IS WRITTEN AS " 7".
@@ -170,8 +172,8 @@ Partial Friend NotInheritable Class MainForm11
                 Call .LoadFromSql(SourceList, AppUtilities.CommandText, TITLE)
             End With
             ' CHECKING THE FIRST ITEM RAISES ITEMCHECK, WHICH SELECTS AND LOADS THAT DICTIONARY.
-            ' THIS LINE THROWS IF THE LIST IS EMPTY.
-            SourceList.Items(0).Checked = True
+            ' NOTHING IS CHECKED IF THE LIST IS EMPTY.
+            If SourceList.Items.Count > 0 Then SourceList.Items(0).Checked = True
             ResultList.View = View.Details
             Call AppUtilities.ApplyTheme(Me)
         End If

@@ -55,12 +55,12 @@ Public Class AnalysisJobsTests
         Dim expected() As String = {"<ul>", "<li class=""open"">", "<div>",
             "  <ul>", "*", "  <div>",
             "    <li class=""closed"">ALPHA<em>(frequency =  7)</em></li>", "  <hr />",
-            "    <li class=""closed"">BETA<em>(frequency =  5)</em></li>", "  </div>", "  </li>",
+            "    <li class=""closed"">BETA<em>(frequency =  5)</em></li>", "  </div>", "  </li>", "  </ul>",
             "<hr />",
             "  <ul>", "*", "  <div>",
             "    <li class=""closed"">GAMMA<em>(frequency =  3)</em></li>", "  <hr />",
-            "    <li class=""closed"">DELTA<em>(frequency =  2)</em></li>", "  </div>", "  </li>",
-            "</div>", "</li>"}
+            "    <li class=""closed"">DELTA<em>(frequency =  2)</em></li>", "  </div>", "  </li>", "  </ul>",
+            "</div>", "</li>", "</ul>"}
         Assert.Equal(expected.Length, lines.Length)
         For k As Integer = 0 To expected.Length - 1
             ' The inner nodes carry ItemTable's end-marker label, a hidden text.
