@@ -137,7 +137,7 @@ Partial Friend NotInheritable Class MainForm12
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             ' The combo item is removed only after the user confirmed and the delete statement
             ' ran.
-            CMB_IDWORDS_2.Items.RemoveAt(CMB_IDWORDS_2.SelectedIndex)
+            CMB_IDWORDS_2.Items.Remove(entry)
         End If
     End Sub
 
@@ -314,9 +314,22 @@ Partial Friend NotInheritable Class MainForm12
                 sfd.FileName = saveName
                 sfd.Filter = ""
                 sfd.Title = ""
-                ' Cancelling returns here. TEXT_BOX_WORKING_VAR_11 then stays hidden, and the
-                ' trailing RunConditionalUpdate calls do not run.
+                ' Cancelling returns here, after TEXT_BOX_WORKING_VAR_11 is shown again and the
+                ' trailing RunConditionalUpdate calls have run.
                 If Not (sfd.ShowDialog() = DialogResult.OK) Or sfd.FileName = String.Empty Then
+                    tableName = ""
+                    AppUtilities.RunConditionalUpdate(tableName)
+                    tableName = ""
+                    AppUtilities.RunConditionalUpdate(tableName)
+                    tableName = ""
+                    AppUtilities.RunConditionalUpdate(tableName)
+                    tableName = ""
+                    AppUtilities.RunConditionalUpdate(tableName)
+                    tableName = ""
+                    AppUtilities.RunConditionalUpdate(tableName)
+                    TEXT_BOX_WORKING_VAR_11.Visible = True
+                    Cursor.Current = Cursors.Default
+                    TEXT_BOX_WORKING_COMMENT_COOC.Enabled = True
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
@@ -395,7 +408,7 @@ Partial Friend NotInheritable Class MainForm12
                         sr.WriteLine("" & header & "")
                         sr.WriteLine("")
                         sr.WriteLine("" & Replace(Format(risultato_tabella.Rows(i).Item(2), ""), "", "") & "")
-                        reportFont = New Font("", 9.0F, FontStyle.Regular)
+                        If reportFont Is Nothing Then reportFont = New Font("", 9.0F, FontStyle.Regular)
                         TEXT_BOX_WORKING_COMMENT_COOC.Font = reportFont
                         TEXT_BOX_WORKING_COMMENT_COOC.Text = TEXT_BOX_WORKING_COMMENT_COOC.Text & "" & header & ""
                         TEXT_BOX_WORKING_COMMENT_COOC.Text = TEXT_BOX_WORKING_COMMENT_COOC.Text & "" & Replace(Format(risultato_tabella.Rows(i).Item(2), ""), "", "") & ""
