@@ -242,6 +242,8 @@ Partial Friend NotInheritable Class MainForm12
         ' Not binds looser than =, so this reads Not (result = OK). Any close other than OK, or an
         ' empty name, leaves without writing.
         If (Not sf.ShowDialog() = DialogResult.OK) Or sf.FileName = String.Empty Then
+            Cursor.Current = Cursors.Default
+            Button_ListaText.Visible = True
             GoTo EXIT_SUB
         Else
             Cursor.Current = Cursors.WaitCursor 'WaitCursor  Default
@@ -378,9 +380,9 @@ Partial Friend NotInheritable Class MainForm12
                 AppUtilities.CommandText = EnvironmentProbe.GetString(-353571530) : DD2 = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 Dim NRighe As Integer = DD2.Rows.Count - 1
 
-                ' NRighe is already Count - 1, so only rows 0 to Count - 2 of DD2 are visited.
-                ' With fewer than two rows the highlighting loop does not run.
-                For CurrentRow = 0 To NRighe - 1
+                ' NRighe is Count - 1, so every row of DD2 is visited.
+                ' With no rows the highlighting loop does not run.
+                For CurrentRow = 0 To NRighe
                     POSIZIONE = 0
                     Do
                         POSIZIONE = POSIZIONE + 1
@@ -428,8 +430,8 @@ Partial Friend NotInheritable Class MainForm12
         Button_ListaText.Visible = True : Button8.Enabled = False
         TextBox_Key_WORDS.Visible = True : TextBox_Tree_WORDS.Visible = False
 
-' Every early jump lands here and skips restoring the cursor and buttons. A jump made after the
-' list button was hidden leaves it hidden.
+' Every early jump lands here and skips restoring the cursor and buttons. The jump made after the
+' list button was hidden shows it again before jumping.
 EXIT_SUB:
     End Sub
 
