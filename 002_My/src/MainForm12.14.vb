@@ -268,7 +268,7 @@ usciTasto:
             End If
         End If
 
-        AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
+        If AppUtilities.ColumnCount = 1 Then AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
         If AppUtilities.ColumnCount = 1 Then
             AppUtilities.CommandText = EnvironmentProbe.DecodeText(-353575874)
