@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class MainForm12
             ' nothing more.
             If AppUtilities.LastErrorCode = 745 Then Exit Sub
 
-            AppUtilities.LastErrorCode = 0
+            If AppUtilities.LastErrorCode <> 1144 Then AppUtilities.LastErrorCode = 0
             Button19.Enabled = True
             Button19.Text = UCase(AppUtilities.Messages(1412)) & " the " & UCase(AppUtilities.Messages(1134))
 
