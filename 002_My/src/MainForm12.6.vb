@@ -554,6 +554,7 @@ Partial Friend NotInheritable Class MainForm12
             AppUtilities.BulkCopyValue(objStdva, EnvironmentProbe.GetString(-354068779))
         Catch a As Exception
             MessageBox.Show(a.Message)
+            Exit Sub
         End Try
 
         RadioButton2.Checked = True
@@ -561,6 +562,7 @@ Partial Friend NotInheritable Class MainForm12
 
         form8_ = New ChartForm()
         form8_.ShowDialog()
+        form8_.Dispose()
 
         AppUtilities.ConnectFailureCode = 0
         AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354068779))
