@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class MainForm12
                 AppUtilities.RowLabels(col) = dataB.Columns(col).ColumnName
             Next
 
-            If AppUtilities.ColumnCount > 100 Then
+            If AppUtilities.ColumnCount > 0 Then
                 If flagSorgente = 1 And AppUtilities.ColumnCount <> 10 Then
                     Dim dataC1 As DataTable
                     If AppUtilities.ColumnCount = 1 Then
