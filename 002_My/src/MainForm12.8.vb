@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class MainForm12
             AppUtilities.CommandText = EnvironmentProbe.GetText(-353927991)
             table = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
-            rowCount = table.Rows.Count
+            rowCount = table.Rows.Count : If rowCount > 0 Then firstModel = table.Rows(0).Item(0)
             For index = 0 To rowCount - 1
                 ModelComboBox.Items.Add(table.Rows(index).Item(0))
             Next index
