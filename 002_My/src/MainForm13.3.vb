@@ -49,7 +49,7 @@ Partial Friend Class MainForm13
             Me.DetailBox.Height = screenH * 33 / 1080
             Me.DetailBox.Width = Me.NotesBox.Width
 
-            Me.DetailBox.Location = New Point(5, Me.NotesBox.Height + Me.NotesBox.Location.X + screenH * 25 / 1080)
+            Me.DetailBox.Location = New Point(5, Me.NotesBox.Height + Me.NotesBox.Location.Y + screenH * 25 / 1080)
 
             ContentPanel.Left = SearchLayout.Left
             ContentPanel.Top = FilterGroup.Top - screenH * 3 / 1080
@@ -190,6 +190,7 @@ Partial Friend Class MainForm13
                 HistoryGrid.DataSource = table
             Catch ex As SqlException
                 MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
             ' Needs at least two columns, which exist only after the table was bound above.
@@ -264,7 +265,7 @@ Partial Friend Class MainForm13
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                 _currentName = AppUtilities.Labels(10)
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-                AppUtilities.CommandText = "" & _currentName & ""
+                AppUtilities.CommandText = "" & CategoryTableName(_currentName) & ""
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
                 AppUtilities.CommandText = ""
@@ -381,13 +382,12 @@ Partial Friend Class MainForm13
 
             End If
 
-            ' The term is used as a regex pattern as is, so characters like '.' or '(' keep their
-            ' regex meaning.
-            Dim regex As Regex = New Regex("" & _currentName & "", RegexOptions.IgnoreCase)
+            ' The term is escaped, so characters like '.' or '(' are matched as themselves.
+            Dim regex As Regex = New Regex("" & Regex.Escape(_currentName) & "", RegexOptions.IgnoreCase)
             Dim matchObj As Match = regex.Match(_currentText)
 
-            ' A failed Match also reports Index 0, so every row passes the test below.
-            matchPos = matchObj.Index
+            ' A failed Match also reports Index 0, so it is turned into -1 here and the row is skipped.
+            If matchObj.Success Then matchPos = matchObj.Index Else matchPos = -1
 
             If matchPos >= 0 Then
 
