@@ -85,7 +85,7 @@ Public NotInheritable Class MainForm14
         'righe della tabella in cui c'è il numero delle osservazioni simulate CL
         Dim DR_TEMP As DataTable
 
-        AppUtilities.CommandText = "SELECT MAX(ID) as righe FROM RIGHE ORDER BY ID"
+        AppUtilities.CommandText = "SELECT * FROM RIGHE ORDER BY ID"
         DR_TEMP = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
         ' nrighe is the last zero-based subset index and the upper bound of every subset loop.
@@ -143,7 +143,7 @@ Public NotInheritable Class MainForm14
                 Next nriga
             Next ncolonna
         Else
-            GraphControl.PeData.Points = 50
+            GraphControl.PeData.Points = 51
             'pe3do PER OGNI SUBSET
             Dim Rv As New Random
 
