@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class MainForm15
     ''' close; the other two run while a close is already under way.
     ''' </summary>
     Private Sub CloseForm(ByVal Sender As Object, ByVal E As System.EventArgs) Handles _firstButton.Click, Me.FormClosed, Me.FormClosing
-        Me.Close()
+        If Sender Is Me._firstButton Then Me.Close()
     End Sub
 
     ''' <summary>
