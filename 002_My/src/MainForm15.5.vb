@@ -30,10 +30,10 @@ Partial Friend NotInheritable Class MainForm15
                 AppUtilities.Labels(1) = ""
             Else
                 If Not txtF1.Enabled Or Not lstKS1.Enabled Or Not lstKS2.Enabled Then
-                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False
+                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False : Exit Sub
                 End If
                 If txtF1.Text = "" Or lstKS1.Text = "" Or lstKS2.Text = "" Then
-                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False
+                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False : Exit Sub
                 End If
                 If rdbCT1.Checked Then Select_TaSt = EnvironmentProbe.dgh(-353904405) Else Select_TaSt = EnvironmentProbe.dgh(-353537981)
                 ' This value makes LoadQueryTable and BuildCooccurrenceMatrix run their
@@ -80,10 +80,10 @@ Partial Friend NotInheritable Class MainForm15
 
             Else  ' SPECIFICITIES
                 If Not txtF1.Enabled Or Not lstKS1.Enabled Then
-                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = Not txtF2.Enabled
+                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False : Exit Sub
                 End If
                 If txtF1.Text = "" Or lstKS1.Text = "" Then
-                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False
+                    MsgBox("KEYWORDS/KEY_PHRASES has NOT been selected !        ") : btnTables.Enabled = False : txtF2.Enabled = False : Exit Sub
                 End If
                 If rdbCT1.Checked Then Select_TaSt = EnvironmentProbe.dgh(-353537936) Else Select_TaSt = EnvironmentProbe.dgh(-353537928)
                 AppUtilities.Labels(1) = EnvironmentProbe.dgh(-353537973) : AppUtilities.Labels(2) = txtF1.Text : AppUtilities.Labels(3) = lstKS1.Text
@@ -100,12 +100,13 @@ Partial Friend NotInheritable Class MainForm15
             End If
             D_T = AppUtilities.FillDataTable(AppUtilities.CommandText)     ' WORDS OF THE TABLE
 
-            ' Gives Count + 1 slots, and the last one stays Nothing. A word already in lst gets a
-            ' trailing space, so its column name differs from the earlier one.
+            ' Gives Count + 1 slots, and the last one stays Nothing. A word already in lst gets
+            ' trailing spaces until its column name differs from the earlier ones.
             ReDim lst(D_T.Rows.Count)
             For _rowIndex = 0 To D_T.Rows.Count - 1
                 If lst.Contains(Trim(D_T.Rows(_rowIndex)(0))) Then
                     lst(_rowIndex) = Trim(D_T.Rows(_rowIndex)(0)) & " "
+                    Do While Array.IndexOf(lst, lst(_rowIndex)) <> _rowIndex : lst(_rowIndex) &= " " : Loop
                 Else
                     lst(_rowIndex) = Trim(D_T.Rows(_rowIndex)(0))
                 End If

@@ -355,9 +355,10 @@ Public Class MainForms10To16Tests
     ' database and stops there, so the options' handlers, which act only once the load is done,
     ' leave the choice as it is; with the state that a finished load leaves, each of the three
     ' option groups (analysis mode, rows, limit of the text rows) reads its sender's property by a
-    ' hidden name, and stops there. Help reports its missing file; reload and the tables reach
-    ' the database; the grid's menu, opened, sets its items' states from the boxes and the first
-    ' header of the rows the database gives; close closes the form.
+    ' hidden name, and stops there. Help reports its missing file; reload reaches the database;
+    ' the tables, with no keyword chosen, warn and stop before it; the grid's menu, opened, sets
+    ' its items' states from the boxes and the first header of the rows the database gives; close
+    ' closes the form.
     <Fact>
     Public Sub MainForm15OptionsHelpReloadAndTablesFromTheFormsMenu()
         Dim answers As New Answers()
@@ -407,7 +408,7 @@ Public Class MainForms10To16Tests
         Assert.Equal("False", loaded(1))
         Assert.Equal({"", "", "", "MissingMemberException", "MissingMemberException", "MissingMemberException"}, errors)
         Assert.Single(shown)
-        Assert.Equal({True, True}, reached)
+        Assert.Equal({True, False}, reached)
         Assert.Equal({"False False True True False", "False True True True False"}, menu)
         Assert.True(closed)
     End Sub
