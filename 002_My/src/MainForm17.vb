@@ -115,7 +115,9 @@ Friend NotInheritable Class MainForm17
         Gruppo.LoadFromSql(Me.GetSourceList, AppUtilities.CommandText, sWord0)
 
         'Forza l'evento ItemCheck
-        Me.GetSourceList.Items(0).Checked = True
+        If Me.GetSourceList.Items.Count > 0 Then
+            Me.GetSourceList.Items(0).Checked = True
+        End If
         '-----------------------------
 
         sTable = EnvironmentProbe.dgh(-354199063)
@@ -140,10 +142,12 @@ Friend NotInheritable Class MainForm17
         '-----------------------------
         Me.GetTargetList.View = View.Details
 
-        ' Reading Items(0) needs at least one loaded row; an empty list raises an exception here.
-        AppUtilities.Labels(2) = Me.GetSourceList.Items(0).Text
-        'Forza l'evento ItemCheck
-        Me.GetSourceList.Items(0).Checked = True
+        ' With no loaded row and no extra entry the list stays empty and no group is chosen.
+        If Me.GetSourceList.Items.Count > 0 Then
+            AppUtilities.Labels(2) = Me.GetSourceList.Items(0).Text
+            'Forza l'evento ItemCheck
+            Me.GetSourceList.Items(0).Checked = True
+        End If
         If AppUtilities.Labels(2) = EnvironmentProbe.dgh(-354029095) Then
             AppUtilities.CommandText = EnvironmentProbe.dgh(-354199550)
             '-----------------------------
