@@ -138,7 +138,7 @@ Friend NotInheritable Class MainForm2
 
                     ' ItemCheck fires for programmatic checks too. While LastErrorCode is 11,
                     ' MODIFY_LISTBOX_ITEM returns at once, so checking every row writes nothing
-                    ' and leaves SelectedList alone. The value is not reset to 0 in this method.
+                    ' and leaves SelectedList alone. The value is reset to 0 once every row is checked.
                     AppUtilities.LastErrorCode = 11
                     ' All stops at the first element for which the lambda returns False, so the
                     ' lambda must return True for every item to be checked; the call is used only
@@ -147,6 +147,7 @@ Friend NotInheritable Class MainForm2
                                                                           elemento.Checked = True
                                                                           Return True
                                                                       End Function)
+                    AppUtilities.LastErrorCode = 0
                     Call AppUtilities.RunConditionalUpdate("")
                 End If
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -555,7 +556,7 @@ Friend NotInheritable Class MainForm2
                 MsgBox("", MsgBoxStyle.OkOnly)
                 Exit Sub
             End If
-            If Strings.Right(OPEN_FILE_NAME_2, 15) <> ".TXT" Then
+            If Strings.Right(OPEN_FILE_NAME_2, 4) <> ".TXT" Then
                 MsgBox("", MsgBoxStyle.OkOnly)
                 Exit Sub
             End If
@@ -591,6 +592,7 @@ Friend NotInheritable Class MainForm2
                         If COUNT_LINES > 5000 Then
                             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                             Call MsgBox(AppUtilities.Messages(555) & Chr(13) & AppUtilities.Messages(686), MsgBoxStyle.Critical, "")
+                            READER_TABLE_3.Close()
                             Exit Sub
                         End If
                         AppUtilities.IsConnected = False
