@@ -72,11 +72,12 @@ Partial Public NotInheritable Class MainForm3
                 End If
                 RecordsTable = New DataTable : PendingItems = New List(Of String)
                 cn = New OleDbConnection("" & filePath & "")
+                Using cn
                 cn.Open()
                 cn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
                 ' The sheet or table name comes from the mode combo. The brackets let names with
                 ' spaces or symbols work in the query.
-                Dim adap = New OleDbDataAdapter("select * from [" & GetModeCombo().SelectedItem.ToString & "]", cn)
+                Using adap = New OleDbDataAdapter("select * from [" & GetModeCombo().SelectedItem.ToString & "]", cn)
                 ' FillSchema must come before Fill. A column's DataType can only be switched to
                 ' String while the table holds no rows, so every cell is then loaded as text
                 ' instead of a provider-inferred type.
@@ -85,6 +86,8 @@ Partial Public NotInheritable Class MainForm3
                     RecordsTable.Columns(i).DataType = GetType(String)
                 Next
                 adap.Fill(RecordsTable)
+                End Using
+                End Using
             Else
                 Dim isOther As Boolean = (extension.ToUpper <> ".TXT" And extension.ToUpper <> "" And
                     extension.ToUpper <> "" And extension.ToUpper <> "")
@@ -246,8 +249,8 @@ Partial Public NotInheritable Class MainForm3
                             End If
                     End Select
 
-                    If GetDetailGrid().Rows(0).Cells(i + 1).Value.ToString = "Category" OrElse
-                    GetDetailGrid().Rows(0).Cells(i + 1).Value.ToString = "Numeric Category" Then
+                    If Convert.ToString(GetDetailGrid().Rows(0).Cells(i + 1).Value) = "Category" OrElse
+                    Convert.ToString(GetDetailGrid().Rows(0).Cells(i + 1).Value) = "Numeric Category" Then
                         GetResultsGrid().Rows(0).Cells(i + 1).Style.BackColor = Color.LightGreen
                         GetResultsGrid().Rows(0).Cells(i + 1).Style.SelectionBackColor = Color.Green
                         GetResultsGrid().Rows(0).Cells(i + 1).Value = GetPagesGrid().Columns(i + 1).HeaderText
@@ -424,9 +427,9 @@ Partial Public NotInheritable Class MainForm3
                     End If
                     mycheckBox = CType(GetPagesGrid().Rows(i).Cells(0), DataGridViewCheckBoxCell)
 
-                    ' A row counts as unchecked only when its box value is Nothing or "0".
+                    ' A row counts as unchecked only when its box value is Nothing, "0", False or Unchecked.
                     If mycheckBox.Value Is Nothing OrElse
-                                mycheckBox.Value.ToString = "0" Then
+                                mycheckBox.Value.ToString = "0" OrElse False.Equals(mycheckBox.Value) OrElse CheckState.Unchecked.Equals(mycheckBox.Value) Then
                         Continue For
                     End If
                     stepOrig += 1
@@ -550,7 +553,7 @@ Partial Public NotInheritable Class MainForm3
                     End If
                     mycheckBox = CType(row.Cells(0), DataGridViewCheckBoxCell)
                     If mycheckBox.Value Is Nothing OrElse
-                                        mycheckBox.Value.ToString = "0" Then
+                                        mycheckBox.Value.ToString = "0" OrElse False.Equals(mycheckBox.Value) OrElse CheckState.Unchecked.Equals(mycheckBox.Value) Then
                         Continue For
                     End If
                     ' Cancels the run: the progress window is closed, the buttons are restored,
