@@ -433,7 +433,7 @@ Partial Friend Class MainForm5
                         content = content & EnvironmentProbe.dgh(-354360528) & applyTextFunction(labelTable.Rows(_rowIndex)(0)) & Chr(34)
                     Next
                     content = content & EnvironmentProbe.dgh(-354214759)
-                    For _rowIndex = 0 To pairCount - 2
+                    For _rowIndex = 0 To pairCount - 1
                         content = content + Str(pairTable.Rows(_rowIndex)(1))
                         content = content + Str(pairTable.Rows(_rowIndex)(3))
                         content = content + Str(pairTable.Rows(_rowIndex)(4)) + EnvironmentProbe.dgh(-354026867)
