@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class MainForm5
 
         ' NODI1_PAROLE needs at least dex rows. names(dex) is left as Nothing.
         For _rowIndex = 0 To dex - 1
-            names(_rowIndex) = Dtb_Nodi1.Rows(_rowIndex)(0)
+            names(_rowIndex) = Dtb_Nodi1.Rows(_rowIndex)(1)
         Next
 
         ' Level 5 forces the code away from the APRIORI branch, so the compatibility branch below
@@ -226,7 +226,7 @@ Partial Friend NotInheritable Class MainForm5
             If AppUtilities.LevelIndex = 4 And _isBusy = False Then
                 app_txt = "SELECT COUNT(*) FROM APP_TXT"
                 If AppUtilities.TableExists(app_txt) Then
-                    AppUtilities.CommandText = "SELECT ID_NODO FROM COS_CUSTOM WHERE CONDIZIONE <> 'Alternativa'"
+                    AppUtilities.CommandText = "SELECT COUNT(ID_NODO) FROM COS_CUSTOM WHERE CONDIZIONE <> 'Alternativa'"
                     AppUtilities.TotalBytes = 0
                     AppUtilities.ExecuteScalarInt(AppUtilities.CommandText, AppUtilities.TotalBytes)
                 Else
@@ -281,7 +281,7 @@ Partial Friend NotInheritable Class MainForm5
         app_txt = "SELECT COUNT(*) FROM APP_TXT"
         ' The same count feeds the label and decides below whether clusters are loaded.
         If AppUtilities.TableExists(app_txt) Then
-            AppUtilities.CommandText = "SELECT ID_NODO FROM COS_CUSTOM WHERE CONDIZIONE <> 'Alternativa'"
+            AppUtilities.CommandText = "SELECT COUNT(ID_NODO) FROM COS_CUSTOM WHERE CONDIZIONE <> 'Alternativa'"
             AppUtilities.TotalBytes = 0
             AppUtilities.ExecuteScalarInt(AppUtilities.CommandText, AppUtilities.TotalBytes)
             frequenza_parole_chiave = CInt(AppUtilities.TotalBytes)
