@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class MainForm5
                                 AppUtilities.TotalBytes = Me.GetItemListBox().Items.Count : Me.GetTitleLabel().Text = EnvironmentProbe.GetText(-354041185) & Str(AppUtilities.TotalBytes) & EnvironmentProbe.GetText(-354041183)
                                 Me.GetItemListBox().Refresh() : Exit Sub
                             Else
-                                Exit For
+                                Continue For
                             End If
                         End With
                     Next _rowIndex
@@ -173,9 +173,14 @@ Partial Friend NotInheritable Class MainForm5
 
         If listDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             AppUtilities.DeleteFileIfExists(listDialog.FileName)
-            Dim sw1 As System.IO.StreamWriter = New System.IO.StreamWriter(listDialog.FileName)
-            sw1.Write(listText)
-            sw1.Close()
+            Try
+                Using sw1 As System.IO.StreamWriter = New System.IO.StreamWriter(listDialog.FileName)
+                    sw1.Write(listText)
+                    sw1.Close()
+                End Using
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
         End If
 
         If AppUtilities.LevelIndex = 5 Then
