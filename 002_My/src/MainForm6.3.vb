@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class MainForm6
             Dim lastRow As Integer
             lastRow = table.Rows.Count - 1
             Dim firstValue As Object
-            firstValue = table.Rows(0)(0)
+            If lastRow >= 0 Then firstValue = table.Rows(0)(0) Else firstValue = Mid(Messages(720), 4, Len(Messages(720)))
             _rowIndex = 0
             For _rowIndex = 0 To lastRow
                 If table.Rows(_rowIndex)(0) <> "" Then
