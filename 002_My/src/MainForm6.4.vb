@@ -473,8 +473,10 @@ Partial Friend NotInheritable Class MainForm6
                         If AppUtilities.TopMargin = 4 Then
                             AppUtilities.CommandText = EnvironmentProbe.GetText(-353932781) & reportKey & EnvironmentProbe.GetText(-353931806)
                         End If
+                        If AppUtilities.TopMargin >= 1 And AppUtilities.TopMargin <= 4 Then
+                            AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
+                        End If
                     End If
-                    AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 End If
             Else
                 If AppUtilities.RedValue = 1 Then
@@ -491,7 +493,9 @@ Partial Friend NotInheritable Class MainForm6
                         If AppUtilities.TopMargin = 4 Then
                             AppUtilities.CommandText = EnvironmentProbe.GetText(-353932781) & reportKey & EnvironmentProbe.GetText(-353932256)
                         End If
-                        AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
+                        If AppUtilities.TopMargin >= 1 And AppUtilities.TopMargin <= 4 Then
+                            AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
+                        End If
                     End If
                 End If
             End If
