@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class MainForm6
                 ' dt_Values must have at least FileIndex rows.
                 For _rowIndex = 0 To AppUtilities.FileIndex - 1
 
-                    For iCol = 2 To AppUtilities.PageCount
+                    For iCol = 2 To AppUtilities.PageCount + 1
 
                         ' The Math method is called late-bound by name on each cell, and the
                         ' result is converted to Single.
