@@ -244,14 +244,14 @@ Partial Friend NotInheritable Class MainForm6
         If Not AppUtilities.IsRecording Then
             ' SearchTerms is indexed by the dimension number, so both numbers must be valid
             ' indexes into it.
-            ChartPesgo15.PeString.SubTitle = EnvironmentProbe.GetText(-354039756) & Str(CDbl(ComboBox26.Text)) &
-                                    EnvironmentProbe.GetText(-354044420) & String.Format(EnvironmentProbe.GetText(-354044539), AppUtilities.SearchTerms(CDbl(ComboBox26.Text))) &
-                                    EnvironmentProbe.GetText(-354044524) & Str(CDbl(ComboBox28.Text)) &
-                                    EnvironmentProbe.GetText(-354044420) & String.Format(EnvironmentProbe.GetText(-354044539), AppUtilities.SearchTerms(CDbl(ComboBox28.Text))) &
+            ChartPesgo15.PeString.SubTitle = EnvironmentProbe.GetText(-354039756) & Str(Val(Trim(ComboBox26.Text))) &
+                                    EnvironmentProbe.GetText(-354044420) & String.Format(EnvironmentProbe.GetText(-354044539), AppUtilities.SearchTerms(Val(Trim(ComboBox26.Text)))) &
+                                    EnvironmentProbe.GetText(-354044524) & Str(Val(Trim(ComboBox28.Text))) &
+                                    EnvironmentProbe.GetText(-354044420) & String.Format(EnvironmentProbe.GetText(-354044539), AppUtilities.SearchTerms(Val(Trim(ComboBox28.Text)))) &
                                     EnvironmentProbe.GetText(-354044511)
         Else
-            ChartPesgo15.PeString.SubTitle = EnvironmentProbe.GetText(-354039756) & Str(CDbl(ComboBox26.Text)) &
-                                    EnvironmentProbe.GetText(-354038844) & Str(CDbl(ComboBox28.Text))
+            ChartPesgo15.PeString.SubTitle = EnvironmentProbe.GetText(-354039756) & Str(Val(Trim(ComboBox26.Text))) &
+                                    EnvironmentProbe.GetText(-354038844) & Str(Val(Trim(ComboBox28.Text)))
         End If
 
         ChartPesgo15.PeFont.SubTitle.Font = EnvironmentProbe.GetText(-354030512)
@@ -271,9 +271,9 @@ Partial Friend NotInheritable Class MainForm6
         ChartPesgo15.PeUserInterface.Menu.CustomMenuText(0) = PrimaryMenuText
         PrimaryMenuText = EnvironmentProbe.GetText(-354049027) & AppUtilities.Messages(953) & EnvironmentProbe.GetText(-354044570) & AppUtilities.Messages(744)
         ChartPesgo15.PeUserInterface.Menu.CustomMenuText(1) = PrimaryMenuText
-        ' Val tolerates trailing text but CDbl does not, so the dimension texts must be plain
-        ' numbers by this point.
-        If Val(Trim(ComboBox26.Text)) >= Val(Trim(ComboBox28.Text)) Or CDbl(ComboBox28.Text) = AppUtilities.ZoomLevel Or RowTotal >= 50 Then
+        ' Val tolerates trailing text, so the dimension texts are read with Val here as in the
+        ' range checks.
+        If Val(Trim(ComboBox26.Text)) >= Val(Trim(ComboBox28.Text)) Or Val(Trim(ComboBox28.Text)) = AppUtilities.ZoomLevel Or RowTotal >= 50 Then
             ChartPesgo15.PeUserInterface.Menu.CustomMenu(1, 1) = CType(1, CustomMenu)
             ChartPesgo15.PeUserInterface.Menu.CustomMenu(1, 2) = CType(1, CustomMenu)
         End If
@@ -290,6 +290,7 @@ Partial Friend NotInheritable Class MainForm6
         ChartPe3do14.Visible = False
         ChartPepco30.Visible = False
         ChartPego13.Visible = False
+        ChartPesgo15.PeFunction.ReinitializeResetImage()
         ChartPesgo15.Refresh()
         ChartPesgo15.Visible = True
         Button12.Enabled = True
