@@ -50,9 +50,8 @@ Partial Friend NotInheritable Class MainForm7
                 MyDataGrid = ResultGrid
         End Select
 
-        ' This requires a tab index from 0 to 2 and a grid that has a current row; otherwise
-        ' MyDataGrid or CurrentRow is Nothing.
-        If Not MyDataGrid.CurrentRow.Selected Then
+        ' This requires a tab index from 0 to 2; otherwise MyDataGrid is Nothing.
+        If MyDataGrid.CurrentRow Is Nothing OrElse Not MyDataGrid.CurrentRow.Selected Then
             MainContextMenu.Items(0).Text = String.Empty
         End If
 
@@ -121,9 +120,9 @@ Partial Friend NotInheritable Class MainForm7
                         Me_DataGridView_STOPlist.Rows.Add(New String() {UCase(myWord_OLD), Trim(Str(MainGrid.CurrentRow.Cells(2).Value))})
                         ' Single quotes are doubled so the word fits inside an SQL string literal;
                         ' for example, l'arte becomes l''arte.
-                        CommandText = "ALTER TABLE WORKING ADD INword " & "'" & Replace(myWord_OLD, "'", "''") & "'"
+                        CommandText = "UPDATE WORKING SET DELword = TRUE WHERE INword ='" & Replace(myWord_OLD, "'", "''") & "'"
                         Call ExecuteNonQuery(CommandText)
-                        CommandText = "UPDATE WORKING SET INword " & "='" & Replace(myWord_OLD, "'", "''") & "'"
+                        CommandText = "UPDATE WORKING SET DELword = TRUE WHERE OUTword ='" & Replace(myWord_OLD, "'", "''") & "'"
                         Call ExecuteNonQuery(CommandText)
                         ReloadGrid()
                         GridContextMenu.Enabled = True
@@ -215,6 +214,7 @@ Partial Friend NotInheritable Class MainForm7
                     ' closed.
                     implode.WindowState = FormWindowState.Minimized
                     implode.ShowDialog()
+                    implode.Dispose()
                     LastErrorCode = 0
 
             End Select
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class MainForm7
         myDataGrid = FillDataTable(CommandText)
 
         For _itemIndex = 0 To myDataGrid.Rows.Count - 1
-            Me_DataGridView_STOPlist.Rows.Add(New String() {UCase(myDataGrid.Rows(_itemIndex).Item(0)), Trim(Str(myDataGrid.Rows(_itemIndex).Item(1)))})
+            Me_DataGridView_STOPlist.Rows.Add(New String() {UCase(myDataGrid.Rows(_itemIndex).Item(0)), Trim(Str(myDataGrid.Rows(_itemIndex).Item(2)))})
         Next
 
     End Sub
@@ -379,7 +379,7 @@ Partial Friend NotInheritable Class MainForm7
         ItemList.Items.Clear()
         NameTextBox.Text = String.Empty
 
-        CommandText = "DELETE DELword FROM WORKING WHERE INword = Null"
+        CommandText = "SELECT INword FROM WORKING WHERE DELword =TRUE"
         Me_DataGridView_STOPlist.Rows.Clear()
         FileSizeBytes = 0
         Call CountRows(CommandText, FileSizeBytes)
