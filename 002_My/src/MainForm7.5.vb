@@ -132,7 +132,7 @@ Partial Class MainForm7
                 Exit Sub
             End If
 
-            currentRow = MainGrid.SelectedRows(0).Index
+            If MainGrid.SelectedRows.Count > 0 Then currentRow = MainGrid.SelectedRows(0).Index
             _selectedRowIndex = currentRow
 
             AppUtilities.IsConnected = False
