@@ -253,9 +253,11 @@ Partial Friend NotInheritable Class MainForm7
             Cursor.Current = Cursors.Default
         ElseIf rowCount < 10 Then
             MsgBox(LCase(Messages(959)) & "" & SearchTextBox.Text & "" & LCase(Messages(601)) & "" & Str(rowCount) & "" & Strings.Left(Messages(788), Len(Messages(788)) - 1) & "", MsgBoxStyle.Exclamation)
-            SearchTextBox.Text = CStr(4)
-            CountUpDown.Text = SearchTextBox.Text
-            OnSubmitCountClick(CloseButton, New EventArgs())
+            If SearchTextBox.Text <> CStr(4) Then
+                SearchTextBox.Text = CStr(4)
+                CountUpDown.Text = SearchTextBox.Text
+                OnSubmitCountClick(CloseButton, New EventArgs())
+            End If
             Cursor.Current = Cursors.Default
         Else
             ' On success both count fields get the same highlight colour; the reset and clear
