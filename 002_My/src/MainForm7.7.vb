@@ -56,6 +56,7 @@ Partial Friend NotInheritable Class MainForm7
         If flen = 0 Then
             MsgBox(Dictionary_GH("aWwgZmlsZSBTSSBlc2lzdGUgbWEgbm9uIGNvbnRpZW5lIGR1bHRpbGxhc2NpIC4uLnF1YWNraGkgZGlzZ3JhemlhdGU="), MsgBoxStyle.Critical)
             Cursor.Current = Cursors.Default
+            Sfile.Dispose()
             FileClose(1) : Exit Sub
         End If
 
@@ -138,9 +139,9 @@ Partial Friend NotInheritable Class MainForm7
 
             Loop
         Catch ex As Exception
-            ' An exception only shows a message. Ascoso keeps its value, so the import goes on
-            ' with the lines counted so far.
+            ' An exception shows a message and sets Ascoso to 0, so the import stops.
             MessageBox.Show(ex.ToString())
+            Ascoso = 0
         End Try
         Sfile.Dispose()
 
@@ -194,6 +195,7 @@ Partial Friend NotInheritable Class MainForm7
 
         Dim NRight As Int64 = 0
 
+        Try
         Do
             OLine = objSR.ReadLine()
             If OLine Is Nothing Then Exit Do
@@ -218,7 +220,9 @@ Partial Friend NotInheritable Class MainForm7
             End If
         Loop
 
-        objSR.Close()
+        Finally
+            objSR.Close()
+        End Try
         Dim NomeTabella As String = Dictionary_GH("SU5TVUZGSUNFTlpB")
         AppUtilities.BulkCopyValue(dtFirstStopwords, NomeTabella)
 
@@ -460,9 +464,8 @@ Partial Friend NotInheritable Class MainForm7
         daRisultati = New SqlClient.SqlDataAdapter(AppUtilities.CommandText, AppUtilities.Connection)
         dtRisultati = New DataTable
         daRisultati.Fill(dtRisultati)
-        ' Rows(0) requires the results query to return at least one row, and this method has no
-        ' handler for an empty result.
-        Dim PrimoValore As String = CStr(dtRisultati.Rows(0)(0))
+        ' Rows(0) is read only when the results query returns at least one row.
+        Dim PrimoValore As String = If(dtRisultati.Rows.Count > 0, CStr(dtRisultati.Rows(0)(0)), String.Empty)
         ResultGrid.DataSource = dtRisultati
         ResultGrid.Refresh()
 
