@@ -267,7 +267,7 @@ Partial Friend NotInheritable Class MainForm7
     Private Sub ClearCurrentCell(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
 
 
-        If e.ColumnIndex < 4 Or e.RowIndex < 1 Then Exit Sub
+        If e.ColumnIndex < 4 Or e.RowIndex < 0 Then Exit Sub
 
         Me.MainGrid.CurrentCell.Value = String.Empty
 
@@ -510,6 +510,8 @@ Partial Friend NotInheritable Class MainForm7
                     Loop While Not line Is Nothing
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString())
+                Finally
+                    streamReader.Close()
                 End Try
                 If status = 0 Then
 
@@ -617,7 +619,8 @@ Partial Friend NotInheritable Class MainForm7
             Case 1 : dgv = PreviewGrid
             Case 2 : dgv = ResultGrid
         End Select
-        Dim currentValue As String = dgv.CurrentRow.Cells(1).Value
+        If dgv Is Nothing Then Exit Sub
+        Dim currentValue As String = If(dgv.CurrentRow Is Nothing, Nothing, dgv.CurrentRow.Cells(1).Value)
 
         If dgv.RowCount < 10 Then MsgBox(EnvironmentProbe.GetString(-354084450)) : Exit Sub
 
