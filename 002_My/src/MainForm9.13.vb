@@ -62,7 +62,7 @@ Partial Friend Class MainForm9
             ' bound of the top band.
             rxc *= 1.5
         Else        '-------------------------------------------------------------------------------
-            Dim st As Integer = 0, ppc As Integer = 0, rxc1 As Single = 0, d1 As Single = 0
+            Dim st As Single = 0, ppc As Single = 0, rxc1 As Single = 0, d1 As Single = 0
             Dim pr() As Single = Nothing, pc() As Single = Nothing
             ' Both arrays hold nr + 1 entries. The last entry stays 0, so the loops that run to nr
             ' add nothing for it.
