@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class MainForm9
             End If
 
             ' resize the TYPES boundary
-            Dim columnTotals(250) As Integer
+            Dim columnTotals(Math.Max(250, formCount)) As Integer
 
             ' resize the FORMS boundary
             Dim matrix(formCount, recordCount) As Single
