@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class MainForm9
         If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
             MsgBox(AppUtilities.Messages(919), vbOKOnly)
 
-            ZAxisCombo.Focus()
+            LegendCombo.Focus()
             FileClose(2)
 
             Exit Sub
@@ -60,8 +60,8 @@ Partial Friend NotInheritable Class MainForm9
         PegoChart.Visible = False
         ThreeDChart.Visible = False
 
-        ' Points are stored from index 1 and index 0 stays unused, so these arrays hold at most
-        ' 300 rows. A 301st row from the query would raise an IndexOutOfRangeException.
+        ' Points are stored from index 1 and index 0 stays unused. These arrays start with room
+        ' for 300 rows and are enlarged below when the query returns more.
         ReDim arXValues(300), arYValues(300), read_data(300), arPieValues(300)
 
         If (AppUtilities.IsSorted = False) Then
@@ -112,6 +112,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
 
         ird_Table = AppUtilities.FillDataTable(AppUtilities.CommandText)
+        ReDim arXValues(Math.Max(300, ird_Table.Rows.Count)), arYValues(Math.Max(300, ird_Table.Rows.Count)), read_data(Math.Max(300, ird_Table.Rows.Count)), arPieValues(Math.Max(300, ird_Table.Rows.Count))
 
 
         For _rowIndex = 1 To ird_Table.Rows.Count
