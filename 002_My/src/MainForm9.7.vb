@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class MainForm9
         If LegendCombo.Text = AppUtilities.ZoomLevel Then GoTo 111
         If Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then MsgBox(AppUtilities.Messages(835).ToString) : ZAxisCombo.Focus() : FileClose(2) : Exit Sub
 
-        If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then MsgBox(AppUtilities.Messages(919).ToString) : ZAxisCombo.Focus() : FileClose(2) : Exit Sub
+        If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then MsgBox(AppUtilities.Messages(919).ToString) : LegendCombo.Focus() : FileClose(2) : Exit Sub
 
         Dim xColumn, yColumn, zColumn As Int16, scoresTable As DataTable, rowCount As Integer, nodesTable As DataTable, hasSavedTable As Int16
         Dim paletteName As String
