@@ -423,6 +423,7 @@ Partial Friend NotInheritable Class MainForm9
 
                 Dim objForm As New ChartForm
                 objForm.ShowDialog()
+                objForm.Dispose()
 
                 ' ConnectFailureCode holds how many entries were filled, so exactly those are
                 ' blanked after the dialog closes.
@@ -612,8 +613,8 @@ Partial Friend NotInheritable Class MainForm9
         ' With fewer than 2 rows the list is not rebuilt. The user gets a message and the item is
         ' removed from MarkerCombo.
         If table.Rows.Count < 2 Then
-            MsgBox(EnvironmentProbe.dgh(-353979319) & AppUtilities.Labels(3) & EnvironmentProbe.dgh(-353979275) & StatusLabel.Text & EnvironmentProbe.dgh(-353979379) & (EnvironmentProbe.dgh(-353978419) + table.Rows(CInt(lastRow))(0)), MsgBoxStyle.OkOnly)
-            MarkerCombo.Items.RemoveAt(PaletteCombo.SelectedIndex)
+            MsgBox(EnvironmentProbe.dgh(-353979319) & AppUtilities.Labels(3) & EnvironmentProbe.dgh(-353979275) & StatusLabel.Text & EnvironmentProbe.dgh(-353979379) & (EnvironmentProbe.dgh(-353978419) + If(table.Rows.Count > 0, table.Rows(CInt(lastRow))(0), String.Empty)), MsgBoxStyle.OkOnly)
+            MarkerCombo.Items.RemoveAt(MarkerCombo.SelectedIndex)
         Else
             ColumnList.Items.Clear()
             ColumnList.Columns.Clear()
