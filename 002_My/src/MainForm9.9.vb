@@ -39,7 +39,10 @@ Partial Friend NotInheritable Class MainForm9
                 AppUtilities.IncludeTotals = True
             End If
         End If
-        Dim text2 As String = Me.DataGrid.Rows(1).Cells(1).Value.ToString
+        Dim text2 As String = String.Empty
+        If Me.DataGrid.Rows.Count > 1 AndAlso Me.DataGrid.Columns.Count > 1 AndAlso Me.DataGrid.Rows(1).Cells(1).Value IsNot Nothing Then
+            text2 = Me.DataGrid.Rows(1).Cells(1).Value.ToString
+        End If
         Dim flag_Integer As Boolean = True
         If text2.Contains(EnvironmentProbe.DecodeString(-354028885)) Then
             flag_Integer = False
@@ -175,7 +178,6 @@ Partial Friend NotInheritable Class MainForm9
         End Select
 
         'Draw the standard header background.
-        objStringFormat.Alignment = StringAlignment.Center
         e.DrawBackground()
         'Draw the header text.
         e.Graphics.FillRectangle(Brushes.White, e.Bounds)
@@ -186,6 +188,8 @@ Partial Friend NotInheritable Class MainForm9
         Else
             e.Graphics.DrawString(e.Header.Text, objFont, Brushes.Orange, CType(e.Bounds, RectangleF), objStringFormat)
         End If
+        objFont.Dispose()
+        objStringFormat.Dispose()
 
     End Sub
 
@@ -331,6 +335,7 @@ Partial Friend NotInheritable Class MainForm9
         AppUtilities.StateCounts(15) = 2
         Dim voOption As New ExportForm()
         voOption.ShowDialog()
+        voOption.Dispose()
         AppUtilities.StateNames(49) = String.Empty
         AppUtilities.StateNames(50) = String.Empty
         Cursor.Current = Cursors.Default
@@ -397,7 +402,7 @@ Partial Friend NotInheritable Class MainForm9
                             Else
                                 IvnBank = CShort(Int(Math.Round(Val(dataTable2.Rows(IntRtows).Item(_rowIndex)))))
                             End If
-                            If dataTable2.Rows(IntRtows).Item(_rowIndex) - IvnBank >= 0.5 Then
+                            If IvnBank < 999 AndAlso dataTable2.Rows(IntRtows).Item(_rowIndex) - IvnBank >= 0.5 Then
                                 IvnBank += 1
                             End If
                             FINTBank += Trim(Str(IvnBank))
@@ -407,6 +412,7 @@ Partial Friend NotInheritable Class MainForm9
                 Next
 
             Next
+            FileClose(1)
         End Using
         MsgBox(AppUtilities.Messages(1709))
     End Sub
