@@ -171,9 +171,9 @@ Friend Class OptionsDialog2
         End If
         If AppUtilities.PageCount <> 2 Then
             If AppUtilities.TopMargin = 3 Or AppUtilities.TopMargin = 4 Then
-                CountInput.Value = 9
+                CountInput.Value = Math.Min(9, CountInput.Maximum)
             Else
-                CountInput.Value = 3
+                CountInput.Value = Math.Min(3, CountInput.Maximum)
             End If
         End If
         If CountInput.Value < 3 Then CountInput.Value = 2
