@@ -18,7 +18,7 @@ Friend NotInheritable Class OptionsDialog3
 
         '-----catalogo------
         If AppUtilities.TableExists("Catalogo") Then
-            AppUtilities.CommandText = "SELECT DISTINCT background_variable, voices_order FROM Catalogo ORDER BY voices_order"
+            AppUtilities.CommandText = "SELECT DISTINCT voices_order FROM Catalogo ORDER BY voices_order"
             Dim ldata As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
             If ldata.Rows.Count > 0 Then
                 For i1 = 0 To ldata.Rows.Count - 1
