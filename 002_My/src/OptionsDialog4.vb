@@ -106,8 +106,8 @@ Friend NotInheritable Class OptionsDialog4
                 asm = "Each case of the vocabulary may be assigned to a lexeme thanks to Co-occurrent Statistics."
                 asm += Environment.NewLine + "The unit is assigned to the linguistic category which has the highest CS value with ALL other lexemes assigned to cases of the same text unit."
                 asm += Environment.NewLine + "The Co-occurrent Statistics value is the sum of statistics of co-occurrence of each item with the other items in the mini-corpus of each text unit."
-                cmd = UCase("Criterion of maximum Co-occurrent Statistics between a lexeme and the other lexemes of the same text unit")
-                note = "How to assign the lexemes to the analysis units"
+                cmd = UCase("How to assign the lexemes to the analysis units")
+                note = "Criterion of maximum Co-occurrent Statistics between a lexeme and the other lexemes of the same text unit"
         End Select
 
         DescriptionBox.Text = asm
