@@ -407,7 +407,7 @@ Friend NotInheritable Class OptionsForm
                     End If
                     If rbRelative.Checked And rbSortAlphabetical.Checked And T_MinCategValue = 1 Then
                         rbSortScore.Checked = True
-                        rbSortAlphabetical.Checked = True
+                        rbSortAlphabetical.Checked = False
                     End If
                 End If
             Else
@@ -701,7 +701,7 @@ Friend NotInheritable Class OptionsForm
     Private Sub rbSortAlphabetical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbSortAlphabetical.CheckedChanged
         ' With relative scores and a MIN_N_CATEG_VALUE of 1, formats other than 3 refuse
         ' alphabetical sort and switch back to score order.
-        If rbRelative.Checked And T_MinFreqToEliminate = 1 And Not (AppUtilities.ExportFormat = 3) Then
+        If rbSortAlphabetical.Checked And rbRelative.Checked And T_MinFreqToEliminate = 1 And Not (AppUtilities.ExportFormat = 3) Then
             MsgBox("full option not permitted - categories are contained in the number of words tabulatedd by chi_2")
             rbSortScore.Checked = True
             rbSortAlphabetical.Checked = False
