@@ -314,7 +314,7 @@ Partial Friend NotInheritable Class OptionsForm3
                 ThirdOptionRadio.Enabled = False
                 ThirdOptionRadio.Checked = False
             End If
-            If NC01 < 30 Then
+            If NC01 < 30 Or NC01 > 5000 Then
                 FirstOptionRadio.Enabled = False
                 FirstOptionRadio.Checked = False
             End If
@@ -343,6 +343,7 @@ Partial Friend NotInheritable Class OptionsForm3
         '
         If ThirdModeRadio.Checked = True Then
             ThirdOptionRadio.Enabled = False
+            ThirdOptionRadio.Checked = False
             ThirdOptionLabel.Text = "not available"
         ElseIf FirstModeRadio.Checked = False And SecondModeRadio.Checked = False Then
             ThirdOptionRadio.Enabled = True
