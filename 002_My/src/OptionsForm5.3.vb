@@ -33,7 +33,7 @@ Partial Friend Class OptionsForm5
     End Sub
 
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        AppUtilities.ActiveProfile = 0
+        AppUtilities.ActiveProfile = vbNullString
         AppUtilities.RetryCount = 0 'not assigned
         AppUtilities.IsSyncing = False
         Dim pathToDelete As String
@@ -438,7 +438,7 @@ Partial Friend Class OptionsForm5
 
         Me.Caption40.BackColor = System.Drawing.Color.Transparent
 
-        If UCase(AppUtilities.ActiveProfile) = "TAB-FRQ_NET-Carasik" Then
+        If UCase(AppUtilities.ActiveProfile) = "TAB-FRQ_NET-CARASIK" Then
             Me.Action06.Enabled = False
             Me.Action05.Enabled = False
         End If
