@@ -534,13 +534,14 @@ Partial Friend NotInheritable Class OptionsForm5
     Private Sub PaintFrame(sender As Object, e As PaintEventArgs)
 
         Dim g = e.Graphics
-        Dim pen As New Pen(Color.LightSteelBlue, 3)
+        Using pen As New Pen(Color.LightSteelBlue, 3)
 
         g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
         g.DrawLine(pen, 0, 5, 10, 5)
         g.DrawLine(pen, 62, 5, e.ClipRectangle.Width - 2, 5)
         g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
         g.DrawLine(pen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        End Using
 
     End Sub
 
@@ -550,13 +551,14 @@ Partial Friend NotInheritable Class OptionsForm5
     Private Sub PaintBorder(sender As Object, e As PaintEventArgs)
 
         Dim g = e.Graphics
-        Dim pen As New Pen(Color.LightSteelBlue, 3)
+        Using pen As New Pen(Color.LightSteelBlue, 3)
 
         g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
         g.DrawLine(pen, 0, 5, 10, 5)
         g.DrawLine(pen, 62, 5, e.ClipRectangle.Width - 2, 5)
         g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
         g.DrawLine(pen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        End Using
 
 
     End Sub
