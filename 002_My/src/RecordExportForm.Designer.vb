@@ -191,7 +191,7 @@
         'UncheckedRadio
         '
         Me.UncheckedRadio.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.UncheckedRadio.Checked = True
+        Me.UncheckedRadio.Checked = False
         Me.UncheckedRadio.Cursor = System.Windows.Forms.Cursors.Default
         Me.UncheckedRadio.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Bold)
         Me.UncheckedRadio.ForeColor = System.Drawing.Color.Black
