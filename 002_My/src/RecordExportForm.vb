@@ -116,9 +116,9 @@ Partial Friend NotInheritable Class RecordExportForm
                     ' Cancelling returns here, before any file is opened.
                     If dialog.ShowDialog() <> DialogResult.OK Or dialog.FileName = String.Empty Then Exit Sub
 
-                    ' In append mode, text goes after whatever the chosen file already holds.
-                    ' Encoding.UTF8 writes a byte-order mark only when the file starts empty.
-                    Using writer As StreamWriter = New StreamWriter(dialog.FileName, True, System.Text.Encoding.UTF8)
+                    ' The chosen file is overwritten, so any earlier content is replaced.
+                    ' Encoding.UTF8 writes a byte-order mark at the start of the file.
+                    Using writer As StreamWriter = New StreamWriter(dialog.FileName, False, System.Text.Encoding.UTF8)
                         AppUtilities.CommandText = "SELECT tFrTot.Contesto, tFrTot.Frequenza FROM tFrTot"
                         Dim totals As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                         totalColumns = totals.Columns.Count
@@ -278,8 +278,7 @@ Partial Friend NotInheritable Class RecordExportForm
 
         Cursor.Current = Cursors.Default
 
-        ' The designer sets both radios checked. These two lines leave only CheckedRadio on while
-        ' the handler is still suppressed.
+        ' These two lines leave only CheckedRadio on while the handler is still suppressed.
         CheckedRadio.Checked = True
         UncheckedRadio.Checked = False
         AppUtilities.IsLocked = False
@@ -311,7 +310,7 @@ Partial Friend NotInheritable Class RecordExportForm
 
         For columnIndex As Short = 0 To CShort(RecordView.Columns.Count - 1)
             If col.Index <> columnIndex Then
-                If Strings.Left(RecordView.Columns(columnIndex).Text, 2) = "▲" Or Strings.Left(RecordView.Columns(columnIndex).Text, 2) = "▼" Then
+                If Strings.Left(RecordView.Columns(columnIndex).Text, 1) = "▲" Or Strings.Left(RecordView.Columns(columnIndex).Text, 1) = "▼" Then
                     RecordView.Columns(columnIndex).Text = Strings.Right(RecordView.Columns(columnIndex).Text, Len(RecordView.Columns(columnIndex).Text) - 2)
                 End If
             End If
@@ -545,7 +544,7 @@ Partial Friend NotInheritable Class RecordExportForm
         Dim keywordIndex As Integer
         Dim header As String
         Dim keywords As DataTable
-        Dim markerPosition As Short
+        Dim markerPosition As Integer
         Dim rowPosition As Integer
         Dim items As DataTable
         Dim itemCount As Integer
@@ -676,10 +675,9 @@ Partial Friend NotInheritable Class RecordExportForm
                                     For keywordIndex = 0 To keywords.Rows.Count - 1
                                         ' Matching ignores case because both sides go through
                                         ' UCase, and only the first occurrence of each keyword is
-                                        ' found. markerPosition is Short, so a match starting
-                                        ' after position 32767 makes CShort throw
-                                        ' OverflowException.
-                                        markerPosition = CShort(InStr(1, "" & UCase(documentText) & "", "" & UCase(keywords.Rows(keywordIndex)(0)) & ""))
+                                        ' found. markerPosition is Integer, so a match at any
+                                        ' position in the text fits.
+                                        markerPosition = CInt(InStr(1, "" & UCase(documentText) & "", "" & UCase(keywords.Rows(keywordIndex)(0)) & ""))
                                         If markerPosition > 0 Then
                                             ' Mid copies the match from documentText, not from the
                                             ' uppercased copy, so the original casing is kept:
