@@ -278,9 +278,11 @@ Module ReportExport
             TastoFunzione = TastoFunzione & EnvironmentProbe.dgh(-354144211) & Str(UCase(dtR1.Rows(còunter)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(dtR1.Rows(còunter)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(dtR1.Rows(còunter)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877), 1, -1) & EnvironmentProbe.dgh(-354143269)
 
         Next
-        ' Same split as for the labels: the last edge gets its own closing piece, and dtR1 needs
-        ' at least one row.
-        TastoFunzione = TastoFunzione & EnvironmentProbe.dgh(-354144211) & Str(UCase(dtR1.Rows(còunter)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(dtR1.Rows(còunter)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(dtR1.Rows(còunter)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877), 1, -1) & EnvironmentProbe.dgh(-354110848)
+        ' Same split as for the labels: the last edge gets its own closing piece, and it is
+        ' written only when dtR1 has at least one row.
+        If RG2 > 0 Then
+            TastoFunzione = TastoFunzione & EnvironmentProbe.dgh(-354144211) & Str(UCase(dtR1.Rows(còunter)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(dtR1.Rows(còunter)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(dtR1.Rows(còunter)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877), 1, -1) & EnvironmentProbe.dgh(-354110848)
+        End If
         TastoFunzione &= EnvironmentProbe.dgh(-354143250)
         Dim La_Riga_Comandi = String.Empty
         La_Riga_Comandi = Resources2.ResourceString17()
