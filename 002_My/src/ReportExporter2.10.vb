@@ -13,7 +13,7 @@ Partial Module ReportExporter2
         Dim normFreq(,), freqSum(,) As Single
         Dim freqCount(,) As Short
         Dim squareSum As Double
-        Dim wordsPerCluster() As Short
+        Dim wordsPerCluster() As Integer
         Dim wordRows As Integer
         Dim formsPerCluster() As Integer
         Dim totalForms As Integer = 0
@@ -136,6 +136,7 @@ Partial Module ReportExporter2
             End If
             AppUtilities.CommandText = "TABLES docum / OUT=coda;"
             table = AppUtilities.FillDataTable(AppUtilities.CommandText)
+            If table.Rows.Count > 60 Then ReDim Preserve wordCounts(table.Rows.Count)
             ' '''''''''''''''''''''''''''
             ' parse table
             ' ''''''''''''''''''''''''''
@@ -301,8 +302,8 @@ Partial Module ReportExporter2
             '
             For i = 0 To wordRows - 1
                 ' Row i is taken as cluster i + 1, so the rows must come in cluster order. There
-                ' can be no more rows than clusters. numword above 32767 overflows the Short.
-                wordsPerCluster(i + 1) = CShort(table.Rows(i)("numword"))
+                ' can be no more rows than clusters.
+                wordsPerCluster(i + 1) = CInt(table.Rows(i)("numword"))
             Next
             'lexical forms per cluster
             '
@@ -331,7 +332,7 @@ Partial Module ReportExporter2
                 table = AppUtilities.FillDataTable(AppUtilities.CommandText)
                 For i = 0 To table.Rows.Count - 1
                     formsPerCluster(CInt(table.Rows(i)(0))) = CInt(table.Rows(i)(1))
-                    totalForms = totalForms + formsPerCluster(i + 1)
+                    totalForms = totalForms + formsPerCluster(CInt(table.Rows(i)(0)))
                 Next
             End If
             'transfer into 2D array for calculations
@@ -364,7 +365,7 @@ Partial Module ReportExporter2
                 ' weighted by size. Centres 1 and 3 give 2.
                 means(j) = CSng(means(j) / Val(clusterCount))
             Next
-            'calculate MSW Mean square within
+            'calculate MSB Mean square between
             totalError = 0
             For c = 1 To Val(clusterCount)
                 clusterError = 0
@@ -536,7 +537,7 @@ Partial Module ReportExporter2
                         writer.WriteLine("Sum of freq. within clusters" & vbTab & Str(totalFreq))
                         writer.WriteLine(". ")
                     End If
-                    writer.WriteLine("Number of clusters" & vbTab & Str(docCount))
+                    writer.WriteLine("Number of clusters" & vbTab & Str(clusterTotal))
                     writer.WriteLine(". ")
                     writer.WriteLine("Total number of lexical forms" & vbTab & Str(totalForms))
                 Else
@@ -544,7 +545,7 @@ Partial Module ReportExporter2
                         writer.WriteLine("Total number of words" & vbTab & Str(totalFreq))
                         writer.WriteLine(". ")
                     End If
-                    writer.WriteLine("Number of clusters" & vbTab & Str(docCount))
+                    writer.WriteLine("Number of clusters" & vbTab & Str(clusterTotal))
                     writer.WriteLine(". ")
                 End If
                 '
@@ -625,10 +626,10 @@ Partial Module ReportExporter2
                     writer.WriteLine(". ")
                 End If
                 'residual
-                writer.WriteLine("Total error (MSW)")
+                writer.WriteLine("Between-cluster variance (MSB)")
                 writer.WriteLine(Format(totalError, "Standard"))
                 writer.WriteLine(". ")
-                writer.WriteLine("Total error/Total variance")
+                writer.WriteLine("Total error (MSW)")
                 writer.WriteLine(Format(sharedTotal, "Standard"))
                 writer.WriteLine(". ")
                 writer.WriteLine(". ")
@@ -641,7 +642,7 @@ Partial Module ReportExporter2
                 '
                 writer.WriteLine(". ")
                 writer.WriteLine(". ")
-                writer.WriteLine("Cluster relative frequencies")
+                writer.WriteLine("Between variance/Total variance")
                 '
                 ratio = totalError / (totalError + sharedTotal)
                 writer.WriteLine(Format(ratio, "Standard"))
