@@ -292,6 +292,7 @@ Partial Friend Module ReportExporter2
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
             AppUtilities.CommandText = EnvironmentProbe.dgh(-353836638)
+            AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354040357))
 
             AppUtilities.CommandText = EnvironmentProbe.dgh(-353836708)
