@@ -42,9 +42,9 @@ Partial Module ReportExporter2
 
         For r As Integer = 0 To precedenteriga
             For c As Integer = 1 To maxcol
-                ' Rows whose sum is 0 keep the ReDim default of 0 in coseno. Example: cell 4, row
-                ' sum 16, column sum 4 gives 4 / (4 * 2) = 0.5.
-                If SOMMERIGHE(r) <> 0 Then
+                ' Rows or columns whose sum is 0 keep the ReDim default of 0 in coseno. Example:
+                ' cell 4, row sum 16, column sum 4 gives 4 / (4 * 2) = 0.5.
+                If SOMMERIGHE(r) <> 0 AndAlso SOMMECOL(c) <> 0 Then
                     coseno(r, c) = dtmatrice.Rows(r)(c) / (Math.Sqrt(SOMMERIGHE(r)) * Math.Sqrt(SOMMECOL(c)))
                 End If
             Next
@@ -245,12 +245,12 @@ Partial Module ReportExporter2
         End If
 
         If System.IO.File.Exists(sPersonal) = True Then
-            System.IO.File.AppendAllText(sPersonal, String.Format(via & vbTab & nomecompleto & "{0}", Environment.NewLine))
+            System.IO.File.AppendAllText(sPersonal, String.Format("{0}{1}{2}{3}", via, vbTab, nomecompleto, Environment.NewLine))
 
         Else
             ' File.Create throws if the nlp_info folder does not exist.
             System.IO.File.Create(sPersonal).Close()
-            System.IO.File.AppendAllText(sPersonal, String.Format(via & vbTab & nomecompleto & "{0}", Environment.NewLine))
+            System.IO.File.AppendAllText(sPersonal, String.Format("{0}{1}{2}{3}", via, vbTab, nomecompleto, Environment.NewLine))
         End If
 
     End Sub
@@ -331,12 +331,14 @@ Partial Module ReportExporter2
 
         ' The loop flushes a token only when it meets a delimiter, so the last token is counted
         ' here. This flush has no 50-character cut.
-        Lem = UCase(Lem)  ' erano in maiuscolo
-        numero = dizio(Lem)
-        numero = numero + 1
-        CallByName(dizio, EnvironmentProbe.GetString(-354301111), CallType.Method, Lem)
-        CallByName(dizio, EnvironmentProbe.GetString(-354121116), CallType.Method, Lem, numero)
-        numero = ""
+        If Lem <> "" Then
+            Lem = UCase(Lem)  ' erano in maiuscolo
+            numero = dizio(Lem)
+            numero = numero + 1
+            CallByName(dizio, EnvironmentProbe.GetString(-354301111), CallType.Method, Lem)
+            CallByName(dizio, EnvironmentProbe.GetString(-354121116), CallType.Method, Lem, numero)
+            numero = ""
+        End If
 
         AppUtilities.RunConditionalUpdate("lista")
         AppUtilities.CommandText = "contents"
@@ -351,15 +353,14 @@ Partial Module ReportExporter2
 
         campi = dizio.keys
         valori = dizio.items
-        ' Do...Loop Until runs the body before testing, but dizio always holds at least the key
-        ' added by the final flush above, so valori(0) exists on the first pass.
-        Do
+        ' Do While tests before running the body, so an empty dizio adds no rows.
+        Do While contatore < dizio.count
             Dim riga = Hd.NewRow
             riga("frequenze") = valori(contatore)
             riga("lemmi") = campi(contatore)
             Hd.Rows.Add(riga)
             contatore += 1
-        Loop Until contatore = dizio.count
+        Loop
 
         AppUtilities.BulkCopyValue(Hd, "lista")
 
