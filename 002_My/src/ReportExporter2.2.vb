@@ -132,7 +132,7 @@ Partial Module ReportExporter2
                                 Else
                                     wordValue = Int(Math.Round(Val(wordTable.Rows(wordRow)(columnIndex))))
                                 End If
-                                If wordTable.Rows(wordRow)(columnIndex) - wordValue >= 0.5 Then
+                                If wordValue < 999 And wordTable.Rows(wordRow)(columnIndex) - wordValue >= 0.5 Then
                                     wordValue += 1
                                 End If
                             Else
@@ -201,7 +201,7 @@ Partial Module ReportExporter2
                                             Else
                                                 chiValue = Int(Math.Round(Val(chiTable.Rows(itemRow)(1))))
                                             End If
-                                            If Val(chiTable.Rows(itemRow)(1)) - chiValue >= 0.5 Then
+                                            If chiValue < 999 And Val(chiTable.Rows(itemRow)(1)) - chiValue >= 0.5 Then
                                                 chiValue += 1
                                             End If
                                         Else
@@ -343,7 +343,7 @@ Partial Module ReportExporter2
                         Else
                             classValue = Int(Math.Round(Val(scaledValue)))
                         End If
-                        If Val(scaledValue) - classValue >= 0.5 Then
+                        If classValue < 999 And Val(scaledValue) - classValue >= 0.5 Then
                             classValue += 1
                         End If
                     Else
