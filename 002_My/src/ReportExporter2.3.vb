@@ -130,8 +130,8 @@ Partial Module ReportExporter2
             For p As Integer = blockStart(u) To blockStart(u + 1) - 1
                 ' Only rows of later units are scanned, so similarity(u, v) accumulates for v > u
                 ' alone and the upper triangle is filled first.
-                For pos = blockStart(u + 1) To lastRow
-                    If pos = lastRow Then
+                For pos = blockStart(u + 1) To lastRow + 1
+                    If pos > lastRow + 1 Then
                         Exit For
                     End If
                     If termIds(p) = termIds(pos) Then
@@ -258,7 +258,7 @@ Partial Module ReportExporter2
 
         Try
             For i = 1 To nUnits
-                For j = 2 To nUnits - 1
+                For j = i + 1 To nUnits
                     ' Pairs above 0.005 are kept, a looser floor than the 0.0001 used in the other
                     ' two routines.
                     If similarity(i, j) > 0.005 Then
@@ -366,8 +366,8 @@ Partial Module ReportExporter2
         ' ids and the upper triangle filled first.
         For u As Integer = 1 To nUnits - 1
             For p As Integer = blockStart(u) To blockStart(u + 1) - 1
-                For pos = blockStart(u + 1) To lastRow
-                    If pos = lastRow Then
+                For pos = blockStart(u + 1) To lastRow + 1
+                    If pos > lastRow + 1 Then
                         Exit For
                     End If
                     If termIds(p) = termIds(pos) Then
@@ -615,7 +615,7 @@ Partial Module ReportExporter2
         While i < windowSize
             ' This is the slope of density against positions 1..10 around center 5, scaled by 1000
             ' below. The positions run from -4 to 5 after centring, so sumSquares is 85.
-            trend = trend + (CDbl(i + 1) - center) * (density(i) - meanDensity)
+            trend = trend + (CDbl(i + 1) - center) * (density(density.Length - windowSize + i) - meanDensity)
             sumSquares = sumSquares + (CDbl(i + 1) - center) * (CDbl(i + 1) - center)
             System.Math.Max(System.Threading.Interlocked.Increment(i), i - 1)
         End While
