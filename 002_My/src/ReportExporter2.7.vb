@@ -99,7 +99,7 @@ Partial Module ReportExporter2
             ' A trimmed line over 150 characters cancels at once. The message shows up to 200
             ' characters of it.
             If Len(textLine) > 150 Then
-                checkPassed = 0 : MsgBox(EnvironmentProbe.GetText(-353818764) & Left(textLine, 200), MsgBoxStyle.Critical, EnvironmentProbe.GetText(-354033533)) : Cursor.Current = Cursors.Default : AppUtilities.LeftMargin = 99 : GoTo endalfa
+                checkPassed = 0 : MsgBox(EnvironmentProbe.GetText(-353818764) & Left(textLine, 200), MsgBoxStyle.Critical, EnvironmentProbe.GetText(-354033533)) : reader.Close() : Cursor.Current = Cursors.Default : AppUtilities.LeftMargin = 99 : GoTo endalfa
             End If
             If textLine <> "" Then
                 lineCount = lineCount + 1
@@ -131,8 +131,9 @@ Partial Module ReportExporter2
                 End If
             End If
         Loop While textLine <> ""
+        reader.Close()
 
-        If checkPassed = 0 Then FileClose(1) : Cursor.Current = Cursors.Default : AppUtilities.LeftMargin = 99 : GoTo endalfa
+        If checkPassed = 0 Then Cursor.Current = Cursors.Default : AppUtilities.LeftMargin = 99 : GoTo endalfa
 
         ' The 30-line minimum applies only to files picked in the dialog. A path taken from
         ' Labels(60) skips it.
@@ -171,8 +172,9 @@ Partial Module ReportExporter2
         AppUtilities.CommandText = EnvironmentProbe.GetText(-353818852) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
         Dim importTable As New DataTable
         importTable.Columns.Add(EnvironmentProbe.GetText(-354150267)) : importTable.Columns.Add(EnvironmentProbe.GetText(-354114589)) : importTable.Columns.Add(EnvironmentProbe.GetText(-354084187))
+        Dim fileReader As IO.StreamReader = Nothing
         Try
-            Dim fileReader As New IO.StreamReader(filePath, System.Text.Encoding.UTF8)
+            fileReader = New IO.StreamReader(filePath, System.Text.Encoding.UTF8)
             ' The field count of the first line fixes the column count of rawTable. The first line
             ' is stored as data, not skipped as a header. A later line with more fields makes the
             ' ItemArray assignment throw, which ends up in the Catch below.
@@ -204,11 +206,13 @@ Partial Module ReportExporter2
                 End If
                 importTable.Rows.Add(importRow)
             Next
-            ' An exception while reading or copying is only shown. Execution then carries on into
-            ' the steps below, which work on whatever reached the target table.
+            ' An exception while reading or copying is shown and the import is cancelled.
             Dim targetName As String = EnvironmentProbe.GetText(-354067612) : AppUtilities.BulkCopyValue(importTable, targetName)
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Cursor.Current = Cursors.Default : AppUtilities.LeftMargin = 99 : GoTo endalfa
+        Finally
+            If fileReader IsNot Nothing Then fileReader.Close()
         End Try
 
         ' This exit leaves LeftMargin unchanged, unlike the cancel paths that set it to 99.
@@ -303,7 +307,7 @@ Partial Module ReportExporter2
             tableName = EnvironmentProbe.GetText(-354067577) : AppUtilities.RunConditionalUpdate(tableName)
             tableName = EnvironmentProbe.GetText(-354067596) : AppUtilities.RunConditionalUpdate(tableName)
             tableName = EnvironmentProbe.GetText(-354067612) : AppUtilities.RunConditionalUpdate(tableName)
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
             AppUtilities.LeftMargin = 99 : GoTo endalfa
         End If
 
@@ -320,7 +324,7 @@ Partial Module ReportExporter2
                 tableName = EnvironmentProbe.GetText(-354067577) : AppUtilities.RunConditionalUpdate(tableName)
                 tableName = EnvironmentProbe.GetText(-354067596) : AppUtilities.RunConditionalUpdate(tableName)
                 tableName = EnvironmentProbe.GetText(-354067612) : AppUtilities.RunConditionalUpdate(tableName)
-                Cursor.Current = Cursors.WaitCursor
+                Cursor.Current = Cursors.Default
                 AppUtilities.LeftMargin = 99 : GoTo endalfa
             End If
         Else
@@ -349,8 +353,7 @@ Partial Module ReportExporter2
             End Select
         End If
 
-' Cancel paths set LeftMargin to 99 before jumping here. The IsPaused exit and the path after a
-' caught exception do not.
+' Cancel paths set LeftMargin to 99 before jumping here. The IsPaused exit does not.
 endalfa:
     End Sub
 
