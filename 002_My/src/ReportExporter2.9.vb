@@ -258,6 +258,8 @@ Partial Module ReportExporter2
                     If MessageBox.Show(EnvironmentProbe.DecodeString(-354008036) & Str(ili) & EnvironmentProbe.DecodeString(-353822621), EnvironmentProbe.DecodeString(-353822685),
                                        MessageBoxButtons.YesNo) = DialogResult.No Then
 
+                        AppServices.Forms.WaitForm.Close()
+                        Cursor.Current = Cursors.Default
                         AppUtilities.IsLocked = False
                         Return
                     End If
