@@ -59,7 +59,7 @@ Partial Module ReportExporter2
                             End If
                             ' Math.Round rounds halves to even, so 2.5 gives 2. This step lifts
                             ' such halves up, so 2.5 ends at 3.
-                            If temp_tabella.Rows(ri)(co) - val_freq >= 0.5 Then val_freq += 1
+                            If val_freq < 999 AndAlso temp_tabella.Rows(ri)(co) - val_freq >= 0.5 Then val_freq += 1
                             Dim riga As DataRow = output_tabella.NewRow
                             With riga
                                 ' Drops the first three characters of the column name, and the
@@ -128,7 +128,7 @@ Partial Module ReportExporter2
                                         End If
                                         ' Lifts halves that Math.Round sent to even, so 4.5
                                         ' becomes 5.
-                                        If Val(c.Rows(cr)(1)) - val_freq >= 0.5 Then val_freq += 1
+                                        If val_freq < 999 AndAlso Val(c.Rows(cr)(1)) - val_freq >= 0.5 Then val_freq += 1
                                         Dim riga As DataRow = output_tabella.NewRow
                                         With riga
                                             .Item("p_1") = "CRITICAL TEXT " & lz$
@@ -227,7 +227,7 @@ Partial Module ReportExporter2
                 Dim aco As Short
                 aco = num_col%
                 Try
-                    For cr As Short = 0 To fcr% - 1
+                    For cr As Integer = 0 To fcr% - 1
                         Dim riga As DataRow = output_tabella.NewRow
                         With riga
                             .Item("p_1") = Trim(UCase(temp_tabella.Rows(cr).Item(0)))
@@ -276,7 +276,7 @@ Partial Module ReportExporter2
                         val_freq = Int(Math.Round(Val(vf)))
                     End If
                     ' Lifts halves that Math.Round sent to even.
-                    If Val(vf) - val_freq >= 0.5 Then val_freq += 1
+                    If val_freq < 999 AndAlso Val(vf) - val_freq >= 0.5 Then val_freq += 1
                     Dim riga As DataRow = output_tabella.NewRow
                     With riga
                         .Item("p_1") = "KEY TEXT " & Trim(lz$)
