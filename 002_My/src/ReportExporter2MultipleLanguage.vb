@@ -51,7 +51,7 @@ Partial Module ReportExporter2
                 'stores in rowStart for each row the address of its first value
                 '
                 If r = 0 Then
-                    rowStart(1) = 1
+                    rowStart(pairs.Rows(r).Item(0)) = 1
                 ElseIf pairs.Rows(r).Item(0) <> pairs.Rows(r - 1).Item(0) Then
                     rowStart(pairs.Rows(r).Item(0)) = r + 1
                 End If
@@ -62,7 +62,12 @@ Partial Module ReportExporter2
         End Try
 
         'last element
-        rowStart(colCount + 1) = n + 1
+        rowStart(rowCount + 1) = n + 1
+
+        'rows without entries start where the next row starts
+        For j = rowCount To 1 Step -1
+            If rowStart(j) = 0 Then rowStart(j) = rowStart(j + 1)
+        Next j
 
         ReDim sumSquares(rowCount)
 
@@ -148,6 +153,11 @@ Partial Module ReportExporter2
         Next
 
         rowStart(size + 1) = position + 1 'last element
+
+        'rows without entries start where the next row starts
+        For row = size To 1 Step -1
+            If rowStart(row) = 0 Then rowStart(row) = rowStart(row + 1)
+        Next
 
         'For reducing the values by one place because the arrays were filled from 1, whereas VB starts from 0
 
@@ -497,6 +507,7 @@ Partial Module ReportExporter2
             If selected < 10 Then
                 MsgBox(AppUtilities.Messages(542), MsgBoxStyle.Exclamation, EnvironmentProbe.GetString(-354033533))
                 AppUtilities.LastErrorCode = 999
+                dialog.Close()
                 Exit Sub
             End If
         End If
@@ -526,6 +537,7 @@ Partial Module ReportExporter2
             If selected < 10 Then
                 MsgBox(AppUtilities.Messages(548) & AppUtilities.Labels(3) & EnvironmentProbe.GetString(-354086098) & AppUtilities.Messages(320) & Str(selected) & AppUtilities.Messages(666) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(640), MsgBoxStyle.Exclamation, EnvironmentProbe.GetString(-354033533))
                 AppUtilities.LastErrorCode = 999
+                dialog.Close()
                 Exit Sub
             End If
         End If
