@@ -88,7 +88,7 @@ Module ReportExporter3
                 RowTot(CInt(AFF.Rows(i)(0))) = RowTot(CInt(AFF.Rows(i)(0))) + 1
                 ColTot(CInt(AFF.Rows(i)(1))) = ColTot(CInt(AFF.Rows(i)(1))) + 1
                 FixedMargR(CInt(AFF.Rows(i)(0))) = RowTot(CInt(AFF.Rows(i)(0)))
-                FixedMargC(CInt(AFF.Rows(i)(1))) = ColTot(CInt(AFF.Rows(i)(1))) + 1
+                FixedMargC(CInt(AFF.Rows(i)(1))) = ColTot(CInt(AFF.Rows(i)(1)))
             Else
                 AUj(CInt(AFF.Rows(i)(0)), CInt(AFF.Rows(i)(1))) = CDbl(AFF.Rows(i)(2))
                 RowTot(CInt(AFF.Rows(i)(0))) = RowTot(CInt(AFF.Rows(i)(0))) + AFF.Rows(i)(2)
@@ -151,7 +151,7 @@ Module ReportExporter3
         ' End stops the whole process at once, so the lines below, including ReportWriter.Close,
         ' do not run.
         If errorCode <> 0 Then
-            MsgBox(EnvironmentProbe.dgh(-354027340) + errorCode)
+            MsgBox(EnvironmentProbe.dgh(-354027340) & errorCode)
             End
         End If
 
