@@ -152,6 +152,7 @@ Public NotInheritable Class SaveDialog
     ''' source text.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.TextBox_projectName.Text = Trim(Me.TextBox_projectName.Text)
         ' Left returns an empty string for an empty name. TryParseByte then decides the flag, and
         ' True rejects the name.
         Dim firstCharacter As String = Microsoft.VisualBasic.Left(Me.TextBox_projectName.Text, 1)
@@ -287,7 +288,7 @@ Public NotInheritable Class SaveDialog
                 Dim testo_messeggio_testo_non_valido As String = bih.ncx + UCase(AppUtilities.ActiveProfile) + bih.nma
                 ' Only the first 150 characters go into the message box.
                 clipboardresult = Microsoft.VisualBasic.Left(clipboardresult, 150)
-                Dim result_from_text_not_valid As Short = MsgBox(bih.jjn + clipboardresult + bih.hze + testo_messeggio_testo_non_valido + bih.hwt + UCase(bih.hzm) + bih.hzn, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question)
+                Dim result_from_text_not_valid As Short = MsgBox(bih.jjn + clipboardresult + bih.hze + testo_messeggio_testo_non_valido + bih.hwt + UCase(bih.hzm) + bih.hzn, MsgBoxStyle.Critical + MsgBoxStyle.YesNo)
                 If result_from_text_not_valid = MsgBoxResult.Yes Then
                     ' From here clipboard holds Labels(19). When that is not empty, the copy step
                     ' below writes it as text instead of copying the source file.
@@ -324,7 +325,7 @@ Public NotInheritable Class SaveDialog
                 If rinunciaallaclipboard = True Then
                     ' DefaultButton2 makes No the default, so pressing Enter closes the dialog
                     ' without creating a project.
-                    Dim mb_text_manual As Short = MsgBox(bih.jjn + material_lost + bih.hze + UCase(bih.ncw) + bih.ncy, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2)
+                    Dim mb_text_manual As Short = MsgBox(bih.jjn + material_lost + bih.hze + UCase(bih.ncw) + bih.ncy, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
                     If mb_text_manual <> MsgBoxResult.Yes Then
                         rinunciaallaclipboard = False
                         Me.Close()
@@ -360,7 +361,7 @@ Public NotInheritable Class SaveDialog
 
                     If System.IO.File.Exists(sourceFile) = True Then
                         ' File.Copy without overwrite throws if the destination exists. Any
-                        ' exception is only shown, and execution still reaches the hand-off below.
+                        ' exception is shown, and the hand-off below is skipped.
                         System.IO.File.Copy(sourceFile, destFile)
                     Else
                         MsgBox(bih.nbp)
@@ -373,6 +374,7 @@ Public NotInheritable Class SaveDialog
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
 
@@ -485,9 +487,15 @@ Public NotInheritable Class SaveDialog
             Me.Label5.Visible = False
             Me.TextBox_projectName.BackColor = Color.White
         End If
-        ' Trim removes leading and trailing spaces, so project names never start or end with
-        ' spaces.
-        Me.TextBox_projectName.Text = Trim(Me.TextBox_projectName.Text)
+        ' LTrim removes leading spaces while typing and Button2_Click trims the rest, so project
+        ' names never start or end with spaces.
+        Dim caretPosition As Integer = tbp.SelectionStart
+        Dim trimmedName As String = LTrim(tbp.Text)
+        If trimmedName <> tbp.Text Then
+            caretPosition = Math.Max(0, caretPosition - (tbp.Text.Length - trimmedName.Length))
+            tbp.Text = trimmedName
+            tbp.SelectionStart = caretPosition
+        End If
     End Sub
 
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
