@@ -24,13 +24,13 @@ Friend Class SelectionForm
         Tips.SetToolTip(ClearCheck_Button, AppUtilities.Messages(443))
         Tips.SetToolTip(InfoButton, AppUtilities.Messages(185))
         AppUtilities.VerifyLicenseState()
-        AppUtilities.CommandText = ""
         ItemList.Items.Clear()
         ItemList.Refresh()
         ItemList.Columns.Clear()
         Dim ErrorText As String = String.Empty
         Dim Exporter As New ListViewExporter
         Exporter.LoadFromSql(ItemList, AppUtilities.CommandText, ErrorText)
+        AppUtilities.CommandText = ""
         ItemList.View = View.Details
         ' Relies on LoadFromSql having created at least two columns.
         ItemList.Columns(0).Text = "Left Context"
