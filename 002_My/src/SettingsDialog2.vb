@@ -124,9 +124,11 @@ Friend NotInheritable Class SettingsDialog2
         AppUtilities.StartValue = FirstNumeric.Value
         AppUtilities.EndValue = SecondNumeric.Value
         AppUtilities.StepSize = ThirdNumeric.Value
-        ' In the second layout FourthNumeric is never loaded, so this stores its untouched value,
-        ' not the earlier IterationCount.
-        AppUtilities.IterationCount = FourthNumeric.Value
+        ' In the second layout FourthNumeric is never loaded, so IterationCount keeps its earlier
+        ' value there.
+        If AppUtilities.IsStopped = False Then
+            AppUtilities.IterationCount = FourthNumeric.Value
+        End If
         AppUtilities.LastErrorCode = 2
         Me.Close()
         Me.Dispose()
