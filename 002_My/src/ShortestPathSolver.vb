@@ -4,9 +4,9 @@
 ''' </summary>
 Public NotInheritable Class ShortestPathSolver
     ''' <summary>
-    ''' Set once from LastErrorCode when the class is first used.
+    ''' Set by the caller to the number of vertices of the graph to use.
     ''' </summary>
-    Public Shared VertexCount As Integer = AppUtilities.LastErrorCode
+    Public Shared VertexCount As Integer = 0
 
     Public Function MinDistanceIndex(distances As Integer(), visited As Boolean()) As Integer
         Dim minValue As Integer = Integer.MaxValue
@@ -37,16 +37,16 @@ Public NotInheritable Class ShortestPathSolver
             For count = 0 To VertexCount - 1 - 1
                 u = MinDistanceIndex(distances, visited)
                 visited(u) = True
-                For VertexCount = 0 To VertexCount - 1
+                For v As Integer = 0 To VertexCount - 1
                     ' The MaxValue check keeps the addition from overflowing when u is
                     ' unreachable.
-                    If Not visited(VertexCount) AndAlso graph(u, VertexCount) <> 0 AndAlso distances(u) <> Integer.MaxValue AndAlso distances(u) + graph(u, VertexCount) < distances(VertexCount) Then
-                        distances(VertexCount) = distances(u) + graph(u, VertexCount)
+                    If Not visited(v) AndAlso graph(u, v) <> 0 AndAlso distances(u) <> Integer.MaxValue AndAlso distances(u) + graph(u, v) < distances(v) Then
+                        distances(v) = distances(u) + graph(u, v)
                     End If
                 Next
             Next
         Catch ex As Exception
-            MessageBox.Show("")
+            MessageBox.Show(ex.Message)
             AppUtilities.LastErrorCode = 999
             Exit Sub
         End Try
