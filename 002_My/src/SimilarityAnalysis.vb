@@ -421,9 +421,9 @@ Module SimilarityAnalysis
 
         ReDim similaritySums(itemCount)
 
-        For rowIndex = 1 To itemCount - 1
+        For rowIndex = 1 To itemCount
 
-            For columnIndex = 1 To itemCount - 1
+            For columnIndex = 1 To itemCount
 
                 If rowIndex <> columnIndex Then similaritySums(rowIndex) = similaritySums(rowIndex) + similarity(rowIndex, columnIndex)
 
@@ -559,7 +559,7 @@ Module SimilarityAnalysis
 
         Dim firstValues() As Double, secondValues() As Double
 
-        ReDim firstValues(pointCount), secondValues(pointCount)
+        ReDim firstValues(pointCount - 1), secondValues(pointCount - 1)
 
         ' Only the first two dimensions are read, shifted and stored, so coordinates needs at
         ' least two columns. Any further dimensions are printed unshifted.
