@@ -643,6 +643,7 @@ Friend Class SimilarityForm
             BottomButton.Enabled = True
             OldName = Mid(Me.Text, 3, Len(Me.Text) - 4)
             SeparatorPosition = InStr(1, ResultList.Text, vbCrLf)
+            If SeparatorPosition = "0" Then Exit Sub
             NewName = Strings.Left(ResultList.Text, SeparatorPosition - 2)
             InputBox.Text = UCase(NewName)
             If AppUtilities.Labels(11) = "SELECTION" Or AppUtilities.Labels(11) = "DATA" Then
