@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class TableExportForm
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
         End If
 
-        ' Sorting can flip IsWordTable after Load; this realigns the flag whenever tableName says
+        ' IsWordTable is shared and may change after Load; this realigns the flag whenever tableName says
         ' non-word mode.
         If tableName = "text1" Then
             AppUtilities.IsWordTable = False
@@ -72,11 +72,11 @@ Partial Friend NotInheritable Class TableExportForm
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             command = "text1"
             AppUtilities.RunConditionalUpdate(command)
-            AppUtilities.CommandText = "create table highlighted as select 0 as sel0, attributo as seq, 0 as frequenzy from dict_2_word_columns_1 "
+            AppUtilities.CommandText = "insert into highlighted select 0 as sel0, attributo as seq, 0 as frequenzy from dict_2_word_columns_1 "
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             command = "drop table if exists highlighted"
             AppUtilities.RunConditionalUpdate(command)
-            AppUtilities.CommandText = "select * from highlighted"
+            AppUtilities.CommandText = "select count(*) from highlighted"
             AppUtilities.FileSizeBytes = 0
             AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
             rowCount = CInt(AppUtilities.FileSizeBytes)
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class TableExportForm
                 MsgBox(AppUtilities.Messages(1744) & vbCrLf)
             End If
         ElseIf AppUtilities.IsWordTable = True Then
-            tableText = "from highlighted"
+            tableText = "highlighted"
             If AppUtilities.TableExists(tableText) Then
                 wordFound = 1
             End If
@@ -390,7 +390,7 @@ Partial Friend NotInheritable Class TableExportForm
         Dim sourceTable As System.Data.DataTable
         Dim tableText As String
 
-        ' tableName is fixed here for the form's lifetime; later IsWordTable flips from sorting do
+        ' tableName is fixed here for the form's lifetime; later changes to IsWordTable do
         ' not change it.
         If AppUtilities.IsWordTable = False Then
             tableName = "text1"
@@ -466,9 +466,13 @@ Partial Friend NotInheritable Class TableExportForm
         panelTable.Columns.Add("attribute")
         panelTable.Columns.Add("abbreviations")
         panelTable.Columns.Add("myorder")
+        Dim firstColumn As Integer = 0
+        If sourceTable.Columns.Count > 0 AndAlso sourceTable.Columns(0).ColumnName = "sel0" Then
+            firstColumn = 1
+        End If
         For loopIndex = 0 To sourceTable.Rows.Count - 1
             newRow = panelTable.NewRow
-            newRow.Item("attribute") = sourceTable.Rows(loopIndex).Item(0)
+            newRow.Item("attribute") = sourceTable.Rows(loopIndex).Item(firstColumn)
             ' Word mode, TopMargin 51 and the collapsed view number rows from 1 (row 0 gets 1, row
             ' 9 gets 10); 77 and 78 get 0; all others copy source column 1.
             If AppUtilities.IsWordTable = True Or AppUtilities.TopMargin = 51 Or AppUtilities.IsCollapsed = True Then
@@ -476,7 +480,7 @@ Partial Friend NotInheritable Class TableExportForm
             ElseIf AppUtilities.TopMargin = 77 Or AppUtilities.TopMargin = 78 Then
                 newRow.Item("abbreviations") = 0
             Else
-                newRow.Item("abbreviations") = sourceTable.Rows(loopIndex).Item(1)
+                newRow.Item("abbreviations") = sourceTable.Rows(loopIndex).Item(firstColumn + 1)
             End If
             newRow.Item("myorder") = 0
             panelTable.Rows.Add(newRow)
@@ -592,15 +596,15 @@ Partial Friend NotInheritable Class TableExportForm
             ' becomes it''s.
             attributeText = Replace(attributeText, "'", "''")
 
-            If Me.DataGrid.Rows(e.RowIndex).Cells(0).Value = True Then
+            If Me.DataGrid.Rows(e.RowIndex).Cells(0).EditedFormattedValue = True Then
                 AppUtilities.CommandText = "update vars_and_vals set  = 1 where attribute = '" & attributeText & "'"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
-                AppUtilities.CommandText = "update archivio set " & tableName & " = (select  from vars_and_vals where attribute = '" & attributeText & "'"
+                AppUtilities.CommandText = "update archivio set " & tableName & " = (select  from vars_and_vals where attribute = '" & attributeText & "')"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             Else
                 AppUtilities.CommandText = "update vars_and_vals set  = 0 where attribute = '" & attributeText & "'"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
-                AppUtilities.CommandText = "update archivio set " & tableName & " = (select  from vars_and_vals where attribute = '" & attributeText & "'"
+                AppUtilities.CommandText = "update archivio set " & tableName & " = (select  from vars_and_vals where attribute = '" & attributeText & "')"
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
             End If
             Dim rowNumber As Short
@@ -609,15 +613,28 @@ Partial Friend NotInheritable Class TableExportForm
     End Sub
 
     Private Sub DataGrid_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles DataGrid.Sorted
-        ' Each sort flips the shared IsWordTable flag, which changes LoadGrid's row filter and the
-        ' paths in the Ok and Save handlers; tableName keeps its Load value.
-        If AppUtilities.IsWordTable = True Then
-            AppUtilities.IsWordTable = False
-        Else
+        ' Each sort keeps the shared IsWordTable flag at the mode tableName was set for in Load,
+        ' so LoadGrid's row filter and the Ok and Save paths stay; the reload keeps the sort.
+        Dim sortText As String = ""
+        Dim rowIndex As Integer
+        If TypeOf Me.DataGrid.DataSource Is DataTable Then
+            sortText = CType(Me.DataGrid.DataSource, DataTable).DefaultView.Sort
+        End If
+        If tableName = "text2" Then
             AppUtilities.IsWordTable = True
+        Else
+            AppUtilities.IsWordTable = False
         End If
         Dim selectedRow As Short = 0
         LoadGrid(selectedRow)
+        If sortText <> "" AndAlso TypeOf Me.DataGrid.DataSource Is DataTable Then
+            CType(Me.DataGrid.DataSource, DataTable).DefaultView.Sort = sortText
+            For rowIndex = 0 To Me.DataGrid.Rows.Count() - 1
+                If Me.DataGrid.Rows(rowIndex).Cells(3).Value = 1 Then
+                    Me.DataGrid.Rows(rowIndex).Cells(0).Value = True
+                End If
+            Next rowIndex
+        End If
     End Sub
 
 End Class
