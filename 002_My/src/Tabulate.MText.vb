@@ -30,13 +30,13 @@ Partial Public NotInheritable Class MainForm3
     Public Shared Function DetectFileEncoding(fileName As String) As System.Text.Encoding
         Dim encoding As System.Text.Encoding = System.Text.Encoding.[Default]
         Dim buffer(4) As [Byte]
-        Dim stream As New FileStream(fileName, FileMode.Open)
+        Dim stream As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         stream.Read(buffer, 0, 5)
         stream.Close()
         If buffer(0) = &HEF AndAlso buffer(1) = &HBB AndAlso buffer(2) = &HBF Then
             encoding = System.Text.Encoding.UTF8
         ElseIf buffer(0) = &HFE AndAlso buffer(1) = &HFF Then
-            encoding = System.Text.Encoding.Unicode
+            encoding = System.Text.Encoding.BigEndianUnicode
         ElseIf buffer(0) = 0 AndAlso buffer(1) = 0 AndAlso buffer(2) = &HFE AndAlso buffer(3) = &HFF Then
             encoding = New System.Text.UTF32Encoding(True, True)
 
@@ -390,9 +390,9 @@ Partial Public NotInheritable Class MainForm3
         ' cannot tell that the write failed.
         Dim append As Boolean = True
         Try
-            Dim writer As New StreamWriter(fileName, append, System.Text.Encoding.UTF8)
-            writer.Write(text)
-            writer.Close()
+            Using writer As New StreamWriter(fileName, append, System.Text.Encoding.UTF8)
+                writer.Write(text)
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
