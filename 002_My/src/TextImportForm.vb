@@ -24,8 +24,8 @@ Public NotInheritable Class TextImportForm
         Label1.Text = TradThis("Variables_Label_1", "Paste data into text field")
         Label2.Text = TradThis("Variables_Label_2", "Data")
         btnconferma.Text = TradThis("Variables_BTN_conferma", "Confirm")
-        btnClearText.Text = TradThis("Variables_btn_Delete", "Delete")
-        btnCopyFromUrl.Text = TradThis("Variables_btn_CopyFromUrl", "Confirm")
+        btnClearText.Text = TradThis("Variables_btn_CopyFromUrl", "Confirm")
+        btnCopyFromUrl.Text = TradThis("Variables_btn_Delete", "Delete")
 
     End Sub
 
@@ -113,8 +113,8 @@ Public NotInheritable Class TextImportForm
             Exit Sub
         End If
 
-        ' ComboBox1 lists "1" to "20", so index 4 adds 5 rows. Unlike Button1, no PendingItems
-        ' entries are added.
+        ' ComboBox1 lists "1" to "20", so index 4 adds 5 rows. As in Button1, an empty
+        ' PendingItems entry is added per row while a variable column exists.
         For q = 0 To ComboBox1.SelectedIndex
 
 
@@ -125,6 +125,10 @@ Public NotInheritable Class TextImportForm
                 For i = 0 To rw.ItemArray.Length - 1
                     rw.ItemArray(i) = String.Empty
                 Next
+
+                If mainForm.NavigationMode > -1 Then
+                    mainForm.PendingItems.Add(String.Empty)
+                End If
 
                 mainForm.RecordsTable.Rows.Add(rw)
                 mainForm.VariablesGrid.Refresh()
@@ -178,6 +182,7 @@ Public NotInheritable Class TextImportForm
         For Each singlefile As String In arrFiles
 
             Dim acontenuto As String = String.Empty
+            d = String.Empty
 
             estensi = Path.GetExtension(singlefile)
 
@@ -213,8 +218,7 @@ Public NotInheritable Class TextImportForm
 
                         If acontenuto = String.Empty Then
                             MsgBox("Error in read text")
-                            d = True
-                            Exit Sub
+                            d = String.Empty
                         Else
 
                             d = acontenuto
@@ -225,7 +229,8 @@ Public NotInheritable Class TextImportForm
                         d = String.Empty
 
                     End If
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(singlefile & ControlChars.NewLine & TradThis("cannot_open_file", "Cannot open the file") & ControlChars.NewLine & ex.Message)
                     d = String.Empty
                 Finally
                     doc5.ClosePdf()
@@ -250,6 +255,7 @@ Public NotInheritable Class TextImportForm
                 ' Plain text is read with the system's default ANSI code page, not UTF-8.
                 arr = New StreamReader(singlefile, System.Text.Encoding.Default)
                 d = arr.ReadToEnd
+                arr.Close()
 
             End If
 
@@ -259,8 +265,7 @@ Public NotInheritable Class TextImportForm
                 MessageBox.Show("File " & singlefile & ControlChars.NewLine &
                                 TradThis("not_is_file_txt", ChrW(34) & " not in text format, but in .doc format."))
             ElseIf d = String.Empty Then
-                Cursor.Current = Cursors.Default
-                Exit Sub
+                Continue For
             Else
                 PutVariable(d)
 
