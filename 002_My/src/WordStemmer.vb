@@ -366,7 +366,7 @@ Public NotInheritable Class WordStemmer
                 sb_line.Append(sb_result.ToString)
 
                 If Not hsh_stemming_results.Contains(sb_line.ToString) Then
-                    hsh_stemming_results.Add(sb_line, 1)
+                    hsh_stemming_results.Add(sb_line.ToString, 1)
                 End If
             Else
                 ' An unchanged word is stored as word, two tabs, word.
@@ -376,7 +376,7 @@ Public NotInheritable Class WordStemmer
                 sb_line.Append(word.ToString)
 
                 If Not hsh_stemming_results.Contains(sb_line.ToString) Then
-                    hsh_stemming_results.Add(sb_line, 1)
+                    hsh_stemming_results.Add(sb_line.ToString, 1)
                 End If
             End If
 
