@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class MainForm12
 
         End If
         '
-        Dim totals(250) As Integer
+        Dim totals(CInt(Math.Max(250, columnCount))) As Integer
         Dim myArray(columnCount, rowCount) As Single
         For index As Int32 = 0 To sortedTable.Rows.Count - 1
             For j As Int32 = 1 To sortedTable.Columns.Count - 1
