@@ -18,20 +18,21 @@ Partial Friend NotInheritable Class MainForm9
 
         Dim pointTable As DataTable
         Dim queryText, menuText As String
+        Dim parsedValue As Integer
 
 
         'controllo che abbia selezionato dei documenti----------------
 
-        If Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(ZAxisCombo.Text), parsedValue) OrElse Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
             MsgBox(Messages(835))
             ZAxisCombo.Focus()
             FileClose(2)
             Exit Sub
         End If
 
-        If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(LegendCombo.Text), parsedValue) OrElse Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
             MsgBox(Messages(919))
-            ZAxisCombo.Focus()
+            LegendCombo.Focus()
             FileClose(2)
             Exit Sub
         End If
