@@ -289,6 +289,7 @@ Finished:
                 Dim noSelection As Boolean
                 noSelection = selectedWord = String.Empty : If noSelection Then
                     MsgBox(EnvironmentProbe.dgh(-353955142))
+                    Exit Sub
                 End If
 
                 textContent = NotesBox().Text
@@ -346,6 +347,7 @@ Finished:
                 wordCount = wordCount + Int(wordCount / 3)
                 ReDim lines(wordCount)
                 Windows.Forms.Cursor.Current = Cursors.WaitCursor
+                Dim exported As Boolean = False
 
                 Try
                     Try
@@ -378,7 +380,7 @@ Finished:
                                     ' inside the highlight markers.
                                     position = InStr(1, UCase(lineText), UCase(selectedWord), CompareMethod.Binary)
                                     Dim wordFound As Boolean
-                                    wordFound = position > 1 : If wordFound Then
+                                    wordFound = position > 0 : If wordFound Then
                                         lineText = Strings.Left(lineText, position - 1) + EnvironmentProbe.dgh(-354110160) + Mid(lineText, position, Len(selectedWord)) + EnvironmentProbe.dgh(-354110256) + Mid(lineText, position + Len(selectedWord))
                                         writer.WriteLine(lineText)
                                     End If
@@ -387,7 +389,7 @@ Finished:
                             Next
                             Windows.Forms.Cursor.Current = Cursors.Default : writer.Close()
                         End Using
-                        Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709))
+                        Windows.Forms.MessageBox.Show(AppUtilities.Messages(1709)) : exported = True
                     Catch ex As Exception
                         Windows.Forms.MessageBox.Show(ex.Message)
                     End Try
@@ -395,7 +397,7 @@ Finished:
                     ' Clearing TopMost lets the program that Process.Start opens show above this
                     ' form.
                     Me.TopMost = False
-                    Process.Start(saveDialog.FileName)
+                    If exported Then Process.Start(saveDialog.FileName)
                 End Try
             Else
                 MsgBox(EnvironmentProbe.dgh(-353954271))
