@@ -383,13 +383,12 @@ Public NotInheritable Class MainForm16
             End If
         End If
 
-        If AppUtilities.FileExistsInDatabase(TextBox1.Text) Then
+        If AppUtilities.FileExistsInDatabase(TextBox1.Text.Trim) Then
             MsgBox("In new corpora only numbers and letters 'ASCII' are allowed.")
             Exit Sub
         End If
 
-        ' The comparison is not trimmed, so "CORPUS ALL " with a trailing blank passes.
-        If TextBox1.Text.ToUpper = "CORPUS ALL" Then
+        If TextBox1.Text.Trim.ToUpper = "CORPUS ALL" Then
             MsgBox("In new corpora only numbers and letters 'ASCII' are allowed.")
             Exit Sub
         End If
@@ -450,9 +449,10 @@ Public NotInheritable Class MainForm16
                     Next
                 Catch
                     MessageBox.Show(directorypath_1 & System.IO.Path.DirectorySeparatorChar & TextBox1.Text.Trim & " is empty or there is a problem with this folder." & discover_file_application("TACA2022002", "Length of the processing path"))
-                    ' Me.Close does not leave this method, so execution continues with the steps
-                    ' below even after this failure.
+                    ' Me.Close does not leave this method, so Exit Sub stops the steps below after
+                    ' this failure.
                     Me.Close()
+                    Exit Sub
                 End Try
 
             End If
@@ -465,7 +465,11 @@ Public NotInheritable Class MainForm16
 
             ' When blockopen is True the preview does not hold the text, so file_text is used and
             ' then emptied to drop the second copy.
-            If blockopen = False Then
+            If working_text_installed <> String.Empty Then
+                ' The text was already segmented by an earlier pass, so the source kept in
+                ' current_text_installed is segmented again from an empty accumulator.
+                working_text_installed = String.Empty
+            ElseIf blockopen = False Then
                 current_text_installed = ContentTextBox.Text
             Else
                 current_text_installed = file_text
@@ -672,6 +676,9 @@ Public NotInheritable Class MainForm16
                         End Using
                     Catch ex As Exception
                         MessageBox.Show("Cannot open or overwrite log file. " & ex.Message)
+                        AppUtilities.SelectedIndex = 0
+                        AppUtilities.DatabaseFilePath = String.Empty
+                        Exit Sub
                     End Try
 
                     ' Dispose also runs in FormClosed, so here it follows Close.
@@ -765,9 +772,10 @@ proc_end:
 
         End If
 
-        ' Assigning Text inside its own TextChanged raises the event again. The second pass finds
-        ' the text already trimmed, so it stops there.
-        TextBox1.Text = Trim(TextBox1.Text)
+        ' Only leading blanks are removed, and Text is assigned only when there are some, so a
+        ' blank typed at the end (before a second word) stays and the caret keeps its place.
+        ' Assigning Text raises the event again; the second pass finds no leading blank.
+        If TextBox1.Text <> LTrim(TextBox1.Text) Then TextBox1.Text = LTrim(TextBox1.Text)
 
     End Sub
 
@@ -927,6 +935,7 @@ proc_end:
                 Catch
                     MessageBox.Show(directorypath_1 & System.IO.Path.DirectorySeparatorChar & TextBox1.Text.Trim & " is empty or there is a problem with this folder." & discover_file_application("TACA2022002", "Length of the processing path"))
                     Me.Close()
+                    Exit Sub
                 End Try
 
 
