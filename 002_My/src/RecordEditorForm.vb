@@ -245,7 +245,7 @@ Partial Public NotInheritable Class RecordEditorForm
         Dim distinctTable As DataTable
 
         For i = 0 To ListBox1.Items.Count - 1
-            itemText = ListBox1.GetItemText(ListBox1.SelectedItem).ToString()
+            itemText = ListBox1.GetItemText(ListBox1.Items(i)).ToString()
             If mainForm.IsValidName(itemText) Then
                 Continue For
             End If
@@ -501,13 +501,13 @@ Partial Public NotInheritable Class RecordEditorForm
         Dim view As DataView
 
         For i = 0 To ListBox1.Items.Count - 1
-            itemText = ListBox1.GetItemText(ListBox1.SelectedItem).ToString()
+            itemText = ListBox1.GetItemText(ListBox1.Items(i)).ToString()
             If Not mainForm.IsValidName(itemText) Then
                 MessageBox.Show(EnvironmentProbe.dgh(-353874808) & itemText & EnvironmentProbe.dgh(-354083468))
                 Close()
                 Exit Sub
             End If
-            lastName = itemText
+            lastName = ListBox1.GetItemText(ListBox1.SelectedItem)
         Next
 
         Label11.Text = Label10.Text & EnvironmentProbe.dgh(-354044420) & lastName & EnvironmentProbe.dgh(-354033111)
@@ -542,7 +542,7 @@ Partial Public NotInheritable Class RecordEditorForm
         End Try
 
         For j = 0 To ListBox2.Items.Count - 1
-            codeText = ListBox2.GetItemText(ListBox2.SelectedItem).ToString()
+            codeText = ListBox2.GetItemText(ListBox2.Items(j)).ToString()
             If mainForm.IsValidName(codeText) Then
                 Continue For
             End If
@@ -680,8 +680,11 @@ Partial Public NotInheritable Class RecordEditorForm
             ' With no resolver, external DTDs and entities are not fetched.
             reader.XmlResolver = Nothing
             imported = New DataTable()
+            Dim consumed As Boolean = False
 
-            Do While reader.Read()
+            Try
+            Do While consumed OrElse reader.Read()
+                consumed = False
                 Dim newRow As DataRow
                 If reader.NodeType = XmlNodeType.Element Then
                     If reader.Name = EnvironmentProbe.dgh(-353918677) Then
@@ -696,10 +699,14 @@ Partial Public NotInheritable Class RecordEditorForm
                     ' A value element before any column element has no column to go into, and it
                     ' also ends in the error message.
                     newRow(columnName) = reader.ReadElementString(EnvironmentProbe.dgh(-354118817))
+                    ' ReadElementString leaves the reader on the next node, which the loop must not skip.
+                    consumed = True
                     imported.Rows.Add(newRow)
                 End If
             Loop
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
 
             If imported.Rows.Count > 0 Then
                 For i = 0 To imported.Columns.Count - 1
@@ -761,7 +768,7 @@ Partial Public NotInheritable Class RecordEditorForm
         Dim itemText As String
 
         For i = 0 To ListBox1.Items.Count - 1
-            itemText = ListBox1.GetItemText(ListBox1.SelectedItem).ToString()
+            itemText = ListBox1.GetItemText(ListBox1.Items(i)).ToString()
             If mainForm.IsValidName(itemText) Then
                 Continue For
             End If
@@ -782,11 +789,12 @@ Partial Public NotInheritable Class RecordEditorForm
     ''' <summary>
     ''' Writes one root element, then one element per workingTable column with the column name as an
     ''' attribute and one child for each non-empty value, in row order. A null encoding makes
-    ''' XmlTextWriter write UTF-8. Any exception is swallowed.
+    ''' XmlTextWriter write UTF-8. Any exception is reported in a message box.
     ''' </summary>
     Private Sub SaveFileDialog1_FileOk(sender As Object, e As CancelEventArgs) Handles SaveFileDialog1.FileOk
         Try
             Dim writer As XmlTextWriter = New XmlTextWriter(SaveFileDialog1.FileName, Nothing)
+            Try
             writer.WriteStartDocument()
             writer.WriteWhitespace(EnvironmentProbe.dgh(-353954978))
             writer.WriteStartElement(EnvironmentProbe.dgh(-353877041))
@@ -816,8 +824,11 @@ Partial Public NotInheritable Class RecordEditorForm
             writer.WriteEndElement()
             writer.WriteWhitespace(EnvironmentProbe.dgh(-353954978))
             writer.WriteEndDocument()
-            writer.Close()
+            Finally
+                writer.Close()
+            End Try
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
