@@ -173,10 +173,12 @@ Partial Friend NotInheritable Class MainForm5
                     End If
                     ' Int rounds down. With the trackbar at 3, steps is 7 and percent is 70, so
                     ' 100 weight rows (rowTotal 99) give cutIndex Int(69.3) = 69. The trackbar
-                    ' value must be at most 10, and at least one weight row is needed. With no
-                    ' rows, rowTotal is -1 and Int gives cutIndex -1.
+                    ' value must be at most 10. With no weight rows, rowTotal is -1 and Int gives
+                    ' cutIndex -1, so the threshold stays 0.
                     cutIndex = Int(percent * rowTotal / 100)
-                    threshold = values(cutIndex)
+                    If rowTotal >= 0 Then
+                        threshold = values(cutIndex)
+                    End If
 
                     tableName = EnvironmentProbe.dgh(-354090753)
                     AppUtilities.RunConditionalUpdate(tableName)
@@ -294,6 +296,8 @@ Partial Friend NotInheritable Class MainForm5
                 Cursor.Current = Cursors.Default
                 Exit Sub
             End If
+        Else
+            saveDialog.FileName = System.IO.Path.Combine(AppUtilities.DataFolderPath, fileName)
         End If
 
         Cursor.Current = Cursors.WaitCursor
@@ -365,6 +369,8 @@ Partial Friend NotInheritable Class MainForm5
                         End If
                     Next
                 Next
+                edgeRows = numEdges
+                values = edgeValues
             Else
                 sql = EnvironmentProbe.dgh(-354216113)
                 AppUtilities.ExecuteNonQuery(sql)
@@ -467,6 +473,9 @@ Partial Friend NotInheritable Class MainForm5
                     If AppUtilities.LastErrorCode = 77 Then
                         MsgBox(EnvironmentProbe.dgh(-354227039), MsgBoxStyle.OkOnly)
                         AppUtilities.LastErrorCode = 0
+                        AppUtilities.TimestampBuffer(15) = 0
+                        AppUtilities.IsExporting = False
+                        Cursor.Current = Cursors.Default
                         Exit Sub
                     End If
 
@@ -767,9 +776,9 @@ Partial Friend NotInheritable Class MainForm5
                     html &= EnvironmentProbe.dgh(-354144242)
                     html &= EnvironmentProbe.dgh(-354144239)
 
-                    ' edgeRows is only set on the path that reads edges from a query. With no
-                    ' edges the loop does not run, but the line after it still reads index 0 of
-                    ' the edge arrays.
+                    ' edgeRows is set on the paths that read edges from a query or compute them
+                    ' from distances. With no edges the loop does not run, but the line after it
+                    ' still reads index 0 of the edge arrays.
                     For _rowIndex = 0 To edgeRows - 2
                         html = html & EnvironmentProbe.dgh(-354144211) & Str(UCase(edgeFrom(_rowIndex) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(edgeTo(_rowIndex) - 1)) & EnvironmentProbe.dgh(-354143285) & Str(UCase(values(_rowIndex))) & EnvironmentProbe.dgh(-354143269)
                     Next
@@ -837,6 +846,9 @@ Partial Friend NotInheritable Class MainForm5
                     If AppUtilities.LastErrorCode = 77 Then
                         MsgBox(EnvironmentProbe.dgh(-354227039), MsgBoxStyle.OkOnly)
                         AppUtilities.LastErrorCode = 0
+                        AppUtilities.TimestampBuffer(15) = 0
+                        AppUtilities.IsExporting = False
+                        Cursor.Current = Cursors.Default
                         Exit Sub
                     End If
                     AppUtilities.TimestampBuffer(15) = 0
