@@ -60,6 +60,7 @@ Partial Friend NotInheritable Class MainForm12
                 Dim h As Short
                 If stringalunga Then
                     h = CShort(InStr(40, tabrighe.Rows(i).Item(3), EnvironmentProbe.GetString(-354032587)))
+                    If h = 0 Then h = CShort(Len(tabrighe.Rows(i).Item(3)))
                 Else
                     h = CShort(Len(tabrighe.Rows(i).Item(3)))
                 End If
