@@ -117,9 +117,9 @@ Partial Friend NotInheritable Class MainForm13
                 ItemCount = CShort(FileSizeBytes)
             End If
             _currentRow = ItemCount
-            ' A lower LastErrorCode caps the row count. It is then reset to 0, so the cap applies
-            ' to this load only.
-            If LastErrorCode < _currentRow Then
+            ' A lower nonzero LastErrorCode caps the row count. It is then reset to 0, so the cap
+            ' applies to this load only.
+            If LastErrorCode > 0 And LastErrorCode < _currentRow Then
                 _currentRow = LastErrorCode
                 LastErrorCode = 0
             End If
@@ -436,11 +436,9 @@ Partial Friend NotInheritable Class MainForm13
 
         Catch ex As Exception
             MessageBox.Show(ex.Message())
-        Finally
-            ' Finally also runs after a caught error, so the opening of the file happens either
-            ' way.
-            Process.Start(sfd.FileName)
+            Exit Sub
         End Try
+        Process.Start(sfd.FileName)
     End Sub
 
     Private Sub HandleCloseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
