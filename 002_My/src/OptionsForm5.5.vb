@@ -42,6 +42,10 @@ Partial Friend NotInheritable Class OptionsForm5
             MessageBox.Show(AppUtilities.Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
+        Finally
+            fileReader.Dispose()
         End Try
         ' '' ''-------------------------------------------------------------------------
         sTexSource = sTexSource & EnvironmentProbe.DecodeString(-353943775)
@@ -50,8 +54,9 @@ Partial Friend NotInheritable Class OptionsForm5
             If objExists = True Then System.IO.File.Delete(sTexSource) ''' Elimino il file se esistente
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
         End Try
-        ' Fails if the destination is still present after the delete attempt.
         System.IO.File.Move(sPath1, sTexSource)
         ' '' ''-------------------------------------------------------------------------
         Action06.Enabled = False
@@ -104,13 +109,13 @@ Partial Friend NotInheritable Class OptionsForm5
             sTexResult += EnvironmentProbe.DecodeString(-354108150)
             SB.Append(sTexResult)
         Loop
-        ' The whole file is built in memory and written in one call, replacing any earlier
-        ' content.
-        System.IO.File.WriteAllText(sPath1, SB.ToString(), System.Text.Encoding.UTF8)
-
         ' The reader must be closed before the source file is deleted below.
         fileReader1.Close()
         fileReader1.Dispose()
+
+        ' The whole file is built in memory and written in one call, replacing any earlier
+        ' content.
+        System.IO.File.WriteAllText(sPath1, SB.ToString(), System.Text.Encoding.UTF8)
 
         '' ''-------------------------------------------------------------------------
         Try
@@ -120,6 +125,7 @@ Partial Friend NotInheritable Class OptionsForm5
             MessageBox.Show(AppUtilities.Messages(1709))
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+            Exit Sub
         End Try
         ' '' ''-------------------------------------------------------------------------
         System.IO.File.Move(sPath1, sTexSource)
