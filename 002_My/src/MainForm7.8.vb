@@ -315,7 +315,7 @@ QueryReady:
                     Dim line As String = String.Empty
                     Dim questionnaire As String = casesTable.Rows(_itemIndex)(EnvironmentProbe.dgh(-354110238)).ToString    ' questionario
                     Dim writeHeader As Short = 0
-                    If questionnaire <> previousQuestionnaire Then writeHeader = 1
+                    If questionnaire <> previousQuestionnaire Or _itemIndex = 0 Then writeHeader = 1
 
                     Dim homeNumber As String = casesTable.Rows(_itemIndex)(EnvironmentProbe.dgh(-354149802)).ToString
                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354270735) + questionnaire + EnvironmentProbe.dgh(-354270815) + homeNumber + EnvironmentProbe.dgh(-354095969)
@@ -336,7 +336,7 @@ QueryReady:
                                 If columnCount > 4 Then
                                     line = line + EnvironmentProbe.dgh(-353922969) + Trim(registryTable.Rows(rowIndex)(EnvironmentProbe.dgh(-354079288))) + EnvironmentProbe.dgh(-354032587)
                                 Else
-                                    line = line + EnvironmentProbe.dgh(-354270868) + Trim(Str(_itemIndex))
+                                    line = line + EnvironmentProbe.dgh(-354270868) + Trim(Str(rowIndex))
                                 End If
                             Next
                         End If
@@ -517,7 +517,6 @@ QueryReady:
             Dim tabFont As Font
             Dim textBrush As Brush
             If e.Index = ModeTabControl.SelectedIndex Then
-                tabFont = New Font(e.Font, FontStyle.Bold)
                 tabFont = New Font(e.Font, FontStyle.Bold)
                 If AppUtilities.IsAnimated = False Then
                     Select Case e.Index
