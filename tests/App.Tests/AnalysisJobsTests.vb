@@ -407,6 +407,25 @@ Public Class AnalysisJobsTests
         Assert.InRange(Gap(place, 2, 3), Math.Sqrt(2) - 0.1, Math.Sqrt(2) + 0.1)
     End Sub
 
+    ' SimilarityAnalysis.AppendMatrixReport centres the first two dimensions of the map on their
+    ' means before it stores them (the storing stops at the database, its messages answered):
+    ' points (1, 1) and (3, 5) become (-1, -2) and (1, 2).
+    <Fact>
+    Public Sub MatrixReportCentresTheMapOnItsMeans()
+        Dim coordinates(2, 2) As Single
+        coordinates(1, 1) = 1 : coordinates(1, 2) = 1 : coordinates(2, 1) = 3 : coordinates(2, 2) = 5
+        Dim labels() As String = {Nothing, "alpha", "beta"}
+        OnUiThread(Sub()
+                       Using answerer As Timer = StartAnswering(New Answers())
+                           Try
+                               SimilarityAnalysis.AppendMatrixReport(2, 2, coordinates, labels)
+                           Catch ex As Exception
+                           End Try
+                       End Using
+                   End Sub)
+        Assert.Equal({-1.0F, -2.0F, 1.0F, 2.0F}, {coordinates(1, 1), coordinates(1, 2), coordinates(2, 1), coordinates(2, 2)})
+    End Sub
+
     ' DatabaseInstaller's stems: the Stemmer drops one trailing mark of a lower-cased word, the
     ' marks allowed depending on its length; long words lose only a period, short ones nothing.
     <Fact>

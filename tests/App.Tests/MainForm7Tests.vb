@@ -134,6 +134,23 @@ Public Class MainForm7Tests
                    End Sub)
     End Sub
 
+    ' A category entered while no row of the word grid is selected (its list filled from the
+    ' other tabs) goes on to the database as any other.
+    <Fact>
+    Public Sub CategoryIsEnteredWithNoRowSelected()
+        Dim answers As New Answers()
+        OnUiThread(Sub()
+                       Dim answerer As Timer = StartAnswering(answers)
+                       Dim form As MainForm7 = OpenForm(answers)
+                       Assert.Empty(form.MainGrid.SelectedRows)
+                       form.SecondRadio.Checked = True
+                       form.ItemList.Items.Add("alpha")
+                       form.NameTextBox.Text = "fruit"
+                       Assert.True(StoppedAtDatabase(Run(answers, Sub() form.ApplyButton.PerformClick()), "SubmitEntry"))
+                       answerer.Dispose()
+                   End Sub)
+    End Sub
+
     ' The form's buttons and choices: each job reaches the database, or stops where the code has
     ' it stop (a file dialog refusing its hidden filter, the help file that isn't there), or gives
     ' its result (the export menu, the ribbon, the count option, the mode switches).
@@ -216,6 +233,23 @@ Public Class MainForm7Tests
                        Assert.Null(Run(answers, Sub() form.ModeControl.PerformClick()).Thrown)
                        Assert.Equal(9, AppUtilities.ItemCount)
                        Assert.Equal(0, AppUtilities.EndIndex)
+                       answerer.Dispose()
+                   End Sub)
+    End Sub
+
+    ' The export menu's first entry, clicked (raised as the menu raises it) while the word grid is
+    ' empty, says that the grid is too small.
+    <Fact>
+    Public Sub ExportMenuOnAnEmptyGridSaysSo()
+        Dim answers As New Answers()
+        OnUiThread(Sub()
+                       Dim answerer As Timer = StartAnswering(answers)
+                       Dim form As MainForm7 = OpenForm(answers)
+                       Assert.Equal(0, form.MainGrid.RowCount)
+                       Assert.Null(Run(answers, Sub() form.BrowseButton2.PerformClick()).Thrown)
+                       Dim export As Outcome = Run(answers, Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.TreeContextMenu, {New ToolStripItemClickedEventArgs(form.TreeContextMenu.Items(0))}))
+                       Assert.Null(export.Thrown)
+                       Assert.Equal({EnvironmentProbe.GetString(-354084450)}, export.Shown)
                        answerer.Dispose()
                    End Sub)
     End Sub

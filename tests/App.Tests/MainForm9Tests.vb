@@ -117,6 +117,49 @@ Public Class MainForm9Tests
                     End Sub)
     End Sub
 
+    ' A marker whose table gives fewer than two rows (here none: the database refuses) is told to
+    ' the user and taken off the list of markers.
+    <Fact>
+    Public Sub MarkerWithoutRowsIsTakenOffTheList()
+        OnMainForm9(Sub(form, answers)
+                        AppUtilities.ExportFormat = 2
+                        See(answers, Sub() Choose(form.MarkerCombo, "TESTI"))
+                        Assert.False(form.MarkerCombo.Items.Contains("TESTI"))
+                    End Sub)
+    End Sub
+
+    ' The grid's menu with a list of one row in the grid: its first item runs, up to the database.
+    <Fact>
+    Public Sub GridMenuRunsOnAListOfOneRow()
+        OnMainForm9(Sub(form, answers)
+                        Dim answer As String = Refusal()
+                        AppUtilities.ExportFormat = 2
+                        Dim counts As New DataTable()
+                        counts.Columns.Add("Tag")
+                        counts.Columns.Add("alfa", GetType(Integer))
+                        counts.Rows.Add("casa", 3)
+                        form.DataGrid.DataSource = counts
+                        Dim seen As List(Of String) = See(answers, Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form.ListMenu, {New ToolStripItemClickedEventArgs(form.CopyMenuItem)}))
+                        Assert.Contains(seen, Function(s) s.StartsWith(answer))
+                    End Sub)
+    End Sub
+
+    ' Export with a login opens the lexicon options; here the word classes can't be counted, and
+    ' the options open all the same.
+    <Fact>
+    Public Sub ExportOpensTheLexiconOptionsWhenNoWordClassIsCounted()
+        Dim corpus As String = Path.Combine(Folder, "corpus.txt")
+        File.WriteAllText(corpus, M_File.FNr_Y & vbCrLf & "1" & vbCrLf & "2" & vbCrLf & "a;b" & vbCrLf & "4" & vbCrLf & "uno" & vbCrLf & "due" & vbCrLf & vbCrLf)
+        OnMainForm9(Sub(form, answers)
+                        AppUtilities.IsLoggedIn = True
+                        AppUtilities.FilterText = corpus
+                        form.ExportButton.Enabled = True
+                        Dim seen As List(Of String) = See(answers, Sub() Click(form.ExportButton))
+                        Assert.Contains(seen, Function(s) s.StartsWith("OptionsDialog2"))
+                        Assert.DoesNotContain(seen, Function(s) s.StartsWith("System.ArgumentOutOfRangeException"))
+                    End Sub)
+    End Sub
+
     Private Shared Function Job(ByVal name As String, ByVal act As Action) As KeyValuePair(Of String, Action)
         Return New KeyValuePair(Of String, Action)(name, act)
     End Function

@@ -191,6 +191,31 @@ Public Class MainForms10To16Tests
         Assert.True(closed)
     End Sub
 
+    ' MainForm10's export to a folder that is a file: the user is told that the list can't be
+    ' written, and nothing is opened.
+    <Fact>
+    Public Sub MainForm10ExportThatCantBeWrittenIsOnlyReported()
+        Dim notAFolder As String = Path.Combine(Folder, "notes")
+        File.WriteAllText(notAFolder, "old")
+        Dim answers As New Answers()
+        answers.Files.Enqueue(Path.Combine(notAFolder, "words.txt"))
+        Dim thrown As String = Nothing
+        Dim shown As New List(Of String)
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm10)(Sub(window) Click(window.MainForm10MenuItem), answers,
+                                                 Sub(form)
+                                                     form.PreviewTextBox.Text = "casa rossa"
+                                                     form.ContainsMatchRadio.Checked = True
+                                                     answers.Shown.Clear()
+                                                     thrown = ErrorOf(Sub() Click(form.ExportButton))
+                                                     shown.AddRange(answers.Shown)
+                                                     Click(form.CloseButton)
+                                                 End Sub)
+                   End Sub)
+        Assert.Equal("", thrown)
+        Assert.Contains("words.txt", Assert.Single(shown))
+    End Sub
+
     ' MainForm13 (counts of the items of a text, their groups, concordances) opened as its
     ' callers open it. As MainForm3 opens it, with the text to count: the grid counts its lines;
     ' the n-gram choice counts the groups of three that come at least three times, and the word
@@ -351,6 +376,37 @@ Public Class MainForms10To16Tests
         Assert.True(closed)
     End Sub
 
+    ' MainForm13 as MainForm7 opens it, once the program's setup has set the number of rows and no
+    ' caller has capped it: the load starts the row-height choice at that number and goes on to
+    ' the database.
+    <Fact>
+    Public Sub MainForm13StartsAtTheRowCountThatNoCallerCapped()
+        Dim loaded As New List(Of String)
+        Dim height As Decimal
+        Dim opened As MainForm13 = Nothing
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm13)(Sub(window)
+                                                     ' DatabaseInstaller's count, then MainForm7.HandleActionMenuClick
+                                                     AppUtilities.ItemCount = 5
+                                                     AppUtilities.Labels(10) = "casa"
+                                                     AppUtilities.Labels(12) = "True"
+                                                     AppUtilities.IsAdvanced = False
+                                                     Dim implode As New MainForm13
+                                                     implode.WindowState = FormWindowState.Minimized
+                                                     implode.ShowDialog()
+                                                 End Sub, New Answers(),
+                                                 Sub(form)
+                                                     opened = form
+                                                     loaded.AddRange(Failures)
+                                                     height = form.HeightInput.Value
+                                                     Click(form.BrowseButton)
+                                                 End Sub)
+                       Pump(5, Function() opened.IsDisposed)
+                   End Sub)
+        Assert.Equal(5D, height)
+        Assert.Contains("System.Data.SqlClient.SqlException", Assert.Single(loaded))
+    End Sub
+
     ' MainForm15 (tables of counts and co-occurrences) from the Forms menu: its load reaches the
     ' database and stops there, so the options' handlers, which act only once the load is done,
     ' leave the choice as it is; with the state that a finished load leaves, each of the three
@@ -479,6 +535,29 @@ Public Class MainForms10To16Tests
         Assert.Equal(AppUtilities.Messages(1709), answers.Shown(0))
         Assert.Contains("already exists", answers.Shown(1))
         Assert.Equal(AppUtilities.Messages(1709), answers.Shown(2))
+    End Sub
+
+    ' MainForm16 from the Forms menu: a name of two words, typed key by key over the name box's
+    ' text, stays as typed.
+    <Fact>
+    Public Sub MainForm16KeepsANameOfTwoWordsAsTyped()
+        Dim typed As String = Nothing
+        Dim opened As MainForm16 = Nothing
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm16)(Sub(window) Click(window.MainForm16MenuItem), New Answers(),
+                                                 Sub(form)
+                                                     opened = form
+                                                     Dim box As TextBox = CType(Named(form, "TextBox1"), TextBox)
+                                                     box.SelectAll()
+                                                     For Each key As Char In "my novel"
+                                                         box.SelectedText = key
+                                                     Next
+                                                     typed = box.Text
+                                                     Click(Named(form, "Button2"))
+                                                 End Sub)
+                       Pump(5, Function() opened.IsDisposed)
+                   End Sub)
+        Assert.Equal("my novel", typed)
     End Sub
 
 End Class
