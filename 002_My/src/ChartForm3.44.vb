@@ -142,12 +142,14 @@ Partial Friend NotInheritable Class ChartForm3
         tex += EnvironmentProbe.dgh(-354144239) ' Write first part
 
         ' Same pattern as above: every row but the last ends with one text, and the row left in
-        ' _rowIndex gets the closing text. GriN must also hold at least one row.
+        ' _rowIndex gets the closing text, when GriN holds at least one row.
         For _rowIndex = 0 To nrc - 2
             tex = tex + EnvironmentProbe.dgh(-354144211) + Str(UCase(GriN.Rows(_rowIndex).Item(1))) + EnvironmentProbe.dgh(-354144198) + Str(UCase(GriN.Rows(_rowIndex).Item(3))) + EnvironmentProbe.dgh(-354143285) + Str(UCase(GriN.Rows(_rowIndex).Item(4))) + EnvironmentProbe.dgh(-354143269)
         Next
 
-        tex = tex + EnvironmentProbe.dgh(-354144211) + Str(UCase(GriN.Rows(_rowIndex).Item(1))) + EnvironmentProbe.dgh(-354144198) + Str(UCase(GriN.Rows(_rowIndex).Item(3))) + EnvironmentProbe.dgh(-354143285) + Str(UCase(GriN.Rows(_rowIndex).Item(4))) + EnvironmentProbe.dgh(-354110848)
+        If nrc > 0 Then
+            tex = tex + EnvironmentProbe.dgh(-354144211) + Str(UCase(GriN.Rows(_rowIndex).Item(1))) + EnvironmentProbe.dgh(-354144198) + Str(UCase(GriN.Rows(_rowIndex).Item(3))) + EnvironmentProbe.dgh(-354143285) + Str(UCase(GriN.Rows(_rowIndex).Item(4))) + EnvironmentProbe.dgh(-354110848)
+        End If
 
         tex += EnvironmentProbe.dgh(-354143250)
         tex += EnvironmentProbe.dgh(-354141142)

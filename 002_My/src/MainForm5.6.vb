@@ -753,11 +753,13 @@ Partial Friend NotInheritable Class MainForm5
 
                     ' Edge endpoints in columns 1 and 3 are one-based, so 1 is subtracted to match
                     ' the zero-based node numbers written above. The last edge is written after
-                    ' the loop with its own closing fragment.
+                    ' the loop with its own closing fragment, when there is one.
                     For _rowIndex = 0 To edgeCount - 2
                         html = html & EnvironmentProbe.dgh(-354144211) & Str(UCase(edgesTable.Rows(_rowIndex)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(edgesTable.Rows(_rowIndex)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(edgesTable.Rows(_rowIndex)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354143269)
                     Next
-                    html = html & EnvironmentProbe.dgh(-354144211) & Str(UCase(edgesTable.Rows(_rowIndex)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(edgesTable.Rows(_rowIndex)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(edgesTable.Rows(_rowIndex)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354110848)
+                    If edgesTable.Rows.Count > 0 Then
+                        html = html & EnvironmentProbe.dgh(-354144211) & Str(UCase(edgesTable.Rows(_rowIndex)(1) - 1)) & EnvironmentProbe.dgh(-354144198) & Str(UCase(edgesTable.Rows(_rowIndex)(3) - 1)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(edgesTable.Rows(_rowIndex)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354110848)
+                    End If
                     html &= EnvironmentProbe.dgh(-354143250)
                 Else
                     If _inDialog Then

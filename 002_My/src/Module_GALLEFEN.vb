@@ -297,7 +297,9 @@ Friend Module ReportExporter
                 content = content & EnvironmentProbe.dgh(-354144211) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(1) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354144198) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(3) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(links.Rows(index)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354143269)
             Next
 
-            content = content & EnvironmentProbe.dgh(-354144211) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(1) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354144198) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(3) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(links.Rows(index)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354110848)
+            If linkCount > 0 Then
+                content = content & EnvironmentProbe.dgh(-354144211) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(1) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354144198) & Str(NewLateBinding.LateGet(Nothing, GetType(Strings), EnvironmentProbe.dgh(-354037125), New Object() {links.Rows(index)(3) - 1}, Nothing, Nothing, Nothing)) & EnvironmentProbe.dgh(-354143285) & Replace(Format(CDbl(links.Rows(index)(4)), EnvironmentProbe.dgh(-354025613)), EnvironmentProbe.dgh(-354028885), EnvironmentProbe.dgh(-354028877)) & EnvironmentProbe.dgh(-354110848)
+            End If
 
             content &= EnvironmentProbe.dgh(-354143250)
 
