@@ -18,6 +18,7 @@ Partial Friend NotInheritable Class MainForm9
 
         Dim ird_Table As DataTable
         Dim intl_w_gr, strTmp6, stringa_di_confronto As String
+        Dim parsedValue As Integer
 
         ' Unless sorted, a Y choice other than Messages(1149) needs at least one column. Otherwise
         ' the choice is reset and nothing is drawn.
@@ -38,7 +39,7 @@ Partial Friend NotInheritable Class MainForm9
 
         ' Val yields 0 for text that does not start with a number, so empty or non-numeric entries
         ' also fail this check. Valid column numbers run from 1 to ZoomLevel.
-        If Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(ZAxisCombo.Text), parsedValue) OrElse Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
             MsgBox(AppUtilities.Messages(835), vbOKOnly)
 
             ZAxisCombo.Focus()
@@ -47,7 +48,7 @@ Partial Friend NotInheritable Class MainForm9
             Exit Sub
         End If
 
-        If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(LegendCombo.Text), parsedValue) OrElse Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
             MsgBox(AppUtilities.Messages(919), vbOKOnly)
 
             LegendCombo.Focus()
