@@ -309,12 +309,9 @@ Partial Public NotInheritable Class ExportForm
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-        Finally
-            ' Finally also runs after a failed write, so Process.Start comes right after the error
-            ' box. An exception from Process.Start, such as for a file that was never created,
-            ' escapes this method.
-            Process.Start(saveDialog.FileName)
+            Exit Sub
         End Try
+        Process.Start(saveDialog.FileName)
 
     End Sub
 

@@ -176,12 +176,9 @@ Partial Friend NotInheritable Class MainForm13
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown.
             MessageBox.Show(ex.Message)
-
-        Finally
-            ' Because this is in Finally, the file is opened with its default program even after
-            ' an error was shown.
-            Process.Start(SF.FileName)
+            Exit Sub
         End Try
+        Process.Start(SF.FileName)
 
     End Sub
 

@@ -211,14 +211,9 @@ Partial Module ReportExporter2
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-
-        Finally
-
-            ' This runs even after a write error, so the file is opened with its associated
-            ' program either way.
-            System.Diagnostics.Process.Start(saveFile1.FileName)
-
+            Exit Sub
         End Try
+        System.Diagnostics.Process.Start(saveFile1.FileName)
 
     End Sub
 
