@@ -771,7 +771,7 @@ Public NotInheritable Class DocumentForm
                         Dim s As Boolean = AppUtilities.RetryCount = 7 And AppUtilities.ActiveProfile = "BY_TEXT" Or AppUtilities.ActiveProfile = "BY_REC"
                         If s Then
                             Dim my_mess_1 As String = "The unit " & UCase(AppUtilities.ActiveProfile) & " requires a recognized language."
-                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & my_mess_1 & vbCrLf & vbCrLf & UCase("Convert the text to ASCII") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question))
+                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & my_mess_1 & vbCrLf & vbCrLf & UCase("Convert the text to ASCII") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical))
                             If nAns = vbYes Then
                                 DatabaseInstaller.SegmentStoredFile(AppUtilities.ActiveProfile)
                                 is_date_2 = False
@@ -802,7 +802,7 @@ Public NotInheritable Class DocumentForm
                             ' Anything else FindLongToken flags only asks whether to go on, with
                             ' No as the default button. Yes marks the form calibrated, so the
                             ' prompt won't return before the next load.
-                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & UCase("Continue anyway") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2))
+                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & UCase("Continue anyway") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2))
                             If nAns = vbYes Then
                                 is_date_2 = False
                                 AppUtilities.IsCalibrated = True

@@ -866,7 +866,7 @@ Partial Public NotInheritable Class MainForm3
                             AppUtilities.LastScriptError & "" &
                                               UCase("") _
                                               & " No Numeric Category' in Code IDnum(s)?",
-                                      MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question +
+                                      MsgBoxStyle.YesNo + MsgBoxStyle.Critical +
                                       MsgBoxStyle.DefaultButton2)
                         AppUtilities.LastScriptError = String.Empty
                         ' On Yes the table is accepted as it is, IsCalibrated is set, and the same
