@@ -587,13 +587,13 @@ Public NotInheritable Class DocumentForm
                     Exit Sub
                 End If
             End If
-            If AppUtilities.FileExistsInDatabase(Me.NameBox.Text) Then
+            If AppUtilities.FileExistsInDatabase(Me.NameBox.Text.Trim) Then
                 Me.NameBox.ForeColor = Color.Red
                 Me.StatusLabel.Text = "ERROR !"
                 Me.StatusLabel.Visible = True
                 MsgBox("An invalid character has been entered into the file name """ & UCase(Me.NameBox.Text) & """. Please enter a valid file name.")
                 Exit Sub
-            ElseIf Me.NameBox.Text.ToUpper = "REC.NO" Then
+            ElseIf Me.NameBox.Text.Trim.ToUpper = "REC.NO" Then
                 Me.NameBox.ForeColor = Color.Red
                 Me.StatusLabel.Text = "ERROR !"
                 Me.StatusLabel.Visible = True
@@ -862,9 +862,9 @@ Public NotInheritable Class DocumentForm
     End Sub
 
     ''' <summary>
-    ''' Checks the name as it is typed. Reassigning the trimmed text raises this handler again only
-    ''' when trimming changed it. Typing "MY " becomes "MY" at once, so a space can only enter
-    ''' between existing characters or by pasting.
+    ''' Checks the name as it is typed. Only leading blanks are removed, and Text is reassigned only
+    ''' when there are some, so a blank typed at the end (before a second word) stays and the caret
+    ''' keeps its place. The save trims the name.
     ''' </summary>
     Private Sub NameBox_TextChanged(sender As Object, e As EventArgs) Handles NameBox.TextChanged
         AppUtilities.IsConnected = False
@@ -882,7 +882,7 @@ Public NotInheritable Class DocumentForm
             NameBox.BackColor = Color.White
 
         End If
-        NameBox.Text = Trim(NameBox.Text)
+        If NameBox.Text <> LTrim(NameBox.Text) Then NameBox.Text = LTrim(NameBox.Text)
     End Sub
 
     ''' <summary>

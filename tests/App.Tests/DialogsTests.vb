@@ -186,6 +186,27 @@ Public Class DialogsTests
         End Try
     End Sub
 
+    ' The texts window (DocumentForm): a name of two words, typed key by key, stays as typed.
+    <Fact>
+    Public Sub DocumentFormKeepsANameOfTwoWordsAsTyped()
+        Dim typed As String = Nothing
+        OnUiThread(Sub()
+                             StartProgram()
+                             AppUtilities.IsSorted = True
+                             Dim texts As DocumentForm = AppServices.Forms.DocumentForm
+                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.DocumentFormMenuItem, texts, New Answers(), Sub()
+                                                                                                                                 Dim box As TextBox = CType(AllControls(texts).First(Function(c) c.Name = "NameBox"), TextBox)
+                                                                                                                                 box.SelectAll()
+                                                                                                                                 For Each key As Char In "my novel"
+                                                                                                                                     box.SelectedText = key
+                                                                                                                                 Next
+                                                                                                                                 typed = box.Text
+                                                                                                                                 texts.Close()
+                                                                                                                             End Sub))
+                         End Sub)
+        Assert.Equal("my novel", typed)
+    End Sub
+
     ' HELP... shows the help (its file is not on this machine: the message says so), then asks the
     ' database for the alternative mode; CLOSE & REPEAT hands the threshold back.
     <Fact>
