@@ -26,8 +26,7 @@ Partial Friend NotInheritable Class ChartForm2
         dt = TryCast(GetDataGridView1().DataSource, DataTable)
         Dim iu, iw, i3 As Integer
         Dim row As DataRow
-        ' Holds column totals for at most 250 value columns; a wider table overflows this array.
-        Dim co2(250) As Integer
+        Dim co2(Math.Max(250, dt.Columns.Count - 1)) As Integer
         ' Index 0 of each dimension stays unused: value columns start at 1 and row r is stored at
         ' r + 1, matching the counts passed below.
         Dim tv((dt.Columns.Count - 1), (dt.Rows.Count)) As Single

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class ChartForm3
         dt = New DataTable
         dt = TryCast(DataGrid().DataSource, DataTable)
         Dim dt1 As DataTable
-        Dim somma(250) As Integer
+        Dim somma(Math.Max(250, dt.Columns.Count - 1)) As Integer
         Dim prc(,) As Single
         Dim ncol, nlin As Integer
         ncol = dt.Columns.Count - 1

@@ -1405,7 +1405,7 @@ Friend NotInheritable Class MainForm
                 MsgBox(AppUtilities.Messages(253), MsgBoxStyle.Exclamation, EnvironmentProbe.dgh(-354033533))
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Else
-                ReDim columnTotals(250)
+                ReDim columnTotals(CInt(Math.Max(250, lastColumn)))
                 ReDim values(lastColumn, rowCount)
 
                 For i = 0 To counts.Rows.Count - 1

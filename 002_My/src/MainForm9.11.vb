@@ -285,9 +285,7 @@ Partial Friend NotInheritable Class MainForm9
             Exit Sub
         End If
 
-        Dim int_partialForm(250) As Integer
-        ' Column totals are indexed by grid column, so the source table can hold at most 250 value
-        ' columns after the label column. A 251st would index past the array.
+        Dim int_partialForm(CInt(Math.Max(250, numcols_base))) As Integer
         Dim sngFrequencyTable(CInt(numcols_base), CInt(numRows_base)) As Single
 
         With Me

@@ -348,9 +348,8 @@ Partial Friend NotInheritable Class MainForm9
         Dim RowTotals(), m, ColTotals As Integer, SumMatrix(,) As Single
 
         Windowtable = TryCast(DataGrid.DataSource, DataTable)
-        ' RowTotals is indexed by column, not by row, and has slots 0 to 250 only. A table with
-        ' more than 250 data columns after column 0 would go out of range here.
-        ReDim RowTotals(250)
+        ' RowTotals is indexed by column, not by row.
+        ReDim RowTotals(Math.Max(250, Windowtable.Columns.Count - 1))
         ColTotals = Windowtable.Columns.Count - 1
         m = Windowtable.Rows.Count
         ' Rows are stored one place up, so index 0 on both axes stays unused. For example, 3 rows
