@@ -587,13 +587,13 @@ Public NotInheritable Class DocumentForm
                     Exit Sub
                 End If
             End If
-            If AppUtilities.FileExistsInDatabase(Me.NameBox.Text) Then
+            If AppUtilities.FileExistsInDatabase(Me.NameBox.Text.Trim) Then
                 Me.NameBox.ForeColor = Color.Red
                 Me.StatusLabel.Text = "ERROR !"
                 Me.StatusLabel.Visible = True
                 MsgBox("An invalid character has been entered into the file name """ & UCase(Me.NameBox.Text) & """. Please enter a valid file name.")
                 Exit Sub
-            ElseIf Me.NameBox.Text.ToUpper = "REC.NO" Then
+            ElseIf Me.NameBox.Text.Trim.ToUpper = "REC.NO" Then
                 Me.NameBox.ForeColor = Color.Red
                 Me.StatusLabel.Text = "ERROR !"
                 Me.StatusLabel.Visible = True
@@ -771,7 +771,7 @@ Public NotInheritable Class DocumentForm
                         Dim s As Boolean = AppUtilities.RetryCount = 7 And AppUtilities.ActiveProfile = "BY_TEXT" Or AppUtilities.ActiveProfile = "BY_REC"
                         If s Then
                             Dim my_mess_1 As String = "The unit " & UCase(AppUtilities.ActiveProfile) & " requires a recognized language."
-                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & my_mess_1 & vbCrLf & vbCrLf & UCase("Convert the text to ASCII") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question))
+                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & my_mess_1 & vbCrLf & vbCrLf & UCase("Convert the text to ASCII") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical))
                             If nAns = vbYes Then
                                 DatabaseInstaller.SegmentStoredFile(AppUtilities.ActiveProfile)
                                 is_date_2 = False
@@ -802,7 +802,7 @@ Public NotInheritable Class DocumentForm
                             ' Anything else FindLongToken flags only asks whether to go on, with
                             ' No as the default button. Yes marks the form calibrated, so the
                             ' prompt won't return before the next load.
-                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & UCase("Continue anyway") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2))
+                            Dim nAns As Short = CShort(MsgBox("WARNING: " & AppUtilities.LastScriptError & vbCrLf & vbCrLf & UCase("Continue anyway") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2))
                             If nAns = vbYes Then
                                 is_date_2 = False
                                 AppUtilities.IsCalibrated = True
@@ -862,9 +862,9 @@ Public NotInheritable Class DocumentForm
     End Sub
 
     ''' <summary>
-    ''' Checks the name as it is typed. Reassigning the trimmed text raises this handler again only
-    ''' when trimming changed it. Typing "MY " becomes "MY" at once, so a space can only enter
-    ''' between existing characters or by pasting.
+    ''' Checks the name as it is typed. Only leading blanks are removed, and Text is reassigned only
+    ''' when there are some, so a blank typed at the end (before a second word) stays and the caret
+    ''' keeps its place. The save trims the name.
     ''' </summary>
     Private Sub NameBox_TextChanged(sender As Object, e As EventArgs) Handles NameBox.TextChanged
         AppUtilities.IsConnected = False
@@ -882,7 +882,7 @@ Public NotInheritable Class DocumentForm
             NameBox.BackColor = Color.White
 
         End If
-        NameBox.Text = Trim(NameBox.Text)
+        If NameBox.Text <> LTrim(NameBox.Text) Then NameBox.Text = LTrim(NameBox.Text)
     End Sub
 
     ''' <summary>

@@ -18,6 +18,7 @@ Partial Friend NotInheritable Class MainForm9
 
         Dim ird_Table As DataTable
         Dim intl_w_gr, strTmp6, stringa_di_confronto As String
+        Dim parsedValue As Integer
 
         ' Unless sorted, a Y choice other than Messages(1149) needs at least one column. Otherwise
         ' the choice is reset and nothing is drawn.
@@ -38,7 +39,7 @@ Partial Friend NotInheritable Class MainForm9
 
         ' Val yields 0 for text that does not start with a number, so empty or non-numeric entries
         ' also fail this check. Valid column numbers run from 1 to ZoomLevel.
-        If Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(ZAxisCombo.Text), parsedValue) OrElse Val(Trim(ZAxisCombo.Text)) < 1 Or Val(Trim(ZAxisCombo.Text)) > UpperLimit Then
             MsgBox(AppUtilities.Messages(835), vbOKOnly)
 
             ZAxisCombo.Focus()
@@ -47,10 +48,10 @@ Partial Friend NotInheritable Class MainForm9
             Exit Sub
         End If
 
-        If Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
+        If Not Integer.TryParse(Trim(LegendCombo.Text), parsedValue) OrElse Val(Trim(LegendCombo.Text)) < 1 Or Val(Trim(LegendCombo.Text)) > UpperLimit Then
             MsgBox(AppUtilities.Messages(919), vbOKOnly)
 
-            ZAxisCombo.Focus()
+            LegendCombo.Focus()
             FileClose(2)
 
             Exit Sub
@@ -60,8 +61,8 @@ Partial Friend NotInheritable Class MainForm9
         PegoChart.Visible = False
         ThreeDChart.Visible = False
 
-        ' Points are stored from index 1 and index 0 stays unused, so these arrays hold at most
-        ' 300 rows. A 301st row from the query would raise an IndexOutOfRangeException.
+        ' Points are stored from index 1 and index 0 stays unused. These arrays start with room
+        ' for 300 rows and are enlarged below when the query returns more.
         ReDim arXValues(300), arYValues(300), read_data(300), arPieValues(300)
 
         If (AppUtilities.IsSorted = False) Then
@@ -112,6 +113,7 @@ Partial Friend NotInheritable Class MainForm9
         End If
 
         ird_Table = AppUtilities.FillDataTable(AppUtilities.CommandText)
+        ReDim arXValues(Math.Max(300, ird_Table.Rows.Count)), arYValues(Math.Max(300, ird_Table.Rows.Count)), read_data(Math.Max(300, ird_Table.Rows.Count)), arPieValues(Math.Max(300, ird_Table.Rows.Count))
 
 
         For _rowIndex = 1 To ird_Table.Rows.Count
