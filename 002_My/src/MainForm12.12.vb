@@ -314,23 +314,10 @@ Partial Friend NotInheritable Class MainForm12
                 sfd.FileName = saveName
                 sfd.Filter = ""
                 sfd.Title = ""
-                ' Cancelling returns here, after TEXT_BOX_WORKING_VAR_11 is shown again and the
-                ' trailing RunConditionalUpdate calls have run.
+                ' Cancelling skips the file and goes on to the trailing clean-up: the
+                ' RunConditionalUpdate calls, then TEXT_BOX_WORKING_VAR_11 shown again.
                 If Not (sfd.ShowDialog() = DialogResult.OK) Or sfd.FileName = String.Empty Then
-                    tableName = ""
-                    AppUtilities.RunConditionalUpdate(tableName)
-                    tableName = ""
-                    AppUtilities.RunConditionalUpdate(tableName)
-                    tableName = ""
-                    AppUtilities.RunConditionalUpdate(tableName)
-                    tableName = ""
-                    AppUtilities.RunConditionalUpdate(tableName)
-                    tableName = ""
-                    AppUtilities.RunConditionalUpdate(tableName)
-                    TEXT_BOX_WORKING_VAR_11.Visible = True
-                    Cursor.Current = Cursors.Default
-                    TEXT_BOX_WORKING_COMMENT_COOC.Enabled = True
-                    Exit Sub
+                    GoTo SaveCancelled
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 Dim targetFile As String = sfd.FileName
@@ -451,6 +438,7 @@ Partial Friend NotInheritable Class MainForm12
                 End Using
                 ' The file is opened only after End Using has flushed and closed the writer.
                 Process.Start(sfd.FileName)
+SaveCancelled:
                 Cursor.Current = Cursors.Default
                 tableName = ""
                 AppUtilities.RunConditionalUpdate(tableName)
