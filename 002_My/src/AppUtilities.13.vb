@@ -8,7 +8,7 @@ Partial Module AppUtilities
     ''' </summary>
     Public IsWordTable As Boolean
     ''' <summary>
-    ''' Whether the filter dialog (AppServices.Forms.FilterDialog, now TableExportForm) shows a
+    ''' Whether the filter dialog (My.Forms.FilterDialog, now TableExportForm) shows a
     ''' count box. Set beside TopMargin before the dialog opens (ChartForm3.47.vb:20, 28); the
     ''' dialog has no count box, so nothing reads it.
     ''' </summary>
@@ -82,7 +82,7 @@ Partial Module AppUtilities
     ''' Repaints the main window after a corpus was chosen, so the new state shows at once.
     ''' </summary>
     Public Sub UpdateWorkingStatus()
-        AppServices.Forms.MainForm.Refresh()
+        My.Forms.MainForm.Refresh()
     End Sub
 
     ''' <summary>

@@ -225,126 +225,126 @@ Partial Module AppUtilities
         Try '-- partizione per partizione
             Select Case index
                 Case 1 '-- home
-                    AppServices.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = False
-                    AppServices.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = False
-                    AppServices.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = False
-                    AppServices.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = False
-                    AppServices.Forms.ibl.__n167b1ac0af953470f1377b7d.Visible = False '-- meno utilizzato
-                    AppServices.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Gray
-                    AppServices.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Gray
-                    AppServices.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Gray
-                    AppServices.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Gray
-                    AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Gray
+                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = False
+                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = False
+                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = False
+                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = False
+                    My.Forms.ibl.__n167b1ac0af953470f1377b7d.Visible = False '-- meno utilizzato
+                    My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Gray
+                    My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Gray
+                    My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Gray
+                    My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Gray
+                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Gray
                     ' A DisplayMode below 2 gives black text for the highlighted label; 2 and
                     ' above give white.
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Black
+                        My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.White
+                        My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.White
                     End If
-                    AppServices.Forms.ibl.__ne00ee87de00407116547732c.Refresh()
+                    My.Forms.ibl.__ne00ee87de00407116547732c.Refresh()
                     ' These Messages indexes assume LoadLocalizedTexts has already filled the
                     ' array.
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(561)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(402)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(561)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(402)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
                 Case 2 '-- library
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(403)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(403)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
 
                 Case 3 '-- text
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap02
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
-                    AppServices.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = True
-                    AppServices.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Refresh()
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap02
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = True
+                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Refresh()
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Black
+                        My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.White
+                        My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.White
                     End If
 
 
-                    AppServices.Forms.ibl.__n5df457f46ef58dfd2a834273.Refresh()
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(562)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(405)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__n5df457f46ef58dfd2a834273.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(562)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(405)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
                 Case 4 '-- network
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap03
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap03
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Black
+                        My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.White
+                        My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.White
                     End If
 
-                    AppServices.Forms.ibl.__ncd160f97845753cc27aa0fb2.Refresh()
-                    AppServices.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = True
-                    AppServices.Forms.ibl.__nfa98b5ea104817bce621c2b3.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(401)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(563)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__ncd160f97845753cc27aa0fb2.Refresh()
+                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = True
+                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(401)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(563)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
                 Case 5 '-- table
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap04
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap04
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Black
+                        My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.White
+                        My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.White
                     End If
 
-                    AppServices.Forms.ibl.__n0ef121aa8a3e95956a18cf76.Refresh()
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(564)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    AppServices.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = True
-                    AppServices.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(399)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(564)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = True
+                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(399)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
 
                 Case 6
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
+                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
+                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
                     End If
 
-                    AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    AppServices.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
-                    AppServices.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
+                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
 
                 ' Case 7 sets the same image, texts and panel as case 6.
                 Case 7
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
-                    AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
+                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
                     If DisplayMode < 2 Then
-                        AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
+                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
                     Else
-                        AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
+                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
                     End If
 
-                    AppServices.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
-                    AppServices.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    AppServices.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
-                    AppServices.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
-                    AppServices.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
+                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
+                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
+                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
             End Select
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
         ' The stretch mode is set after the Try, so it applies even when a case raised an error
         ' part way through.
-        AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        AppServices.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+        My.Forms.ibl.__n81788ce652c26a05285a18ee.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
     End Sub
     Sub ExecuteStoredCommand(ByRef nomeTabellaSQL As String)
         Dim d1 As String = nomeTabellaSQL

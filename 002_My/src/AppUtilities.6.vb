@@ -593,17 +593,17 @@ Partial Module AppUtilities
 
 
   Public Sub EnforceRegistrationTrial()
-    Dim value As String = AppServices.Computer.Registry.GetValue(EnvironmentProbe.dgh(-353903253), EnvironmentProbe.dgh(-354307569), Nothing)
+    Dim value As String = My.Computer.Registry.GetValue(EnvironmentProbe.dgh(-353903253), EnvironmentProbe.dgh(-354307569), Nothing)
     If Val(value) < 1 Then
-      AppServices.Forms.ibl.Hide()
+      My.Forms.ibl.Hide()
       Dim languageForm As New LanguageSelectionForm
       languageForm.ShowDialog()
-      AppServices.Forms.ibl.Hide()
+      My.Forms.ibl.Hide()
 
       If FileTypeCode < 1 Then
         End
       Else
-        AppServices.Computer.Registry.SetValue(EnvironmentProbe.dgh(-353903253), EnvironmentProbe.dgh(-354307569), Str(FileTypeCode), RegistryValueKind.String)
+        My.Computer.Registry.SetValue(EnvironmentProbe.dgh(-353903253), EnvironmentProbe.dgh(-354307569), Str(FileTypeCode), RegistryValueKind.String)
       End If
     Else
       FileTypeCode = Val(value)

@@ -347,8 +347,8 @@ Partial Module AppUtilities
     Public Sub AdvanceProgressBar()
         ' Steps by 10 and wraps to 10 once the bar reaches 100, so the bar needs a Maximum of at
         ' least 100.
-        If AppServices.Forms.ProgressForm.ImportProgressBar.Value < 100 Then AppServices.Forms.ProgressForm.ImportProgressBar.Value += 10 Else AppServices.Forms.ProgressForm.ImportProgressBar.Value = 10
-        AppServices.Forms.ProgressForm.ImportProgressBar.Refresh()
+        If My.Forms.ProgressForm.ImportProgressBar.Value < 100 Then My.Forms.ProgressForm.ImportProgressBar.Value += 10 Else My.Forms.ProgressForm.ImportProgressBar.Value = 10
+        My.Forms.ProgressForm.ImportProgressBar.Refresh()
     End Sub
 
 #End Region

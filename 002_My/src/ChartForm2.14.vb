@@ -52,21 +52,21 @@ Partial Friend NotInheritable Class ChartForm2
         If Not AppUtilities.IsDirty Then
 
             Cursor.Current = Cursors.WaitCursor
-            AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1055)
-            AppServices.Forms.ProgressForm.MessageLabel.Text = AppUtilities.Messages(422)
-            AppServices.Forms.ProgressForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
-            AppServices.Forms.ProgressForm.MessageLabel.Visible = True
-            AppServices.Forms.ProgressForm.TitleLabel.Visible = True
-            AppServices.Forms.ProgressForm.OptionControl1.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl2.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl3.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl4.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl5.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl6.Visible = False
-            AppServices.Forms.ProgressForm.ProgressControl.Visible = True
+            My.Forms.ProgressForm.Text = AppUtilities.Messages(1055)
+            My.Forms.ProgressForm.MessageLabel.Text = AppUtilities.Messages(422)
+            My.Forms.ProgressForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
+            My.Forms.ProgressForm.MessageLabel.Visible = True
+            My.Forms.ProgressForm.TitleLabel.Visible = True
+            My.Forms.ProgressForm.OptionControl1.Visible = False
+            My.Forms.ProgressForm.OptionControl2.Visible = False
+            My.Forms.ProgressForm.OptionControl3.Visible = False
+            My.Forms.ProgressForm.OptionControl4.Visible = False
+            My.Forms.ProgressForm.OptionControl5.Visible = False
+            My.Forms.ProgressForm.OptionControl6.Visible = False
+            My.Forms.ProgressForm.ProgressControl.Visible = True
 
-            AppServices.Forms.ProgressForm.Show()
-            AppServices.Forms.ProgressForm.Refresh()
+            My.Forms.ProgressForm.Show()
+            My.Forms.ProgressForm.Refresh()
 
             ViewRows = AppUtilities.DomainName
             domainText = AppUtilities.DomainName
@@ -259,7 +259,7 @@ Partial Friend NotInheritable Class ChartForm2
             ' rebuilt above stay rebuilt.
             If Not saveDialog.ShowDialog() = DialogResult.OK Or saveDialog.FileName = String.Empty Then
 
-                AppServices.Forms.ProgressForm.Close()
+                My.Forms.ProgressForm.Close()
 
             Else
 
@@ -642,7 +642,7 @@ Partial Friend NotInheritable Class ChartForm2
                     FileClose(3)
                     outFile.Close()
 
-                    AppServices.Forms.ProgressForm.Close()
+                    My.Forms.ProgressForm.Close()
 
                     ' Process.Start opens the file with the program the shell associates with its
                     ' extension.
@@ -654,19 +654,19 @@ Partial Friend NotInheritable Class ChartForm2
         Else
 
             Cursor.Current = Cursors.WaitCursor
-            AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1059)
-            AppServices.Forms.ProgressForm.MessageLabel.Text = AppUtilities.Messages(422)
-            AppServices.Forms.ProgressForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
-            AppServices.Forms.ProgressForm.MessageLabel.Visible = True
-            AppServices.Forms.ProgressForm.TitleLabel.Visible = True
-            AppServices.Forms.ProgressForm.OptionControl1.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl2.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl3.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl4.Visible = False
-            AppServices.Forms.ProgressForm.OptionControl6.Visible = False
-            AppServices.Forms.ProgressForm.ProgressControl.Visible = True
+            My.Forms.ProgressForm.Text = AppUtilities.Messages(1059)
+            My.Forms.ProgressForm.MessageLabel.Text = AppUtilities.Messages(422)
+            My.Forms.ProgressForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
+            My.Forms.ProgressForm.MessageLabel.Visible = True
+            My.Forms.ProgressForm.TitleLabel.Visible = True
+            My.Forms.ProgressForm.OptionControl1.Visible = False
+            My.Forms.ProgressForm.OptionControl2.Visible = False
+            My.Forms.ProgressForm.OptionControl3.Visible = False
+            My.Forms.ProgressForm.OptionControl4.Visible = False
+            My.Forms.ProgressForm.OptionControl6.Visible = False
+            My.Forms.ProgressForm.ProgressControl.Visible = True
 
-            AppServices.Forms.ProgressForm.Show()
+            My.Forms.ProgressForm.Show()
 
             domainText = AppUtilities.DomainName
             ViewRows = AppUtilities.DomainName
@@ -684,7 +684,7 @@ Partial Friend NotInheritable Class ChartForm2
             ' rebuilt after a file has been chosen.
             If Not saveDialog.ShowDialog() = DialogResult.OK Or saveDialog.FileName = String.Empty Then
 
-                AppServices.Forms.ProgressForm.Close()
+                My.Forms.ProgressForm.Close()
 
             Else
 
@@ -964,7 +964,7 @@ Partial Friend NotInheritable Class ChartForm2
 
                 End Using
 
-                AppServices.Forms.ProgressForm.Close()
+                My.Forms.ProgressForm.Close()
 
                 ' The Using block has already closed the file, so its full contents are on disk
                 ' when it opens.

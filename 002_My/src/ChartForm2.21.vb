@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         Else
 
-            AppServices.Forms.OptionsForm.Close()
+            My.Forms.OptionsForm.Close()
 
             Dim ChiSQR As Short
             Dim wc As String
@@ -100,36 +100,36 @@ Partial Friend NotInheritable Class ChartForm2
 
                 End Select
 
-                AppServices.Forms.OptionsForm.Text = AppUtilities.Messages(1067)
-                AppServices.Forms.OptionsForm.TitleLabel.Text = press
-                AppServices.Forms.OptionsForm.ChoiceButton1.Text = j1
-                AppServices.Forms.OptionsForm.ChoiceButton2.Text = sc1
-                AppServices.Forms.OptionsForm.HelpLabel.Text = help
-                AppServices.Forms.OptionsForm.ConfirmButton.Text = cod
-                AppServices.Forms.OptionsForm.QuitButton.Text = pom1
+                My.Forms.OptionsForm.Text = AppUtilities.Messages(1067)
+                My.Forms.OptionsForm.TitleLabel.Text = press
+                My.Forms.OptionsForm.ChoiceButton1.Text = j1
+                My.Forms.OptionsForm.ChoiceButton2.Text = sc1
+                My.Forms.OptionsForm.HelpLabel.Text = help
+                My.Forms.OptionsForm.ConfirmButton.Text = cod
+                My.Forms.OptionsForm.QuitButton.Text = pom1
 
-                AppServices.Forms.OptionsForm.ChoiceButton2.Visible = True
-                AppServices.Forms.OptionsForm.TitleLabel.Visible = True
-                AppServices.Forms.OptionsForm.ChoiceButton1.Visible = True
-                AppServices.Forms.OptionsForm.HelpLabel.Visible = True
-                AppServices.Forms.OptionsForm.ConfirmButton.Visible = True
-                AppServices.Forms.OptionsForm.QuitButton.Visible = True
+                My.Forms.OptionsForm.ChoiceButton2.Visible = True
+                My.Forms.OptionsForm.TitleLabel.Visible = True
+                My.Forms.OptionsForm.ChoiceButton1.Visible = True
+                My.Forms.OptionsForm.HelpLabel.Visible = True
+                My.Forms.OptionsForm.ConfirmButton.Visible = True
+                My.Forms.OptionsForm.QuitButton.Visible = True
 
-                AppServices.Forms.OptionsForm.ChoicePanel1.Visible = True
-                AppServices.Forms.OptionsForm.ChoicePanel2.Visible = True
-                AppServices.Forms.OptionsForm.ChoiceButton3.Visible = False
+                My.Forms.OptionsForm.ChoicePanel1.Visible = True
+                My.Forms.OptionsForm.ChoicePanel2.Visible = True
+                My.Forms.OptionsForm.ChoiceButton3.Visible = False
 
                 ' The default cursor is restored before the modal dialog so the user does not
                 ' choose under a wait cursor.
                 Cursor.Current = Cursors.Default
-                AppServices.Forms.OptionsForm.ShowDialog()
+                My.Forms.OptionsForm.ShowDialog()
 
                 ' The dialog reports the choice through LastErrorCode: 4 quits, 1 hands over to
                 ' the other export, 2 and 3 pick the variant. Any other value leaves ChiSQR at 0,
                 ' which skips the group legend and takes the per-key prefixes at 424.
                 If AppUtilities.LastErrorCode = 4 Then
 
-                    AppServices.Forms.OptionsForm.Close()
+                    My.Forms.OptionsForm.Close()
                     Exit Sub
 
                 ElseIf AppUtilities.LastErrorCode = 1 Then
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class ChartForm2
             AppUtilities.CommandText = EnvironmentProbe.GetString(-354412245)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
-            Call AppServices.Forms.OptionsForm.Close()
+            Call My.Forms.OptionsForm.Close()
             AppUtilities.CommandText = EnvironmentProbe.GetString(-354412463) &
                 AppUtilities.HeaderText & EnvironmentProbe.GetString(-354412518)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -545,7 +545,7 @@ Partial Friend NotInheritable Class ChartForm2
 
                 Cursor.Current = Cursors.Default
 
-                Call AppServices.Forms.OptionsForm.Close()
+                Call My.Forms.OptionsForm.Close()
 
                 Cursor.Current = Cursors.Default
 

@@ -80,49 +80,49 @@ Partial Friend NotInheritable Class ChartForm2
                     ' The shared form is closed before ShowDialog because WinForms refuses to show
                     ' a form that is already visible as a modal dialog. It can still be open
                     ' non-modally from an earlier pass.
-                    AppServices.Forms.NetDrawForm.Close()
-                    AppServices.Forms.NetDrawForm.Text = AppUtilities.Messages(1053)
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(119) & EnvironmentProbe.GetString(-354044420) & newLabel & EnvironmentProbe.GetString(-354033111)
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Text = AppUtilities.Messages(117)
+                    My.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.Text = AppUtilities.Messages(1053)
+                    My.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(119) & EnvironmentProbe.GetString(-354044420) & newLabel & EnvironmentProbe.GetString(-354033111)
+                    My.Forms.NetDrawForm.SecondaryButton.Text = AppUtilities.Messages(117)
 
                     If AppUtilities.EndIndex = 1414 Then
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
-                        AppServices.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
+                        My.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
+                        My.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
+                        My.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Visible = True
-                        AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = False
-                        AppServices.Forms.NetDrawForm.GoButton.Visible = True
+                        My.Forms.NetDrawForm.RenameContextOption.Visible = True
+                        My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                        My.Forms.NetDrawForm.SecondaryButton.Visible = True
+                        My.Forms.NetDrawForm.LexicalMaskOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = False
+                        My.Forms.NetDrawForm.GoButton.Visible = True
                     Else
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
-                        AppServices.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
+                        My.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
+                        My.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
+                        My.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Visible = True
-                        AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = True
-                        AppServices.Forms.NetDrawForm.GoButton.Visible = True
+                        My.Forms.NetDrawForm.RenameContextOption.Visible = True
+                        My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                        My.Forms.NetDrawForm.SecondaryButton.Visible = True
+                        My.Forms.NetDrawForm.LexicalMaskOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = True
+                        My.Forms.NetDrawForm.GoButton.Visible = True
 
                     End If
 
-                    AppServices.Forms.NetDrawForm.SaveScmButton.Visible = False
-                    AppServices.Forms.NetDrawForm.SaveImageButton.Visible = False
+                    My.Forms.NetDrawForm.SaveScmButton.Visible = False
+                    My.Forms.NetDrawForm.SaveImageButton.Visible = False
 
                     ' The modal dialog blocks until the user chooses. The choice is read back
                     ' through LastErrorCode, where 3 means delete and the Select below acts on 1,
                     ' 2 and 3.
-                    AppServices.Forms.NetDrawForm.ShowDialog()
-                    AppServices.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.ShowDialog()
+                    My.Forms.NetDrawForm.Close()
 
                     ' When EndIndex is 1414, choosing 3 only reloads texts and exits. Nothing is
                     ' deleted.
@@ -151,24 +151,24 @@ Partial Friend NotInheritable Class ChartForm2
                     ' gets busy.
                     Cursor.Current = Cursors.WaitCursor
 
-                    AppServices.Forms.NetDrawForm.Text = AppUtilities.Messages(1053)
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(422)
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Text = UCase(AppUtilities.Messages(219))
+                    My.Forms.NetDrawForm.Text = AppUtilities.Messages(1053)
+                    My.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(422)
+                    My.Forms.NetDrawForm.SecondaryButton.Text = UCase(AppUtilities.Messages(219))
 
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
+                    My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                    My.Forms.NetDrawForm.SecondaryButton.Visible = True
 
-                    AppServices.Forms.NetDrawForm.RenameContextOption.Visible = False
-                    AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = False
-                    AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = False
-                    AppServices.Forms.NetDrawForm.GoButton.Visible = False
+                    My.Forms.NetDrawForm.RenameContextOption.Visible = False
+                    My.Forms.NetDrawForm.LexicalMaskOption.Visible = False
+                    My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = False
+                    My.Forms.NetDrawForm.GoButton.Visible = False
 
-                    AppServices.Forms.NetDrawForm.SaveScmButton.Visible = False
-                    AppServices.Forms.NetDrawForm.SaveImageButton.Visible = True
+                    My.Forms.NetDrawForm.SaveScmButton.Visible = False
+                    My.Forms.NetDrawForm.SaveImageButton.Visible = True
 
-                    AppServices.Forms.NetDrawForm.Show()
+                    My.Forms.NetDrawForm.Show()
 
-                    AppServices.Forms.NetDrawForm.Refresh()
+                    My.Forms.NetDrawForm.Refresh()
                 Else
                     If AppUtilities.EndIndex <> 1414 Then
                         ' OkCancel (1) plus AbortRetryIgnore (2) adds up to style 3, which is
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class ChartForm2
 
             Select Case AppUtilities.LastErrorCode
                 Case 1
-                    AppServices.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.Close()
                     If AppUtilities.IsLoggedIn Then
                         Call MsgBox(AppUtilities.Messages(415) & EnvironmentProbe.GetString(-354417881) & AppUtilities.Messages(1438) & EnvironmentProbe.GetString(-354074392) & AppUtilities.Messages(166), MsgBoxStyle.OkOnly)
                     End If
@@ -372,7 +372,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' the final Close/2222.
                 Case 2
                     Cursor.Current = Cursors.Default
-                    AppServices.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.Close()
                     BuildDataTables()
                     AppUtilities.LastErrorCode = 0
                     GoTo 0
@@ -398,7 +398,7 @@ Partial Friend NotInheritable Class ChartForm2
 
             ' From here on everything runs for the build path, the delete path and any other code.
             ' Only the GoTo exits avoid it.
-            AppServices.Forms.NetDrawForm.Close()
+            My.Forms.NetDrawForm.Close()
 
             tableName = EnvironmentProbe.GetString(-354041672)
             AppUtilities.RunConditionalUpdate(tableName)
@@ -519,47 +519,47 @@ Partial Friend NotInheritable Class ChartForm2
 
             If AppUtilities.IsLoggedIn Then
                 If hasTable = 0 Then
-                    AppServices.Forms.NetDrawForm.Text = AppUtilities.Messages(1059)
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(119)
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Text = AppUtilities.Messages(117)
+                    My.Forms.NetDrawForm.Text = AppUtilities.Messages(1059)
+                    My.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(119)
+                    My.Forms.NetDrawForm.SecondaryButton.Text = AppUtilities.Messages(117)
 
                     ' EndIndex 1444 disables DatabaseFiltersOption in this branch, as 1414 does in
                     ' the other one.
                     If AppUtilities.EndIndex = 1444 Then
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
-                        AppServices.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
+                        My.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
+                        My.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
+                        My.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Visible = True
-                        AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = False
-                        AppServices.Forms.NetDrawForm.GoButton.Visible = True
+                        My.Forms.NetDrawForm.RenameContextOption.Visible = True
+                        My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                        My.Forms.NetDrawForm.SecondaryButton.Visible = True
+                        My.Forms.NetDrawForm.LexicalMaskOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = False
+                        My.Forms.NetDrawForm.GoButton.Visible = True
                     Else
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
-                        AppServices.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
+                        My.Forms.NetDrawForm.RenameContextOption.Text = AppUtilities.Messages(112)
+                        My.Forms.NetDrawForm.LexicalMaskOption.Text = AppUtilities.Messages(907)
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Text = AppUtilities.Messages(878)
+                        My.Forms.NetDrawForm.GoButton.Text = UCase(AppUtilities.Messages(439))
 
-                        AppServices.Forms.NetDrawForm.RenameContextOption.Visible = True
-                        AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
-                        AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
-                        AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = True
-                        AppServices.Forms.NetDrawForm.GoButton.Visible = True
+                        My.Forms.NetDrawForm.RenameContextOption.Visible = True
+                        My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                        My.Forms.NetDrawForm.SecondaryButton.Visible = True
+                        My.Forms.NetDrawForm.LexicalMaskOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = True
+                        My.Forms.NetDrawForm.DatabaseFiltersOption.Enabled = True
+                        My.Forms.NetDrawForm.GoButton.Visible = True
 
                     End If
 
-                    AppServices.Forms.NetDrawForm.SaveScmButton.Visible = False
-                    AppServices.Forms.NetDrawForm.SaveImageButton.Visible = False
+                    My.Forms.NetDrawForm.SaveScmButton.Visible = False
+                    My.Forms.NetDrawForm.SaveImageButton.Visible = False
 
-                    AppServices.Forms.NetDrawForm.ShowDialog()
-                    AppServices.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.ShowDialog()
+                    My.Forms.NetDrawForm.Close()
 
                     ' With EndIndex 1444, choosing 3 passes this whole list to
                     ' RunConditionalUpdate and then exits. It does not go through the Select
@@ -650,24 +650,24 @@ Partial Friend NotInheritable Class ChartForm2
 
                     Cursor.Current = Cursors.WaitCursor
 
-                    AppServices.Forms.NetDrawForm.Text = AppUtilities.Messages(1059)
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(422)
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Text = UCase(AppUtilities.Messages(219))
+                    My.Forms.NetDrawForm.Text = AppUtilities.Messages(1059)
+                    My.Forms.NetDrawForm.PrimaryButton.Text = AppUtilities.Messages(422)
+                    My.Forms.NetDrawForm.SecondaryButton.Text = UCase(AppUtilities.Messages(219))
 
-                    AppServices.Forms.NetDrawForm.PrimaryButton.Visible = True
-                    AppServices.Forms.NetDrawForm.SecondaryButton.Visible = True
+                    My.Forms.NetDrawForm.PrimaryButton.Visible = True
+                    My.Forms.NetDrawForm.SecondaryButton.Visible = True
 
-                    AppServices.Forms.NetDrawForm.RenameContextOption.Visible = False
-                    AppServices.Forms.NetDrawForm.LexicalMaskOption.Visible = False
-                    AppServices.Forms.NetDrawForm.DatabaseFiltersOption.Visible = False
-                    AppServices.Forms.NetDrawForm.GoButton.Visible = False
+                    My.Forms.NetDrawForm.RenameContextOption.Visible = False
+                    My.Forms.NetDrawForm.LexicalMaskOption.Visible = False
+                    My.Forms.NetDrawForm.DatabaseFiltersOption.Visible = False
+                    My.Forms.NetDrawForm.GoButton.Visible = False
 
-                    AppServices.Forms.NetDrawForm.SaveScmButton.Visible = False
-                    AppServices.Forms.NetDrawForm.SaveImageButton.Visible = True
+                    My.Forms.NetDrawForm.SaveScmButton.Visible = False
+                    My.Forms.NetDrawForm.SaveImageButton.Visible = True
 
-                    AppServices.Forms.NetDrawForm.Show()
+                    My.Forms.NetDrawForm.Show()
 
-                    AppServices.Forms.NetDrawForm.Refresh()
+                    My.Forms.NetDrawForm.Refresh()
                 Else
                     If AppUtilities.EndIndex <> 1414 Then
                         ' Style 1 + 2 = 3 gives Yes/No/Cancel here as well. Cancel (2) exits, and
@@ -803,7 +803,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' Case 2 rebuilds the data tables and exits without cleanup, the same as in the
                 ' other branch.
                 Case 2
-                    AppServices.Forms.NetDrawForm.Close()
+                    My.Forms.NetDrawForm.Close()
                     BuildDataTables()
                     AppUtilities.LastErrorCode = 0
                     GoTo 0
@@ -821,7 +821,7 @@ Partial Friend NotInheritable Class ChartForm2
                     AppUtilities.RunConditionalUpdate(tableName)
             End Select
 
-            AppServices.Forms.NetDrawForm.Close()
+            My.Forms.NetDrawForm.Close()
 
             tableName = EnvironmentProbe.GetString(-354041672)
             AppUtilities.RunConditionalUpdate(tableName)

@@ -64,25 +64,25 @@ Partial Friend NotInheritable Class ChartForm2
         AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
         counttot1 = CInt(AppUtilities.FileSizeBytes)
 
-        AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1055)
-        AppServices.Forms.ProgressForm.GetCaptionLabel().Text = AppUtilities.Messages(422)
+        My.Forms.ProgressForm.Text = AppUtilities.Messages(1055)
+        My.Forms.ProgressForm.GetCaptionLabel().Text = AppUtilities.Messages(422)
         ' Str puts a leading space before a positive number, so 42 becomes " 42".
-        AppServices.Forms.ProgressForm.GetCountLabel().Text = EnvironmentProbe.GetString(-353945408) & Str(counttot1) & UCase(EnvironmentProbe.GetString(-354415821))
-        AppServices.Forms.ProgressForm.GetStatusLabel().Text = UCase(AppUtilities.Messages(219))
+        My.Forms.ProgressForm.GetCountLabel().Text = EnvironmentProbe.GetString(-353945408) & Str(counttot1) & UCase(EnvironmentProbe.GetString(-354415821))
+        My.Forms.ProgressForm.GetStatusLabel().Text = UCase(AppUtilities.Messages(219))
 
-        AppServices.Forms.ProgressForm.GetCaptionLabel().Visible = True
-        AppServices.Forms.ProgressForm.GetCountLabel().Visible = True
-        AppServices.Forms.ProgressForm.GetStatusLabel().Visible = True
-        AppServices.Forms.ProgressForm.GetExtraLabel1().Visible = False
-        AppServices.Forms.ProgressForm.GetExtraLabel2().Visible = False
-        AppServices.Forms.ProgressForm.GetExtraLabel3().Visible = False
-        AppServices.Forms.ProgressForm.GetExtraLabel4().Visible = False
-        AppServices.Forms.ProgressForm.GetProgressPicture().Visible = True
+        My.Forms.ProgressForm.GetCaptionLabel().Visible = True
+        My.Forms.ProgressForm.GetCountLabel().Visible = True
+        My.Forms.ProgressForm.GetStatusLabel().Visible = True
+        My.Forms.ProgressForm.GetExtraLabel1().Visible = False
+        My.Forms.ProgressForm.GetExtraLabel2().Visible = False
+        My.Forms.ProgressForm.GetExtraLabel3().Visible = False
+        My.Forms.ProgressForm.GetExtraLabel4().Visible = False
+        My.Forms.ProgressForm.GetProgressPicture().Visible = True
 
         ' Refresh paints the progress form at once, before the long load below keeps the form
         ' busy.
-        AppServices.Forms.ProgressForm.Show()
-        AppServices.Forms.ProgressForm.Refresh()
+        My.Forms.ProgressForm.Show()
+        My.Forms.ProgressForm.Refresh()
 
         ' All four views are hidden here, and exactly one is shown again below depending on
         ' _isSortAscending.
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class ChartForm2
         GetChartControl().PeUserInterface.Menu.ShowTableAnnotations = MenuControl.Show
         ' Every early exit above happens before the progress form is shown, so only this path
         ' closes it.
-        AppServices.Forms.ProgressForm.Close()
+        My.Forms.ProgressForm.Close()
     End Sub
 
     Private Sub ResetChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click

@@ -30,7 +30,7 @@ Partial Friend NotInheritable Class ChartForm2
         End If
 
         ' Closes the assistant form whenever the buffer value is 3, whether or not IsDirty is set.
-        If AppUtilities.TimestampBuffer(13) = 3 Then AppServices.Forms.GetAssistantForm().Close()
+        If AppUtilities.TimestampBuffer(13) = 3 Then My.Forms.AssistantForm.Close()
 
         If AppUtilities.IsDirty = False Then
             GetButton17().Enabled = False
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         AppUtilities.Labels(12) = EnvironmentProbe.GetString(-354041685)
         ' The dialog is modal, so the resets below run only after it closes.
-        AppServices.Forms.ExportForm.ShowDialog()
+        My.Forms.ExportForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
         ' Labels(12) and IsReadOnly are restored after the dialog closes, so they keep their

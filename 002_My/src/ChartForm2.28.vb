@@ -21,46 +21,46 @@ Partial Friend NotInheritable Class ChartForm2
         ' new report is written.
         If Int(RecordCount / 2) >= 20 Then
 
-            AppServices.Forms.ChoiceDialog.Text = AppUtilities.Messages(1053)
+            My.Forms.ChoiceDialog.Text = AppUtilities.Messages(1053)
             Select Case AppUtilities.FileTypeCode
                 Case 1
-                    AppServices.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158714)
-                    AppServices.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158689)
-                    AppServices.Forms.ChoiceDialog.radoption3.Text = EnvironmentProbe.GetString(-354158777)
-                    AppServices.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158735)
-                    AppServices.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158845)
+                    My.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158714)
+                    My.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158689)
+                    My.Forms.ChoiceDialog.radoption3.Text = EnvironmentProbe.GetString(-354158777)
+                    My.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158735)
+                    My.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158845)
                 Case 2
-                    AppServices.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158829)
-                    AppServices.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158793)
-                    AppServices.Forms.ChoiceDialog.radoption3.Text = EnvironmentProbe.GetString(-354158882)
-                    AppServices.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158966)
-                    AppServices.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158939)
+                    My.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158829)
+                    My.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158793)
+                    My.Forms.ChoiceDialog.radoption3.Text = EnvironmentProbe.GetString(-354158882)
+                    My.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158966)
+                    My.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158939)
                 Case 3
-                    AppServices.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158922)
-                    AppServices.Forms.ChoiceDialog.radoption2.Text = UCase(EnvironmentProbe.GetString(-354159024))
-                    AppServices.Forms.ChoiceDialog.radoption3.Text = UCase(EnvironmentProbe.GetString(-354159092))
-                    AppServices.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354159045)
-                    AppServices.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158128)
+                    My.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158922)
+                    My.Forms.ChoiceDialog.radoption2.Text = UCase(EnvironmentProbe.GetString(-354159024))
+                    My.Forms.ChoiceDialog.radoption3.Text = UCase(EnvironmentProbe.GetString(-354159092))
+                    My.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354159045)
+                    My.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158128)
                 Case 4
-                    AppServices.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158105)
-                    AppServices.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158208)
-                    AppServices.Forms.ChoiceDialog.radoption3.Text = UCase(EnvironmentProbe.GetString(-354158165))
-                    AppServices.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158239)
-                    AppServices.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158211)
+                    My.Forms.ChoiceDialog.radoption1.Text = EnvironmentProbe.GetString(-354158105)
+                    My.Forms.ChoiceDialog.radoption2.Text = EnvironmentProbe.GetString(-354158208)
+                    My.Forms.ChoiceDialog.radoption3.Text = UCase(EnvironmentProbe.GetString(-354158165))
+                    My.Forms.ChoiceDialog.radoption4.Text = EnvironmentProbe.GetString(-354158239)
+                    My.Forms.ChoiceDialog.radoption5.Text = EnvironmentProbe.GetString(-354158211)
             End Select
 
-            AppServices.Forms.ChoiceDialog.lblQuestion1.Text = AppUtilities.Messages(1255)
+            My.Forms.ChoiceDialog.lblQuestion1.Text = AppUtilities.Messages(1255)
 
-            AppServices.Forms.ChoiceDialog.radoption1.Visible = True
-            AppServices.Forms.ChoiceDialog.radoption3.Visible = True
-            AppServices.Forms.ChoiceDialog.radoption2.Visible = True
-            AppServices.Forms.ChoiceDialog.radoption5.Visible = True
-            AppServices.Forms.ChoiceDialog.radoption4.Visible = True
-            AppServices.Forms.ChoiceDialog.lblQuestion1.Visible = True
-            AppServices.Forms.ChoiceDialog.ShowDialog()
+            My.Forms.ChoiceDialog.radoption1.Visible = True
+            My.Forms.ChoiceDialog.radoption3.Visible = True
+            My.Forms.ChoiceDialog.radoption2.Visible = True
+            My.Forms.ChoiceDialog.radoption5.Visible = True
+            My.Forms.ChoiceDialog.radoption4.Visible = True
+            My.Forms.ChoiceDialog.lblQuestion1.Visible = True
+            My.Forms.ChoiceDialog.ShowDialog()
             ' Code 3 ends the export with nothing written or opened.
             If AppUtilities.LastErrorCode = 3 Then
-                AppServices.Forms.ChoiceDialog.Close()
+                My.Forms.ChoiceDialog.Close()
                 Exit Sub
             End If
 
@@ -482,12 +482,12 @@ Partial Friend NotInheritable Class ChartForm2
     ''' </summary>
     Private Sub ShowRegistrationDialog(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
-        AppServices.Forms.frmSelect.Text = EnvironmentProbe.GetString(-354136880)
-        AppServices.Forms.frmSelect.ShowDialog()
+        My.Forms.frmSelect.Text = EnvironmentProbe.GetString(-354136880)
+        My.Forms.frmSelect.ShowDialog()
         If AppUtilities.LastErrorCode = 3 Then
             AppUtilities.LastErrorCode = 0
 
-            AppServices.Computer.Registry.SetValue(EnvironmentProbe.GetString(-353903253), EnvironmentProbe.GetString(-354356255), Str(1), Microsoft.Win32.RegistryValueKind.String)
+            My.Computer.Registry.SetValue(EnvironmentProbe.GetString(-353903253), EnvironmentProbe.GetString(-354356255), Str(1), Microsoft.Win32.RegistryValueKind.String)
             Exit Sub
         End If
 

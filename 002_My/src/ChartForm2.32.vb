@@ -63,10 +63,10 @@ Partial Friend NotInheritable Class ChartForm2
     ''' </summary>
     Private Sub PrepareExport()
         GetButton17().Enabled = False
-        AppServices.Forms.GetExportOptionsForm().FormatOption1.Text = EnvironmentProbe.GetString(-354360857)
-        AppServices.Forms.GetExportOptionsForm().FormatOption2.Text = EnvironmentProbe.GetString(-354360855)
-        AppServices.Forms.GetExportOptionsForm().FormatOption3.Text = EnvironmentProbe.GetString(-354360836)
-        AppServices.Forms.GetExportOptionsForm().FormatOption4.Text = EnvironmentProbe.GetString(-354360953)
+        My.Forms.ExportOptionsForm.FormatOption1.Text = EnvironmentProbe.GetString(-354360857)
+        My.Forms.ExportOptionsForm.FormatOption2.Text = EnvironmentProbe.GetString(-354360855)
+        My.Forms.ExportOptionsForm.FormatOption3.Text = EnvironmentProbe.GetString(-354360836)
+        My.Forms.ExportOptionsForm.FormatOption4.Text = EnvironmentProbe.GetString(-354360953)
     End Sub
 
 End Class

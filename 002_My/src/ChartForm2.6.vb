@@ -162,12 +162,12 @@ Partial Friend NotInheritable Class ChartForm2
         ' read below.
         AppUtilities.RetryCount = 0
         PrepareExport()
-        AppServices.Forms.GetExportOptionsForm().GetOptionsPanel().Visible = True
-        AppServices.Forms.GetExportOptionsForm().GetCaptionLabel().Text = AppUtilities.Messages(1255)
-        AppServices.Forms.GetExportOptionsForm().GetCaptionLabel().Visible = True
-        AppServices.Forms.GetExportOptionsForm().GetTitleLabel().Text = UCase(AppUtilities.Messages(443))
-        AppServices.Forms.GetExportOptionsForm().GetTitleLabel().Visible = True
-        AppServices.Forms.GetExportOptionsForm().ShowDialog()
+        My.Forms.ExportOptionsForm.GetOptionsPanel().Visible = True
+        My.Forms.ExportOptionsForm.GetCaptionLabel().Text = AppUtilities.Messages(1255)
+        My.Forms.ExportOptionsForm.GetCaptionLabel().Visible = True
+        My.Forms.ExportOptionsForm.GetTitleLabel().Text = UCase(AppUtilities.Messages(443))
+        My.Forms.ExportOptionsForm.GetTitleLabel().Visible = True
+        My.Forms.ExportOptionsForm.ShowDialog()
 
         Dim col As Integer
         Dim rowTotals() As Double
@@ -183,10 +183,10 @@ Partial Friend NotInheritable Class ChartForm2
 
         ' Code 3 ends the export after the options form closes, and no save dialog is shown.
         If AppUtilities.LastErrorCode = 3 Then
-            AppServices.Forms.GetExportOptionsForm().Close()
+            My.Forms.ExportOptionsForm.Close()
             GetButton17().Enabled = True
         Else
-            AppServices.Forms.GetExportOptionsForm().Close()
+            My.Forms.ExportOptionsForm.Close()
 
             ' A value outside 1 to 4 leaves formatCode at 0 and extension as Nothing, so the
             ' format-0 layout is written with no extension added.

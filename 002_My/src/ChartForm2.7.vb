@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class ChartForm2
         If numero4 < 1 Then
             MsgBox(Messages(759) & EnvironmentProbe.DecodeString(-354119777) & Messages(1113), MsgBoxStyle.Exclamation, EnvironmentProbe.DecodeString(-354033533))
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-            AppServices.Forms.GetProgressForm().Close()
+            My.Forms.ProgressForm.Close()
             EndIndex = 69
             Me.Close()
         Else
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class ChartForm2
                 ' above, which always closes it.
                 If browse = True Then
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    AppServices.Forms.GetProgressForm().Close()
+                    My.Forms.ProgressForm.Close()
                 End If
                 EndIndex = 69
                 Me.Close()
@@ -410,7 +410,7 @@ Partial Friend NotInheritable Class ChartForm2
                     BatchIndex = 1
                 End If
                 If browse = True Then
-                    AppServices.Forms.GetProgressForm().Close()
+                    My.Forms.ProgressForm.Close()
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 Else
                     GetStatusLabel().Text = Messages(266)
@@ -473,7 +473,7 @@ Partial Friend NotInheritable Class ChartForm2
                             End If
                         End If
                     End If
-                    AppServices.Forms.GetProgressForm().Text = Messages(1053)
+                    My.Forms.ProgressForm.Text = Messages(1053)
                 Else
                     If Not browse Then
                         GetStatusLabel().Text = Messages(266)
@@ -486,22 +486,22 @@ Partial Friend NotInheritable Class ChartForm2
                         RunConditionalUpdate(stringa2)
                     End If
                     Statistics.UpdateResults()
-                    AppServices.Forms.GetProgressForm().Text = Messages(1059)
+                    My.Forms.ProgressForm.Text = Messages(1059)
                 End If
-                AppServices.Forms.GetProgressForm().GetCaptionLabel().Text = Messages(422)
-                AppServices.Forms.GetProgressForm().GetTitleLabel().Text = UCase(Messages(219))
-                AppServices.Forms.GetProgressForm().GetCaptionLabel().Visible = True
-                AppServices.Forms.GetProgressForm().GetTitleLabel().Visible = True
-                AppServices.Forms.GetProgressForm().GetExtraControl1().Visible = False
-                AppServices.Forms.GetProgressForm().GetExtraControl2().Visible = False
-                AppServices.Forms.GetProgressForm().GetExtraControl3().Visible = False
-                AppServices.Forms.GetProgressForm().GetExtraControl4().Visible = False
-                AppServices.Forms.GetProgressForm().GetExtraControl5().Visible = False
-                AppServices.Forms.GetProgressForm().GetProgressControl().Visible = True
+                My.Forms.ProgressForm.GetCaptionLabel().Text = Messages(422)
+                My.Forms.ProgressForm.GetTitleLabel().Text = UCase(Messages(219))
+                My.Forms.ProgressForm.GetCaptionLabel().Visible = True
+                My.Forms.ProgressForm.GetTitleLabel().Visible = True
+                My.Forms.ProgressForm.GetExtraControl1().Visible = False
+                My.Forms.ProgressForm.GetExtraControl2().Visible = False
+                My.Forms.ProgressForm.GetExtraControl3().Visible = False
+                My.Forms.ProgressForm.GetExtraControl4().Visible = False
+                My.Forms.ProgressForm.GetExtraControl5().Visible = False
+                My.Forms.ProgressForm.GetProgressControl().Visible = True
                 ' Refresh after Show forces an immediate paint, because the UI thread stays busy
                 ' with the queries that follow.
-                AppServices.Forms.GetProgressForm().Show()
-                AppServices.Forms.GetProgressForm().Refresh()
+                My.Forms.ProgressForm.Show()
+                My.Forms.ProgressForm.Refresh()
                 If builtin = False Then
                     st = EnvironmentProbe.DecodeString(-354367646)
                     ' After the loop co equals FileIndex, so the closing fragment uses the last
@@ -655,7 +655,7 @@ Partial Friend NotInheritable Class ChartForm2
                     Next
                     BulkCopyValue(TabDiseq, EnvironmentProbe.DecodeString(-354366199))
                     If browse = True Then
-                        AppServices.Forms.GetProgressForm().Close()
+                        My.Forms.ProgressForm.Close()
                     End If
                     Me.Refresh()
                 Else
@@ -664,7 +664,7 @@ Partial Friend NotInheritable Class ChartForm2
                     RunAnalysis()
                     Me.Refresh()
                     If browse = True Then
-                        AppServices.Forms.GetProgressForm().Close()
+                        My.Forms.ProgressForm.Close()
                     End If
                 End If
                 ' The loop bound is evaluated once at the start. Removing index 0 Count times

@@ -32,21 +32,21 @@ Partial Friend NotInheritable Class ChartForm2
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             '  Scrive alcune opzioni nel titolo della FORM
-            AppServices.Forms.WaitForm().Text = AppUtilities.Messages(1053)
+            My.Forms.WaitForm().Text = AppUtilities.Messages(1053)
 
             '  visualizza la finestra di attesa
-            AppServices.Forms.WaitForm().GetCaptionLabel().Text = AppUtilities.Messages(422)
-            AppServices.Forms.WaitForm().GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
-            AppServices.Forms.WaitForm().GetCaptionLabel().Visible = True
-            AppServices.Forms.WaitForm().GetMessageLabel().Visible = True
-            AppServices.Forms.WaitForm().GetProgressBar().Visible = False
-            AppServices.Forms.WaitForm().GetPercentLabel().Visible = False
-            AppServices.Forms.WaitForm().GetCancelButton().Visible = False
-            AppServices.Forms.WaitForm().GetOkButton().Visible = False
-            AppServices.Forms.WaitForm().GetDetailLabel().Visible = False
-            AppServices.Forms.WaitForm().GetAnimationBox().Visible = True
-            AppServices.Forms.WaitForm().Show()
-            AppServices.Forms.WaitForm().Refresh()
+            My.Forms.WaitForm().GetCaptionLabel().Text = AppUtilities.Messages(422)
+            My.Forms.WaitForm().GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
+            My.Forms.WaitForm().GetCaptionLabel().Visible = True
+            My.Forms.WaitForm().GetMessageLabel().Visible = True
+            My.Forms.WaitForm().GetProgressBar().Visible = False
+            My.Forms.WaitForm().GetPercentLabel().Visible = False
+            My.Forms.WaitForm().GetCancelButton().Visible = False
+            My.Forms.WaitForm().GetOkButton().Visible = False
+            My.Forms.WaitForm().GetDetailLabel().Visible = False
+            My.Forms.WaitForm().GetAnimationBox().Visible = True
+            My.Forms.WaitForm().Show()
+            My.Forms.WaitForm().Refresh()
 
             AppUtilities.CommandText = EnvironmentProbe.DecodeString(-354397901)
             Dim evi As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class ChartForm2
             Dim valmin As Object = dtam0.Rows(0).Item(0)
             Dim valmax As Object = dtam0.Rows(0).Item(1)
 
-            AppServices.Forms.WaitForm().Close()
+            My.Forms.WaitForm().Close()
             Call ExportResults()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -284,21 +284,21 @@ Partial Friend NotInheritable Class ChartForm2
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             '  Scrive alcune opzioni nel titolo della FORM
-            AppServices.Forms.WaitForm().Text = AppUtilities.Messages(1059)
+            My.Forms.WaitForm().Text = AppUtilities.Messages(1059)
 
             '  visualizza la finestra di attesa
-            AppServices.Forms.WaitForm().GetCaptionLabel().Text = AppUtilities.Messages(422)
-            AppServices.Forms.WaitForm().GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
-            AppServices.Forms.WaitForm().GetCaptionLabel().Visible = True
-            AppServices.Forms.WaitForm().GetMessageLabel().Visible = True
-            AppServices.Forms.WaitForm().GetProgressBar().Visible = False
-            AppServices.Forms.WaitForm().GetPercentLabel().Visible = False
-            AppServices.Forms.WaitForm().GetCancelButton().Visible = False
-            AppServices.Forms.WaitForm().GetOkButton().Visible = False
-            AppServices.Forms.WaitForm().GetDetailLabel().Visible = False
-            AppServices.Forms.WaitForm().GetAnimationBox().Visible = True
-            AppServices.Forms.WaitForm().Show()
-            AppServices.Forms.WaitForm().Refresh()
+            My.Forms.WaitForm().GetCaptionLabel().Text = AppUtilities.Messages(422)
+            My.Forms.WaitForm().GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
+            My.Forms.WaitForm().GetCaptionLabel().Visible = True
+            My.Forms.WaitForm().GetMessageLabel().Visible = True
+            My.Forms.WaitForm().GetProgressBar().Visible = False
+            My.Forms.WaitForm().GetPercentLabel().Visible = False
+            My.Forms.WaitForm().GetCancelButton().Visible = False
+            My.Forms.WaitForm().GetOkButton().Visible = False
+            My.Forms.WaitForm().GetDetailLabel().Visible = False
+            My.Forms.WaitForm().GetAnimationBox().Visible = True
+            My.Forms.WaitForm().Show()
+            My.Forms.WaitForm().Refresh()
 
             Dim k As Integer
             Dim c As Integer

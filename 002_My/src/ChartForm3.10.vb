@@ -11,10 +11,10 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.IsTimedOut = False : AppUtilities.IsHighlighted = False : AppUtilities.IsStopped = False
         ' Only Labels 1 to 50 are cleared, and the loop reuses the _rowIndex field.
         For _rowIndex = 1 To 50 : AppUtilities.Labels(_rowIndex) = String.Empty : Next
-        ' Dispose comes first; the main window is then shown through AppServices, not through this
+        ' Dispose comes first; the main window is then shown through My.Forms, not through this
         ' form.
-        Dispose() : AppServices.Forms.MainForm.Visible = True
-        AppServices.Forms.MainForm.ShowInTaskbar = True
+        Dispose() : My.Forms.MainForm.Visible = True
+        My.Forms.MainForm.ShowInTaskbar = True
     End Sub
 
     Private Sub BuildPolarPlot()

@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class ChartForm3
                     AppUtilities.StateCodes(38) = 38
                     Statistics.ComputeScoreMatrix(scaleFactor, baseMatrix, AppUtilities.WeightMatrix, resultMatrix, AppUtilities.ScoreMatrix)
                     AppUtilities.StateCodes(38) = 0
-                    AppServices.AppHost.ProgressForm.Close()
+                    My.Forms.ProgressForm.Close()
                     MsgBox(AppUtilities.Messages(1551) & EnvironmentProbe.GetString(-354064331) & UCase(AppUtilities.Labels(4)), MsgBoxStyle.Information, EnvironmentProbe.GetString(-354033533))
                 End If
             Else

@@ -75,11 +75,11 @@ Partial Friend Class ChartForm3
         AppUtilities.Labels(5) = NextButton2.Text
         AppUtilities.Labels(6) = PreviousButton.Text
         '
-        AppServices.Forms.SimilarityForm.Height = 250
-        AppServices.Forms.SimilarityForm.DetailsPanel.Height = 200
-        AppServices.Forms.SimilarityForm.ShowDialog()
-        AppServices.Forms.SimilarityForm.Close()
-        AppServices.Forms.SimilarityForm.Dispose()
+        My.Forms.SimilarityForm.Height = 250
+        My.Forms.SimilarityForm.DetailsPanel.Height = 200
+        My.Forms.SimilarityForm.ShowDialog()
+        My.Forms.SimilarityForm.Close()
+        My.Forms.SimilarityForm.Dispose()
         '
         If AppUtilities.Labels(8) = EnvironmentProbe.GetString(-354080532) Then
             ShowNewEntryDialog()
@@ -300,7 +300,7 @@ Partial Friend Class ChartForm3
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         '
         If AppUtilities.LevelIndex = 3 Then
-            AppServices.Forms.StudyOptionsForm.ShowDialog()
+            My.Forms.StudyOptionsForm.ShowDialog()
             If AppUtilities.ConnectFailureCode = 3 Then Exit Sub
             If AppUtilities.TableExists(EnvironmentProbe.GetString(-354068700)) = False Then
                 AppUtilities.CommandText = EnvironmentProbe.GetString(-354084896)
@@ -404,7 +404,7 @@ Partial Friend Class ChartForm3
         _matchCount = AppUtilities.FileSizeBytes
         '
         If _matchCount < ck Then
-            AppServices.Forms.ProgressForm.Close()
+            My.Forms.ProgressForm.Close()
             If _matchCount >= 10 Then
                 MsgBox(AppUtilities.Messages(959) & EnvironmentProbe.GetString(-354044420) & UCase(AppUtilities.Messages(322)) & EnvironmentProbe.GetString(-354081327) _
                     & Str(AppUtilities.StateCodes(48)) & EnvironmentProbe.GetString(-354037057) & Microsoft.VisualBasic.Left(AppUtilities.Messages(630), Microsoft.VisualBasic.Len(AppUtilities.Messages(630)) - 1) & EnvironmentProbe.GetString(-354085260) & Str(ck) & EnvironmentProbe.GetString(-354028804) & AppUtilities.Messages(601) _

@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     Private Sub ConfirmAndRemoveEntry()
         If AppUtilities.Labels(8) = String.Empty Then Exit Sub
-        AppServices.Forms.SimilarityForm().Hide()
+        My.Forms.SimilarityForm().Hide()
         Dim msg1 As String = AppUtilities.Messages(1356) & EnvironmentProbe.dgh(-354041185) & UCase(AppUtilities.Labels(8)) & EnvironmentProbe.dgh(-354083468) & AppUtilities.Messages(1357)
         Dim answer As Integer = MsgBox(msg1, MsgBoxStyle.YesNo, EnvironmentProbe.dgh(-354033533))
         If answer = 7 Then Exit Sub
@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class ChartForm3
 
     Private Sub ConfirmAndRemoveRecord()
         If AppUtilities.Labels(8) = String.Empty Then Exit Sub
-        AppServices.Forms.SimilarityForm().Hide()
+        My.Forms.SimilarityForm().Hide()
         Dim msg1 As String = AppUtilities.Messages(1456) & EnvironmentProbe.dgh(-354041185) & UCase(AppUtilities.Labels(8)) & EnvironmentProbe.dgh(-354083468)
         Dim answer As Integer = MsgBox(msg1, MsgBoxStyle.YesNo, EnvironmentProbe.dgh(-354033533))
         If answer = 7 Then Exit Sub

@@ -51,7 +51,7 @@ Partial Class ChartForm3
             ' The dialog's choice comes back through LastErrorCode: 3 closes the main window, 1
             ' opens export, anything else reloads the summary grid.
             If AppUtilities.LastErrorCode = 3 Then
-                AppServices.Forms.MainForm.Close()
+                My.Forms.MainForm.Close()
             ElseIf AppUtilities.LastErrorCode = 1 Then
                 ' Trial mode is off only while the modal export window is open, and is set back to
                 ' True afterwards whatever it was before.

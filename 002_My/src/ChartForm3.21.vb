@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class ChartForm3
                 End If
                 ConnectFailureCode = 0
             End If
-            AppServices.Forms.MainForm5.ShowDialog()
+            My.Forms.MainForm5.ShowDialog()
             EndIndex = 3
             Labels(20) = String.Empty
         Else
@@ -254,10 +254,10 @@ Partial Friend NotInheritable Class ChartForm3
                 ' Labels(8) is kept in Labels(11) during the dialog and restored afterwards.
                 Labels(11) = Labels(8)
                 Labels(8) = EnvironmentProbe.dgh(-354098484)
-                AppServices.Forms.SimilarityForm().Height = 250
-                AppServices.Forms.SimilarityForm().GetResultList().Height = 200
-                AppServices.Forms.SimilarityForm().ShowDialog()
-                AppServices.Forms.SimilarityForm().Close()
+                My.Forms.SimilarityForm().Height = 250
+                My.Forms.SimilarityForm().GetResultList().Height = 200
+                My.Forms.SimilarityForm().ShowDialog()
+                My.Forms.SimilarityForm().Close()
                 Labels(8) = Labels(11)
                 Labels(11) = String.Empty
                 Cursor.Current = Cursors.Default

@@ -59,8 +59,8 @@ Partial Friend NotInheritable Class ChartForm3
 
             If (AppUtilities.IsLoggedIn) Then
                 AppUtilities.LastErrorCode = 0
-                Call AppServices.Forms.SettingsDialog2.ShowDialog()
-                Call AppServices.Forms.SettingsDialog2.Close()
+                Call My.Forms.SettingsDialog2.ShowDialog()
+                Call My.Forms.SettingsDialog2.Close()
                 ' Code 3 from the confirm dialog cancels the run. The code is reset to 0 so that
                 ' later checks of LastErrorCode do not see it again.
                 If (AppUtilities.LastErrorCode = 3) Then
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class ChartForm3
                                 ' LastErrorCode 3 after the dialog closes the results form and
                                 ' aborts the export.
                                 If AppUtilities.LastErrorCode = 3 Then
-                                    Call AppServices.Forms.MainForm5.Close()
+                                    Call My.Forms.MainForm5.Close()
                                     Return
                                 Else
                                     If AppUtilities.LastErrorCode = 2 Then

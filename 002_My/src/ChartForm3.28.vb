@@ -53,36 +53,36 @@ Partial Friend NotInheritable Class ChartForm3
 
                 If AppUtilities.BlueValue = 0 Then
                     AppUtilities.LastErrorCode = 0
-                    AppServices.Forms.frmimp.Text = EnvironmentProbe.dgh(-354105636) & UCase(AppUtilities.Messages(322))
-                    AppServices.Forms.frmimp.Label3.Text = EnvironmentProbe.dgh(-354106222) & UCase(AppUtilities.Messages(266)) & EnvironmentProbe.dgh(-354083468) & UCase(AppUtilities.Messages(1115)) & EnvironmentProbe.dgh(-354032587) & UCase(AppUtilities.Messages(266))
-                    AppServices.Forms.frmimp.Label5.Text = EnvironmentProbe.dgh(-354106222) & UCase(AppUtilities.Messages(801)) & EnvironmentProbe.dgh(-354083468) & UCase(AppUtilities.Messages(1115)) & EnvironmentProbe.dgh(-354032587) & UCase(AppUtilities.Messages(801))
-                    AppServices.Forms.frmimp.TextBox1.Text = UCase(AppUtilities.Messages(322))
-                    AppServices.Forms.frmimp.TextBox1.Visible = True
-                    AppServices.Forms.frmimp.Label5.Visible = True
-                    AppServices.Forms.frmimp.Label3.Visible = True
-                    AppServices.Forms.frmimp.TextBox4.Text = UCase(AppUtilities.Messages(266))
-                    AppServices.Forms.frmimp.TextBox3.Text = UCase(AppUtilities.Messages(801))
-                    AppServices.Forms.frmimp.TextBox2.Text = UCase(AppUtilities.Messages(1255))
-                    AppServices.Forms.frmimp.TextBox3.Visible = True
-                    AppServices.Forms.frmimp.TextBox4.Visible = True
-                    AppServices.Forms.frmimp.TextBox2.Visible = True
-                    AppServices.Forms.frmimp.TextBox8.Visible = False
-                    AppServices.Forms.frmimp.TextBox7.Visible = False
-                    AppServices.Forms.frmimp.TextBox6.Visible = False
-                    AppServices.Forms.frmimp.ShowDialog()
+                    My.Forms.frmimp.Text = EnvironmentProbe.dgh(-354105636) & UCase(AppUtilities.Messages(322))
+                    My.Forms.frmimp.Label3.Text = EnvironmentProbe.dgh(-354106222) & UCase(AppUtilities.Messages(266)) & EnvironmentProbe.dgh(-354083468) & UCase(AppUtilities.Messages(1115)) & EnvironmentProbe.dgh(-354032587) & UCase(AppUtilities.Messages(266))
+                    My.Forms.frmimp.Label5.Text = EnvironmentProbe.dgh(-354106222) & UCase(AppUtilities.Messages(801)) & EnvironmentProbe.dgh(-354083468) & UCase(AppUtilities.Messages(1115)) & EnvironmentProbe.dgh(-354032587) & UCase(AppUtilities.Messages(801))
+                    My.Forms.frmimp.TextBox1.Text = UCase(AppUtilities.Messages(322))
+                    My.Forms.frmimp.TextBox1.Visible = True
+                    My.Forms.frmimp.Label5.Visible = True
+                    My.Forms.frmimp.Label3.Visible = True
+                    My.Forms.frmimp.TextBox4.Text = UCase(AppUtilities.Messages(266))
+                    My.Forms.frmimp.TextBox3.Text = UCase(AppUtilities.Messages(801))
+                    My.Forms.frmimp.TextBox2.Text = UCase(AppUtilities.Messages(1255))
+                    My.Forms.frmimp.TextBox3.Visible = True
+                    My.Forms.frmimp.TextBox4.Visible = True
+                    My.Forms.frmimp.TextBox2.Visible = True
+                    My.Forms.frmimp.TextBox8.Visible = False
+                    My.Forms.frmimp.TextBox7.Visible = False
+                    My.Forms.frmimp.TextBox6.Visible = False
+                    My.Forms.frmimp.ShowDialog()
 
                     If AppUtilities.LastErrorCode = 3 Then
-                        AppServices.Forms.frmimp.Close()
+                        My.Forms.frmimp.Close()
                         AppUtilities.LastErrorCode = 0
                         Exit Sub
                     End If
                     If AppUtilities.LastErrorCode = 2 Then
                         LoadFrozenColumnTable()
-                        AppServices.Forms.frmimp.Close()
+                        My.Forms.frmimp.Close()
                         AppUtilities.LastErrorCode = 0
                     End If
                     If AppUtilities.LastErrorCode = 1 Then
-                        AppServices.Forms.frmimp.Close()
+                        My.Forms.frmimp.Close()
                         AppUtilities.LastErrorCode = 0
                         ExportResultsToFile()
                         Exit Sub

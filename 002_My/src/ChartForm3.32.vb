@@ -32,32 +32,32 @@ Partial Friend NotInheritable Class ChartForm3
         If AppUtilities.BlueValue = 0 Then
             AppUtilities.LastErrorCode = 0
 
-            AppServices.Forms.ChoiceDialog.Text = AppUtilities.Messages(1073)
-            AppServices.Forms.ChoiceDialog.buttonLeft.Text = EnvironmentProbe.GetString(-354113714)
-            AppServices.Forms.ChoiceDialog.buttonRight.Text = EnvironmentProbe.GetString(-354113683)
-            AppServices.Forms.ChoiceDialog.buttonMiddle.Text = EnvironmentProbe.GetString(-354113791)
+            My.Forms.ChoiceDialog.Text = AppUtilities.Messages(1073)
+            My.Forms.ChoiceDialog.buttonLeft.Text = EnvironmentProbe.GetString(-354113714)
+            My.Forms.ChoiceDialog.buttonRight.Text = EnvironmentProbe.GetString(-354113683)
+            My.Forms.ChoiceDialog.buttonMiddle.Text = EnvironmentProbe.GetString(-354113791)
 
-            AppServices.Forms.ChoiceDialog.buttonLeft.Visible = True
-            AppServices.Forms.ChoiceDialog.buttonRight.Visible = True
-            AppServices.Forms.ChoiceDialog.buttonMiddle.Visible = True
+            My.Forms.ChoiceDialog.buttonLeft.Visible = True
+            My.Forms.ChoiceDialog.buttonRight.Visible = True
+            My.Forms.ChoiceDialog.buttonMiddle.Visible = True
 
-            AppServices.Forms.ChoiceDialog.ButtonSpinner.Text = EnvironmentProbe.GetString(-354033964)
-            AppServices.Forms.ChoiceDialog.buttonLeft2.Text = EnvironmentProbe.GetString(-354113756)
-            AppServices.Forms.ChoiceDialog.buttonRight2.Text = EnvironmentProbe.GetString(-354113750)
+            My.Forms.ChoiceDialog.ButtonSpinner.Text = EnvironmentProbe.GetString(-354033964)
+            My.Forms.ChoiceDialog.buttonLeft2.Text = EnvironmentProbe.GetString(-354113756)
+            My.Forms.ChoiceDialog.buttonRight2.Text = EnvironmentProbe.GetString(-354113750)
 
-            AppServices.Forms.ChoiceDialog.ButtonSpinner.Visible = True
-            AppServices.Forms.ChoiceDialog.buttonLeft2.Visible = True
-            AppServices.Forms.ChoiceDialog.buttonRight2.Visible = True
+            My.Forms.ChoiceDialog.ButtonSpinner.Visible = True
+            My.Forms.ChoiceDialog.buttonLeft2.Visible = True
+            My.Forms.ChoiceDialog.buttonRight2.Visible = True
 
-            AppServices.Forms.ChoiceDialog.tlp2Buttons.Visible = True
-            AppServices.Forms.ChoiceDialog.tlpCustomButtons.Visible = False
-            AppServices.Forms.ChoiceDialog.Panel1.Visible = False
+            My.Forms.ChoiceDialog.tlp2Buttons.Visible = True
+            My.Forms.ChoiceDialog.tlpCustomButtons.Visible = False
+            My.Forms.ChoiceDialog.Panel1.Visible = False
 
-            AppServices.Forms.ChoiceDialog.ShowDialog()
+            My.Forms.ChoiceDialog.ShowDialog()
 
             If AppUtilities.LastErrorCode = 4 Then
 
-                AppServices.Forms.ChoiceDialog.Close()
+                My.Forms.ChoiceDialog.Close()
                 AppUtilities.LastErrorCode = 0
                 Exit Sub
 
@@ -282,7 +282,7 @@ Partial Friend NotInheritable Class ChartForm3
         AppUtilities.StateCounts(16) = CInt(Val(ZoomBox.Text))
         AppUtilities.Labels(12) = EnvironmentProbe.GetString(-354041685)
         AppUtilities.Labels(20) = EnvironmentProbe.GetString(-354086554)
-        AppServices.Forms.ExportForm.ShowDialog()
+        My.Forms.ExportForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
 

@@ -265,7 +265,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' The file is opened only after Using has closed it, so its whole content is on disk.
         Process.Start(saveFileDialog1.FileName)
         FileClose(2)
-        AppServices.Forms.GetConnection().Close()
+        AppUtilities.Connection.Close()
         Cursor.Current = Cursors.Default
 
         defaultName = EnvironmentProbe.DecryptString(-354123757)

@@ -640,26 +640,26 @@ Partial Friend NotInheritable Class ChartForm3
         ' The code editor opens only when CONFIRM has rows, GD1 is at least 50, and the last
         ' STATINFO row is not "TOD".
         If va = 1 And GD1 >= 50 And va3 = 0 Then
-            AppServices.Forms.CodeEditForm.Text = AppUtilities.Messages(1410)
-            AppServices.Forms.CodeEditForm.MAIN.Text = AppUtilities.Messages(1422)
-            AppServices.Forms.CodeEditForm.MINOR.Text = AppUtilities.Messages(1414)
-            AppServices.Forms.CodeEditForm.VOICE.Text = AppUtilities.Messages(1423)
-            AppServices.Forms.CodeEditForm.INTE.Text = AppUtilities.Messages(907)
-            AppServices.Forms.CodeEditForm.NOTE.Text = AppUtilities.Messages(878)
-            AppServices.Forms.CodeEditForm.CONDITION.Text = UCase(AppUtilities.Messages(439))
+            My.Forms.CodeEditForm.Text = AppUtilities.Messages(1410)
+            My.Forms.CodeEditForm.MAIN.Text = AppUtilities.Messages(1422)
+            My.Forms.CodeEditForm.MINOR.Text = AppUtilities.Messages(1414)
+            My.Forms.CodeEditForm.VOICE.Text = AppUtilities.Messages(1423)
+            My.Forms.CodeEditForm.INTE.Text = AppUtilities.Messages(907)
+            My.Forms.CodeEditForm.NOTE.Text = AppUtilities.Messages(878)
+            My.Forms.CodeEditForm.CONDITION.Text = UCase(AppUtilities.Messages(439))
 
 
-            AppServices.Forms.CodeEditForm.VOICE.Visible = True
-            AppServices.Forms.CodeEditForm.MAIN.Visible = True
-            AppServices.Forms.CodeEditForm.MINOR.Visible = True
-            AppServices.Forms.CodeEditForm.INTE.Visible = True
-            AppServices.Forms.CodeEditForm.NOTE.Visible = True
-            AppServices.Forms.CodeEditForm.CONDITION.Visible = True
-            AppServices.Forms.CodeEditForm.GROUPS.Visible = False
-            AppServices.Forms.CodeEditForm.CHOICES.Visible = False
+            My.Forms.CodeEditForm.VOICE.Visible = True
+            My.Forms.CodeEditForm.MAIN.Visible = True
+            My.Forms.CodeEditForm.MINOR.Visible = True
+            My.Forms.CodeEditForm.INTE.Visible = True
+            My.Forms.CodeEditForm.NOTE.Visible = True
+            My.Forms.CodeEditForm.CONDITION.Visible = True
+            My.Forms.CodeEditForm.GROUPS.Visible = False
+            My.Forms.CodeEditForm.CHOICES.Visible = False
 
-            AppServices.Forms.CodeEditForm.ShowDialog()
-            AppServices.Forms.CodeEditForm.Close()
+            My.Forms.CodeEditForm.ShowDialog()
+            My.Forms.CodeEditForm.Close()
 
             ' LastErrorCode 1, 2 and 3 are the outcomes read after the editor closes. They are
             ' checked in order.

@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class ChartForm3
                 If found = 1 Then
                     ' The progress form is closed before the modal question so it is not left open
                     ' over it.
-                    AppServices.Forms.ProgressForm.Close()
+                    My.Forms.ProgressForm.Close()
                     answer = CShort(MsgBox(AppUtilities.Messages(1133) & EnvironmentProbe.dgh(-354026867) & AppUtilities.Messages(1209), MsgBoxStyle.YesNo Or MsgBoxStyle.Question))
                     If answer = MsgBoxResult.Yes Then
                         AppUtilities.CommandText = EnvironmentProbe.dgh(-354128901)
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class ChartForm3
             End If
         End If
 
-        AppServices.Forms.ProgressForm.Close()
+        My.Forms.ProgressForm.Close()
         ' An empty Labels(11) shows no message. The marker set above selects the short message,
         ' and any other value selects the long one.
         If AppUtilities.Labels(11) <> String.Empty Then
@@ -452,20 +452,20 @@ Partial Friend NotInheritable Class ChartForm3
 
             ' The form is closed and set up again before being shown, so the settings below apply
             ' to a fresh display.
-            AppServices.Forms.ProgressForm.Close()
-            AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1410)
-            AppServices.Forms.ProgressForm.Label2.Visible = False
-            AppServices.Forms.ProgressForm.Label3.Text = AppUtilities.Messages(422)
-            AppServices.Forms.ProgressForm.Label3.Visible = True
-            AppServices.Forms.ProgressForm.ListView2.Visible = False
-            AppServices.Forms.ProgressForm.Combo_phuongchamAgree.Visible = False
-            AppServices.Forms.ProgressForm.SpecialtyBox.Visible = False
-            AppServices.Forms.ProgressForm.AxUltraCombo1.Visible = False
-            AppServices.Forms.ProgressForm.Command3.Visible = False
-            AppServices.Forms.ProgressForm.ManualEntryBox.Visible = True
+            My.Forms.ProgressForm.Close()
+            My.Forms.ProgressForm.Text = AppUtilities.Messages(1410)
+            My.Forms.ProgressForm.Label2.Visible = False
+            My.Forms.ProgressForm.Label3.Text = AppUtilities.Messages(422)
+            My.Forms.ProgressForm.Label3.Visible = True
+            My.Forms.ProgressForm.ListView2.Visible = False
+            My.Forms.ProgressForm.Combo_phuongchamAgree.Visible = False
+            My.Forms.ProgressForm.SpecialtyBox.Visible = False
+            My.Forms.ProgressForm.AxUltraCombo1.Visible = False
+            My.Forms.ProgressForm.Command3.Visible = False
+            My.Forms.ProgressForm.ManualEntryBox.Visible = True
 
-            AppServices.Forms.ProgressForm.Show()
-            AppServices.Forms.ProgressForm.Refresh()
+            My.Forms.ProgressForm.Show()
+            My.Forms.ProgressForm.Refresh()
             Cursor.Current = Cursors.WaitCursor
 
             PrepareData()

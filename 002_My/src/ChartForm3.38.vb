@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class ChartForm3
 
         PrimaryChart.Visible = True
         ExportButton.Enabled = True
-        AppServices.Forms.WaitForm.Close()
+        My.Forms.WaitForm.Close()
     End Sub
 
     Private Sub ShowErrorIfAny()
@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' open.
         AppUtilities.ColumnCount = 2
 
-        AppServices.Forms.MainForm5.ShowDialog()
+        My.Forms.MainForm5.ShowDialog()
         AppUtilities.EndIndex = 3
         AppUtilities.ColumnCount = 2
     End Sub

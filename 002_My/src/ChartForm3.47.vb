@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' 0 before the chart reloads.
         TopMargin = 77 ' destination of the data
         ShowCountBox = False ' count box not used
-        AppServices.Forms.TableExportForm.ShowDialog()
+        My.Forms.TableExportForm.ShowDialog()
         TopMargin = 0
         LoadChart2()
     End Sub
@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' Both labels are set, in upper case, before the dialog opens.
         Labels(5) = UCase(NextButton2.Text)
         Labels(6) = UCase(PreviousButton.Text)
-        AppServices.Forms.TableExportForm.ShowDialog()
+        My.Forms.TableExportForm.ShowDialog()
         TopMargin = 0
         BuildChart3()
     End Sub

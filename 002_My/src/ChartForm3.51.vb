@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class ChartForm3
 
                             If AppUtilities.LastErrorCode = 3 Then
                                 AppUtilities.LastErrorCode = 0
-                                AppServices.Forms.ProgressForm.Close()
+                                My.Forms.ProgressForm.Close()
 
                             ElseIf AppUtilities.LastErrorCode = 1 Then
                                 AppUtilities.LastErrorCode = 0
@@ -385,7 +385,7 @@ Partial Friend NotInheritable Class ChartForm3
             End If
 
             AppUtilities.Labels(20) = String.Empty
-            AppServices.Forms.DetailsForm.ShowDialog()
+            My.Forms.DetailsForm.ShowDialog()
 
             AppUtilities.EndIndex = 3
             AppUtilities.Labels(20) = String.Empty
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class ChartForm3
         dialog.MarkerBox.Visible = False : dialog.ShowDialog(Me)
 
         If AppUtilities.LastErrorCode = 3 Then          ' escape key pressed or [close]
-            AppServices.Forms.ProgressForm.Close() : Exit Sub
+            My.Forms.ProgressForm.Close() : Exit Sub
 
         ElseIf AppUtilities.LastErrorCode = 1 Then
 

@@ -57,7 +57,7 @@ Partial Friend NotInheritable Class ChartForm3
         caption = UCase(AppUtilities.Messages(1489)) + EnvironmentProbe.GetText(-354044420) + UCase(AppUtilities.Messages(322)) + EnvironmentProbe.GetText(-354033111)
         AppUtilities.IsInitialized = False
 
-        Me.Icon = AppServices.Forms.MainForm.Icon
+        Me.Icon = My.Forms.MainForm.Icon
         AppUtilities.HoverIndex = 3
         _compactMode = True
         AppUtilities.VerifyLicenseState()
@@ -352,8 +352,8 @@ Partial Friend NotInheritable Class ChartForm3
 
         Me.ExportButton.Enabled = True
         Me.ResetButton.Enabled = True
-        AppServices.Forms.MainForm.Visible = False
-        If AppUtilities.LevelIndex = 3 Then AppServices.Forms.MainForm.Hide()
+        My.Forms.MainForm.Visible = False
+        If AppUtilities.LevelIndex = 3 Then My.Forms.MainForm.Hide()
 
         If AppUtilities.IsPaused = True Then
             Dim captionSuffix As String = Nothing
@@ -481,7 +481,7 @@ Partial Friend NotInheritable Class ChartForm3
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
                 BindSummaryGrid()
-                AppServices.Forms.WaitForm.Close()
+                My.Forms.WaitForm.Close()
                 AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetText(-354065512))
                 AppUtilities.CommandText = EnvironmentProbe.GetText(-354065493)
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -557,7 +557,7 @@ Partial Friend NotInheritable Class ChartForm3
         If AppUtilities.LevelIndex <> 4 Then AdjustLayout(Me, New EventArgs())
         If AppUtilities.LevelIndex = 1 Then BuildPolarPlot()
 
-        AppServices.Forms.MainForm.WindowState = FormWindowState.Minimized
+        My.Forms.MainForm.WindowState = FormWindowState.Minimized
         Me.Visible = True
         Me.Opacity = 100
         AdjustLayout(Me, New EventArgs())

@@ -222,11 +222,11 @@ Partial Friend NotInheritable Class ChartForm4
         '  run analysis
         If AppUtilities.SortColumn <> 0 Then
             AppUtilities.IsAutoSave = False
-            AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1082) : AppServices.Forms.ProgressForm.CloseButton.Visible = False : AppServices.Forms.ProgressForm.StatusLabel.Text = AppUtilities.Messages(424)
-            AppServices.Forms.ProgressForm.StatusLabel.Visible = True : AppServices.Forms.ProgressForm.DetailLabel.Visible = False : AppServices.Forms.ProgressForm.StepLabel.Visible = False
-            AppServices.Forms.ProgressForm.CountLabel.Visible = False : AppServices.Forms.ProgressForm.TimeLabel.Visible = False : AppServices.Forms.ProgressForm.PercentLabel.Visible = False
+            My.Forms.ProgressForm.Text = AppUtilities.Messages(1082) : My.Forms.ProgressForm.CloseButton.Visible = False : My.Forms.ProgressForm.StatusLabel.Text = AppUtilities.Messages(424)
+            My.Forms.ProgressForm.StatusLabel.Visible = True : My.Forms.ProgressForm.DetailLabel.Visible = False : My.Forms.ProgressForm.StepLabel.Visible = False
+            My.Forms.ProgressForm.CountLabel.Visible = False : My.Forms.ProgressForm.TimeLabel.Visible = False : My.Forms.ProgressForm.PercentLabel.Visible = False
             ' Refresh paints the progress form before the blocking work starts.
-            AppServices.Forms.ProgressForm.WaitPicture.Visible = True : AppServices.Forms.ProgressForm.Show() : AppServices.Forms.ProgressForm.Refresh() : Cursor.Current = Cursors.WaitCursor
+            My.Forms.ProgressForm.WaitPicture.Visible = True : My.Forms.ProgressForm.Show() : My.Forms.ProgressForm.Refresh() : Cursor.Current = Cursors.WaitCursor
 
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.GetString(-354047420))
             If AppUtilities.TopMargin = 1 Then AppUtilities.CommandText = EnvironmentProbe.GetString(-354047405)
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class ChartForm4
 
             ' IsDiagnosticMode is True going into MainForm6. If the dialog clears it, all open
             ' forms are closed instead of this one being restored.
-            AppServices.Forms.ProgressForm.Close() : AppUtilities.IsTrialMode = False : AppUtilities.IsDiagnosticMode = True
+            My.Forms.ProgressForm.Close() : AppUtilities.IsTrialMode = False : AppUtilities.IsDiagnosticMode = True
 
             Dim mainForm As New MainForm6 : mainForm.ShowDialog() : AppUtilities.IsTrialMode = True
             If AppUtilities.IsDiagnosticMode = False Then AppUtilities.CloseOpenForms() : Exit Sub

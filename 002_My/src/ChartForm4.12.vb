@@ -60,8 +60,8 @@ Partial Friend NotInheritable Class ChartForm4
 
 			If AppUtilities.IsLoggedIn = True Then
 				AppUtilities.LastErrorCode = 0
-				AppServices.Forms.SettingsDialog2.ShowDialog()
-				AppServices.Forms.SettingsDialog2.Close()
+				My.Forms.SettingsDialog2.ShowDialog()
+				My.Forms.SettingsDialog2.Close()
 				' Code 3 from the dialog ends the run before anything is computed. IsStopped must
 				' be reset first, or it would stay True.
 				If AppUtilities.LastErrorCode = 3 Then

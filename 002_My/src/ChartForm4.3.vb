@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class ChartForm4
             AppUtilities.Labels(12) = EnvironmentProbe.GetText(-354041685)
             ' ShowDialog blocks until the dialog closes, so the next two lines run only after it
             ' is dismissed.
-            AppServices.Forms.ExportForm.ShowDialog()
+            My.Forms.ExportForm.ShowDialog()
             AppUtilities.EndIndex = 3
             AppUtilities.Labels(12) = String.Empty
         End If
@@ -97,9 +97,9 @@ Partial Friend NotInheritable Class ChartForm4
         AppUtilities.IsTimedOut = False
         AppUtilities.TopMargin = 0
         MyBase.Dispose()
-        AppServices.Forms.MainForm.Visible = True
-        AppServices.Forms.MainForm.ShowInTaskbar = True
-        AppServices.Forms.MainForm.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        My.Forms.MainForm.Visible = True
+        My.Forms.MainForm.ShowInTaskbar = True
+        My.Forms.MainForm.WindowState = System.Windows.Forms.FormWindowState.Maximized
         AppUtilities.IsTrialMode = True
     End Sub
 End Class

@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class ChartForm4
         ' The two callers of the output settings dialog differ only in this flag: True here, False
         ' in ShowAndDispatch.
         AppUtilities.live_outpuT = True
-        AppServices.Forms.OutputSettingsForm.ShowDialog()
+        My.Forms.OutputSettingsForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
 
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class ChartForm4
     Private Sub ShowAndDispatch()
 
         AppUtilities.live_outpuT = False
-        AppServices.Forms.OutputSettingsForm.ShowDialog()
+        My.Forms.OutputSettingsForm.ShowDialog()
 
         AppUtilities.EndIndex = 3
 
@@ -443,36 +443,36 @@ Partial Friend NotInheritable Class ChartForm4
 
                             AppUtilities.EndIndex = 3
 
-                            AppServices.Forms.SelectionDialog.Text = AppUtilities.Messages(1101)
-                            AppServices.Forms.SelectionDialog.Text1.Visible = False
-                            AppServices.Forms.SelectionDialog.Text2.Text = AppUtilities.Messages(1494)
-                            AppServices.Forms.SelectionDialog.Text2.Visible = True
-                            AppServices.Forms.SelectionDialog.Label3.Visible = False
-                            AppServices.Forms.SelectionDialog.Label2.Text = AppUtilities.Messages(672)
+                            My.Forms.SelectionDialog.Text = AppUtilities.Messages(1101)
+                            My.Forms.SelectionDialog.Text1.Visible = False
+                            My.Forms.SelectionDialog.Text2.Text = AppUtilities.Messages(1494)
+                            My.Forms.SelectionDialog.Text2.Visible = True
+                            My.Forms.SelectionDialog.Label3.Visible = False
+                            My.Forms.SelectionDialog.Label2.Text = AppUtilities.Messages(672)
                             ' Drops the last character of message 1160. A 10-character message
                             ' shows its first 9. An empty message would ask Strings.Left for
                             ' length -1, which throws.
-                            AppServices.Forms.SelectionDialog.Label1.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
-                            AppServices.Forms.SelectionDialog.Label6.Text = AppUtilities.Messages(1255)
-                            AppServices.Forms.SelectionDialog.Label2.Visible = True
-                            AppServices.Forms.SelectionDialog.Label1.Visible = True
-                            AppServices.Forms.SelectionDialog.Label6.Visible = True
-                            AppServices.Forms.SelectionDialog.F_AutoCode.Visible = True
-                            AppServices.Forms.SelectionDialog.F_Lib.Visible = False
-                            AppServices.Forms.SelectionDialog.F_AutoCode.Visible = False
+                            My.Forms.SelectionDialog.Label1.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
+                            My.Forms.SelectionDialog.Label6.Text = AppUtilities.Messages(1255)
+                            My.Forms.SelectionDialog.Label2.Visible = True
+                            My.Forms.SelectionDialog.Label1.Visible = True
+                            My.Forms.SelectionDialog.Label6.Visible = True
+                            My.Forms.SelectionDialog.F_AutoCode.Visible = True
+                            My.Forms.SelectionDialog.F_Lib.Visible = False
+                            My.Forms.SelectionDialog.F_AutoCode.Visible = False
 
-                            AppServices.Forms.SelectionDialog.ShowDialog()
+                            My.Forms.SelectionDialog.ShowDialog()
 
                             ' LastErrorCode carries the dialog's outcome: 3 closes and stops, 1
                             ' opens the output settings, and 2 validates and saves. The dialog is
                             ' closed on every path.
                             If AppUtilities.LastErrorCode = 3 Then
 
-                                AppServices.Forms.SelectionDialog.Close()
+                                My.Forms.SelectionDialog.Close()
                                 Exit Sub
                             End If
 
-                            AppServices.Forms.SelectionDialog.Close()
+                            My.Forms.SelectionDialog.Close()
 
                             If AppUtilities.LastErrorCode = 1 Then ShowAndDispatch()
                             If AppUtilities.LastErrorCode = 2 Then ValidateAndSave()
@@ -553,29 +553,29 @@ Partial Friend NotInheritable Class ChartForm4
 
                                 AppUtilities.EndIndex = 3
 
-                                AppServices.Forms.SelectionDialog.Text = AppUtilities.Messages(1101)
-                                AppServices.Forms.SelectionDialog.Text1.Visible = False
-                                AppServices.Forms.SelectionDialog.Text2.Text = AppUtilities.Messages(1494)
-                                AppServices.Forms.SelectionDialog.Text2.Visible = True
-                                AppServices.Forms.SelectionDialog.Label3.Visible = False
-                                AppServices.Forms.SelectionDialog.Label2.Text = AppUtilities.Messages(672)
-                                AppServices.Forms.SelectionDialog.Label1.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
-                                AppServices.Forms.SelectionDialog.Label6.Text = AppUtilities.Messages(1255)
-                                AppServices.Forms.SelectionDialog.Label2.Visible = True
-                                AppServices.Forms.SelectionDialog.Label1.Visible = True
-                                AppServices.Forms.SelectionDialog.Label6.Visible = True
-                                AppServices.Forms.SelectionDialog.F_AutoCode.Visible = True
-                                AppServices.Forms.SelectionDialog.F_Lib.Visible = False
-                                AppServices.Forms.SelectionDialog.F_AutoCode.Visible = False
+                                My.Forms.SelectionDialog.Text = AppUtilities.Messages(1101)
+                                My.Forms.SelectionDialog.Text1.Visible = False
+                                My.Forms.SelectionDialog.Text2.Text = AppUtilities.Messages(1494)
+                                My.Forms.SelectionDialog.Text2.Visible = True
+                                My.Forms.SelectionDialog.Label3.Visible = False
+                                My.Forms.SelectionDialog.Label2.Text = AppUtilities.Messages(672)
+                                My.Forms.SelectionDialog.Label1.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
+                                My.Forms.SelectionDialog.Label6.Text = AppUtilities.Messages(1255)
+                                My.Forms.SelectionDialog.Label2.Visible = True
+                                My.Forms.SelectionDialog.Label1.Visible = True
+                                My.Forms.SelectionDialog.Label6.Visible = True
+                                My.Forms.SelectionDialog.F_AutoCode.Visible = True
+                                My.Forms.SelectionDialog.F_Lib.Visible = False
+                                My.Forms.SelectionDialog.F_AutoCode.Visible = False
 
-                                AppServices.Forms.SelectionDialog.ShowDialog()
+                                My.Forms.SelectionDialog.ShowDialog()
 
                                 If AppUtilities.LastErrorCode = 3 Then
-                                    AppServices.Forms.SelectionDialog.Close()
+                                    My.Forms.SelectionDialog.Close()
 
                                 Else
 
-                                    AppServices.Forms.SelectionDialog.Close()
+                                    My.Forms.SelectionDialog.Close()
 
                                     If AppUtilities.LastErrorCode = 1 Then
                                         ShowAndDispatch()

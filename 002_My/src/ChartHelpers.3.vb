@@ -477,7 +477,7 @@ Partial Module ChartHelpers
 
             ' The progress form is closed only on this path. When the report branch is skipped, it
             ' is not touched here.
-            AppServices.Forms.ProgressForm.Close()
+            My.Forms.ProgressForm.Close()
             total = 3
             If total <> 3 Then
                 cancelled = True

@@ -304,7 +304,7 @@ Partial Module ChartHelpers
 
         ' No step is guarded. If an earlier step throws, this close and the cursor reset never
         ' run.
-        AppServices.Forms.ProgressForm().Close()
+        My.Forms.ProgressForm().Close()
 
     End Function
 

@@ -407,7 +407,7 @@ Friend Module ClusterAnalysis
             ' so the message is not hidden behind it. EndIndex = 69 is what the caller sees
             ' afterwards.
             If bestLevel < 1 Then
-                AppServices.Forms.WaitForm.Close()
+                My.Forms.WaitForm.Close()
                 MsgBox(AppUtilities.Messages(990) & EnvironmentProbe.GetText(-354033414) & AppUtilities.Messages(762), MsgBoxStyle.Exclamation, EnvironmentProbe.GetText(-354033533))
                 AppUtilities.EndIndex = 69
             Else

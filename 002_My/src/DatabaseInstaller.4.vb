@@ -1296,13 +1296,13 @@ Partial Module DatabaseInstaller
         AppUtilities.TryExecuteScalarInt(sql, AppUtilities.FileSizeBytes)
         ' Str adds a leading space for non-negative numbers, so the label shows " 42" and not
         ' "42".
-        AppServices.Forms.SetupForm.CountLabel1.Text = Str(AppUtilities.FileSizeBytes)
-        AppServices.Forms.SetupForm.CountLabel1.Refresh()
+        My.Forms.SetupForm.CountLabel1.Text = Str(AppUtilities.FileSizeBytes)
+        My.Forms.SetupForm.CountLabel1.Refresh()
         sql = EnvironmentProbe.DecodeText(-353777719)
         AppUtilities.FileSizeBytes = 0
         AppUtilities.TryExecuteScalarInt(sql, AppUtilities.FileSizeBytes)
-        AppServices.Forms.SetupForm.CountLabel2.Text = Str(AppUtilities.FileSizeBytes)
-        AppServices.Forms.SetupForm.CountLabel2.Refresh()
+        My.Forms.SetupForm.CountLabel2.Text = Str(AppUtilities.FileSizeBytes)
+        My.Forms.SetupForm.CountLabel2.Refresh()
         ' The same statement is executed and then counted. The count left in FileSizeBytes decides
         ' whether setup can go on.
         sql = EnvironmentProbe.DecodeText(-353777666)
@@ -1348,8 +1348,8 @@ Partial Module DatabaseInstaller
             sql = EnvironmentProbe.DecodeText(-353777637)
             AppUtilities.FileSizeBytes = 0
             AppUtilities.ReadFirstLong(sql, AppUtilities.FileSizeBytes)
-            AppServices.Forms.SetupForm.CountLabel3.Text = Str(AppUtilities.FileSizeBytes)
-            AppServices.Forms.SetupForm.CountLabel3.Refresh()
+            My.Forms.SetupForm.CountLabel3.Text = Str(AppUtilities.FileSizeBytes)
+            My.Forms.SetupForm.CountLabel3.Refresh()
             sql = EnvironmentProbe.DecodeText(-353776644)
             adapter = New SqlDataAdapter(sql, AppUtilities.Connection)
             countTable = New DataTable()
@@ -1407,8 +1407,8 @@ Partial Module DatabaseInstaller
             Else
                 AppUtilities.ItemCount = 10
             End If
-            AppServices.Forms.SetupForm.ItemCountLabel.Text = Str(AppUtilities.ItemCount)
-            AppServices.Forms.SetupForm.ItemCountLabel.Refresh()
+            My.Forms.SetupForm.ItemCountLabel.Text = Str(AppUtilities.ItemCount)
+            My.Forms.SetupForm.ItemCountLabel.Refresh()
             sql = EnvironmentProbe.DecodeText(-353776794)
             AppUtilities.ExecuteNonQuery(sql)
             ' The threshold is placed into the statement as a number between two fixed fragments.

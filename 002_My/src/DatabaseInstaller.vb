@@ -358,7 +358,7 @@ AAA:
     Sub RunCorpusPipeline()
         Dim content As String
         Dim partCount As Short
-        AppServices.Forms.ibl.ProgressTimer.Enabled = True
+        My.Forms.ibl.ProgressTimer.Enabled = True
         AppUtilities.AdvanceProgressBar()
 
         Dim sourceTerms() As String

@@ -10,7 +10,7 @@ Partial Public NotInheritable Class ExportForm
     ''' </summary>
     Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.FormClosing, MyBase.Load
         Call AppUtilities.ApplyTheme(Me)
-        MainTabs.Top = StripMENU.Height : Me.Icon = AppServices.Forms.MainForm.Icon : Me.BackColor = System.Drawing.ColorTranslator.FromOle(RGB(236, 233, 216))
+        MainTabs.Top = StripMENU.Height : Me.Icon = My.Forms.MainForm.Icon : Me.BackColor = System.Drawing.ColorTranslator.FromOle(RGB(236, 233, 216))
         Dim Massimo_SchermoX, Massimo_SchermoY As Integer
         ' The widening runs before FormScaler, so the scaler works on the enlarged sizes. The "/"
         ' gives a Double, which is rounded back to Integer; a width of 800 becomes 800 + 224 =

@@ -7,7 +7,7 @@ Friend Class LanguageSelectionForm
         InitializeComponent()
     End Sub
     Private Sub fs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Icon = AppServices.Forms.MainForm.Icon
+        Me.Icon = My.Forms.MainForm.Icon
         Me.Text = "knowledge_navigation"
 
         ' Imposta il testo dell'etichetta in base alla lingua

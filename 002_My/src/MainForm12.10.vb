@@ -22,38 +22,38 @@ Partial Friend NotInheritable Class MainForm12
 
             If idxx = 1 Then
                 'categories supplementary (SC)
-                AppServices.Forms.TableOptionsForm.Text = Messages(870) & UCase(Messages(1528))
-                AppServices.Forms.TableOptionsForm.HeaderLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.HeaderLabel.Text = UCase(Messages(50))
-                AppServices.Forms.TableOptionsForm.FirstOptionLabel.Text = Messages(871) & UCase(Messages(1159)) & Messages(872) & UCase(Messages(1520))
-                AppServices.Forms.TableOptionsForm.FirstOptionLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionLabel.Text = Messages(873) & UCase(Messages(982)) & Messages(872) & UCase(Messages(672)) & Messages(874) & UCase(Messages(1527)) & Messages(875)
-                AppServices.Forms.TableOptionsForm.FirstOptionButton.Text = Messages(871) & Messages(1159)
-                AppServices.Forms.TableOptionsForm.SecondOptionButton.Text = Messages(873) & Messages(982)
-                AppServices.Forms.TableOptionsForm.ThirdOptionButton.Text = Messages(1255)
-                AppServices.Forms.TableOptionsForm.FirstOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.ThirdOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.CancelOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.ExtraOptionButton.Visible = False
-                AppServices.Forms.TableOptionsForm.ShowDialog()
+                My.Forms.TableOptionsForm.Text = Messages(870) & UCase(Messages(1528))
+                My.Forms.TableOptionsForm.HeaderLabel.Visible = True
+                My.Forms.TableOptionsForm.HeaderLabel.Text = UCase(Messages(50))
+                My.Forms.TableOptionsForm.FirstOptionLabel.Text = Messages(871) & UCase(Messages(1159)) & Messages(872) & UCase(Messages(1520))
+                My.Forms.TableOptionsForm.FirstOptionLabel.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionLabel.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionLabel.Text = Messages(873) & UCase(Messages(982)) & Messages(872) & UCase(Messages(672)) & Messages(874) & UCase(Messages(1527)) & Messages(875)
+                My.Forms.TableOptionsForm.FirstOptionButton.Text = Messages(871) & Messages(1159)
+                My.Forms.TableOptionsForm.SecondOptionButton.Text = Messages(873) & Messages(982)
+                My.Forms.TableOptionsForm.ThirdOptionButton.Text = Messages(1255)
+                My.Forms.TableOptionsForm.FirstOptionButton.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionButton.Visible = True
+                My.Forms.TableOptionsForm.ThirdOptionButton.Visible = True
+                My.Forms.TableOptionsForm.CancelOptionButton.Visible = True
+                My.Forms.TableOptionsForm.ExtraOptionButton.Visible = False
+                My.Forms.TableOptionsForm.ShowDialog()
 
                 If LastErrorCode = 3 Then
-                    AppServices.Forms.TableOptionsForm.Close()
+                    My.Forms.TableOptionsForm.Close()
                     Button16.Enabled = False
                     Button20.Enabled = False
                     LastErrorCode = 0
                     Exit Sub
                 Else
-                    AppServices.Forms.TableOptionsForm.Close()
+                    My.Forms.TableOptionsForm.Close()
                 End If
 
                 If LastErrorCode = 1 Then '$appo table doc style puro (not sheaf)
-                    AppServices.Forms.SimpleTableForm.ShowDialog()
+                    My.Forms.SimpleTableForm.ShowDialog()
                 Else
                     Esci = True
-                    AppServices.Forms.SheafTableForm.ShowDialog()
+                    My.Forms.SheafTableForm.ShowDialog()
                 End If
 
                 If Labels(2) = String.Empty Then
@@ -119,38 +119,38 @@ Partial Friend NotInheritable Class MainForm12
 
             If idxx = 1 Then
                 'categories supplementary (SC)
-                AppServices.Forms.TableOptionsForm.Text = Messages(870) & UCase(Messages(1528))
-                AppServices.Forms.TableOptionsForm.HeaderLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.HeaderLabel.Text = UCase(Messages(50))
-                AppServices.Forms.TableOptionsForm.FirstOptionLabel.Text = Messages(871) & UCase(Messages(1159)) & Messages(872) & UCase(Messages(1520))
-                AppServices.Forms.TableOptionsForm.FirstOptionLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionLabel.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionLabel.Text = Messages(873) & UCase(Messages(982)) & Messages(872) & UCase(Messages(672)) & Messages(874) & UCase(Messages(1527)) & Messages(875)
-                AppServices.Forms.TableOptionsForm.FirstOptionButton.Text = Messages(871) & Messages(1159)
-                AppServices.Forms.TableOptionsForm.SecondOptionButton.Text = Messages(873) & Messages(982)
-                AppServices.Forms.TableOptionsForm.ThirdOptionButton.Text = Messages(1255)
-                AppServices.Forms.TableOptionsForm.FirstOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.SecondOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.ThirdOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.CancelOptionButton.Visible = True
-                AppServices.Forms.TableOptionsForm.ExtraOptionButton.Visible = False
-                AppServices.Forms.TableOptionsForm.ShowDialog()
+                My.Forms.TableOptionsForm.Text = Messages(870) & UCase(Messages(1528))
+                My.Forms.TableOptionsForm.HeaderLabel.Visible = True
+                My.Forms.TableOptionsForm.HeaderLabel.Text = UCase(Messages(50))
+                My.Forms.TableOptionsForm.FirstOptionLabel.Text = Messages(871) & UCase(Messages(1159)) & Messages(872) & UCase(Messages(1520))
+                My.Forms.TableOptionsForm.FirstOptionLabel.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionLabel.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionLabel.Text = Messages(873) & UCase(Messages(982)) & Messages(872) & UCase(Messages(672)) & Messages(874) & UCase(Messages(1527)) & Messages(875)
+                My.Forms.TableOptionsForm.FirstOptionButton.Text = Messages(871) & Messages(1159)
+                My.Forms.TableOptionsForm.SecondOptionButton.Text = Messages(873) & Messages(982)
+                My.Forms.TableOptionsForm.ThirdOptionButton.Text = Messages(1255)
+                My.Forms.TableOptionsForm.FirstOptionButton.Visible = True
+                My.Forms.TableOptionsForm.SecondOptionButton.Visible = True
+                My.Forms.TableOptionsForm.ThirdOptionButton.Visible = True
+                My.Forms.TableOptionsForm.CancelOptionButton.Visible = True
+                My.Forms.TableOptionsForm.ExtraOptionButton.Visible = False
+                My.Forms.TableOptionsForm.ShowDialog()
 
                 If LastErrorCode = 3 Then
-                    AppServices.Forms.TableOptionsForm.Close()
+                    My.Forms.TableOptionsForm.Close()
                     Button16.Enabled = False
                     Button20.Enabled = False
                     LastErrorCode = 0
                     Exit Sub
                 Else
-                    AppServices.Forms.TableOptionsForm.Close()
+                    My.Forms.TableOptionsForm.Close()
                 End If
 
                 If LastErrorCode = 1 Then '$appo table doc style puro (not sheaf)
-                    AppServices.Forms.SimpleTableForm.ShowDialog()
+                    My.Forms.SimpleTableForm.ShowDialog()
                 Else
                     Esci = True
-                    AppServices.Forms.SheafTableForm.ShowDialog()
+                    My.Forms.SheafTableForm.ShowDialog()
                 End If
 
                 If Labels(2) = String.Empty Then

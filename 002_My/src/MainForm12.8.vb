@@ -119,9 +119,9 @@ Partial Friend NotInheritable Class MainForm12
                 End If
 
                 ' FromOle reads &HC0FFFF as BGR, which gives red 255, green 255, blue 192.
-                AppServices.Forms.WaitForm.BackColor = ColorTranslator.FromOle(&HC0FFFF) : AppServices.Forms.WaitForm.MessageLabel.BackColor = ColorTranslator.FromOle(&HC0FFFF) : AppServices.Forms.WaitForm.TitleLabel.BackColor = ColorTranslator.FromOle(&HC0FFFF)
-                AppServices.Forms.WaitForm.Text = Trim(UCase(AppUtilities.Messages(1528))) : AppServices.Forms.WaitForm.MessageLabel.Text = AppUtilities.Messages(407) : AppServices.Forms.WaitForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
-                AppServices.Forms.WaitForm.MessageLabel.Visible = True : AppServices.Forms.WaitForm.TitleLabel.Visible = True : AppServices.Forms.WaitForm.OptionalControl1.Visible = False : AppServices.Forms.WaitForm.OptionalControl2.Visible = False : AppServices.Forms.WaitForm.OptionalControl3.Visible = False : AppServices.Forms.WaitForm.OptionalControl4.Visible = False : AppServices.Forms.WaitForm.OptionalControl5.Visible = False : AppServices.Forms.WaitForm.WaitIndicator.Visible = True : AppServices.Forms.WaitForm.Show() : AppServices.Forms.WaitForm.Refresh()
+                My.Forms.WaitForm.BackColor = ColorTranslator.FromOle(&HC0FFFF) : My.Forms.WaitForm.MessageLabel.BackColor = ColorTranslator.FromOle(&HC0FFFF) : My.Forms.WaitForm.TitleLabel.BackColor = ColorTranslator.FromOle(&HC0FFFF)
+                My.Forms.WaitForm.Text = Trim(UCase(AppUtilities.Messages(1528))) : My.Forms.WaitForm.MessageLabel.Text = AppUtilities.Messages(407) : My.Forms.WaitForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
+                My.Forms.WaitForm.MessageLabel.Visible = True : My.Forms.WaitForm.TitleLabel.Visible = True : My.Forms.WaitForm.OptionalControl1.Visible = False : My.Forms.WaitForm.OptionalControl2.Visible = False : My.Forms.WaitForm.OptionalControl3.Visible = False : My.Forms.WaitForm.OptionalControl4.Visible = False : My.Forms.WaitForm.OptionalControl5.Visible = False : My.Forms.WaitForm.WaitIndicator.Visible = True : My.Forms.WaitForm.Show() : My.Forms.WaitForm.Refresh()
                 If _currentStage = 3 Then AppUtilities.LeftMargin = 75
                 ' IsUpdateAvailable is True only while Compute runs.
                 AppUtilities.IsUpdateAvailable = True : Statistics.Compute() : AppUtilities.IsUpdateAvailable = False
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class MainForm12
                 If AppUtilities.ColumnCount = 1 Then AppUtilities.CommandText = EnvironmentProbe.GetText(-354150340) Else AppUtilities.CommandText = EnvironmentProbe.GetText(-354381729)
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
-                AppServices.Forms.WaitForm.Close()
+                My.Forms.WaitForm.Close()
 
                 _dialogResult = MsgBox(AppUtilities.Messages(1204), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
                 ' Only Yes exports. ColumnCount 1 uses the formatted report and every other value
@@ -197,17 +197,17 @@ Partial Friend NotInheritable Class MainForm12
                     ModelComboBox.Enabled = False
                 End If
 
-                AppServices.Forms.WaitForm.Close()
+                My.Forms.WaitForm.Close()
 
                 tableName = EnvironmentProbe.GetText(-354067636) : AppUtilities.RunConditionalUpdate(tableName)
-                AppServices.Forms.WaitForm.Text = Trim(UCase(AppUtilities.Messages(1528))) : AppServices.Forms.WaitForm.MessageLabel.Text = AppUtilities.Messages(407) : AppServices.Forms.WaitForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
-                AppServices.Forms.WaitForm.MessageLabel.Visible = True : AppServices.Forms.WaitForm.TitleLabel.Visible = True : AppServices.Forms.WaitForm.OptionalControl1.Visible = False : AppServices.Forms.WaitForm.OptionalControl2.Visible = False : AppServices.Forms.WaitForm.OptionalControl3.Visible = False : AppServices.Forms.WaitForm.OptionalControl4.Visible = False : AppServices.Forms.WaitForm.OptionalControl5.Visible = False : AppServices.Forms.WaitForm.WaitIndicator.Visible = True : AppServices.Forms.WaitForm.Show() : AppServices.Forms.WaitForm.Refresh()
+                My.Forms.WaitForm.Text = Trim(UCase(AppUtilities.Messages(1528))) : My.Forms.WaitForm.MessageLabel.Text = AppUtilities.Messages(407) : My.Forms.WaitForm.TitleLabel.Text = UCase(AppUtilities.Messages(219))
+                My.Forms.WaitForm.MessageLabel.Visible = True : My.Forms.WaitForm.TitleLabel.Visible = True : My.Forms.WaitForm.OptionalControl1.Visible = False : My.Forms.WaitForm.OptionalControl2.Visible = False : My.Forms.WaitForm.OptionalControl3.Visible = False : My.Forms.WaitForm.OptionalControl4.Visible = False : My.Forms.WaitForm.OptionalControl5.Visible = False : My.Forms.WaitForm.WaitIndicator.Visible = True : My.Forms.WaitForm.Show() : My.Forms.WaitForm.Refresh()
 
                 ' For ColumnCount 1, the same two RunConditionalUpdate calls happen both before
                 ' and after the five statements. Any other value runs one statement instead.
                 If AppUtilities.ColumnCount = 1 Then tableName = EnvironmentProbe.GetText(-353557782) : AppUtilities.RunConditionalUpdate(tableName) : tableName = EnvironmentProbe.GetText(-353557766) : AppUtilities.RunConditionalUpdate(tableName) : AppUtilities.CommandText = EnvironmentProbe.GetText(-353557866) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText) : AppUtilities.CommandText = EnvironmentProbe.GetText(-353557949) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText) : AppUtilities.CommandText = EnvironmentProbe.GetText(-353557898) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText) : AppUtilities.CommandText = EnvironmentProbe.GetText(-353557117) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText) : AppUtilities.CommandText = EnvironmentProbe.GetText(-353557370) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText) : tableName = EnvironmentProbe.GetText(-353557782) : AppUtilities.RunConditionalUpdate(tableName) : tableName = EnvironmentProbe.GetText(-353557766) : AppUtilities.RunConditionalUpdate(tableName) Else AppUtilities.CommandText = EnvironmentProbe.GetText(-353557455) : AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
-                AppServices.Forms.WaitForm.Close()
+                My.Forms.WaitForm.Close()
 
                 '● Popola il DataGridView ●
                 tableName = EnvironmentProbe.GetText(-354067674) : AppUtilities.RunConditionalUpdate(tableName)

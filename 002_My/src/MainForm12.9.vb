@@ -84,21 +84,21 @@ Partial Friend NotInheritable Class MainForm12
 
         Cursor.Current = Cursors.WaitCursor
 
-        AppServices.Forms.GetStatusForm().Text = Trim(UCase(AppUtilities.Messages(1528)))
-        AppServices.Forms.GetStatusForm().GetTitleLabel().Text = AppUtilities.Messages(404)
-        AppServices.Forms.GetStatusForm().GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
+        My.Forms.StatusForm.Text = Trim(UCase(AppUtilities.Messages(1528)))
+        My.Forms.StatusForm.GetTitleLabel().Text = AppUtilities.Messages(404)
+        My.Forms.StatusForm.GetMessageLabel().Text = UCase(AppUtilities.Messages(219))
 
 
-        AppServices.Forms.GetStatusForm().GetTitleLabel().Visible = True
-        AppServices.Forms.GetStatusForm().GetMessageLabel().Visible = True
-        AppServices.Forms.GetStatusForm().GetControl3().Visible = False
-        AppServices.Forms.GetStatusForm().GetControl4().Visible = False
-        AppServices.Forms.GetStatusForm().GetControl5().Visible = False
-        AppServices.Forms.GetStatusForm().GetControl6().Visible = False
-        AppServices.Forms.GetStatusForm().GetControl7().Visible = False
-        AppServices.Forms.GetStatusForm().GetControl8().Visible = True
-        AppServices.Forms.GetStatusForm().Show()
-        AppServices.Forms.GetStatusForm().Refresh()
+        My.Forms.StatusForm.GetTitleLabel().Visible = True
+        My.Forms.StatusForm.GetMessageLabel().Visible = True
+        My.Forms.StatusForm.GetControl3().Visible = False
+        My.Forms.StatusForm.GetControl4().Visible = False
+        My.Forms.StatusForm.GetControl5().Visible = False
+        My.Forms.StatusForm.GetControl6().Visible = False
+        My.Forms.StatusForm.GetControl7().Visible = False
+        My.Forms.StatusForm.GetControl8().Visible = True
+        My.Forms.StatusForm.Show()
+        My.Forms.StatusForm.Refresh()
 
         AppUtilities.CommandText = EnvironmentProbe.GetString(-353561577)
         AppUtilities.FileSizeBytes = 0
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class MainForm12
 
         Dim querysave = New SaveFileDialog With {.FileName = pippo, .Filter = EnvironmentProbe.GetString(-354109448), .Title = EnvironmentProbe.GetString(-354109545), .InitialDirectory = AppUtilities.DataFolderPath}
         If querysave.ShowDialog() <> Windows.Forms.DialogResult.OK Or querysave.FileName = String.Empty Then
-            AppServices.Forms.GetStatusForm().Close()
+            My.Forms.StatusForm.Close()
             Exit Sub
         End If
         AppUtilities.DeleteFileIfExists((querysave.FileName))
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class MainForm12
             filetesto.Close()
             Process.Start(querysave.FileName)
         End Using
-        AppServices.Forms.GetStatusForm().Close()
+        My.Forms.StatusForm.Close()
         Cursor.Current = Cursors.Default
     End Sub
 

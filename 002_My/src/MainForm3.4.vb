@@ -59,9 +59,9 @@ Partial Public NotInheritable Class MainForm3
     ''' Undoes what OnFormLoad did to the main window's taskbar entry and minimised state.
     ''' </summary>
     Private Sub RestoreWindowOnClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        AppServices.Forms.MainForm.Visible = True
-        AppServices.Forms.MainForm.ShowInTaskbar = True
-        AppServices.Forms.MainForm.WindowState = FormWindowState.Maximized
+        My.Forms.MainForm.Visible = True
+        My.Forms.MainForm.ShowInTaskbar = True
+        My.Forms.MainForm.WindowState = FormWindowState.Maximized
     End Sub
 
     ''' <summary>
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class MainForm3
         GetProgressPanel().Height = MainPanel.Height
         InfoRichTextBox.Text = String.Empty
         AppUtilities.IsCalibrated = False
-        Icon = AppServices.Forms.MainForm.Icon
+        Icon = My.Forms.MainForm.Icon
         AppUtilities.VerifyLicenseState()
         Dim footer As String
         Dim logo As Image
@@ -122,9 +122,9 @@ Partial Public NotInheritable Class MainForm3
         Clipboard.SetImage(logo)
         InfoRichTextBox.Paste()
         InfoRichTextBox.ReadOnly = True
-        AppServices.Forms.MainForm.ShowInTaskbar = False
+        My.Forms.MainForm.ShowInTaskbar = False
         ShowInTaskbar = True
-        AppServices.Forms.MainForm.WindowState = FormWindowState.Minimized
+        My.Forms.MainForm.WindowState = FormWindowState.Minimized
         ResizeLayout(Me, New EventArgs())
         ' Shrinks the splitter to about 74% of its distance, so 540 becomes 400.
         GetMainSplit().SplitterDistance = CInt(GetMainSplit().SplitterDistance * 2 / 2.7)

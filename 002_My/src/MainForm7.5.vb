@@ -468,7 +468,7 @@ Partial Class MainForm7
 
         UpdateControlStates()
         Cursor.Current = Cursors.Default
-        AppServices.Forms.WaitForm.Close()    ' closes the WAIT window
+        My.Forms.WaitForm.Close()    ' closes the WAIT window
 
     End Sub
 

@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class MainForm7
                     FileClose(1)
                     ' OpenMode.Output overwrites any existing file of this name in the application
                     ' folder.
-                    FileOpen(1, AppServices.Application.Info.DirectoryPath & Dictionary_GH("XA==") & flname, OpenMode.Output)
+                    FileOpen(1, My.Application.Info.DirectoryPath & Dictionary_GH("XA==") & flname, OpenMode.Output)
 
                     Dim ApX As String = Dictionary_GH("U0VMRUNUICogRlJPTSBWYXJfb2JqZWN0IE9SREVSIEJZIElER3J1cHBv")
                     Dim ApZ2 As New SqlClient.SqlDataAdapter(ApX, AppUtilities.Connection)
@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class MainForm7
                     PrintLine(1, String.Empty)
 
                     FileClose(1)
-                    flname = AppServices.Application.Info.DirectoryPath & Dictionary_GH("XA==") & flname
+                    flname = My.Application.Info.DirectoryPath & Dictionary_GH("XA==") & flname
 
                     MsgBox(UCase(AppUtilities.Messages(1648)) & Dictionary_GH("IC0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLSAg") & UCase(AppUtilities.Messages(1649)) & Dictionary_GH("ICAgIC0tIGZpbGU6IA==") & AppUtilities.Messages(1438) & Dictionary_GH("X18gX18gU2VyaWUgIF9fXyBfICAgX18gXyAgW19fIF8gICAgIF8=") & UCase(flname) & Dictionary_GH("IC0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLS0tLSAg") & AppUtilities.Messages(674) & Dictionary_GH(-354028877),
                          MsgBoxStyle.OkOnly)

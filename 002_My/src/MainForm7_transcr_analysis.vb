@@ -37,19 +37,19 @@ Partial Friend NotInheritable Class MainForm7
         Cursor.Current = Cursors.WaitCursor
 
 
-        AppServices.Forms.ProgressForm.Text = AppUtilities.Messages(1072)
-        AppServices.Forms.ProgressForm.Label2.Text = AppUtilities.Messages(422)
-        AppServices.Forms.ProgressForm.Label3.Text = UCase(AppUtilities.Messages(219))
-        AppServices.Forms.ProgressForm.Label2.Visible = True
-        AppServices.Forms.ProgressForm.Label3.Visible = True
-        AppServices.Forms.ProgressForm.Label4.Visible = False
-        AppServices.Forms.ProgressForm.Label7.Visible = False
-        AppServices.Forms.ProgressForm.Label5.Visible = False
-        AppServices.Forms.ProgressForm.Label6.Visible = False
-        AppServices.Forms.ProgressForm.pbProgress.Visible = False
-        AppServices.Forms.ProgressForm.Label8.Visible = True
-        AppServices.Forms.ProgressForm.Show()
-        AppServices.Forms.ProgressForm.Refresh()
+        My.Forms.ProgressForm.Text = AppUtilities.Messages(1072)
+        My.Forms.ProgressForm.Label2.Text = AppUtilities.Messages(422)
+        My.Forms.ProgressForm.Label3.Text = UCase(AppUtilities.Messages(219))
+        My.Forms.ProgressForm.Label2.Visible = True
+        My.Forms.ProgressForm.Label3.Visible = True
+        My.Forms.ProgressForm.Label4.Visible = False
+        My.Forms.ProgressForm.Label7.Visible = False
+        My.Forms.ProgressForm.Label5.Visible = False
+        My.Forms.ProgressForm.Label6.Visible = False
+        My.Forms.ProgressForm.pbProgress.Visible = False
+        My.Forms.ProgressForm.Label8.Visible = True
+        My.Forms.ProgressForm.Show()
+        My.Forms.ProgressForm.Refresh()
 
 
         sqlText = EnvironmentProbe.GetString(-354249341)

@@ -108,7 +108,7 @@ Partial Friend Class MainForm9
         m1.Filter = EnvironmentProbe.GetString(-354109448)
         m1.Title = EnvironmentProbe.GetString(-354109545)
         m1.InitialDirectory = AppUtilities.DataFolderPath
-        AppServices.Forms.WaitForm.Close()
+        My.Forms.WaitForm.Close()
         If m1.ShowDialog <> Windows.Forms.DialogResult.OK Or m1.FileName = String.Empty Then Return
 
 
@@ -214,7 +214,7 @@ Partial Friend Class MainForm9
             sw.WriteLine(EnvironmentProbe.GetString(-354119672))
 
             FileClose(3)
-            AppServices.Forms.WaitForm.Close()
+            My.Forms.WaitForm.Close()
         End Using
 
         Cursor.Current = Cursors.Default

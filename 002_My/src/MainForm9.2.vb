@@ -61,10 +61,10 @@ Partial Friend NotInheritable Class MainForm9
         ' unchanged.
         If AppUtilities.LevelIndex <> 5 Then
             ' make main window visible (because can be in background now)
-            AppServices.Forms.ibl.Visible = True
-            AppServices.Forms.ibl.ShowInTaskbar = True
+            My.Forms.ibl.Visible = True
+            My.Forms.ibl.ShowInTaskbar = True
 
-            AppServices.Forms.ibl.WindowState = FormWindowState.Maximized
+            My.Forms.ibl.WindowState = FormWindowState.Maximized
         End If
 
     End Sub

@@ -222,27 +222,27 @@ Partial Friend NotInheritable Class MainForm9
                 If e.SubmenuIndex = 1 Then
                     If YAxisCombo.Text = AppUtilities.Messages(667) Then
                         AppUtilities.EndIndex = 3
-                        AppServices.Forms.InputDialog.Text = AppUtilities.Messages(1101)
-                        AppServices.Forms.InputDialog.Label1.Visible = False
-                        AppServices.Forms.InputDialog.Label2.Text = AppUtilities.Messages(1494)
-                        AppServices.Forms.InputDialog.Label2.Visible = True
-                        AppServices.Forms.InputDialog.Text2.Visible = False
-                        AppServices.Forms.InputDialog.Label3.Text = AppUtilities.Messages(672)
+                        My.Forms.InputDialog.Text = AppUtilities.Messages(1101)
+                        My.Forms.InputDialog.Label1.Visible = False
+                        My.Forms.InputDialog.Label2.Text = AppUtilities.Messages(1494)
+                        My.Forms.InputDialog.Label2.Visible = True
+                        My.Forms.InputDialog.Text2.Visible = False
+                        My.Forms.InputDialog.Label3.Text = AppUtilities.Messages(672)
                         ' This drops the last character of Messages(1160), so that text must not
                         ' be empty.
-                        AppServices.Forms.InputDialog.Text3.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
-                        AppServices.Forms.InputDialog.Text1.Text = AppUtilities.Messages(1255)
-                        AppServices.Forms.InputDialog.Label3.Visible = True : AppServices.Forms.InputDialog.Text3.Visible = True : AppServices.Forms.InputDialog.Text1.Visible = True : AppServices.Forms.InputDialog.Label5.Visible = True : AppServices.Forms.InputDialog.Label4.Visible = False : AppServices.Forms.InputDialog.Label5.Visible = False
+                        My.Forms.InputDialog.Text3.Text = Strings.Left(AppUtilities.Messages(1160), Len(AppUtilities.Messages(1160)) - 1)
+                        My.Forms.InputDialog.Text1.Text = AppUtilities.Messages(1255)
+                        My.Forms.InputDialog.Label3.Visible = True : My.Forms.InputDialog.Text3.Visible = True : My.Forms.InputDialog.Text1.Visible = True : My.Forms.InputDialog.Label5.Visible = True : My.Forms.InputDialog.Label4.Visible = False : My.Forms.InputDialog.Label5.Visible = False
 
-                        AppServices.Forms.InputDialog.ShowDialog()
+                        My.Forms.InputDialog.ShowDialog()
                         ' The dialog reports its result through LastErrorCode: 3 stops here, 1
                         ' opens the options and 2 runs the main flow. The dialog is closed on both
                         ' paths.
                         If AppUtilities.LastErrorCode = 3 Then
-                            AppServices.Forms.InputDialog.Close()
+                            My.Forms.InputDialog.Close()
                             Exit Sub
                         End If
-                        AppServices.Forms.InputDialog.Close()
+                        My.Forms.InputDialog.Close()
                         If AppUtilities.LastErrorCode = 1 Then AppUtilities.IsOptionApplied = False : ShowOptionsDialog()
                         If AppUtilities.LastErrorCode = 2 Then RunMainFlow()
                     Else
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class MainForm9
 
     Private Sub ShowOptionsDialog()
         AppUtilities.IsOptionApplied = False
-        AppServices.Forms.OptionsDialog.ShowDialog()
+        My.Forms.OptionsDialog.ShowDialog()
         ' EndIndex is set after the modal options dialog returns, so ShowChart sees 3 whatever
         ' the dialog left.
         AppUtilities.EndIndex = 3

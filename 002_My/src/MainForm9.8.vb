@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class MainForm9
 
         AppUtilities.bit = True
 
-        AppServices.Forms.icf.ShowDialog()
+        My.Forms.icf.ShowDialog()
         AppUtilities.EndIndex = 3
 
         '***************************************************************************************
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class MainForm9
         ' Labels(12) and IsReadOnly are set only while the icw dialog is open and are reset when
         ' it closes.
         AppUtilities.Labels(12) = "ELIMINANULL"
-        AppServices.Forms.ExportForm.ShowDialog()
+        My.Forms.ExportForm.ShowDialog()
         AppUtilities.EndIndex = 3
         AppUtilities.Labels(12) = String.Empty
         AppUtilities.IsReadOnly = False ' segnala che era impostato elimina NULL da gestione dati

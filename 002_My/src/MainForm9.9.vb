@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class MainForm9
         Else
             AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-353957923)
             AppUtilities.StateNames(1) = Me.StatusLabel.Text
-            Call AppServices.AppHost.ExportForm.ShowDialog()
+            Call My.Forms.ExportForm.ShowDialog()
             AppUtilities.Labels(12) = String.Empty
         End If
 

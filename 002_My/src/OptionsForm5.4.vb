@@ -378,7 +378,7 @@ Partial Friend NotInheritable Class OptionsForm5
         ' set.
         AppUtilities.RunAnalysis()
 
-        AppServices.Forms.GroupsAnalysisList.TitleLabel.Text = EnvironmentProbe.GetString(-354318442) + UCase(AppUtilities.DomainName)
+        My.Forms.GroupsAnalysisList.TitleLabel.Text = EnvironmentProbe.GetString(-354318442) + UCase(AppUtilities.DomainName)
 
         AppUtilities.IsTrialMode = False
         AppUtilities.ColumnMode = 0
@@ -390,10 +390,10 @@ Partial Friend NotInheritable Class OptionsForm5
         ' here on.
         Me.Close()
 
-        AppServices.Forms.GroupsAnalysisList.StatusLabel.Text = String.Empty
+        My.Forms.GroupsAnalysisList.StatusLabel.Text = String.Empty
 
-        AppServices.Forms.GroupsAnalysisList.StatusLabel.Refresh()
-        AppServices.Forms.GroupsAnalysisList.TitleLabel.Refresh()
+        My.Forms.GroupsAnalysisList.StatusLabel.Refresh()
+        My.Forms.GroupsAnalysisList.TitleLabel.Refresh()
         Cursor.Current = Cursors.WaitCursor
 
     End Sub
@@ -496,7 +496,7 @@ Partial Friend NotInheritable Class OptionsForm5
     ''' </summary>
     Private Sub AdjustLayout(sender As Object, e As EventArgs) Handles Me.Resize
 
-        If AppServices.Forms.GroupsAnalysisList.CompactOption.Checked = True Then AppUtilities.IsLoggedIn = False
+        If My.Forms.GroupsAnalysisList.CompactOption.Checked = True Then AppUtilities.IsLoggedIn = False
 
         ' Once _centerOnLoad is set it is never cleared here, so every later resize rescales to
         ' the primary screen and recenters.

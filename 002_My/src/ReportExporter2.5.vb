@@ -547,7 +547,7 @@ Partial Module ReportExporter2
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
         ' The progress form is closed here, before the list is built.
-        AppServices.Forms.ProgressForm.Close()
+        My.Forms.ProgressForm.Close()
 
         AppUtilities.CommandText = EnvironmentProbe.DecodeString(-354080762)
         AppUtilities.TotalBytes = 0

@@ -370,7 +370,7 @@ Partial Module ReportExporter2
                     ' setting LastErrorCode.
                     If AppUtilities.LastErrorCode = 2 Then
                         AppUtilities.Labels(1) = EnvironmentProbe.DecodeString(-354341835)
-                        AppServices.Forms.MainForm17.ShowDialog()
+                        My.Forms.MainForm17.ShowDialog()
                         If AppUtilities.Labels(1) = "" Then
                             Exit Sub
                         End If
@@ -506,7 +506,7 @@ Partial Module ReportExporter2
                 ' RetryCount now holds the count after any renumbering.
                 AppUtilities.RetryCount = CInt(AppUtilities.FileSizeBytes)
                 AppUtilities.ColumnCount = 1
-                AppServices.Forms.ProgressForm.Close()
+                My.Forms.ProgressForm.Close()
                 progressDialog = New SelectionDialog
                 progressDialog.BackColor = ColorTranslator.FromOle(&HC0FFFF)
                 progressDialog.HeadingLabel.BackColor = ColorTranslator.FromOle(&HC0FFFF)
@@ -587,7 +587,7 @@ Partial Module ReportExporter2
                 ' Accepted case counts are 50 to 300000 inclusive; a count left at 0 is rejected.
                 If caseCount < 50 Or caseCount > 300000 Then
                     MsgBox(AppUtilities.Messages(541) & EnvironmentProbe.DecodeString(-354003489) & Str(caseCount) & EnvironmentProbe.DecodeString(-354352264) & AppUtilities.Messages(750), MsgBoxStyle.Exclamation, EnvironmentProbe.DecodeString(-354033533))
-                    AppServices.Forms.ProgressForm.Close()
+                    My.Forms.ProgressForm.Close()
                     AppUtilities.LastErrorCode = 3
                     Exit Sub
                 End If
@@ -606,7 +606,7 @@ Partial Module ReportExporter2
                 caseCount = AppUtilities.FileSizeBytes
                 If caseCount < 50 Or caseCount > 300000 Then
                     MsgBox(AppUtilities.Messages(541) & EnvironmentProbe.DecodeString(-354003489) & Str(caseCount) & EnvironmentProbe.DecodeString(-354352264) & AppUtilities.Messages(750), MsgBoxStyle.Exclamation, EnvironmentProbe.DecodeString(-354033533))
-                    AppServices.Forms.ProgressForm.Close()
+                    My.Forms.ProgressForm.Close()
                     AppUtilities.LastErrorCode = 3
                     Exit Sub
                 End If

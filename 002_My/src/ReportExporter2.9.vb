@@ -236,7 +236,7 @@ Partial Module ReportExporter2
                 ' the user can run it again.
                 If ili < 3 Then
 
-                    AppServices.Forms.WaitForm.Close()
+                    My.Forms.WaitForm.Close()
                     MsgBox(EnvironmentProbe.DecodeString(-353822330) & Str(ili) & EnvironmentProbe.DecodeString(-353822315) & Str(minPoints) &
                            EnvironmentProbe.DecodeString(-353822354))
                     AppUtilities.IsLocked = False
@@ -246,7 +246,7 @@ Partial Module ReportExporter2
 
                 If ili > 50 Then
 
-                    AppServices.Forms.WaitForm.Close()
+                    My.Forms.WaitForm.Close()
                     MsgBox(EnvironmentProbe.DecodeString(-353822411) & Str(50) & EnvironmentProbe.DecodeString(-353822527) & Str(minPoints) &
                            EnvironmentProbe.DecodeString(-353822565))
                     AppUtilities.IsLocked = False
@@ -258,7 +258,7 @@ Partial Module ReportExporter2
                     If MessageBox.Show(EnvironmentProbe.DecodeString(-354008036) & Str(ili) & EnvironmentProbe.DecodeString(-353822621), EnvironmentProbe.DecodeString(-353822685),
                                        MessageBoxButtons.YesNo) = DialogResult.No Then
 
-                        AppServices.Forms.WaitForm.Close()
+                        My.Forms.WaitForm.Close()
                         Cursor.Current = Cursors.Default
                         AppUtilities.IsLocked = False
                         Return
@@ -425,7 +425,7 @@ Partial Module ReportExporter2
         ' This value of contained ends the run without a report, and the wait form, cursor and
         ' lock are reset first.
         If contained = EnvironmentProbe.DecodeString(-353932290) Then
-            AppServices.Forms.WaitForm.Close()
+            My.Forms.WaitForm.Close()
             Cursor.Current = Cursors.Default
             AppUtilities.IsLocked = False
             Exit Sub

@@ -299,23 +299,23 @@ Partial Module ReportExporter2
 
         Dim title As String = AppUtilities.Messages(1553) & EnvironmentProbe.GetString(-353919169)
 
-        AppServices.Forms.SelectionDialog.Text = AppUtilities.Messages(1068)
-        AppServices.Forms.SelectionDialog.HeadingLabel.Text = heading
+        My.Forms.SelectionDialog.Text = AppUtilities.Messages(1068)
+        My.Forms.SelectionDialog.HeadingLabel.Text = heading
 
-        AppServices.Forms.SelectionDialog.HeadingLabel.Visible = True
+        My.Forms.SelectionDialog.HeadingLabel.Visible = True
 
-        AppServices.Forms.SelectionDialog.SubheadingLabel.Text = title & Str(AppUtilities.StateCodes(48)) & EnvironmentProbe.GetString(-353601636) & UCase(AppUtilities.Messages(219))
-        AppServices.Forms.SelectionDialog.SubheadingLabel.Visible = True
+        My.Forms.SelectionDialog.SubheadingLabel.Text = title & Str(AppUtilities.StateCodes(48)) & EnvironmentProbe.GetString(-353601636) & UCase(AppUtilities.Messages(219))
+        My.Forms.SelectionDialog.SubheadingLabel.Visible = True
 
 
-        AppServices.Forms.SelectionDialog.DetailLabel.Visible = False
-        AppServices.Forms.SelectionDialog.DismissButton.Visible = False
-        AppServices.Forms.SelectionDialog.ApplyButton.Visible = False
-        AppServices.Forms.SelectionDialog.ExtraButton.Visible = False
-        AppServices.Forms.SelectionDialog.HelpIcon.Visible = False
-        AppServices.Forms.SelectionDialog.MarkerBox.Visible = True
-        AppServices.Forms.SelectionDialog.Show()
-        AppServices.Forms.SelectionDialog.Refresh()
+        My.Forms.SelectionDialog.DetailLabel.Visible = False
+        My.Forms.SelectionDialog.DismissButton.Visible = False
+        My.Forms.SelectionDialog.ApplyButton.Visible = False
+        My.Forms.SelectionDialog.ExtraButton.Visible = False
+        My.Forms.SelectionDialog.HelpIcon.Visible = False
+        My.Forms.SelectionDialog.MarkerBox.Visible = True
+        My.Forms.SelectionDialog.Show()
+        My.Forms.SelectionDialog.Refresh()
 
         AppUtilities.VerifyLicenseState()
 
@@ -333,7 +333,7 @@ Partial Module ReportExporter2
 
         AppUtilities.ColumnCount = 1
 
-        AppServices.Forms.SelectionDialog.Hide()
+        My.Forms.SelectionDialog.Hide()
 
         AppUtilities.CommandText = EnvironmentProbe.GetString(-354080762)
         AppUtilities.TotalBytes = 0

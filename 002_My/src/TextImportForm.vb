@@ -621,7 +621,7 @@ Public NotInheritable Class TextImportForm
 
         ' The Syncfusion licence is registered on load, before DocIO reads any document.
         SyncfusionLicenseProvider.RegisterLicense("YOUR-SYNCFUSION-LICENSE-KEY")
-        Me.Icon = AppServices.Forms.MainForm.Icon
+        Me.Icon = My.Forms.MainForm.Icon
 
         Dim screenWidth As Integer = Screen.PrimaryScreen.Bounds.Width
         Dim screenHeight As Integer = Screen.PrimaryScreen.Bounds.Height

@@ -76,121 +76,121 @@ Friend NotInheritable Class ibl
     ' modally; a window that stays open beside this one is shown modeless.
 
     Private Sub ActivationFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ActivationFormMenuItem.Click
-        AppServices.Forms.ActivationForm.ShowDialog()
+        My.Forms.ActivationForm.ShowDialog()
     End Sub
 
     Private Sub ChartForm3MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm3MenuItem.Click
-        AppServices.Forms.ChartForm3.Show()
+        My.Forms.ChartForm3.Show()
     End Sub
 
     Private Sub ChartForm4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm4MenuItem.Click
-        AppServices.Forms.ChartForm4.Show()
+        My.Forms.ChartForm4.Show()
     End Sub
 
     Private Sub ChartForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChartForm5MenuItem.Click
-        AppServices.Forms.ChartForm5.Show()
+        My.Forms.ChartForm5.Show()
     End Sub
 
     Private Sub ChoiceDialog2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChoiceDialog2MenuItem.Click
-        AppServices.Forms.ChoiceDialog2.ShowDialog()
+        My.Forms.ChoiceDialog2.ShowDialog()
     End Sub
 
     Private Sub ChoiceFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ChoiceFormMenuItem.Click
-        AppServices.Forms.ChoiceForm.ShowDialog()
+        My.Forms.ChoiceForm.ShowDialog()
     End Sub
 
     Private Sub DocumentFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DocumentFormMenuItem.Click
-        AppServices.Forms.DocumentForm.ShowDialog()
+        My.Forms.DocumentForm.ShowDialog()
     End Sub
 
     Private Sub EntryListFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EntryListFormMenuItem.Click
-        AppServices.Forms.EntryListForm.ShowDialog()
+        My.Forms.EntryListForm.ShowDialog()
     End Sub
 
     Private Sub GaugeFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GaugeFormMenuItem.Click
-        AppServices.Forms.GaugeForm.Show()
+        My.Forms.GaugeForm.Show()
     End Sub
 
     Private Sub InfoFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoFormMenuItem.Click
-        AppServices.Forms.InfoForm.ShowDialog()
+        My.Forms.InfoForm.ShowDialog()
     End Sub
 
     Private Sub IntervalSettingsFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IntervalSettingsFormMenuItem.Click
-        AppServices.Forms.IntervalSettingsForm.ShowDialog()
+        My.Forms.IntervalSettingsForm.ShowDialog()
     End Sub
 
     Private Sub ItemManagerFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemManagerFormMenuItem.Click
-        AppServices.Forms.ItemManagerForm.ShowDialog()
+        My.Forms.ItemManagerForm.ShowDialog()
     End Sub
 
     Private Sub ItemSelectionFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemSelectionFormMenuItem.Click
-        AppServices.Forms.ItemSelectionForm.ShowDialog()
+        My.Forms.ItemSelectionForm.ShowDialog()
     End Sub
 
     Private Sub MainFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainFormMenuItem.Click
-        AppServices.Forms.MainForm.Show()
+        My.Forms.MainForm.Show()
     End Sub
 
     Private Sub MainForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm5MenuItem.Click
-        AppServices.Forms.MainForm5.ShowDialog()
+        My.Forms.MainForm5.ShowDialog()
     End Sub
 
     Private Sub MainForm7MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm7MenuItem.Click
-        AppServices.Forms.MainForm7.Show()
+        My.Forms.MainForm7.Show()
     End Sub
 
     Private Sub MainForm8MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm8MenuItem.Click
-        AppServices.Forms.MainForm8.Show()
+        My.Forms.MainForm8.Show()
     End Sub
 
     Private Sub MainForm10MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm10MenuItem.Click
-        AppServices.Forms.MainForm10.Show()
+        My.Forms.MainForm10.Show()
     End Sub
 
     Private Sub MainForm12MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm12MenuItem.Click
-        AppServices.Forms.MainForm12.Show()
+        My.Forms.MainForm12.Show()
     End Sub
 
     Private Sub MainForm15MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm15MenuItem.Click
-        AppServices.Forms.MainForm15.Show()
+        My.Forms.MainForm15.Show()
     End Sub
 
     Private Sub MainForm16MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MainForm16MenuItem.Click
         AppUtilities.IsSorted = True
-        AppServices.Forms.MainForm16.ShowDialog()
+        My.Forms.MainForm16.ShowDialog()
         AppUtilities.IsSorted = False
     End Sub
 
     Private Sub ModeSelectDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ModeSelectDialogMenuItem.Click
-        AppServices.Forms.ModeSelectDialog.ShowDialog()
+        My.Forms.ModeSelectDialog.ShowDialog()
     End Sub
 
     Private Sub OptionsDialog4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsDialog4MenuItem.Click
-        AppServices.Forms.OptionsDialog4.ShowDialog()
+        My.Forms.OptionsDialog4.ShowDialog()
     End Sub
 
     Private Sub OptionsForm2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm2MenuItem.Click
-        AppServices.Forms.OptionsForm2.ShowDialog()
+        My.Forms.OptionsForm2.ShowDialog()
     End Sub
 
     Private Sub OptionsForm3MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm3MenuItem.Click
-        AppServices.Forms.OptionsForm3.ShowDialog()
+        My.Forms.OptionsForm3.ShowDialog()
     End Sub
 
     Private Sub OptionsForm4MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm4MenuItem.Click
-        AppServices.Forms.OptionsForm4.ShowDialog()
+        My.Forms.OptionsForm4.ShowDialog()
     End Sub
 
     Private Sub OptionsForm5MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsForm5MenuItem.Click
-        AppServices.Forms.OptionsForm5.ShowDialog()
+        My.Forms.OptionsForm5.ShowDialog()
     End Sub
 
     Private Sub PictureSelectionFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureSelectionFormMenuItem.Click
-        AppServices.Forms.PictureSelectionForm.ShowDialog()
+        My.Forms.PictureSelectionForm.ShowDialog()
     End Sub
 
     Private Sub RecordExportFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecordExportFormMenuItem.Click
-        AppServices.Forms.RecordExportForm.ShowDialog()
+        My.Forms.RecordExportForm.ShowDialog()
     End Sub
 
     ' The two parameter dialogs show the values that their caller hands over, within the ranges
@@ -198,7 +198,7 @@ Friend NotInheritable Class ibl
     ' within its range.
     Private Sub SettingsDialogMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialogMenuItem.Click
         AppUtilities.FileIndex = Math.Min(Math.Max(AppUtilities.FileIndex, 3), 20)
-        AppServices.Forms.SettingsDialog.ShowDialog()
+        My.Forms.SettingsDialog.ShowDialog()
     End Sub
 
     Private Sub SettingsDialog2MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsDialog2MenuItem.Click
@@ -206,11 +206,11 @@ Friend NotInheritable Class ibl
         AppUtilities.EndValue = Math.Min(Math.Max(AppUtilities.EndValue, 0.01), 2)
         AppUtilities.StepSize = Math.Min(Math.Max(AppUtilities.StepSize, 100), 1000)
         AppUtilities.IterationCount = Math.Min(Math.Max(AppUtilities.IterationCount, 3), 50)
-        AppServices.Forms.SettingsDialog2.ShowDialog()
+        My.Forms.SettingsDialog2.ShowDialog()
     End Sub
 
     Private Sub TableExportFormMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TableExportFormMenuItem.Click
-        AppServices.Forms.TableExportForm.ShowDialog()
+        My.Forms.TableExportForm.ShowDialog()
     End Sub
 
 #End Region

@@ -10,7 +10,7 @@ Public Class DialogsTests
     ' seconds then).
     Private Shared Function OpenFromFormsMenu(ByVal item As ToolStripMenuItem, ByVal dialog As Form, ByVal answers As Answers, ByVal steps As Action) As Boolean
         Dim leftOpen As Boolean = False
-        answers.Keep.Add(AppServices.Forms.ibl)
+        answers.Keep.Add(Global.My.MyProject.Forms.ibl)
         answers.Keep.Add(dialog)
         Using user As New Timer()
             user.Interval = 50
@@ -64,9 +64,9 @@ Public Class DialogsTests
     Public Sub OptionDialogsHandTheirChoicesBackAndAreMadeAfreshForTheNextOpening()
         OnUiThread(Sub()
                              StartProgram()
-                             Dim window As ibl = AppServices.Forms.ibl
+                             Dim window As ibl = Global.My.MyProject.Forms.ibl
 
-                             Dim lexemes As OptionsDialog4 = AppServices.Forms.OptionsDialog4
+                             Dim lexemes As OptionsDialog4 = Global.My.MyProject.Forms.OptionsDialog4
                              Assert.False(OpenFromFormsMenu(window.OptionsDialog4MenuItem, lexemes, New Answers(), Sub()
                                                                                                                       Click(lexemes.OptionNoRadio)
                                                                                                                       Click(lexemes.EnableLimitRadio)
@@ -79,7 +79,7 @@ Public Class DialogsTests
                              Assert.Equal(CInt(lexemes.CountUpDown.Value), AppUtilities.StateCodes(48))
                              Assert.Equal(4, AppUtilities.StateCodes(49))
 
-                             Dim analysis As OptionsForm3 = AppServices.Forms.OptionsForm3
+                             Dim analysis As OptionsForm3 = Global.My.MyProject.Forms.OptionsForm3
                              Assert.False(OpenFromFormsMenu(window.OptionsForm3MenuItem, analysis, New Answers(), Sub()
                                                                                                                     ClickReported(analysis.SecondModeRadio)
                                                                                                                     MouseClick(analysis.OkButton)
@@ -88,7 +88,7 @@ Public Class DialogsTests
                              Assert.Equal(21S, AppUtilities.EndIndex)
                              Assert.Equal(CByte(4), AppUtilities.ExportFormat)
 
-                             Dim setup As OptionsForm4 = AppServices.Forms.OptionsForm4
+                             Dim setup As OptionsForm4 = Global.My.MyProject.Forms.OptionsForm4
                              Assert.False(OpenFromFormsMenu(window.OptionsForm4MenuItem, setup, New Answers(), Sub()
                                                                                                                  Click(setup.LimitRadio)
                                                                                                                  setup.CountBox.Value = 5
@@ -102,7 +102,7 @@ Public Class DialogsTests
 
                              Pump(1, Function() lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
                              Assert.True(lexemes.IsDisposed AndAlso analysis.IsDisposed AndAlso setup.IsDisposed)
-                             Assert.NotSame(lexemes, AppServices.Forms.OptionsDialog4)
+                             Assert.NotSame(lexemes, Global.My.MyProject.Forms.OptionsDialog4)
                          End Sub)
         AssertOnlyTheDatabaseWasReported()
     End Sub
@@ -124,22 +124,22 @@ Public Class DialogsTests
             If File.Exists(archives) Then File.Delete(archives)
             OnUiThread(Sub()
                                  StartProgram()
-                                 Dim list As EntryListForm = AppServices.Forms.EntryListForm
-                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
+                                 Dim list As EntryListForm = Global.My.MyProject.Forms.EntryListForm
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
                                                                                                                            End Sub))
                                  Pump(1, Function() list.IsDisposed)
                                  Assert.True(list.IsDisposed)
 
                                  File.WriteAllText(archives, "Corpus.txt" & vbTab & corpus & vbCrLf)
-                                 list = AppServices.Forms.EntryListForm
+                                 list = Global.My.MyProject.Forms.EntryListForm
                                  Dim answers As New Answers()
                                  answers.Files.Enqueue(saved)
-                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
                                                                                                                             listed = list.EntryGrid.Rows(0).Cells(0).Value & "|" & list.EntryGrid.Rows(0).Cells(1).Value
                                                                                                                             Click(list.RefreshButton)
                                                                                                                             list.Close()
                                                                                                                         End Sub))
-                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.EntryListFormMenuItem, list, New Answers(), Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, New Answers(), Sub()
                                                                                                                                   relisted = list.EntryGrid.Rows(0).Cells(0).Value
                                                                                                                                   list.Close()
                                                                                                                               End Sub))
@@ -168,8 +168,8 @@ Public Class DialogsTests
             OnUiThread(Sub()
                                  StartProgram()
                                  AppUtilities.IsSorted = True
-                                 Dim texts As DocumentForm = AppServices.Forms.DocumentForm
-                                 Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.DocumentFormMenuItem, texts, answers, Sub()
+                                 Dim texts As DocumentForm = Global.My.MyProject.Forms.DocumentForm
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.DocumentFormMenuItem, texts, answers, Sub()
                                                                                                                             texts.ContentBox.Text = "Una riga di testo."
                                                                                                                             texts.FolderBox.Text = folder
                                                                                                                             Dim name As Control = AllControls(texts).First(Function(c) c.Name = "NameBox")
@@ -193,8 +193,8 @@ Public Class DialogsTests
         OnUiThread(Sub()
                              StartProgram()
                              AppUtilities.IsSorted = True
-                             Dim texts As DocumentForm = AppServices.Forms.DocumentForm
-                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.DocumentFormMenuItem, texts, New Answers(), Sub()
+                             Dim texts As DocumentForm = Global.My.MyProject.Forms.DocumentForm
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.DocumentFormMenuItem, texts, New Answers(), Sub()
                                                                                                                                  Dim box As TextBox = CType(AllControls(texts).First(Function(c) c.Name = "NameBox"), TextBox)
                                                                                                                                  box.SelectAll()
                                                                                                                                  For Each key As Char In "my novel"
@@ -216,8 +216,8 @@ Public Class DialogsTests
         Dim reported As Integer
         OnUiThread(Sub()
                              StartProgram()
-                             Dim dialog As ModeSelectDialog = AppServices.Forms.ModeSelectDialog
-                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
+                             Dim dialog As ModeSelectDialog = Global.My.MyProject.Forms.ModeSelectDialog
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
                                                                                                                                 reported = Failures.Count
                                                                                                                                 answers.Shown.Clear()
                                                                                                                                 ClickReported(dialog.HelpButton)
@@ -243,8 +243,8 @@ Public Class DialogsTests
         Dim spare As Boolean() = Nothing
         OnUiThread(Sub()
                              StartProgram()
-                             Dim options As OptionsForm5 = AppServices.Forms.OptionsForm5
-                             Assert.False(OpenFromFormsMenu(AppServices.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
+                             Dim options As OptionsForm5 = Global.My.MyProject.Forms.OptionsForm5
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
                                                                                                                                    fitted = options.AutoScaleMode
                                                                                                                                    centre = New Drawing.Point(options.Left + options.Width \ 2, options.Top + options.Height \ 2)
                                                                                                                                    spare = {options.Action04.Visible, options.Action04.Enabled}

@@ -25,8 +25,8 @@ Public Class LicenceHeatMapAndTrimmerTests
     ' windows answered as answers says; then closes it. Call it on the program's thread, once the
     ' program has started.
     Private Shared Sub OnActivationForm(ByVal answers As Answers, ByVal job As Action(Of ActivationForm))
-        Dim form As ActivationForm = AppServices.Forms.ActivationForm
-        answers.Keep.Add(AppServices.Forms.ibl)
+        Dim form As ActivationForm = Global.My.MyProject.Forms.ActivationForm
+        answers.Keep.Add(Global.My.MyProject.Forms.ibl)
         answers.Keep.Add(form)
         Dim shown As EventHandler = Sub() form.BeginInvoke(New MethodInvoker(Sub()
                                                                                job(form)
@@ -34,7 +34,7 @@ Public Class LicenceHeatMapAndTrimmerTests
                                                                            End Sub))
         AddHandler form.Shown, shown
         Using answerer As Timer = StartAnswering(answers)
-            Click(AppServices.Forms.ibl.ActivationFormMenuItem)
+            Click(Global.My.MyProject.Forms.ibl.ActivationFormMenuItem)
         End Using
         RemoveHandler form.Shown, shown
     End Sub

@@ -32,8 +32,8 @@ Public Class MainForm12Tests
     Private Shared Function OpenForm(ByVal answers As Answers) As MainForm12
         AppUtilities.IsTrialMode = False
         StartProgram()
-        Dim window As ibl = AppServices.Forms.ibl
-        Dim form As MainForm12 = AppServices.Forms.MainForm12
+        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim form As MainForm12 = Global.My.MyProject.Forms.MainForm12
         answers.Keep.Add(window)
         answers.Keep.Add(form)
         window.MainForm12MenuItem.PerformClick()

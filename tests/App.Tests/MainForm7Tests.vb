@@ -42,8 +42,8 @@ Public Class MainForm7Tests
     ' database. ChoiceDialog3 is confirmed and the grouping dialog answered "remove".
     Private Shared Function OpenForm(ByVal answers As Answers) As MainForm7
         StartProgram()
-        Dim window As ibl = AppServices.Forms.ibl
-        Dim form As MainForm7 = AppServices.Forms.MainForm7
+        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim form As MainForm7 = Global.My.MyProject.Forms.MainForm7
         answers.Keep.Add(window)
         answers.Keep.Add(form)
         answers.Other = Function(w As Form)

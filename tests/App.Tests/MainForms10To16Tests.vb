@@ -88,7 +88,7 @@ Public Class MainForms10To16Tests
                             Return earlier IsNot Nothing AndAlso earlier(f)
                         End Function
         StartProgram()
-        Dim window As ibl = AppServices.Forms.ibl
+        Dim window As ibl = Global.My.MyProject.Forms.ibl
         answers.Keep.Add(window)
         Using answerer As Timer = StartAnswering(answers)
             open(window)
@@ -516,7 +516,7 @@ Public Class MainForms10To16Tests
                                                    End Sub)
                        Pump(5, Function() opened.IsDisposed)
                        disposed = opened.IsDisposed
-                       fresh = AppServices.Forms.MainForm16 IsNot opened
+                       fresh = Global.My.MyProject.Forms.MainForm16 IsNot opened
                    End Sub)
         ' Closed, the form is disposed, and the next opening makes a new one.
         Assert.True(disposed)

@@ -7,8 +7,8 @@ Public Class MainWindowTests
         OnUiThread(Sub()
                        Dim shown As List(Of String) = StartProgram()
                        Assert.Contains("AboutDialog", shown)
-                       Assert.True(AppServices.Forms.ibl.Visible)
-                       Assert.Equal(System.Drawing.Color.Black, AppServices.Forms.ibl.__ne00ee87de00407116547732c.ForeColor)
+                       Assert.True(Global.My.MyProject.Forms.ibl.Visible)
+                       Assert.Equal(System.Drawing.Color.Black, Global.My.MyProject.Forms.ibl.__ne00ee87de00407116547732c.ForeColor)
                    End Sub)
         Assert.True(AppUtilities.IsDebugMode)
         Assert.Empty(Failures)
@@ -37,9 +37,9 @@ Public Class MainWindowTests
         Dim threshold As Decimal = -1
         OnUiThread(Sub()
                        StartProgram()
-                       Dim form As IntervalSettingsForm = AppServices.Forms.IntervalSettingsForm
+                       Dim form As IntervalSettingsForm = Global.My.MyProject.Forms.IntervalSettingsForm
                        Dim answers As New Answers()
-                       answers.Keep.Add(AppServices.Forms.ibl)
+                       answers.Keep.Add(Global.My.MyProject.Forms.ibl)
                        answers.Keep.Add(form)
                        AddHandler form.Shown, Sub() form.BeginInvoke(New MethodInvoker(Sub()
                                                                                              choice = Run(answers, Sub() Click(form.optMDS))
@@ -47,7 +47,7 @@ Public Class MainWindowTests
                                                                                              form.Close()
                                                                                          End Sub))
                        Using answerer As Timer = StartAnswering(answers)
-                           Click(AppServices.Forms.ibl.IntervalSettingsFormMenuItem)
+                           Click(Global.My.MyProject.Forms.ibl.IntervalSettingsFormMenuItem)
                        End Using
                    End Sub)
         Assert.Null(choice.Thrown)
@@ -56,7 +56,7 @@ Public Class MainWindowTests
 
     Private Sub OpenEveryToolForm(ByVal notOpened As List(Of String))
         StartProgram()
-        Dim window As ibl = AppServices.Forms.ibl
+        Dim window As ibl = Global.My.MyProject.Forms.ibl
         Dim keep As New List(Of Form) From {window}
         For Each item As ToolStripMenuItem In window.FormsMenuItem.DropDownItems
             Dim closed As New List(Of String)

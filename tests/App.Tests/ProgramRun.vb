@@ -39,7 +39,7 @@ Module ProgramRun
     End Sub
 
     ' The forms run on one thread of their own, with a program's stack size, as on the program's
-    ' main thread; there the program's My.Forms (AppServices.Forms) has its own instances.
+    ' main thread; there the program's My.Forms (Global.My.MyProject.Forms) has its own instances.
     Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
     Private UiThread As Threading.Thread
 
@@ -70,8 +70,8 @@ Module ProgramRun
                          Finally
                              ' The next test starts the program afresh. Every form is disposed here,
                              ' on its own thread: Mono's finalizer can't dispose a tool strip's text box.
-                             For Each field As Reflection.FieldInfo In AppServices.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
-                                 Dim f As Form = TryCast(field.GetValue(AppServices.Forms), Form)
+                             For Each field As Reflection.FieldInfo In Global.My.MyProject.Forms.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                                 Dim f As Form = TryCast(field.GetValue(Global.My.MyProject.Forms), Form)
                                  If f IsNot Nothing Then f.Dispose()
                              Next
                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -119,7 +119,7 @@ Module ProgramRun
     ' showed. Call it on the program's thread (OnUiThread).
     Function StartProgram() As List(Of String)
         Dim closed As New List(Of String)
-        Dim window As ibl = AppServices.Forms.ibl
+        Dim window As ibl = Global.My.MyProject.Forms.ibl
         Dim closer As Timer = StartCloser(New List(Of Form) From {window}, closed)
         window.Show()
         Pump(30, Function() window.Visible AndAlso closed.Contains("AboutDialog"))
