@@ -413,18 +413,18 @@ Partial Friend NotInheritable Class ChartForm3
             End If
 
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            My.Forms.ibe().Text = AppUtilities.Messages(1068)
-            My.Forms.ibe().__n5ef16b7d41bfa8723b5cca28().Visible = False
-            My.Forms.ibe().__ne32a8395107665959f759b29().Text = UCase(AppUtilities.Messages(219))
-            My.Forms.ibe().__ne32a8395107665959f759b29().Visible = True
-            My.Forms.ibe().__n70e96b4c6a3d97e19388cd10().Visible = False
-            My.Forms.ibe().__n15ea603190bd27f755247e2e().Visible = False
-            My.Forms.ibe().__n449bea6a839edf2dde0158b0().Visible = False
-            My.Forms.ibe().__n1a89a461dd864662a853299f().Visible = False
-            My.Forms.ibe().__n683fd703d04e5205942f5b86().Visible = False
-            My.Forms.ibe().__ned56f3586d941bf28d3c4f39().Visible = True
-            My.Forms.ibe().Show()
-            My.Forms.ibe().Refresh()
+            My.Forms.WaitDialog().Text = AppUtilities.Messages(1068)
+            My.Forms.WaitDialog().GetTitleLabel().Visible = False
+            My.Forms.WaitDialog().GetStatusLabel().Text = UCase(AppUtilities.Messages(219))
+            My.Forms.WaitDialog().GetStatusLabel().Visible = True
+            My.Forms.WaitDialog().GetOptionControl1().Visible = False
+            My.Forms.WaitDialog().GetOptionControl2().Visible = False
+            My.Forms.WaitDialog().GetOptionControl3().Visible = False
+            My.Forms.WaitDialog().GetOptionControl4().Visible = False
+            My.Forms.WaitDialog().GetOptionControl5().Visible = False
+            My.Forms.WaitDialog().GetWaitPicture().Visible = True
+            My.Forms.WaitDialog().Show()
+            My.Forms.WaitDialog().Refresh()
             fat = EnvironmentProbe.dgh(-354041672)
             AppUtilities.RunConditionalUpdate(fat)
             If AppUtilities.LevelIndex = 1 Then
@@ -558,7 +558,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             End If
 
-            My.Forms.ibe().Close()
+            My.Forms.WaitDialog().Close()
 
             AppUtilities.StateCodes(17) = 12
             AppUtilities.StateCodes(19) = 12

@@ -491,7 +491,7 @@ Partial Friend NotInheritable Class ChartForm3
             Me.ResultsGrid.DataSource = v_table
         Catch ex As SqlException
             MessageBox.Show(ex.Message)
-            My.Forms.ibe().Dispose()
+            My.Forms.WaitDialog().Dispose()
             AppUtilities.IsTrialMode = True
             System.Windows.Forms.Cursor.Current = Cursors.Default
             Exit Sub
@@ -517,7 +517,7 @@ Partial Friend NotInheritable Class ChartForm3
         Me.ResultsGrid.Columns.Item(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Me.ResultsGrid.Cursor = Cursors.Hand
 
-        My.Forms.ibe().Dispose()
+        My.Forms.WaitDialog().Dispose()
         AppUtilities.IsTrialMode = True
         AppUtilities.Labels(11) = EnvironmentProbe.dgh(-354030486)
         AppUtilities.Labels(7) = EnvironmentProbe.dgh(-354026392)

@@ -112,7 +112,7 @@ Module ClassificationReport
 
         Next
 
-        My.Forms.ibe.Close()
+        My.Forms.WaitDialog.Close()
 
         ' When this check matches, the method returns before any statistics are computed or saved.
         If Right(AppUtilities.Labels(60), 7) = EnvironmentProbe.dgh(-354032701) Then

@@ -454,7 +454,7 @@ ByRef termIndex() As Single, ByRef weights() As Single, ByRef rowLength() As Int
             AppUtilities.RunConditionalUpdate(targetTable)
             ' The form is hidden and disabled while the matrix is built and written; it is shown
             ' again after the bulk copy.
-            My.Forms.ibm().__n8fa10b3abc0a95e84f90622d().Visible = False : My.Forms.ibm().__n8fa10b3abc0a95e84f90622d().Enabled = False
+            My.Forms.ClusteringForm().ContentPanel().Visible = False : My.Forms.ClusteringForm().ContentPanel().Enabled = False
 
             ReDim similarity(docCount, docCount)
             ReDim entryDoc(entryCount)
@@ -523,7 +523,7 @@ ByRef termIndex() As Single, ByRef weights() As Single, ByRef rowLength() As Int
             Dim similarityName As String = EnvironmentProbe.dgh(-354026382)
             tableObject = similarityTable : AppUtilities.BulkCopyValue(tableObject, similarityName) : similarityTable = tableObject
 
-            My.Forms.ibm().__n8fa10b3abc0a95e84f90622d().Visible = True : My.Forms.ibm().__n8fa10b3abc0a95e84f90622d().Enabled = True
+            My.Forms.ClusteringForm().ContentPanel().Visible = True : My.Forms.ClusteringForm().ContentPanel().Enabled = True
 
         End If
 
@@ -870,7 +870,7 @@ ByRef termIndex() As Single, ByRef weights() As Single, ByRef rowLength() As Int
         AppUtilities.ExecuteNonQuery(sql)
         ' A bestK below 1 closes the form and shows a message. Otherwise the step count and the
         ' cluster count are recorded.
-        bestK = bestK : If bestK < 1 Then My.Forms.ibe().Close() : MsgBox(AppUtilities.Messages(990) + EnvironmentProbe.dgh(-354033414) + AppUtilities.Messages(762), MsgBoxStyle.Exclamation, EnvironmentProbe.dgh(-354033533)) : AppUtilities.EndIndex = 69 Else AppUtilities.LastErrorCode = stepCount : AppUtilities.TabIndex = stepCount + 1
+        bestK = bestK : If bestK < 1 Then My.Forms.WaitDialog().Close() : MsgBox(AppUtilities.Messages(990) + EnvironmentProbe.dgh(-354033414) + AppUtilities.Messages(762), MsgBoxStyle.Exclamation, EnvironmentProbe.dgh(-354033533)) : AppUtilities.EndIndex = 69 Else AppUtilities.LastErrorCode = stepCount : AppUtilities.TabIndex = stepCount + 1
     End Sub
 
 

@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class ChartForm2
             End If
 
             ' When the buffer flag is 3, the form is closed after the buttons have been set.
-            If AppUtilities.TimestampBuffer(13) = 3 Then My.Forms.ibe.Close()
+            If AppUtilities.TimestampBuffer(13) = 3 Then My.Forms.WaitDialog.Close()
 
 
             GetButton17().Enabled = False

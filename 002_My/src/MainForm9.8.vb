@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class MainForm9
 
         AppUtilities.bit = True
 
-        My.Forms.icf.ShowDialog()
+        My.Forms.MainFlowDialog.ShowDialog()
         AppUtilities.EndIndex = 3
 
         '***************************************************************************************

@@ -161,12 +161,12 @@ Partial Friend Module ReportExporter2
         AppUtilities.FileSizeBytes = 0
         AppUtilities.TryExecuteScalarInt(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
 
-        ' Any total above 150000 aborts the run. It closes form ibe, shows the total, runs a fixed
+        ' Any total above 150000 aborts the run. It closes form WaitDialog, shows the total, runs a fixed
         ' list of cleanup calls, sets TopMargin to 0 and LastErrorCode to 134, and never calls
         ' Calculator.vg. The limit is exclusive, so exactly 150000 still proceeds.
         If AppUtilities.FileSizeBytes > 150000 Then
 
-            My.Forms.ibe.Close()
+            My.Forms.WaitDialog.Close()
             MsgBox(EnvironmentProbe.dgh(-353830864) & Str(AppUtilities.FileSizeBytes) & EnvironmentProbe.dgh(-353829942))
 
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354028685))

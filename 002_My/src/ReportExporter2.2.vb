@@ -103,7 +103,7 @@ Partial Module ReportExporter2
 
                 ' The checkbox chooses the cut-off 3.84 instead of 1.96, and only cells at or
                 ' above it become rows.
-                If My.Forms.iba.__n8ca203f4e9ef80e8c1e06b28.Checked Then
+                If My.Forms.ThresholdForm.HigherThresholdCheckBox.Checked Then
                     threshold = 3.84F
                 Else
                     threshold = 1.96F

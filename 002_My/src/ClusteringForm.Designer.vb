@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ibm
+Partial Class ClusteringForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,26 +22,26 @@ Partial Class ibm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.__n8fa10b3abc0a95e84f90622d = New System.Windows.Forms.Panel()
+        Me.ContentPanel = New System.Windows.Forms.Panel()
         Me.SuspendLayout()
         '
-        '__n8fa10b3abc0a95e84f90622d
+        'ContentPanel
         '
-        Me.__n8fa10b3abc0a95e84f90622d.Location = New System.Drawing.Point(12, 12)
-        Me.__n8fa10b3abc0a95e84f90622d.Name = "__n8fa10b3abc0a95e84f90622d"
-        Me.__n8fa10b3abc0a95e84f90622d.Size = New System.Drawing.Size(360, 100)
-        Me.__n8fa10b3abc0a95e84f90622d.TabIndex = 0
+        Me.ContentPanel.Location = New System.Drawing.Point(12, 12)
+        Me.ContentPanel.Name = "ContentPanel"
+        Me.ContentPanel.Size = New System.Drawing.Size(360, 100)
+        Me.ContentPanel.TabIndex = 0
         '
-        'ibm
+        'ClusteringForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 124)
-        Me.Controls.Add(Me.__n8fa10b3abc0a95e84f90622d)
-        Me.Name = "ibm"
-        Me.Text = "ibm"
+        Me.Controls.Add(Me.ContentPanel)
+        Me.Name = "ClusteringForm"
+        Me.Text = "ClusteringForm"
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents __n8fa10b3abc0a95e84f90622d As System.Windows.Forms.Panel
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
 End Class

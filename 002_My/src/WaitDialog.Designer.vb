@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ibe
+Partial Class WaitDialog
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -97,7 +97,7 @@ Partial Class ibe
         Me.WaitPicture.Size = New System.Drawing.Size(260, 32)
         Me.WaitPicture.TabStop = False
         '
-        'ibe
+        'WaitDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -113,7 +113,7 @@ Partial Class ibe
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "ibe"
+        Me.Name = "WaitDialog"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = ""
         CType(Me.WaitPicture, System.ComponentModel.ISupportInitialize).EndInit()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class iba
+Partial Class ThresholdForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,28 +22,28 @@ Partial Class iba
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.__n8ca203f4e9ef80e8c1e06b28 = New System.Windows.Forms.CheckBox()
+        Me.HigherThresholdCheckBox = New System.Windows.Forms.CheckBox()
         Me.SuspendLayout()
         '
-        '__n8ca203f4e9ef80e8c1e06b28
+        'HigherThresholdCheckBox
         '
-        Me.__n8ca203f4e9ef80e8c1e06b28.Location = New System.Drawing.Point(12, 12)
-        Me.__n8ca203f4e9ef80e8c1e06b28.Name = "__n8ca203f4e9ef80e8c1e06b28"
-        Me.__n8ca203f4e9ef80e8c1e06b28.Size = New System.Drawing.Size(360, 24)
-        Me.__n8ca203f4e9ef80e8c1e06b28.TabIndex = 0
-        Me.__n8ca203f4e9ef80e8c1e06b28.Text = "__n8ca203f4e9ef80e8c1e06b28"
-        Me.__n8ca203f4e9ef80e8c1e06b28.UseVisualStyleBackColor = True
+        Me.HigherThresholdCheckBox.Location = New System.Drawing.Point(12, 12)
+        Me.HigherThresholdCheckBox.Name = "HigherThresholdCheckBox"
+        Me.HigherThresholdCheckBox.Size = New System.Drawing.Size(360, 24)
+        Me.HigherThresholdCheckBox.TabIndex = 0
+        Me.HigherThresholdCheckBox.Text = "HigherThresholdCheckBox"
+        Me.HigherThresholdCheckBox.UseVisualStyleBackColor = True
         '
-        'iba
+        'ThresholdForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 60)
-        Me.Controls.Add(Me.__n8ca203f4e9ef80e8c1e06b28)
-        Me.Name = "iba"
-        Me.Text = "iba"
+        Me.Controls.Add(Me.HigherThresholdCheckBox)
+        Me.Name = "ThresholdForm"
+        Me.Text = "ThresholdForm"
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents __n8ca203f4e9ef80e8c1e06b28 As System.Windows.Forms.CheckBox
+    Friend WithEvents HigherThresholdCheckBox As System.Windows.Forms.CheckBox
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class icf
+Partial Class MainFlowDialog
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -24,13 +24,13 @@ Partial Class icf
     Private Sub InitializeComponent()
         Me.SuspendLayout()
         '
-        'icf
+        'MainFlowDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 60)
-        Me.Name = "icf"
-        Me.Text = "icf"
+        Me.Name = "MainFlowDialog"
+        Me.Text = "MainFlowDialog"
         Me.ResumeLayout(False)
 
     End Sub

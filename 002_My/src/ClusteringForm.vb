@@ -1,0 +1,3 @@
+Friend NotInheritable Class ClusteringForm
+
+End Class

@@ -1,0 +1,3 @@
+Friend NotInheritable Class ThresholdForm
+
+End Class

@@ -1,3 +1,0 @@
-Friend NotInheritable Class iba
-
-End Class

@@ -1,3 +1,0 @@
-Friend NotInheritable Class ibm
-
-End Class

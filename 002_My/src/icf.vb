@@ -1,3 +1,0 @@
-Friend NotInheritable Class icf
-
-End Class
