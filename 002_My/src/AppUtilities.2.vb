@@ -225,126 +225,126 @@ Partial Module AppUtilities
         Try '-- partizione per partizione
             Select Case index
                 Case 1 '-- home
-                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = False
-                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = False
-                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = False
-                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = False
-                    My.Forms.ibl.__n167b1ac0af953470f1377b7d.Visible = False '-- meno utilizzato
-                    My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Gray
-                    My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Gray
-                    My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Gray
-                    My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Gray
-                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Gray
+                    My.Forms.MainWindow.TextSectionPanel.Visible = False
+                    My.Forms.MainWindow.NetworkSectionPanel.Visible = False
+                    My.Forms.MainWindow.TableSectionPanel.Visible = False
+                    My.Forms.MainWindow.AnalysisSectionPanel.Visible = False
+                    My.Forms.MainWindow.SparePanel.Visible = False '-- meno utilizzato
+                    My.Forms.MainWindow.HomeSectionLabel.ForeColor = Color.Gray
+                    My.Forms.MainWindow.TextSectionLabel.ForeColor = Color.Gray
+                    My.Forms.MainWindow.NetworkSectionLabel.ForeColor = Color.Gray
+                    My.Forms.MainWindow.TableSectionLabel.ForeColor = Color.Gray
+                    My.Forms.MainWindow.AnalysisSectionLabel.ForeColor = Color.Gray
                     ' A DisplayMode below 2 gives black text for the highlighted label; 2 and
                     ' above give white.
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.Black
+                        My.Forms.MainWindow.HomeSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__ne00ee87de00407116547732c.ForeColor = Color.White
+                        My.Forms.MainWindow.HomeSectionLabel.ForeColor = Color.White
                     End If
-                    My.Forms.ibl.__ne00ee87de00407116547732c.Refresh()
+                    My.Forms.MainWindow.HomeSectionLabel.Refresh()
                     ' These Messages indexes assume LoadLocalizedTexts has already filled the
                     ' array.
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(561)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(402)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(561)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(402)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
                 Case 2 '-- library
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(403)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(403)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
 
                 Case 3 '-- text
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap02
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
-                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Visible = True
-                    My.Forms.ibl.__n3c356e1ea1a945b77bd59e10.Refresh()
+                    My.Forms.MainWindow.SectionPicture.Image = Resources2.ResourceBitmap02
+                    My.Forms.MainWindow.SectionPicture.Refresh()
+                    My.Forms.MainWindow.TextSectionPanel.Visible = True
+                    My.Forms.MainWindow.TextSectionPanel.Refresh()
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.Black
+                        My.Forms.MainWindow.TextSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__n5df457f46ef58dfd2a834273.ForeColor = Color.White
+                        My.Forms.MainWindow.TextSectionLabel.ForeColor = Color.White
                     End If
 
 
-                    My.Forms.ibl.__n5df457f46ef58dfd2a834273.Refresh()
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(562)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(405)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.TextSectionLabel.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(562)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(405)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
                 Case 4 '-- network
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap03
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.MainWindow.SectionPicture.Image = Resources2.ResourceBitmap03
+                    My.Forms.MainWindow.SectionPicture.Refresh()
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.Black
+                        My.Forms.MainWindow.NetworkSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__ncd160f97845753cc27aa0fb2.ForeColor = Color.White
+                        My.Forms.MainWindow.NetworkSectionLabel.ForeColor = Color.White
                     End If
 
-                    My.Forms.ibl.__ncd160f97845753cc27aa0fb2.Refresh()
-                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Visible = True
-                    My.Forms.ibl.__nfa98b5ea104817bce621c2b3.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(401)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(563)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
+                    My.Forms.MainWindow.NetworkSectionLabel.Refresh()
+                    My.Forms.MainWindow.NetworkSectionPanel.Visible = True
+                    My.Forms.MainWindow.NetworkSectionPanel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(401)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(563)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
                 Case 5 '-- table
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap04
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.MainWindow.SectionPicture.Image = Resources2.ResourceBitmap04
+                    My.Forms.MainWindow.SectionPicture.Refresh()
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.Black
+                        My.Forms.MainWindow.TableSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.ForeColor = Color.White
+                        My.Forms.MainWindow.TableSectionLabel.ForeColor = Color.White
                     End If
 
-                    My.Forms.ibl.__n0ef121aa8a3e95956a18cf76.Refresh()
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(564)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Visible = True
-                    My.Forms.ibl.__n9ba6eadb44bc0cf69e7a2d87.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(399)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.TableSectionLabel.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(564)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
+                    My.Forms.MainWindow.TableSectionPanel.Visible = True
+                    My.Forms.MainWindow.TableSectionPanel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(399)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
 
                 Case 6
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.MainWindow.SectionPicture.Image = Resources2.ResourceBitmap05
+                    My.Forms.MainWindow.SectionPicture.Refresh()
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
+                        My.Forms.MainWindow.AnalysisSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
+                        My.Forms.MainWindow.AnalysisSectionLabel.ForeColor = Color.White
                     End If
 
-                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
-                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.AnalysisSectionLabel.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(565)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
+                    My.Forms.MainWindow.AnalysisSectionPanel.Visible = True
+                    My.Forms.MainWindow.AnalysisSectionPanel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(406)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
 
                 ' Case 7 sets the same image, texts and panel as case 6.
                 Case 7
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Image = Resources2.ResourceBitmap05
-                    My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+                    My.Forms.MainWindow.SectionPicture.Image = Resources2.ResourceBitmap05
+                    My.Forms.MainWindow.SectionPicture.Refresh()
                     If DisplayMode < 2 Then
-                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.Black
+                        My.Forms.MainWindow.AnalysisSectionLabel.ForeColor = Color.Black
                     Else
-                        My.Forms.ibl.__nc53c7f0869c70fc9317787e8.ForeColor = Color.White
+                        My.Forms.MainWindow.AnalysisSectionLabel.ForeColor = Color.White
                     End If
 
-                    My.Forms.ibl.__nc53c7f0869c70fc9317787e8.Refresh()
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Text = Messages(565)
-                    My.Forms.ibl.__n510bb664ac354b003ba88b1c.Refresh()
-                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Visible = True
-                    My.Forms.ibl.__n1407a34ca33ba5313cd4d7c0.Refresh()
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Text = Messages(406)
-                    My.Forms.ibl.__n241836d39c4db21b724c5e18.Refresh()
+                    My.Forms.MainWindow.AnalysisSectionLabel.Refresh()
+                    My.Forms.MainWindow.SectionTitleLabel.Text = Messages(565)
+                    My.Forms.MainWindow.SectionTitleLabel.Refresh()
+                    My.Forms.MainWindow.AnalysisSectionPanel.Visible = True
+                    My.Forms.MainWindow.AnalysisSectionPanel.Refresh()
+                    My.Forms.MainWindow.SectionDetailLabel.Text = Messages(406)
+                    My.Forms.MainWindow.SectionDetailLabel.Refresh()
             End Select
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
         ' The stretch mode is set after the Try, so it applies even when a case raised an error
         ' part way through.
-        My.Forms.ibl.__n81788ce652c26a05285a18ee.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        My.Forms.ibl.__n81788ce652c26a05285a18ee.Refresh()
+        My.Forms.MainWindow.SectionPicture.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        My.Forms.MainWindow.SectionPicture.Refresh()
     End Sub
     Sub ExecuteStoredCommand(ByRef nomeTabellaSQL As String)
         Dim d1 As String = nomeTabellaSQL

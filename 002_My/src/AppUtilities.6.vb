@@ -595,10 +595,10 @@ Partial Module AppUtilities
   Public Sub EnforceRegistrationTrial()
     Dim value As String = My.Computer.Registry.GetValue(EnvironmentProbe.dgh(-353903253), EnvironmentProbe.dgh(-354307569), Nothing)
     If Val(value) < 1 Then
-      My.Forms.ibl.Hide()
+      My.Forms.MainWindow.Hide()
       Dim languageForm As New LanguageSelectionForm
       languageForm.ShowDialog()
-      My.Forms.ibl.Hide()
+      My.Forms.MainWindow.Hide()
 
       If FileTypeCode < 1 Then
         End

@@ -4,7 +4,7 @@ Partial Module AppUtilities
 
 
     ''' <summary>
-    ''' Restores DisplayMode from the registry and checks the matching radio item on ibl. Every
+    ''' Restores DisplayMode from the registry and checks the matching radio item on MainWindow. Every
     ''' branch sets IsAnimated to True, so only the mode and the checked item depend on the stored
     ''' value.
     ''' </summary>
@@ -22,23 +22,23 @@ Partial Module AppUtilities
             Case EnvironmentProbe.GetString(-354101569)
                 IsAnimated = True
                 DisplayMode = 0
-                My.Forms.ibl.RadioMenuItem17.Checked = True
+                My.Forms.MainWindow.RadioMenuItem17.Checked = True
 
             Case EnvironmentProbe.GetString(-354325004)
                 IsAnimated = True
                 DisplayMode = 1
-                My.Forms.ibl.RadioMenuItem18.Checked = True
+                My.Forms.MainWindow.RadioMenuItem18.Checked = True
 
             Case EnvironmentProbe.GetString(-354324993)
                 DisplayMode = 2
-                My.Forms.ibl.RadioMenuItem19.Checked = True
+                My.Forms.MainWindow.RadioMenuItem19.Checked = True
                 IsAnimated = True
 
 
             Case Else
                 IsAnimated = True
                 DisplayMode = 0
-                My.Forms.ibl.RadioMenuItem17.Checked = True
+                My.Forms.MainWindow.RadioMenuItem17.Checked = True
         End Select
 
     End Sub

@@ -211,7 +211,7 @@ Partial Public NotInheritable Class ChartForm
             ExportButton.Enabled = False
         End If
 
-        Me.Icon = My.Forms.ibl.Icon
+        Me.Icon = My.Forms.MainWindow.Icon
 
         If AppUtilities.Labels(12) = EnvironmentProbe.dgh(-354292150) Then
             SecondButton.Visible = False

@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class ChartForm4
 
 
         IsReadOnly = IsReadOnly
-        Me.Icon = ibl.Icon
+        Me.Icon = MainWindow.Icon
 
         IsChecked = True
 
@@ -279,7 +279,7 @@ Partial Friend NotInheritable Class ChartForm4
         Me.Button_Excel_View.Visible = False
         EndIndex = 1
         IsTrialMode = True
-        ibl.WindowState = FormWindowState.Minimized
+        MainWindow.WindowState = FormWindowState.Minimized
 
         ' Controls are arranged once before maximizing. Changing WindowState raises Resize, so
         ' ArrangeControls runs again with the maximized size.

@@ -358,7 +358,7 @@ AAA:
     Sub RunCorpusPipeline()
         Dim content As String
         Dim partCount As Short
-        My.Forms.ibl.ProgressTimer.Enabled = True
+        My.Forms.MainWindow.ProgressTimer.Enabled = True
         AppUtilities.AdvanceProgressBar()
 
         Dim sourceTerms() As String

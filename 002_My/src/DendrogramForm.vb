@@ -43,7 +43,7 @@ Public NotInheritable Class DendrogramForm
         Dim rowLimit As Integer
         Dim singleMatrix(,) As Single
 
-        Icon = My.Forms.ibl.Icon
+        Icon = My.Forms.MainWindow.Icon
         PopupButton.Text = AppUtilities.Messages(1478)
         ExportButton.Text = AppUtilities.Messages(907)
         Windows.Forms.Cursor.Current = Cursors.WaitCursor

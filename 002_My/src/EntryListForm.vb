@@ -210,11 +210,11 @@ Public NotInheritable Class EntryListForm
                         Call AppUtilities.InitializeDatabase(AppUtilities.OutputPath2, AppUtilities.CommonDataPath, ArchivioUnici)
                         ' Exactly one of the two menu items ends up enabled, chosen by ColumnMode.
                         If AppUtilities.ColumnMode > 1 Then
-                            My.Forms.ibl.AutoMenuItem.Enabled = False
-                            My.Forms.ibl.LoadMenuItem.Enabled = True
+                            My.Forms.MainWindow.AutoMenuItem.Enabled = False
+                            My.Forms.MainWindow.LoadMenuItem.Enabled = True
                         Else
-                            My.Forms.ibl.AutoMenuItem.Enabled = True
-                            My.Forms.ibl.LoadMenuItem.Enabled = False
+                            My.Forms.MainWindow.AutoMenuItem.Enabled = True
+                            My.Forms.MainWindow.LoadMenuItem.Enabled = False
                         End If
                         Dim record As Integer = 0
                         Dim click As Integer = 0
@@ -223,7 +223,7 @@ Public NotInheritable Class EntryListForm
                         Call AppUtilities.UpdateVersionState(record, click)
                         ' Str puts a leading space before non-negative numbers, so record 3 and
                         ' click 10 give "Current Text =  3, Range = 1--... 10".
-                        My.Forms.ibl.StatusLabel.Text = UCase(AppUtilities.Messages(1462)) & ": Current Text = " & Str(record) & ", " & st & "..." & Str(click) & ""
+                        My.Forms.MainWindow.StatusLabel.Text = UCase(AppUtilities.Messages(1462)) & ": Current Text = " & Str(record) & ", " & st & "..." & Str(click) & ""
 
                         Dim aH As String = LCase(AppUtilities.Messages(1332))
                         Dim bH As String = LCase(AppUtilities.Messages(235))
@@ -231,16 +231,16 @@ Public NotInheritable Class EntryListForm
                         Dim Itcb As String = Globalization.CultureInfo.CurrentCulture.TextInfo.ToTitleCase(bH)
 
                         Dim v As String = AppUtilities.Messages(1462)
-                        My.Forms.ibl.CurrentTextLabel.Text = v & ": Current Text = " & Str(record) & ", " & st & "..." & Str(click) & ""
-                        My.Forms.ibl.StatusLabel.Refresh()
-                        My.Forms.ibl.CurrentTextLabel.Enabled = True
+                        My.Forms.MainWindow.CurrentTextLabel.Text = v & ": Current Text = " & Str(record) & ", " & st & "..." & Str(click) & ""
+                        My.Forms.MainWindow.StatusLabel.Refresh()
+                        My.Forms.MainWindow.CurrentTextLabel.Enabled = True
 
                         AppUtilities.Labels(20) = String.Empty
                         AppUtilities.NetworkTimeText = AppUtilities.OutputPath2
                         AppUtilities.DomainName = Microsoft.VisualBasic.Left(ArchivioUnici, Len(ArchivioUnici) - 4)
                         AppUtilities.LastErrorCode = 1111
                         AppUtilities.UpdateWorkingStatus()
-                        My.Forms.ibl.ActiveStateLabel.Text = "Stato attivo: " & UCase(AppUtilities.DomainName) & AppUtilities.PreviewText
+                        My.Forms.MainWindow.ActiveStateLabel.Text = "Stato attivo: " & UCase(AppUtilities.DomainName) & AppUtilities.PreviewText
                         ' NetworkTimeText holds a file path here, and DirectoryInfo.Exists is
                         ' False for a file. It therefore becomes the containing folder with a
                         ' trailing backslash, so "C:\Data\Corpus.txt" gives "C:\Data\".
@@ -259,12 +259,12 @@ Public NotInheritable Class EntryListForm
                             Case 4
                                 MsgBox("Per procedere effettua una codifica mediante Leggi/Estrai testi e scegli il comando Carica/Converte una nuova Base documentale", MsgBoxStyle.OkOnly)
                         End Select
-                        My.Forms.ibl.ResetWorkspace()
+                        My.Forms.MainWindow.ResetWorkspace()
                         ' The dialog is hidden before RefreshMenus is called with itself as
                         ' sender, and closed only afterwards.
                         ContentPanel.Visible = False
                         Me.Visible = False
-                        My.Forms.ibl.RefreshMenus(Me, New EventArgs)
+                        My.Forms.MainWindow.RefreshMenus(Me, New EventArgs)
                         Me.Close()
                     End If
                 Else 'se non exist

@@ -24,8 +24,8 @@ Friend NotInheritable Class InfoForm
 
     Private Sub InfoForm_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        ' My.Forms creates the default ibl instance if none exists yet.
-        Me.Icon = My.Forms.ibl.Icon
+        ' My.Forms creates the default MainWindow instance if none exists yet.
+        Me.Icon = My.Forms.MainWindow.Icon
 
         ' Captions come from AppUtilities.Messages at load, replacing the designer texts;
         ' ThirdLinkButton and FourthLinkButton share one designer text and differ only here.

@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class MainForm10
         AppUtilities.BuildTemplate("UP_WK_DATE", reportText, AppUtilities.SearchKeyword)
         ReportTextBox.TextBox.Text = UCase(reportText)
         AppUtilities.IsTrialMode = False
-        Icon = My.Forms.ibl.Icon
+        Icon = My.Forms.MainWindow.Icon
 
         Select Case AppUtilities.FileTypeCode
             Case 1
@@ -416,8 +416,8 @@ Partial Friend NotInheritable Class MainForm10
         LowerListRadio.Checked = False
         AppUtilities.IsLocked = False
         AppUtilities.IsTrialMode = True
-        My.Forms.ibl.WindowState = FormWindowState.Minimized
-        My.Forms.ibl.ShowInTaskbar = False
+        My.Forms.MainWindow.WindowState = FormWindowState.Minimized
+        My.Forms.MainWindow.ShowInTaskbar = False
         MainForm10_Resize(Me, New System.EventArgs())
         Me.Visible = True
         Me.ShowInTaskbar = True
@@ -439,9 +439,9 @@ Partial Friend NotInheritable Class MainForm10
         AppUtilities.ElapsedSeconds = 0
         MyBase.Dispose()
 
-        My.Forms.ibl.Visible = True
-        My.Forms.ibl.ShowInTaskbar = True
-        My.Forms.ibl.WindowState = FormWindowState.Maximized
+        My.Forms.MainWindow.Visible = True
+        My.Forms.MainWindow.ShowInTaskbar = True
+        My.Forms.MainWindow.WindowState = FormWindowState.Maximized
     End Sub
 
     Private Sub ResultsListView_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ResultsListView.ColumnClick

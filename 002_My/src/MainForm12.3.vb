@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class MainForm12
         Call BuildTemplate(EnvironmentProbe.GetString(-353538986), [cStr], SearchKeyword)
         GetToolStripTextBox().TextBox.Text = UCase([cStr])
 
-        Me.Icon = My.Forms.ibl.Icon
+        Me.Icon = My.Forms.MainWindow.Icon
 
         GetToolStrip().Items(0).Text = Messages(1735)
         GetToolStrip().Items(1).Text = Messages(1734)
@@ -251,8 +251,8 @@ Partial Friend NotInheritable Class MainForm12
 
         ' The main form is minimized and removed from the taskbar while this window is shown
         ' maximized.
-        My.Forms.ibl.WindowState = FormWindowState.Minimized
-        My.Forms.ibl.ShowInTaskbar = False
+        My.Forms.MainWindow.WindowState = FormWindowState.Minimized
+        My.Forms.MainWindow.ShowInTaskbar = False
         IsTrialMode = True
 
         Me.Visible = True

@@ -207,9 +207,9 @@ Partial Friend NotInheritable Class MainForm12
             VosONW.ShowDialog()
             ' IsUpdateAvailable is true only while the results window is open.
             AppUtilities.IsUpdateAvailable = False
-            If My.Forms.ibl.Visible Then
-                My.Forms.ibl.WindowState = FormWindowState.Minimized
-                My.Forms.ibl.ShowInTaskbar = False
+            If My.Forms.MainWindow.Visible Then
+                My.Forms.MainWindow.WindowState = FormWindowState.Minimized
+                My.Forms.MainWindow.ShowInTaskbar = False
                 Me.Visible = True
                 HandleResize(Me, New System.EventArgs())
             End If

@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class MainForm13
         BuildTemplate(GetWords11, myInFile11, SearchKeyword)
         ContentBox.TextBox.Text = UCase(myInFile11)
         IsTrialMode = False
-        Me.Icon = My.Forms.ibl.Icon
+        Me.Icon = My.Forms.MainWindow.Icon
         VerifyLicenseState()
         If Not IsAdvanced Then
             Me.Text = Messages(1033) & Space(5) & UCase(Messages(324)) & " " & Space(5) & UCase(DomainName) & Space(5)
@@ -168,9 +168,9 @@ Partial Friend NotInheritable Class MainForm13
             ' The host window is minimized and taken off the taskbar, so only this window is
             ' shown. Layout runs both before and after the second maximize so that the sizes come
             ' out right.
-            My.Forms.ibl.WindowState = FormWindowState.Minimized
+            My.Forms.MainWindow.WindowState = FormWindowState.Minimized
             Me.WindowState = FormWindowState.Maximized
-            My.Forms.ibl.ShowInTaskbar = False
+            My.Forms.MainWindow.ShowInTaskbar = False
             Me.Visible = True
             Me.ShowInTaskbar = True
             LayoutOnResize(Me, New EventArgs)
@@ -235,9 +235,9 @@ Partial Friend NotInheritable Class MainForm13
             End If
             DeleteButton.Text = Messages(1264)
             If ExportBuffer <> String.Empty Then LoadDocumentAndCountWords(Me, New EventArgs)
-            My.Forms.ibl.WindowState = FormWindowState.Minimized
+            My.Forms.MainWindow.WindowState = FormWindowState.Minimized
             Me.WindowState = FormWindowState.Maximized
-            My.Forms.ibl.ShowInTaskbar = False
+            My.Forms.MainWindow.ShowInTaskbar = False
             Me.Visible = True
             Me.ShowInTaskbar = True
             LayoutOnResize(Me, New EventArgs)
@@ -270,8 +270,8 @@ Partial Friend NotInheritable Class MainForm13
         ContextMenu.Items(1).Text = Messages(1736)
         ContextMenuCells.Items(0).Text = Messages(1735)
         ContextMenuCells.Items(1).Text = Messages(1734)
-        My.Forms.ibl.WindowState = FormWindowState.Minimized
-        My.Forms.ibl.ShowInTaskbar = True
+        My.Forms.MainWindow.WindowState = FormWindowState.Minimized
+        My.Forms.MainWindow.ShowInTaskbar = True
     End Sub
 
     Private Sub ApplyCaptions()
@@ -336,14 +336,14 @@ Partial Friend NotInheritable Class MainForm13
         Cursor.Current = Cursors.Default
         MyBase.Dispose()
         If IsAdvanced Then
-            My.Forms.ibl.Visible = True
-            My.Forms.ibl.ShowInTaskbar = True
+            My.Forms.MainWindow.Visible = True
+            My.Forms.MainWindow.ShowInTaskbar = True
         End If
-        If Not IsUpdateAvailable Then My.Forms.ibl.ShowInTaskbar = True
-        If My.Forms.ibl.Visible Then
+        If Not IsUpdateAvailable Then My.Forms.MainWindow.ShowInTaskbar = True
+        If My.Forms.MainWindow.Visible Then
             IsTrialMode = True
-            My.Forms.ibl.Visible = True
-            My.Forms.ibl.Show()
+            My.Forms.MainWindow.Visible = True
+            My.Forms.MainWindow.Show()
         End If
     End Sub
 

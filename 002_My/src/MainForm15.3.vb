@@ -205,7 +205,7 @@ Partial Class MainForm15
 
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         MyBase.Dispose()
-        ibl.Visible = True
+        MainWindow.Visible = True
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -235,7 +235,7 @@ Partial Class MainForm15
         UpDown_MINFRE.Enabled = False
         bt_SAVE.Enabled = False
         AppUtilities.IsTrialMode = False
-        Me.Icon = ibl.Icon
+        Me.Icon = MainWindow.Icon
         AppUtilities.IsVisible = True
         Me.Opacity = 0
         Call AppUtilities.VerifyLicenseState()
@@ -448,7 +448,7 @@ Partial Class MainForm15
         End If
         WaitForm.Close()
         AppUtilities.IsTrialMode = True
-        ibl.WindowState = FormWindowState.Minimized
+        MainWindow.WindowState = FormWindowState.Minimized
         Me.Visible = True
         Me.Opacity = 100
         Call OnResizeLayout(Me, New EventArgs())

@@ -742,7 +742,7 @@ proc_end:
     ''' </summary>
     Private Sub Form2_LoadB(sender As Object, e As EventArgs) Handles Me.Load
         TextBox0.Visible = False
-        Me.Icon = My.Forms.ibl.Icon
+        Me.Icon = My.Forms.MainWindow.Icon
     End Sub
 
     ''' <summary>

@@ -156,7 +156,7 @@ Friend NotInheritable Class MainForm2
         End If
         ' When the main form's filter box has text in this mode, the input and editing controls
         ' are disabled as well.
-        If AppUtilities.ElapsedSeconds = 3 And My.Forms.ibl.FilterTextBox.Text <> String.Empty Then
+        If AppUtilities.ElapsedSeconds = 3 And My.Forms.MainWindow.FilterTextBox.Text <> String.Empty Then
             Me.EntryInput.Enabled = False
             Me.AddEntryButton.Enabled = False
             Me.DeleteButton.Enabled = False
@@ -270,7 +270,7 @@ Friend NotInheritable Class MainForm2
 
                 Case Else
                     CHECK_OK = False
-                    If My.Forms.ibl.FilterTextBox.Text <> String.Empty Then
+                    If My.Forms.MainWindow.FilterTextBox.Text <> String.Empty Then
                         CHECK_OK = True
                     End If
             End Select
@@ -422,7 +422,7 @@ Friend NotInheritable Class MainForm2
         Dim FILE_SIZE As Long
 
         ' No import while the main form filter is active in ElapsedSeconds = 3 mode.
-        If AppUtilities.ElapsedSeconds = 3 And My.Forms.ibl.FilterTextBox.Text <> String.Empty Then Exit Sub
+        If AppUtilities.ElapsedSeconds = 3 And My.Forms.MainWindow.FilterTextBox.Text <> String.Empty Then Exit Sub
 
         CONTINUE_IMPORT = 1
         COUNT_LINES = 0

@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class MainForm5
                 ' A code of 3 after the dialog closes the main window and this form, and skips the
                 ' report.
                 If AppUtilities.LastErrorCode = 3 Then
-                    My.Forms.ibl.Close()
+                    My.Forms.MainWindow.Close()
                     Close()
                     Exit Sub
                 End If

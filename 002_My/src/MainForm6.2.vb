@@ -144,8 +144,8 @@ Partial Friend NotInheritable Class MainForm6
         ' Not binds tighter than Or, so the start window comes back when the analysis window is
         ' hidden or the upload window is visible.
         If Not My.Forms.AnalysisForm.Visible Or My.Forms.UploadForm.Visible Then
-            My.Forms.ibl.Visible = True
-            My.Forms.ibl.ShowInTaskbar = True
+            My.Forms.MainWindow.Visible = True
+            My.Forms.MainWindow.ShowInTaskbar = True
         End If
 
     End Sub

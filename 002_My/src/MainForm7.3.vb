@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class MainForm7
         Dim resultText As String = String.Empty
         Call BuildTemplate(templateName, resultText, SearchKeyword)
         Me.KeywordTextBox.TextBox.Text = UCase(resultText)
-        Me.Icon = My.Forms.ibl.Icon
+        Me.Icon = My.Forms.MainWindow.Icon
         '-------------------------------------------------------------------------------------
         ' .controllo l'apertura di testi: se blank non .controllo
         '-------------------------------------------------------------------------------------
@@ -318,8 +318,8 @@ Partial Friend NotInheritable Class MainForm7
         ' Rows are reloaded only when the count is positive and the mode is 2 or above.
         If (FileSizeBytes > 0 And ColumnMode > 1) Then Call LoadRowsFromDatabase()
         '7 FINE
-        My.Forms.ibl.WindowState = FormWindowState.Minimized
-        My.Forms.ibl.ShowInTaskbar = False
+        My.Forms.MainWindow.WindowState = FormWindowState.Minimized
+        My.Forms.MainWindow.ShowInTaskbar = False
         Me.Visible = True
         ' The tab handler is called directly after the index changes so the selected page is set
         ' up during load.
@@ -386,27 +386,27 @@ Partial Friend NotInheritable Class MainForm7
         ' carica la versione breve dell'analisi prima della chiusura
         Call LoadRowsFromDatabase()
         ' reimposta il caricatore della LAB
-        My.Forms.ibl.LoadButton.Text = EnvironmentProbe.GetString(-354318442) + UCase(DomainName) + PreviewText
-        My.Forms.ibl.LoadButton.Enabled = True
-        My.Forms.ibl.LoadButton.Visible = True
-        My.Forms.ibl.LoadButton.Refresh()
-        My.Forms.ibl.WaitLabel.Visible = False
-        My.Forms.ibl.WaitLabel.Refresh()
+        My.Forms.MainWindow.LoadButton.Text = EnvironmentProbe.GetString(-354318442) + UCase(DomainName) + PreviewText
+        My.Forms.MainWindow.LoadButton.Enabled = True
+        My.Forms.MainWindow.LoadButton.Visible = True
+        My.Forms.MainWindow.LoadButton.Refresh()
+        My.Forms.MainWindow.WaitLabel.Visible = False
+        My.Forms.MainWindow.WaitLabel.Refresh()
         ' Modes above 1 enable only the second launcher action, and lower modes enable only the
         ' first.
         If (ColumnMode > 1) Then
-            My.Forms.ibl.FirstActionButton.Enabled = False
-            My.Forms.ibl.SecondActionButton.Enabled = True
+            My.Forms.MainWindow.FirstActionButton.Enabled = False
+            My.Forms.MainWindow.SecondActionButton.Enabled = True
         Else
-            My.Forms.ibl.FirstActionButton.Enabled = True
-            My.Forms.ibl.SecondActionButton.Enabled = False
+            My.Forms.MainWindow.FirstActionButton.Enabled = True
+            My.Forms.MainWindow.SecondActionButton.Enabled = False
         End If
         Dim firstValue, secondValue As Integer
         Call UpdateVersionState(firstValue, secondValue)
         ' Str adds a leading space before each non-negative count in the summary text.
-        My.Forms.ibl.SummaryInfoLabel.Text = UCase(Messages(1462)) + EnvironmentProbe.GetString(-354318344) + Str(firstValue) + EnvironmentProbe.GetString(-354318451) + LCase(Messages(959)) + EnvironmentProbe.GetString(-354058393) + Str(secondValue) + EnvironmentProbe.GetString(-354033111)
-        My.Forms.ibl.SummaryInfoLabel.Refresh()
-        My.Forms.ibl.CloseAppButton.Enabled = True
+        My.Forms.MainWindow.SummaryInfoLabel.Text = UCase(Messages(1462)) + EnvironmentProbe.GetString(-354318344) + Str(firstValue) + EnvironmentProbe.GetString(-354318451) + LCase(Messages(959)) + EnvironmentProbe.GetString(-354058393) + Str(secondValue) + EnvironmentProbe.GetString(-354033111)
+        My.Forms.MainWindow.SummaryInfoLabel.Refresh()
+        My.Forms.MainWindow.CloseAppButton.Enabled = True
         ' Closing from any tab past the first only switches back to GeneralTab and cancels, so the
         ' user needs a second close from the first tab. The launcher updates above still run on
         ' every attempt.
@@ -493,7 +493,7 @@ Partial Friend NotInheritable Class MainForm7
         ' After disposing this form, the launcher is made visible, put back in the taskbar and
         ' maximized.
         Me.Dispose()
-        My.Forms.ibl.Visible = True : My.Forms.ibl.ShowInTaskbar = True
-        My.Forms.ibl.WindowState = FormWindowState.Maximized
+        My.Forms.MainWindow.Visible = True : My.Forms.MainWindow.ShowInTaskbar = True
+        My.Forms.MainWindow.WindowState = FormWindowState.Maximized
     End Sub
 End Class

@@ -61,10 +61,10 @@ Partial Friend NotInheritable Class MainForm9
         ' unchanged.
         If AppUtilities.LevelIndex <> 5 Then
             ' make main window visible (because can be in background now)
-            My.Forms.ibl.Visible = True
-            My.Forms.ibl.ShowInTaskbar = True
+            My.Forms.MainWindow.Visible = True
+            My.Forms.MainWindow.ShowInTaskbar = True
 
-            My.Forms.ibl.WindowState = FormWindowState.Maximized
+            My.Forms.MainWindow.WindowState = FormWindowState.Maximized
         End If
 
     End Sub

@@ -50,7 +50,7 @@ Public Class ChartForm2And4Tests
                        StartProgram()
                        refused = Refusal()
                        Dim answers As New Answers()
-                       answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+                       answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
                        Dim answerer As Timer = StartAnswering(answers)
                        AppUtilities.TimestampBuffer(13) = 3
                        AppUtilities.IsDirty = True
@@ -131,14 +131,14 @@ Public Class ChartForm2And4Tests
                        refused = Refusal()
                        Dim answers As New Answers()
                        Dim form As ChartForm4 = Global.My.MyProject.Forms.ChartForm4
-                       answers.Keep.AddRange({Global.My.MyProject.Forms.ibl, form, Global.My.MyProject.Forms.MainForm})
+                       answers.Keep.AddRange({Global.My.MyProject.Forms.MainWindow, form, Global.My.MyProject.Forms.MainForm})
                        Dim answerer As Timer = StartAnswering(answers)
                        Dim press As Action(Of String, Action) = Sub(name, job)
                                                                     Dim count As Integer = answers.Shown.Count
                                                                     thrown(name) = Run(job)
                                                                     shown(name) = answers.Shown.Skip(count).ToList()
                                                                 End Sub
-                       press("open", Sub() Click(Global.My.MyProject.Forms.ibl.ChartForm4MenuItem))
+                       press("open", Sub() Click(Global.My.MyProject.Forms.MainWindow.ChartForm4MenuItem))
                        loadFailures.AddRange(Failures)
                        press("help", Sub() Click(form.btnHelp))
                        Dim image As System.Drawing.Image = form.ThumbnailBox.Image
@@ -200,7 +200,7 @@ Public Class ChartForm2And4Tests
         OnUiThread(Sub()
                        StartProgram()
                        Dim answers As New Answers()
-                       answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+                       answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
                        Dim answerer As Timer = StartAnswering(answers)
                        AppUtilities.IsDirty = True
                        AppUtilities.StateCounts(17) = AppUtilities.FileIndex
@@ -259,7 +259,7 @@ Public Class ChartForm2And4Tests
                        refused = Refusal()
                        Dim answers As New Answers()
                        Dim form As ChartForm5 = Global.My.MyProject.Forms.ChartForm5
-                       answers.Keep.AddRange({Global.My.MyProject.Forms.ibl, form})
+                       answers.Keep.AddRange({Global.My.MyProject.Forms.MainWindow, form})
                        Dim answerer As Timer = StartAnswering(answers)
                        AppUtilities.LastErrorCode = 5555
                        AppUtilities.ReportTable = New DataTable()
@@ -269,7 +269,7 @@ Public Class ChartForm2And4Tests
                        AppUtilities.Labels(60) = "Parole, cluster"
                        Dim loaded As Boolean = False
                        AddHandler form.Shown, Sub() loaded = True
-                       Click(Global.My.MyProject.Forms.ibl.ChartForm5MenuItem)
+                       Click(Global.My.MyProject.Forms.MainWindow.ChartForm5MenuItem)
                        Pump(10, Function() loaded)
                        Dim count As Integer = answers.Shown.Count
                        thrown = Run(Sub() Click(AllControls(form).First(Function(c) c.Name = "NButton2")))

@@ -11,7 +11,7 @@ Public Class ChartForm3Tests
         Dim shown As Boolean = True
         OnUiThread(Sub()
                        StartProgram()
-                       failure = Record.Exception(Sub() Click(Global.My.MyProject.Forms.ibl.ChartForm3MenuItem))
+                       failure = Record.Exception(Sub() Click(Global.My.MyProject.Forms.MainWindow.ChartForm3MenuItem))
                        shown = Application.OpenForms.OfType(Of ChartForm3)().Any()
                    End Sub)
         Assert.True(ReachedDatabase(failure), If(failure Is Nothing, "no error", failure.ToString()))

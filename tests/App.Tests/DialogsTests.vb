@@ -10,7 +10,7 @@ Public Class DialogsTests
     ' seconds then).
     Private Shared Function OpenFromFormsMenu(ByVal item As ToolStripMenuItem, ByVal dialog As Form, ByVal answers As Answers, ByVal steps As Action) As Boolean
         Dim leftOpen As Boolean = False
-        answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+        answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
         answers.Keep.Add(dialog)
         Using user As New Timer()
             user.Interval = 50
@@ -64,7 +64,7 @@ Public Class DialogsTests
     Public Sub OptionDialogsHandTheirChoicesBackAndAreMadeAfreshForTheNextOpening()
         OnUiThread(Sub()
                              StartProgram()
-                             Dim window As ibl = Global.My.MyProject.Forms.ibl
+                             Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
 
                              Dim lexemes As OptionsDialog4 = Global.My.MyProject.Forms.OptionsDialog4
                              Assert.False(OpenFromFormsMenu(window.OptionsDialog4MenuItem, lexemes, New Answers(), Sub()
@@ -125,7 +125,7 @@ Public Class DialogsTests
             OnUiThread(Sub()
                                  StartProgram()
                                  Dim list As EntryListForm = Global.My.MyProject.Forms.EntryListForm
-                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, warned, Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.EntryListFormMenuItem, list, warned, Sub()
                                                                                                                            End Sub))
                                  Pump(1, Function() list.IsDisposed)
                                  Assert.True(list.IsDisposed)
@@ -134,12 +134,12 @@ Public Class DialogsTests
                                  list = Global.My.MyProject.Forms.EntryListForm
                                  Dim answers As New Answers()
                                  answers.Files.Enqueue(saved)
-                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, answers, Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.EntryListFormMenuItem, list, answers, Sub()
                                                                                                                             listed = list.EntryGrid.Rows(0).Cells(0).Value & "|" & list.EntryGrid.Rows(0).Cells(1).Value
                                                                                                                             Click(list.RefreshButton)
                                                                                                                             list.Close()
                                                                                                                         End Sub))
-                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.EntryListFormMenuItem, list, New Answers(), Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.EntryListFormMenuItem, list, New Answers(), Sub()
                                                                                                                                   relisted = list.EntryGrid.Rows(0).Cells(0).Value
                                                                                                                                   list.Close()
                                                                                                                               End Sub))
@@ -169,7 +169,7 @@ Public Class DialogsTests
                                  StartProgram()
                                  AppUtilities.IsSorted = True
                                  Dim texts As DocumentForm = Global.My.MyProject.Forms.DocumentForm
-                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.DocumentFormMenuItem, texts, answers, Sub()
+                                 Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.DocumentFormMenuItem, texts, answers, Sub()
                                                                                                                             texts.ContentBox.Text = "Una riga di testo."
                                                                                                                             texts.FolderBox.Text = folder
                                                                                                                             Dim name As Control = AllControls(texts).First(Function(c) c.Name = "NameBox")
@@ -194,7 +194,7 @@ Public Class DialogsTests
                              StartProgram()
                              AppUtilities.IsSorted = True
                              Dim texts As DocumentForm = Global.My.MyProject.Forms.DocumentForm
-                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.DocumentFormMenuItem, texts, New Answers(), Sub()
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.DocumentFormMenuItem, texts, New Answers(), Sub()
                                                                                                                                  Dim box As TextBox = CType(AllControls(texts).First(Function(c) c.Name = "NameBox"), TextBox)
                                                                                                                                  box.SelectAll()
                                                                                                                                  For Each key As Char In "my novel"
@@ -217,7 +217,7 @@ Public Class DialogsTests
         OnUiThread(Sub()
                              StartProgram()
                              Dim dialog As ModeSelectDialog = Global.My.MyProject.Forms.ModeSelectDialog
-                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.ModeSelectDialogMenuItem, dialog, answers, Sub()
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.ModeSelectDialogMenuItem, dialog, answers, Sub()
                                                                                                                                 reported = Failures.Count
                                                                                                                                 answers.Shown.Clear()
                                                                                                                                 ClickReported(dialog.HelpButton)
@@ -244,7 +244,7 @@ Public Class DialogsTests
         OnUiThread(Sub()
                              StartProgram()
                              Dim options As OptionsForm5 = Global.My.MyProject.Forms.OptionsForm5
-                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.ibl.OptionsForm5MenuItem, options, New Answers(), Sub()
+                             Assert.False(OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.OptionsForm5MenuItem, options, New Answers(), Sub()
                                                                                                                                    fitted = options.AutoScaleMode
                                                                                                                                    centre = New Drawing.Point(options.Left + options.Width \ 2, options.Top + options.Height \ 2)
                                                                                                                                    spare = {options.Action04.Visible, options.Action04.Enabled}

@@ -26,7 +26,7 @@ Public Class LicenceHeatMapAndTrimmerTests
     ' program has started.
     Private Shared Sub OnActivationForm(ByVal answers As Answers, ByVal job As Action(Of ActivationForm))
         Dim form As ActivationForm = Global.My.MyProject.Forms.ActivationForm
-        answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+        answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
         answers.Keep.Add(form)
         Dim shown As EventHandler = Sub() form.BeginInvoke(New MethodInvoker(Sub()
                                                                                job(form)
@@ -34,7 +34,7 @@ Public Class LicenceHeatMapAndTrimmerTests
                                                                            End Sub))
         AddHandler form.Shown, shown
         Using answerer As Timer = StartAnswering(answers)
-            Click(Global.My.MyProject.Forms.ibl.ActivationFormMenuItem)
+            Click(Global.My.MyProject.Forms.MainWindow.ActivationFormMenuItem)
         End Using
         RemoveHandler form.Shown, shown
     End Sub

@@ -32,7 +32,7 @@ Public Class MainForm12Tests
     Private Shared Function OpenForm(ByVal answers As Answers) As MainForm12
         AppUtilities.IsTrialMode = False
         StartProgram()
-        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
         Dim form As MainForm12 = Global.My.MyProject.Forms.MainForm12
         answers.Keep.Add(window)
         answers.Keep.Add(form)

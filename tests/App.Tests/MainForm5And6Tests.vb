@@ -29,7 +29,7 @@ Public Class MainForm5And6Tests
     ' is shown, runs job on it and closes it, with the other windows answered as answers says.
     Private Shared Sub RunOnShown(ByVal form As Form, ByVal answers As Answers, ByVal open As Action, ByVal job As Action)
         Dim failure As Exception = Nothing
-        answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+        answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
         answers.Keep.Add(form)
         AddHandler form.Shown, Sub() form.BeginInvoke(New MethodInvoker(Sub()
                                                                             Try
@@ -75,7 +75,7 @@ Public Class MainForm5And6Tests
         OnUiThread(Sub()
                        StartProgram()
                        Dim form As MainForm5 = Global.My.MyProject.Forms.MainForm5
-                       RunOnShown(form, answers, Sub() Click(Global.My.MyProject.Forms.ibl.MainForm5MenuItem),
+                       RunOnShown(form, answers, Sub() Click(Global.My.MyProject.Forms.MainWindow.MainForm5MenuItem),
                                   Sub()
                                       loaded.AddRange(Failures)
                                       Dim controls As Object() = {form.cmd_new, form.cmd_delete, form.cmd_SaveAndClose, form.cmd_LoadExcel, form.cmd_ExportExcel,

@@ -42,7 +42,7 @@ Public Class MainForm7Tests
     ' database. ChoiceDialog3 is confirmed and the grouping dialog answered "remove".
     Private Shared Function OpenForm(ByVal answers As Answers) As MainForm7
         StartProgram()
-        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
         Dim form As MainForm7 = Global.My.MyProject.Forms.MainForm7
         answers.Keep.Add(window)
         answers.Keep.Add(form)

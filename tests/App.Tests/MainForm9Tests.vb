@@ -178,7 +178,7 @@ Public Class MainForm9Tests
                        AppUtilities.IsSorted = False
                        Dim form As New MainForm9
                        Dim answers As New Answers()
-                       answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+                       answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
                        answers.Keep.Add(form)
                        Dim answerer As Timer = StartAnswering(answers)
                        AddHandler form.Shown, Sub()

@@ -38,7 +38,7 @@ Public Class MainForms10To16Tests
     ' caller's lines), and runs job on the form once the program shows it, with the other windows
     ' answered as answers says. Returns when the job has ended (for a dialog: when it is closed);
     ' a failure of the job is thrown. Call it on the program's thread (OnUiThread).
-    Private Shared Sub RunOnShown(Of T As Form)(ByVal open As Action(Of ibl), ByVal answers As Answers, ByVal job As Action(Of T))
+    Private Shared Sub RunOnShown(Of T As Form)(ByVal open As Action(Of MainWindow), ByVal answers As Answers, ByVal job As Action(Of T))
         Dim done As Boolean = False
         Dim failure As Exception = Nothing
         Dim earlier As Func(Of Form, Boolean) = answers.Other
@@ -88,7 +88,7 @@ Public Class MainForms10To16Tests
                             Return earlier IsNot Nothing AndAlso earlier(f)
                         End Function
         StartProgram()
-        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
         answers.Keep.Add(window)
         Using answerer As Timer = StartAnswering(answers)
             open(window)

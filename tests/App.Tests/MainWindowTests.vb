@@ -7,8 +7,8 @@ Public Class MainWindowTests
         OnUiThread(Sub()
                        Dim shown As List(Of String) = StartProgram()
                        Assert.Contains("AboutDialog", shown)
-                       Assert.True(Global.My.MyProject.Forms.ibl.Visible)
-                       Assert.Equal(System.Drawing.Color.Black, Global.My.MyProject.Forms.ibl.__ne00ee87de00407116547732c.ForeColor)
+                       Assert.True(Global.My.MyProject.Forms.MainWindow.Visible)
+                       Assert.Equal(System.Drawing.Color.Black, Global.My.MyProject.Forms.MainWindow.HomeSectionLabel.ForeColor)
                    End Sub)
         Assert.True(AppUtilities.IsDebugMode)
         Assert.Empty(Failures)
@@ -39,7 +39,7 @@ Public Class MainWindowTests
                        StartProgram()
                        Dim form As IntervalSettingsForm = Global.My.MyProject.Forms.IntervalSettingsForm
                        Dim answers As New Answers()
-                       answers.Keep.Add(Global.My.MyProject.Forms.ibl)
+                       answers.Keep.Add(Global.My.MyProject.Forms.MainWindow)
                        answers.Keep.Add(form)
                        AddHandler form.Shown, Sub() form.BeginInvoke(New MethodInvoker(Sub()
                                                                                              choice = Run(answers, Sub() Click(form.optMDS))
@@ -47,7 +47,7 @@ Public Class MainWindowTests
                                                                                              form.Close()
                                                                                          End Sub))
                        Using answerer As Timer = StartAnswering(answers)
-                           Click(Global.My.MyProject.Forms.ibl.IntervalSettingsFormMenuItem)
+                           Click(Global.My.MyProject.Forms.MainWindow.IntervalSettingsFormMenuItem)
                        End Using
                    End Sub)
         Assert.Null(choice.Thrown)
@@ -56,7 +56,7 @@ Public Class MainWindowTests
 
     Private Sub OpenEveryToolForm(ByVal notOpened As List(Of String))
         StartProgram()
-        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
         Dim keep As New List(Of Form) From {window}
         For Each item As ToolStripMenuItem In window.FormsMenuItem.DropDownItems
             Dim closed As New List(Of String)

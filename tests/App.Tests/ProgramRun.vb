@@ -119,7 +119,7 @@ Module ProgramRun
     ' showed. Call it on the program's thread (OnUiThread).
     Function StartProgram() As List(Of String)
         Dim closed As New List(Of String)
-        Dim window As ibl = Global.My.MyProject.Forms.ibl
+        Dim window As MainWindow = Global.My.MyProject.Forms.MainWindow
         Dim closer As Timer = StartCloser(New List(Of Form) From {window}, closed)
         window.Show()
         Pump(30, Function() window.Visible AndAlso closed.Contains("AboutDialog"))

@@ -17,7 +17,7 @@ Namespace My
 		
 		<Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
 		Protected Overrides Sub OnCreateMainForm()
-			Me.MainForm = My.Forms.ibl
+			Me.MainForm = My.Forms.MainWindow
 		End Sub
 	End Class
 End Namespace

@@ -3,7 +3,7 @@
 ''' sections, the tool windows minimise it while they are open and restore it when they close,
 ''' and its Forms menu opens every tool form.
 ''' </summary>
-Friend NotInheritable Class ibl
+Friend NotInheritable Class MainWindow
 
     ''' <summary>
     ''' The start. EnforceRegistrationTrial sets the language code (asking for it on the first
@@ -14,7 +14,7 @@ Friend NotInheritable Class ibl
     ''' name is one of the program's hidden texts; where that name is not a registry path, the
     ''' registry refuses it, the start says so and goes on with the default language and mode.
     ''' </summary>
-    Private Sub ibl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub MainWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim code As String = String.Empty
         Dim home As Byte = 1
 

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ibl
+Partial Class MainWindow
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -57,19 +57,19 @@ Partial Class ibl
         Me.RadioMenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
         Me.RadioMenuItem18 = New System.Windows.Forms.ToolStripMenuItem()
         Me.RadioMenuItem19 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.__ne00ee87de00407116547732c = New System.Windows.Forms.Label()
-        Me.__n5df457f46ef58dfd2a834273 = New System.Windows.Forms.Label()
-        Me.__ncd160f97845753cc27aa0fb2 = New System.Windows.Forms.Label()
-        Me.__n0ef121aa8a3e95956a18cf76 = New System.Windows.Forms.Label()
-        Me.__nc53c7f0869c70fc9317787e8 = New System.Windows.Forms.Label()
-        Me.__n510bb664ac354b003ba88b1c = New System.Windows.Forms.Label()
-        Me.__n241836d39c4db21b724c5e18 = New System.Windows.Forms.Label()
-        Me.__n81788ce652c26a05285a18ee = New System.Windows.Forms.PictureBox()
-        Me.__n3c356e1ea1a945b77bd59e10 = New System.Windows.Forms.Panel()
-        Me.__nfa98b5ea104817bce621c2b3 = New System.Windows.Forms.Panel()
-        Me.__n9ba6eadb44bc0cf69e7a2d87 = New System.Windows.Forms.Panel()
-        Me.__n1407a34ca33ba5313cd4d7c0 = New System.Windows.Forms.Panel()
-        Me.__n167b1ac0af953470f1377b7d = New System.Windows.Forms.Panel()
+        Me.HomeSectionLabel = New System.Windows.Forms.Label()
+        Me.TextSectionLabel = New System.Windows.Forms.Label()
+        Me.NetworkSectionLabel = New System.Windows.Forms.Label()
+        Me.TableSectionLabel = New System.Windows.Forms.Label()
+        Me.AnalysisSectionLabel = New System.Windows.Forms.Label()
+        Me.SectionTitleLabel = New System.Windows.Forms.Label()
+        Me.SectionDetailLabel = New System.Windows.Forms.Label()
+        Me.SectionPicture = New System.Windows.Forms.PictureBox()
+        Me.TextSectionPanel = New System.Windows.Forms.Panel()
+        Me.NetworkSectionPanel = New System.Windows.Forms.Panel()
+        Me.TableSectionPanel = New System.Windows.Forms.Panel()
+        Me.AnalysisSectionPanel = New System.Windows.Forms.Panel()
+        Me.SparePanel = New System.Windows.Forms.Panel()
         Me.StatusLabel = New System.Windows.Forms.Label()
         Me.CurrentTextLabel = New System.Windows.Forms.Label()
         Me.ActiveStateLabel = New System.Windows.Forms.Label()
@@ -82,7 +82,7 @@ Partial Class ibl
         Me.CloseAppButton = New System.Windows.Forms.Button()
         Me.ProgressTimer = New System.Windows.Forms.Timer(Me.components)
         Me.MainMenu.SuspendLayout()
-        CType(Me.__n81788ce652c26a05285a18ee, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SectionPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'MainMenu
@@ -284,107 +284,107 @@ Partial Class ibl
         Me.RadioMenuItem19.Name = "RadioMenuItem19"
         Me.RadioMenuItem19.Text = "RadioMenuItem19"
         '
-        '__ne00ee87de00407116547732c
+        'HomeSectionLabel
         '
-        Me.__ne00ee87de00407116547732c.Location = New System.Drawing.Point(12, 36)
-        Me.__ne00ee87de00407116547732c.Name = "__ne00ee87de00407116547732c"
-        Me.__ne00ee87de00407116547732c.Size = New System.Drawing.Size(178, 20)
-        Me.__ne00ee87de00407116547732c.TabIndex = 1
-        Me.__ne00ee87de00407116547732c.Text = "__ne00ee87de00407116547732c"
+        Me.HomeSectionLabel.Location = New System.Drawing.Point(12, 36)
+        Me.HomeSectionLabel.Name = "HomeSectionLabel"
+        Me.HomeSectionLabel.Size = New System.Drawing.Size(178, 20)
+        Me.HomeSectionLabel.TabIndex = 1
+        Me.HomeSectionLabel.Text = "HomeSectionLabel"
         '
-        '__n5df457f46ef58dfd2a834273
+        'TextSectionLabel
         '
-        Me.__n5df457f46ef58dfd2a834273.Location = New System.Drawing.Point(196, 36)
-        Me.__n5df457f46ef58dfd2a834273.Name = "__n5df457f46ef58dfd2a834273"
-        Me.__n5df457f46ef58dfd2a834273.Size = New System.Drawing.Size(178, 20)
-        Me.__n5df457f46ef58dfd2a834273.TabIndex = 2
-        Me.__n5df457f46ef58dfd2a834273.Text = "__n5df457f46ef58dfd2a834273"
+        Me.TextSectionLabel.Location = New System.Drawing.Point(196, 36)
+        Me.TextSectionLabel.Name = "TextSectionLabel"
+        Me.TextSectionLabel.Size = New System.Drawing.Size(178, 20)
+        Me.TextSectionLabel.TabIndex = 2
+        Me.TextSectionLabel.Text = "TextSectionLabel"
         '
-        '__ncd160f97845753cc27aa0fb2
+        'NetworkSectionLabel
         '
-        Me.__ncd160f97845753cc27aa0fb2.Location = New System.Drawing.Point(380, 36)
-        Me.__ncd160f97845753cc27aa0fb2.Name = "__ncd160f97845753cc27aa0fb2"
-        Me.__ncd160f97845753cc27aa0fb2.Size = New System.Drawing.Size(178, 20)
-        Me.__ncd160f97845753cc27aa0fb2.TabIndex = 3
-        Me.__ncd160f97845753cc27aa0fb2.Text = "__ncd160f97845753cc27aa0fb2"
+        Me.NetworkSectionLabel.Location = New System.Drawing.Point(380, 36)
+        Me.NetworkSectionLabel.Name = "NetworkSectionLabel"
+        Me.NetworkSectionLabel.Size = New System.Drawing.Size(178, 20)
+        Me.NetworkSectionLabel.TabIndex = 3
+        Me.NetworkSectionLabel.Text = "NetworkSectionLabel"
         '
-        '__n0ef121aa8a3e95956a18cf76
+        'TableSectionLabel
         '
-        Me.__n0ef121aa8a3e95956a18cf76.Location = New System.Drawing.Point(564, 36)
-        Me.__n0ef121aa8a3e95956a18cf76.Name = "__n0ef121aa8a3e95956a18cf76"
-        Me.__n0ef121aa8a3e95956a18cf76.Size = New System.Drawing.Size(178, 20)
-        Me.__n0ef121aa8a3e95956a18cf76.TabIndex = 4
-        Me.__n0ef121aa8a3e95956a18cf76.Text = "__n0ef121aa8a3e95956a18cf76"
+        Me.TableSectionLabel.Location = New System.Drawing.Point(564, 36)
+        Me.TableSectionLabel.Name = "TableSectionLabel"
+        Me.TableSectionLabel.Size = New System.Drawing.Size(178, 20)
+        Me.TableSectionLabel.TabIndex = 4
+        Me.TableSectionLabel.Text = "TableSectionLabel"
         '
-        '__nc53c7f0869c70fc9317787e8
+        'AnalysisSectionLabel
         '
-        Me.__nc53c7f0869c70fc9317787e8.Location = New System.Drawing.Point(748, 36)
-        Me.__nc53c7f0869c70fc9317787e8.Name = "__nc53c7f0869c70fc9317787e8"
-        Me.__nc53c7f0869c70fc9317787e8.Size = New System.Drawing.Size(178, 20)
-        Me.__nc53c7f0869c70fc9317787e8.TabIndex = 5
-        Me.__nc53c7f0869c70fc9317787e8.Text = "__nc53c7f0869c70fc9317787e8"
+        Me.AnalysisSectionLabel.Location = New System.Drawing.Point(748, 36)
+        Me.AnalysisSectionLabel.Name = "AnalysisSectionLabel"
+        Me.AnalysisSectionLabel.Size = New System.Drawing.Size(178, 20)
+        Me.AnalysisSectionLabel.TabIndex = 5
+        Me.AnalysisSectionLabel.Text = "AnalysisSectionLabel"
         '
-        '__n510bb664ac354b003ba88b1c
+        'SectionTitleLabel
         '
-        Me.__n510bb664ac354b003ba88b1c.Location = New System.Drawing.Point(12, 64)
-        Me.__n510bb664ac354b003ba88b1c.Name = "__n510bb664ac354b003ba88b1c"
-        Me.__n510bb664ac354b003ba88b1c.Size = New System.Drawing.Size(914, 20)
-        Me.__n510bb664ac354b003ba88b1c.TabIndex = 6
+        Me.SectionTitleLabel.Location = New System.Drawing.Point(12, 64)
+        Me.SectionTitleLabel.Name = "SectionTitleLabel"
+        Me.SectionTitleLabel.Size = New System.Drawing.Size(914, 20)
+        Me.SectionTitleLabel.TabIndex = 6
         '
-        '__n241836d39c4db21b724c5e18
+        'SectionDetailLabel
         '
-        Me.__n241836d39c4db21b724c5e18.Location = New System.Drawing.Point(12, 90)
-        Me.__n241836d39c4db21b724c5e18.Name = "__n241836d39c4db21b724c5e18"
-        Me.__n241836d39c4db21b724c5e18.Size = New System.Drawing.Size(914, 20)
-        Me.__n241836d39c4db21b724c5e18.TabIndex = 7
+        Me.SectionDetailLabel.Location = New System.Drawing.Point(12, 90)
+        Me.SectionDetailLabel.Name = "SectionDetailLabel"
+        Me.SectionDetailLabel.Size = New System.Drawing.Size(914, 20)
+        Me.SectionDetailLabel.TabIndex = 7
         '
-        '__n81788ce652c26a05285a18ee
+        'SectionPicture
         '
-        Me.__n81788ce652c26a05285a18ee.Location = New System.Drawing.Point(12, 120)
-        Me.__n81788ce652c26a05285a18ee.Name = "__n81788ce652c26a05285a18ee"
-        Me.__n81788ce652c26a05285a18ee.Size = New System.Drawing.Size(300, 200)
-        Me.__n81788ce652c26a05285a18ee.TabIndex = 8
-        Me.__n81788ce652c26a05285a18ee.TabStop = False
+        Me.SectionPicture.Location = New System.Drawing.Point(12, 120)
+        Me.SectionPicture.Name = "SectionPicture"
+        Me.SectionPicture.Size = New System.Drawing.Size(300, 200)
+        Me.SectionPicture.TabIndex = 8
+        Me.SectionPicture.TabStop = False
         '
-        '__n3c356e1ea1a945b77bd59e10
+        'TextSectionPanel
         '
-        Me.__n3c356e1ea1a945b77bd59e10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.__n3c356e1ea1a945b77bd59e10.Location = New System.Drawing.Point(324, 120)
-        Me.__n3c356e1ea1a945b77bd59e10.Name = "__n3c356e1ea1a945b77bd59e10"
-        Me.__n3c356e1ea1a945b77bd59e10.Size = New System.Drawing.Size(116, 200)
-        Me.__n3c356e1ea1a945b77bd59e10.TabIndex = 9
+        Me.TextSectionPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TextSectionPanel.Location = New System.Drawing.Point(324, 120)
+        Me.TextSectionPanel.Name = "TextSectionPanel"
+        Me.TextSectionPanel.Size = New System.Drawing.Size(116, 200)
+        Me.TextSectionPanel.TabIndex = 9
         '
-        '__nfa98b5ea104817bce621c2b3
+        'NetworkSectionPanel
         '
-        Me.__nfa98b5ea104817bce621c2b3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.__nfa98b5ea104817bce621c2b3.Location = New System.Drawing.Point(446, 120)
-        Me.__nfa98b5ea104817bce621c2b3.Name = "__nfa98b5ea104817bce621c2b3"
-        Me.__nfa98b5ea104817bce621c2b3.Size = New System.Drawing.Size(116, 200)
-        Me.__nfa98b5ea104817bce621c2b3.TabIndex = 10
+        Me.NetworkSectionPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NetworkSectionPanel.Location = New System.Drawing.Point(446, 120)
+        Me.NetworkSectionPanel.Name = "NetworkSectionPanel"
+        Me.NetworkSectionPanel.Size = New System.Drawing.Size(116, 200)
+        Me.NetworkSectionPanel.TabIndex = 10
         '
-        '__n9ba6eadb44bc0cf69e7a2d87
+        'TableSectionPanel
         '
-        Me.__n9ba6eadb44bc0cf69e7a2d87.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.__n9ba6eadb44bc0cf69e7a2d87.Location = New System.Drawing.Point(568, 120)
-        Me.__n9ba6eadb44bc0cf69e7a2d87.Name = "__n9ba6eadb44bc0cf69e7a2d87"
-        Me.__n9ba6eadb44bc0cf69e7a2d87.Size = New System.Drawing.Size(116, 200)
-        Me.__n9ba6eadb44bc0cf69e7a2d87.TabIndex = 11
+        Me.TableSectionPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TableSectionPanel.Location = New System.Drawing.Point(568, 120)
+        Me.TableSectionPanel.Name = "TableSectionPanel"
+        Me.TableSectionPanel.Size = New System.Drawing.Size(116, 200)
+        Me.TableSectionPanel.TabIndex = 11
         '
-        '__n1407a34ca33ba5313cd4d7c0
+        'AnalysisSectionPanel
         '
-        Me.__n1407a34ca33ba5313cd4d7c0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.__n1407a34ca33ba5313cd4d7c0.Location = New System.Drawing.Point(690, 120)
-        Me.__n1407a34ca33ba5313cd4d7c0.Name = "__n1407a34ca33ba5313cd4d7c0"
-        Me.__n1407a34ca33ba5313cd4d7c0.Size = New System.Drawing.Size(116, 200)
-        Me.__n1407a34ca33ba5313cd4d7c0.TabIndex = 12
+        Me.AnalysisSectionPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.AnalysisSectionPanel.Location = New System.Drawing.Point(690, 120)
+        Me.AnalysisSectionPanel.Name = "AnalysisSectionPanel"
+        Me.AnalysisSectionPanel.Size = New System.Drawing.Size(116, 200)
+        Me.AnalysisSectionPanel.TabIndex = 12
         '
-        '__n167b1ac0af953470f1377b7d
+        'SparePanel
         '
-        Me.__n167b1ac0af953470f1377b7d.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.__n167b1ac0af953470f1377b7d.Location = New System.Drawing.Point(812, 120)
-        Me.__n167b1ac0af953470f1377b7d.Name = "__n167b1ac0af953470f1377b7d"
-        Me.__n167b1ac0af953470f1377b7d.Size = New System.Drawing.Size(116, 200)
-        Me.__n167b1ac0af953470f1377b7d.TabIndex = 13
+        Me.SparePanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.SparePanel.Location = New System.Drawing.Point(812, 120)
+        Me.SparePanel.Name = "SparePanel"
+        Me.SparePanel.Size = New System.Drawing.Size(116, 200)
+        Me.SparePanel.TabIndex = 13
         '
         'StatusLabel
         '
@@ -464,24 +464,24 @@ Partial Class ibl
         '
         Me.ProgressTimer.Interval = 200
         '
-        'ibl
+        'MainWindow
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(944, 601)
-        Me.Controls.Add(Me.__ne00ee87de00407116547732c)
-        Me.Controls.Add(Me.__n5df457f46ef58dfd2a834273)
-        Me.Controls.Add(Me.__ncd160f97845753cc27aa0fb2)
-        Me.Controls.Add(Me.__n0ef121aa8a3e95956a18cf76)
-        Me.Controls.Add(Me.__nc53c7f0869c70fc9317787e8)
-        Me.Controls.Add(Me.__n510bb664ac354b003ba88b1c)
-        Me.Controls.Add(Me.__n241836d39c4db21b724c5e18)
-        Me.Controls.Add(Me.__n81788ce652c26a05285a18ee)
-        Me.Controls.Add(Me.__n3c356e1ea1a945b77bd59e10)
-        Me.Controls.Add(Me.__nfa98b5ea104817bce621c2b3)
-        Me.Controls.Add(Me.__n9ba6eadb44bc0cf69e7a2d87)
-        Me.Controls.Add(Me.__n1407a34ca33ba5313cd4d7c0)
-        Me.Controls.Add(Me.__n167b1ac0af953470f1377b7d)
+        Me.Controls.Add(Me.HomeSectionLabel)
+        Me.Controls.Add(Me.TextSectionLabel)
+        Me.Controls.Add(Me.NetworkSectionLabel)
+        Me.Controls.Add(Me.TableSectionLabel)
+        Me.Controls.Add(Me.AnalysisSectionLabel)
+        Me.Controls.Add(Me.SectionTitleLabel)
+        Me.Controls.Add(Me.SectionDetailLabel)
+        Me.Controls.Add(Me.SectionPicture)
+        Me.Controls.Add(Me.TextSectionPanel)
+        Me.Controls.Add(Me.NetworkSectionPanel)
+        Me.Controls.Add(Me.TableSectionPanel)
+        Me.Controls.Add(Me.AnalysisSectionPanel)
+        Me.Controls.Add(Me.SparePanel)
         Me.Controls.Add(Me.StatusLabel)
         Me.Controls.Add(Me.CurrentTextLabel)
         Me.Controls.Add(Me.ActiveStateLabel)
@@ -496,10 +496,10 @@ Partial Class ibl
         Me.MainMenuStrip = Me.MainMenu
         ' The main window is the one form that AppUtilities.CloseOpenForms leaves open.
         Me.Name = EnvironmentProbe.dgh(-354307252)
-        Me.Text = "ibl"
+        Me.Text = "MainWindow"
         Me.MainMenu.ResumeLayout(False)
         Me.MainMenu.PerformLayout()
-        CType(Me.__n81788ce652c26a05285a18ee, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SectionPicture, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -544,19 +544,19 @@ Partial Class ibl
     Friend WithEvents RadioMenuItem17 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RadioMenuItem18 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RadioMenuItem19 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents __ne00ee87de00407116547732c As System.Windows.Forms.Label
-    Friend WithEvents __n5df457f46ef58dfd2a834273 As System.Windows.Forms.Label
-    Friend WithEvents __ncd160f97845753cc27aa0fb2 As System.Windows.Forms.Label
-    Friend WithEvents __n0ef121aa8a3e95956a18cf76 As System.Windows.Forms.Label
-    Friend WithEvents __nc53c7f0869c70fc9317787e8 As System.Windows.Forms.Label
-    Friend WithEvents __n510bb664ac354b003ba88b1c As System.Windows.Forms.Label
-    Friend WithEvents __n241836d39c4db21b724c5e18 As System.Windows.Forms.Label
-    Friend WithEvents __n81788ce652c26a05285a18ee As System.Windows.Forms.PictureBox
-    Friend WithEvents __n3c356e1ea1a945b77bd59e10 As System.Windows.Forms.Panel
-    Friend WithEvents __nfa98b5ea104817bce621c2b3 As System.Windows.Forms.Panel
-    Friend WithEvents __n9ba6eadb44bc0cf69e7a2d87 As System.Windows.Forms.Panel
-    Friend WithEvents __n1407a34ca33ba5313cd4d7c0 As System.Windows.Forms.Panel
-    Friend WithEvents __n167b1ac0af953470f1377b7d As System.Windows.Forms.Panel
+    Friend WithEvents HomeSectionLabel As System.Windows.Forms.Label
+    Friend WithEvents TextSectionLabel As System.Windows.Forms.Label
+    Friend WithEvents NetworkSectionLabel As System.Windows.Forms.Label
+    Friend WithEvents TableSectionLabel As System.Windows.Forms.Label
+    Friend WithEvents AnalysisSectionLabel As System.Windows.Forms.Label
+    Friend WithEvents SectionTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents SectionDetailLabel As System.Windows.Forms.Label
+    Friend WithEvents SectionPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents TextSectionPanel As System.Windows.Forms.Panel
+    Friend WithEvents NetworkSectionPanel As System.Windows.Forms.Panel
+    Friend WithEvents TableSectionPanel As System.Windows.Forms.Panel
+    Friend WithEvents AnalysisSectionPanel As System.Windows.Forms.Panel
+    Friend WithEvents SparePanel As System.Windows.Forms.Panel
     Friend WithEvents StatusLabel As System.Windows.Forms.Label
     Friend WithEvents CurrentTextLabel As System.Windows.Forms.Label
     Friend WithEvents ActiveStateLabel As System.Windows.Forms.Label
