@@ -35,24 +35,24 @@ Partial Friend NotInheritable Class MainForm9
             Dim lfd As DataTable
 
             AppUtilities.LastErrorCode = 0
-            fd.Text = AppUtilities.Messages(1049)
-            fd.rlab1.Text = EnvironmentProbe.dgh(-354106222) & PaletteCombo.Text & EnvironmentProbe.dgh(-354041183) & UCase(AppUtilities.Messages(1559)) & EnvironmentProbe.dgh(-354106222) & Str(f) & EnvironmentProbe.dgh(-353965475) & Strings.Left(AppUtilities.Messages(980), Len(AppUtilities.Messages(980)) - 2)
-            fd.rbt1.Text = UCase(AppUtilities.Messages(1565))
-            fd.rbt2.Text = UCase(AppUtilities.Messages(1566))
-            fd.rbt3.Text = UCase(AppUtilities.Messages(1567))
-            fd.rbt4.Text = UCase(AppUtilities.Messages(1568))
-            fd.rlab1.Visible = True
-            fd.rbt1.Visible = True
-            fd.rbt2.Visible = True
-            fd.rbt5.Text = AppUtilities.Messages(1255)
-            fd.rbt3.Visible = True
-            fd.rbt4.Visible = True
-            fd.rbt5.Visible = True
-            fd.rtxt11.Visible = True
-            fd.rtx1.Visible = False
-            fd.ShowDialog()
+            SeriesLoadDialog.Text = AppUtilities.Messages(1049)
+            SeriesLoadDialog.rlab1.Text = EnvironmentProbe.dgh(-354106222) & PaletteCombo.Text & EnvironmentProbe.dgh(-354041183) & UCase(AppUtilities.Messages(1559)) & EnvironmentProbe.dgh(-354106222) & Str(f) & EnvironmentProbe.dgh(-353965475) & Strings.Left(AppUtilities.Messages(980), Len(AppUtilities.Messages(980)) - 2)
+            SeriesLoadDialog.rbt1.Text = UCase(AppUtilities.Messages(1565))
+            SeriesLoadDialog.rbt2.Text = UCase(AppUtilities.Messages(1566))
+            SeriesLoadDialog.rbt3.Text = UCase(AppUtilities.Messages(1567))
+            SeriesLoadDialog.rbt4.Text = UCase(AppUtilities.Messages(1568))
+            SeriesLoadDialog.rlab1.Visible = True
+            SeriesLoadDialog.rbt1.Visible = True
+            SeriesLoadDialog.rbt2.Visible = True
+            SeriesLoadDialog.rbt5.Text = AppUtilities.Messages(1255)
+            SeriesLoadDialog.rbt3.Visible = True
+            SeriesLoadDialog.rbt4.Visible = True
+            SeriesLoadDialog.rbt5.Visible = True
+            SeriesLoadDialog.rtxt11.Visible = True
+            SeriesLoadDialog.rtx1.Visible = False
+            SeriesLoadDialog.ShowDialog()
             AppUtilities.EndIndex = 3
-            fd.Close()
+            SeriesLoadDialog.Close()
 
             If AppUtilities.LastErrorCode = 3 Then Exit Sub
 

@@ -2,7 +2,7 @@
 ''' Asks how to load the selected series. The caller reads LastErrorCode after the dialog: 1 loads
 ''' them all, 3 cancels, any other code filters the checked columns.
 ''' </summary>
-Friend Class fd
+Friend Class SeriesLoadDialog
 
     Private Sub rbt1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbt1.Click
         AppUtilities.LastErrorCode = 1
