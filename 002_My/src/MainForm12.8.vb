@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class MainForm12
             AppUtilities.RetryCount = 0
         Else
             Dim counter As Integer, unitCount As Integer, elementCount As Integer, variableCount As Integer, tableName As String, modelsTable As DataTable, tableFound As Short, modelsFound As Short
-            Dim settingsDialog As FormClass32, rowCount As Integer, firstModel As Object
+            Dim settingsDialog As RunSettingsDialog, rowCount As Integer, firstModel As Object
 
             AppUtilities.RetryCount = 0
 
@@ -37,7 +37,7 @@ Partial Friend NotInheritable Class MainForm12
             AppUtilities.ColumnCount = 0
             AppUtilities.IsTrialMode = False
 
-            settingsDialog = New FormClass32()
+            settingsDialog = New RunSettingsDialog()
             settingsDialog.ShowDialog()
 
             ' LastErrorCode 3 after the dialog means the run is abandoned. The previous

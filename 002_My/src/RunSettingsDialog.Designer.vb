@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FormClass32
+Partial Class RunSettingsDialog
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -34,14 +34,14 @@ Partial Class FormClass32
         Me.OkButton.Text = "OkButton"
         Me.OkButton.UseVisualStyleBackColor = True
         '
-        'FormClass32
+        'RunSettingsDialog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 60)
         Me.Controls.Add(Me.OkButton)
-        Me.Name = "FormClass32"
-        Me.Text = "FormClass32"
+        Me.Name = "RunSettingsDialog"
+        Me.Text = "RunSettingsDialog"
         Me.ResumeLayout(False)
 
     End Sub

@@ -1,6 +1,6 @@
-Friend NotInheritable Class FormClass32
+Friend NotInheritable Class RunSettingsDialog
 
-    Private Sub FormClass32_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RunSettingsDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared on every opening so that FormClosing can tell a close without OK.
         AppUtilities.LastErrorCode = 0
     End Sub
@@ -10,7 +10,7 @@ Friend NotInheritable Class FormClass32
         Me.Close()
     End Sub
 
-    Private Sub FormClass32_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub RunSettingsDialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Any close without OK reports 3, which abandons the caller's run.
         If AppUtilities.LastErrorCode < 1 Then AppUtilities.LastErrorCode = 3
     End Sub
