@@ -502,8 +502,8 @@ Partial Public NotInheritable Class MainForm3
                     End If
                 End If
                 _appTitle = "processing"
-                _projectData = New FormClass71(Me)
-                _projectData.Show(Me) : GetProcessButton().Enabled = False
+                _exportStopForm = New ExportStopForm(Me)
+                _exportStopForm.Show(Me) : GetProcessButton().Enabled = False
                 Dim TreatAsCategoricList As Boolean = False
                 ' If any column is Category, the per-record numbering block further down is
                 ' skipped.
@@ -560,8 +560,8 @@ Partial Public NotInheritable Class MainForm3
                     ' and the method returns without writing either file.
                     If _isDirty Then
                         _isDirty = False
-                        _projectData.Close()
-                        _projectData = Nothing
+                        _exportStopForm.Close()
+                        _exportStopForm = Nothing
                         GetDetailGrid().Text = String.Empty
                         GetOutputTextBox().Text = String.Empty
                         GetOutputTextBox().ForeColor = Color.Black : GetLoadProgress().Value = 0 : GetLoadProgress().Visible = False
@@ -771,10 +771,10 @@ Partial Public NotInheritable Class MainForm3
                         sw.Write(sss)
                     End Using
                 End If
-                If _projectData IsNot Nothing Then
+                If _exportStopForm IsNot Nothing Then
                     _isDirty = False
-                    _projectData.Close()
-                    _projectData = Nothing
+                    _exportStopForm.Close()
+                    _exportStopForm = Nothing
                     GetProcessButton().Enabled = True
                 End If
                 If stepList Then

@@ -48,7 +48,7 @@ Partial Public NotInheritable Class MainForm3
 
     ' TEMPORARY DATA AND VARIABLES
     Private _currentFilePath As String
-    Private _projectData As FormClass71
+    Private _exportStopForm As ExportStopForm
     Private _editorDialog As RecordEditorForm
     Private _importService As SaveDialog
     Private _entryDialog As TextImportForm

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FormClass71
+Partial Class ExportStopForm
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -34,14 +34,14 @@ Partial Class FormClass71
         Me.StopButton.Text = "StopButton"
         Me.StopButton.UseVisualStyleBackColor = True
         '
-        'FormClass71
+        'ExportStopForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(384, 60)
         Me.Controls.Add(Me.StopButton)
-        Me.Name = "FormClass71"
-        Me.Text = "FormClass71"
+        Me.Name = "ExportStopForm"
+        Me.Text = "ExportStopForm"
         Me.ResumeLayout(False)
 
     End Sub

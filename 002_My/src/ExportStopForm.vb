@@ -1,4 +1,4 @@
-Friend NotInheritable Class FormClass71
+Friend NotInheritable Class ExportStopForm
 
     Private _owner As MainForm3
 
