@@ -283,18 +283,18 @@ Public NotInheritable Class HtmlEntityDecoder
         Dim i As Integer, entityIndex As Integer, decimalIndex As Integer, hexIndex As Integer
 
         ' Array delle sostituzioni preliminari (testo semplice o espressione regolare)
-        Dim replacements() As ff = {New ff(EnvironmentProbe.dgh(-353859750), EnvironmentProbe.dgh(-354032587), ak.Normal), New ff(EnvironmentProbe.dgh(-353859741), EnvironmentProbe.dgh(-354032587), ak.Normal), New ff(EnvironmentProbe.dgh(-353859721), EnvironmentProbe.dgh(-354032587), ak.Normal), New ff(EnvironmentProbe.dgh(-353859828), String.Empty, ak.Normal), New ff(EnvironmentProbe.dgh(-353859786), String.Empty, ak.Normal), New ff(EnvironmentProbe.dgh(-353859867), String.Empty, ak.Normal), New ff(EnvironmentProbe.dgh(-353859958), EnvironmentProbe.dgh(-354029541), ak.Normal), New ff(EnvironmentProbe.dgh(-353859932), EnvironmentProbe.dgh(-354119777), ak.Normal), New ff(EnvironmentProbe.dgh(-353859912), EnvironmentProbe.dgh(-354033414), ak.Normal), New ff(EnvironmentProbe.dgh(-353860007), String.Empty, ak.Normal), New ff(EnvironmentProbe.dgh(-353853902), EnvironmentProbe.dgh(-354032587), ak.Char), New ff(EnvironmentProbe.dgh(-353859985), EnvironmentProbe.dgh(-354119777), ak.Normal), New ff(EnvironmentProbe.dgh(-353859970), EnvironmentProbe.dgh(-353860093), ak.Normal), New ff(EnvironmentProbe.dgh(-353860076), EnvironmentProbe.dgh(-353860071), ak.Normal), New ff(EnvironmentProbe.dgh(-353860062), EnvironmentProbe.dgh(-353860071), ak.Normal), New ff(EnvironmentProbe.dgh(-353860047), EnvironmentProbe.dgh(-354033414), ak.Normal), New ff(EnvironmentProbe.dgh(-353859130), EnvironmentProbe.dgh(-353859125), ak.Normal)}
+        Dim replacements() As TextReplacement = {New TextReplacement(EnvironmentProbe.dgh(-353859750), EnvironmentProbe.dgh(-354032587), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859741), EnvironmentProbe.dgh(-354032587), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859721), EnvironmentProbe.dgh(-354032587), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859828), String.Empty, ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859786), String.Empty, ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859867), String.Empty, ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859958), EnvironmentProbe.dgh(-354029541), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859932), EnvironmentProbe.dgh(-354119777), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859912), EnvironmentProbe.dgh(-354033414), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353860007), String.Empty, ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353853902), EnvironmentProbe.dgh(-354032587), ReplacementKind.Char), New TextReplacement(EnvironmentProbe.dgh(-353859985), EnvironmentProbe.dgh(-354119777), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859970), EnvironmentProbe.dgh(-353860093), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353860076), EnvironmentProbe.dgh(-353860071), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353860062), EnvironmentProbe.dgh(-353860071), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353860047), EnvironmentProbe.dgh(-354033414), ReplacementKind.Normal), New TextReplacement(EnvironmentProbe.dgh(-353859130), EnvironmentProbe.dgh(-353859125), ReplacementKind.Normal)}
         result = text
 
         ' Applicazione delle sostituzioni preliminari
         For i = 0 To replacements.Length - 1
-            ' An fcv value other than ak.Char or ak.Normal matches no Case and leaves result
-            ' unchanged.
-            Select Case replacements(i).fcv
-                Case ak.[Char]
-                    result = result.Replace(replacements(i).fct, replacements(i).fcu)
-                Case ak.Normal
-                    result = System.Text.RegularExpressions.Regex.Replace(result, replacements(i).fct, replacements(i).fcu, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            ' A Kind value other than ReplacementKind.Char or ReplacementKind.Normal matches no Case
+            ' and leaves result unchanged.
+            Select Case replacements(i).Kind
+                Case ReplacementKind.[Char]
+                    result = result.Replace(replacements(i).Pattern, replacements(i).Replacement)
+                Case ReplacementKind.Normal
+                    result = System.Text.RegularExpressions.Regex.Replace(result, replacements(i).Pattern, replacements(i).Replacement, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             End Select
         Next
 
