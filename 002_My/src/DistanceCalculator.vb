@@ -121,10 +121,6 @@ Friend Module DistanceCalculator
         ComputeEigenvectors(groupCount, itemCount, valueCount, itemIndex, groupStart, itemValues, weights, factors)
     End Sub
 
-    Public Sub fdq(ByVal rowCount As Integer, ByVal columnCount As Integer, ByVal entryCount As Long, ByRef columnIndex As Integer(), ByRef rowStart As Integer(), ByRef values As Double(), ByRef singularValues As Double(), ByRef vectors As Double(,))
-        ComputeEigenvectors(rowCount, columnCount, entryCount, columnIndex, rowStart, values, singularValues, vectors)
-    End Sub
-
     ''' <summary> Returns M' * (M * basis) for the packed matrix M. </summary>
     Private Function MultiplyNormal(ByVal basis(,) As Double, ByVal n As Integer, ByVal blockSize As Integer, ByVal rowCount As Integer, ByVal rowFirst() As Integer, ByVal rowLast() As Integer, ByVal columnIndex() As Integer, ByVal values() As Double) As Double(,)
         Dim result(n - 1, blockSize - 1) As Double

@@ -315,7 +315,7 @@ Module ReportExporter3
         order = nCols
         eigVals = New Double(AppUtilities.ErrorCount) {}
         eigVecs = New Double(AppUtilities.ErrorCount - 1, order) {}
-        DistanceCalculator.fdq(order, order, nonZero, colPtr, rowPtr, csrValues, eigVals, eigVecs)
+        DistanceCalculator.ComputeEigenvectors(order, order, nonZero, colPtr, rowPtr, csrValues, eigVals, eigVecs)
 
         pos = 0
         ' eigVals(0) lands in eigenvalues(11) and eigVals(10) in eigenvalues(1). The readers below
