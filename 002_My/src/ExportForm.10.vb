@@ -277,9 +277,9 @@ Partial Public NotInheritable Class ExportForm
             ' This loop is outside the Try, so a null or non-numeric value in column 3 raises an
             ' exception that this method does not catch.
             observedValue = dictionaryTable.Rows(Me._rowIndex).Item(3)
-            resultValue = Finance.fni(1, observedValue)
+            resultValue = Finance.CumulativeProbability(1, observedValue)
 
-            ' The stored value is the complement of the Finance.fni result. For example, 0.95 is
+            ' The stored value is the complement of the CumulativeProbability result. For example, 0.95 is
             ' stored as 0.05.
             resultValue = 1 - resultValue
             dictionaryTable.Rows(Me._rowIndex).Item(4) = Format(resultValue, EnvironmentProbe.dgh(-354025613))

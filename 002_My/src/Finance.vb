@@ -48,11 +48,6 @@ Friend Module Finance
         End If
     End Function
 
-    ''' <summary> The same distribution function. </summary>
-    Public Function fni(ByVal degreesOfFreedom As Double, ByVal value As Double) As Double
-        Return CumulativeProbability(degreesOfFreedom, value)
-    End Function
-
     ''' <summary> Natural log of the gamma function (Lanczos approximation, g = 7). </summary>
     Private Function LogGamma(ByVal z As Double) As Double
         Dim coefficients() As Double = {0.99999999999980993, 676.5203681218851, -1259.1392167224028, 771.32342877765313,

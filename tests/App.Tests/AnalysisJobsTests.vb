@@ -266,7 +266,7 @@ Public Class AnalysisJobsTests
     <Fact>
     Public Sub ChiSquareDistributionMatchesItsTables()
         Assert.Equal(0.05, 1 - Finance.CumulativeProbability(1, 3.841458820694124), 9)
-        Assert.Equal(0.05, 1 - Finance.fni(10, 18.307038053275146), 9)
+        Assert.Equal(0.05, 1 - Finance.CumulativeProbability(10, 18.307038053275146), 9)
         Assert.Equal(1 - Math.Exp(-0.5), Finance.CumulativeProbability(2, 1), 12)
         Assert.Equal(0.0, Finance.CumulativeProbability(1, 0))
     End Sub
