@@ -14,7 +14,7 @@ Friend Module Calculator
     ''' RunSelectedQuery fills them. matrix, columnLabels and columnCount go on to the
     ''' supplementary projection as RunSelectedQuery's do.
     ''' </summary>
-    Public Sub vg(ByVal columnCount As Long, ByVal rowCount As Long, ByVal itemCount As Long, ByRef columnLabels As String(), ByRef rowLabels As String(), ByRef matrix As Single(,), ByRef categoryLabels As String(), ByVal categoryCount As Long, ByRef rowIndexes As Single(), ByRef columnIndexes As Single(), ByRef weights As Single(), ByVal entryCount As Long)
+    Public Sub RunCorrespondenceAnalysis(ByVal columnCount As Long, ByVal rowCount As Long, ByVal itemCount As Long, ByRef columnLabels As String(), ByRef rowLabels As String(), ByRef matrix As Single(,), ByRef categoryLabels As String(), ByVal categoryCount As Long, ByRef rowIndexes As Single(), ByRef columnIndexes As Single(), ByRef weights As Single(), ByVal entryCount As Long)
         Dim cells As New DataTable
         Dim cell As DataRow
         Dim entry As Long

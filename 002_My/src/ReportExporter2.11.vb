@@ -163,7 +163,7 @@ Partial Friend Module ReportExporter2
 
         ' Any total above 150000 aborts the run. It closes form WaitDialog, shows the total, runs a fixed
         ' list of cleanup calls, sets TopMargin to 0 and LastErrorCode to 134, and never calls
-        ' Calculator.vg. The limit is exclusive, so exactly 150000 still proceeds.
+        ' Calculator.RunCorrespondenceAnalysis. The limit is exclusive, so exactly 150000 still proceeds.
         If AppUtilities.FileSizeBytes > 150000 Then
 
             My.Forms.WaitDialog.Close()
@@ -211,7 +211,7 @@ Partial Friend Module ReportExporter2
             lastColumn = matrixTable.Columns.Count - 2
 
             ' All arrays here are sized by their upper bound and filled from index 1. Index 0 is
-            ' never written, and the counts passed to vg are the upper bounds.
+            ' never written, and the counts passed to RunCorrespondenceAnalysis are the upper bounds.
             ReDim columnLabels(CInt(lastColumn))
             ReDim rowLabels(CInt(rowCount))
             ReDim matrix(CInt(rowCount), CInt(lastColumn))
@@ -302,7 +302,7 @@ Partial Friend Module ReportExporter2
 
             ' Every array passed here is 1-based. lastColumn, rowCount, categoryCount and
             ' weightTotal give their upper bounds.
-            Calculator.vg(lastColumn, rowCount, itemCount, columnLabels, rowLabels, matrix, categoryLabels, categoryCount, firstValues, secondValues, thirdValues, weightTotal)
+            Calculator.RunCorrespondenceAnalysis(lastColumn, rowCount, itemCount, columnLabels, rowLabels, matrix, categoryLabels, categoryCount, firstValues, secondValues, thirdValues, weightTotal)
 
             ' HasRunOnce is True only when the matrix has at most 10000 rows. RunSelectedQuery
             ' applies the same limit to its word count.
@@ -313,7 +313,7 @@ Partial Friend Module ReportExporter2
             End If
 
             ' These cleanup calls repeat names already used in the over-limit branch. They run
-            ' only after vg has returned.
+            ' only after RunCorrespondenceAnalysis has returned.
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354317535))
             AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354317512))
 
