@@ -3,7 +3,7 @@ Partial Friend Module ForestUtils
     Partial Public NotInheritable Class DecisionTree
 
         ''' <summary> Sets the depth limit of the tree. </summary>
-        Private Sub dng(ByVal maxTreeDepth As Integer)
+        Private Sub SetMaxDepth(ByVal maxTreeDepth As Integer)
             maxDepth = maxTreeDepth
         End Sub
 

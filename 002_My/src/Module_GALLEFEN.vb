@@ -55,7 +55,7 @@ Partial Friend Module ForestUtils
         ''' </summary>
         ''' <param name="maxTreeDepth">Maximum tree depth.</param>
         Public Sub New(ByVal maxTreeDepth As Integer)
-            dng(maxTreeDepth)
+            SetMaxDepth(maxTreeDepth)
         End Sub
     End Class
 
