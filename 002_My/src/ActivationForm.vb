@@ -381,12 +381,12 @@ L0:
         Dim Ds4 = Strings.Right(AppUtilities.BackupPath, 5)
         codePartFourTextBox.Text = Ds4
 
-        ' FormScaler.gun takes height first, then width.
+        ' FormScaler.FitToScreen takes height first, then width.
         Dim PrimaryScreenWidth As Int32 = Screen.PrimaryScreen.Bounds.Width ' laptop= 1280X800 ; desktop pc26" wide =1920x1080
         Dim PrimaryScreenHeight As Int32 = Screen.PrimaryScreen.Bounds.Height ' laptop= 1280X800 ; desktop pc26" wide =1920x1080
 
         Dim formResizer As New FormScaler
-        formResizer.gun(Me, PrimaryScreenHeight, PrimaryScreenWidth)
+        formResizer.FitToScreen(Me, PrimaryScreenHeight, PrimaryScreenWidth)
 
         ' Set last on purpose. The radio handlers above check this flag and skip every event fired
         ' while labels and visibility were being set up.

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class FormScaler
     Private f_sca_Y As Single = 0
     Private f_sca_X As Single = 0
 
-    Public Sub gun(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
+    Public Sub FitToScreen(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
 
         Dim in_yNum As Integer = by_yNum
         Dim is_xNum As Integer = do_xNum

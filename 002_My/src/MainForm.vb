@@ -85,7 +85,7 @@ Friend NotInheritable Class MainForm
         screenHeight = Screen.PrimaryScreen.Bounds.Height
 
         scaler = New FormScaler
-        scaler.gun(Me, screenHeight, screenWidth)
+        scaler.FitToScreen(Me, screenHeight, screenWidth)
 
         AppUtilities.ApplyTheme(Me)
 

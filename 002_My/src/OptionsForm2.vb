@@ -160,8 +160,8 @@ Friend NotInheritable Class OptionsForm2
         End If
         screenWidth = Screen.PrimaryScreen.Bounds.Width
         screenHeight = Screen.PrimaryScreen.Bounds.Height
-        ' FormScaler.gun takes the height before the width.
-        scaler = New FormScaler : scaler.gun(Me, screenHeight, screenWidth)
+        ' FormScaler.FitToScreen takes the height before the width.
+        scaler = New FormScaler : scaler.FitToScreen(Me, screenHeight, screenWidth)
         AppUtilities.ApplyTheme(Me)
     End Sub
 
