@@ -4,32 +4,32 @@
 ''' </summary>
 Partial Public NotInheritable Class FormScaler
 
-    Public Sub ScaleForm(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub ScaleForm(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub mVisualizza(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub mVisualizza(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub Position_FORM(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub Position_FORM(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub resizeForm(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub resizeForm(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub set_control_pos(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub set_control_pos(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub Gestione_Windows(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub Gestione_Windows(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
-    Public Sub goToXY(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
-        FitToScreen(as_frm, by_yNum, do_xNum)
+    Public Sub goToXY(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
+        FitToScreen(frm, designHeight, designWidth)
     End Sub
 
 End Class

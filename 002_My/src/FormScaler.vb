@@ -7,10 +7,10 @@ Partial Public NotInheritable Class FormScaler
     Private f_sca_Y As Single = 0
     Private f_sca_X As Single = 0
 
-    Public Sub FitToScreen(ByVal as_frm As Form, ByVal by_yNum As Integer, ByVal do_xNum As Integer)
+    Public Sub FitToScreen(ByVal frm As Form, ByVal designHeight As Integer, ByVal designWidth As Integer)
 
-        Dim in_yNum As Integer = by_yNum
-        Dim is_xNum As Integer = do_xNum
+        Dim in_yNum As Integer = designHeight
+        Dim is_xNum As Integer = designWidth
 
         Dim on_yNum As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
         Dim or_xNum As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
@@ -21,10 +21,10 @@ Partial Public NotInheritable Class FormScaler
         f_sca_X = CSng(or_xNum) / CSng(is_xNum)
 
         ' Stops Windows Forms from applying its own automatic scaling on top of this one.
-        as_frm.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        as_frm.Scale(New System.Drawing.SizeF(f_sca_X, f_sca_Y))
+        frm.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        frm.Scale(New System.Drawing.SizeF(f_sca_X, f_sca_Y))
 
-        For Each SonCtrl As Control In as_frm.Controls
+        For Each SonCtrl As Control In frm.Controls
 
             If SonCtrl.HasChildren Then
 
@@ -41,16 +41,16 @@ Partial Public NotInheritable Class FormScaler
         Next
 
         ' Children get explicit fonts first, so this ambient change cannot scale them twice.
-        as_frm.Font = New Font(as_frm.Font.FontFamily, as_frm.Font.Size * f_sca_Y, _
-                               as_frm.Font.Style, as_frm.Font.Unit, CByte(0))
+        frm.Font = New Font(frm.Font.FontFamily, frm.Font.Size * f_sca_Y, _
+                               frm.Font.Style, frm.Font.Unit, CByte(0))
 
     End Sub
 
-    Private Sub ScaleControl(ByVal as_ctrl As Control)
+    Private Sub ScaleControl(ByVal ctrl As Control)
 
-        If as_ctrl.HasChildren Then
+        If ctrl.HasChildren Then
 
-            For Each SonCtrl As Control In as_ctrl.Controls
+            For Each SonCtrl As Control In ctrl.Controls
 
                 If SonCtrl.HasChildren Then
 
@@ -65,13 +65,13 @@ Partial Public NotInheritable Class FormScaler
 
             Next
 
-            as_ctrl.Font = New Font(as_ctrl.Font.FontFamily, as_ctrl.Font.Size * f_sca_Y, _
-                                    as_ctrl.Font.Style, as_ctrl.Font.Unit, CByte(0))
+            ctrl.Font = New Font(ctrl.Font.FontFamily, ctrl.Font.Size * f_sca_Y, _
+                                    ctrl.Font.Style, ctrl.Font.Unit, CByte(0))
 
         Else
 
-            as_ctrl.Font = New Font(as_ctrl.Font.FontFamily, as_ctrl.Font.Size * f_sca_Y, _
-                                    as_ctrl.Font.Style, as_ctrl.Font.Unit, CByte(0))
+            ctrl.Font = New Font(ctrl.Font.FontFamily, ctrl.Font.Size * f_sca_Y, _
+                                    ctrl.Font.Style, ctrl.Font.Unit, CByte(0))
 
         End If
 
