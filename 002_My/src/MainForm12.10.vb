@@ -1,7 +1,7 @@
 Partial Friend NotInheritable Class MainForm12
     Inherits System.Windows.Forms.Form
 
-    Private Sub RefreshResults(ByVal [as] As System.Object, ByVal by As System.EventArgs) Handles Button23.Click
+    Private Sub RefreshResults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
 
         Dim dt_momentaneo As DataTable
         Dim nc As Int32
@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class MainForm12
         DataGridView1.Refresh()
     End Sub
 
-    Private Sub OpenNewItemDialog(ByVal [as] As System.Object, ByVal by As System.EventArgs) Handles Button20.Click
+    Private Sub OpenNewItemDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
         '2X4
         RadioButton2.Checked = True
         Labels(12) = Messages(893)
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class MainForm12
 
     End Sub
 
-    Private Sub SubmitSearch(ByVal [as] As System.Object, ByVal by As System.EventArgs) Handles _submitButton.Click
+    Private Sub SubmitSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _submitButton.Click
 
         If IsTrialMode = False Then Return
         RadioButton2.Checked = True

@@ -115,18 +115,18 @@ Partial Friend NotInheritable Class OptionsForm5
 
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()>
-    Protected Overrides Sub Dispose(ByVal [as] As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Finally makes the base Form disposal run even if disposing _components throws, so the
         ' window handle and child controls are still released.
         Try
-            ' Managed components are disposed only when [as] is True; the finalizer path passes
+            ' Managed components are disposed only when disposing is True; the finalizer path passes
             ' False and must not touch other objects. The Nothing check covers a form whose
             ' container was never assigned.
-            If [as] AndAlso _components IsNot Nothing Then
+            If disposing AndAlso _components IsNot Nothing Then
                 _components.Dispose()
             End If
         Finally
-            MyBase.Dispose([as])
+            MyBase.Dispose(disposing)
         End Try
     End Sub
 
