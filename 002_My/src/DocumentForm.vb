@@ -664,7 +664,7 @@ Public NotInheritable Class DocumentForm
             End If
             ' strText is empty when the name is accepted. Together with a chosen unit, that is the
             ' condition for saving.
-            Dim strText As String = auto(Me.NameBox.Text.Trim)
+            Dim strText As String = CheckNameCharacters(Me.NameBox.Text.Trim)
             If Me.NameBox.Text.Trim.Length > 0 AndAlso strText = String.Empty AndAlso strUnit <> String.Empty Then
                 ' A separator is added here and another one in the existence checks below; Windows
                 ' path handling collapses the doubled separator. Example: folder "C:\Docs" and
@@ -835,7 +835,7 @@ Public NotInheritable Class DocumentForm
     ''' Clears both flags first, so a True left by an earlier check can't reject this name. An empty
     ''' result means the name is accepted.
     ''' </summary>
-    Private Function auto(ByVal strValue As String) As String
+    Private Function CheckNameCharacters(ByVal strValue As String) As String
         AppUtilities.IsConnected = False
         AppUtilities.PendingText = String.Empty
         AppUtilities.DetectDelimiter(strValue, AppUtilities.PendingText, AppUtilities.IsConnected)
@@ -1023,7 +1023,7 @@ Public NotInheritable Class DocumentForm
                 Exit Sub
             End If
 
-            Dim strText As String = auto(Me.NameBox.Text.Trim)
+            Dim strText As String = CheckNameCharacters(Me.NameBox.Text.Trim)
             If Me.NameBox.Text.Trim.Length > 0 AndAlso strText = String.Empty Then
 
                 Dim newFolder1 As String = Me.FolderBox.Text + "\"
