@@ -534,7 +534,7 @@ Public NotInheritable Class BubbleChartForm
         saveSheetName = AppUtilities.LastError
         ' LastError is replaced only for the statistics call and restored after it.
         AppUtilities.LastError = "UDM:" & UCase(AppUtilities.DomainName) & "              Grid: 0"
-        If Visible = True Then Statistics.gwq(s, nTickPrice2)
+        If Visible = True Then Statistics.ShowChartTable(s, nTickPrice2)
         AppUtilities.LastError = saveSheetName
     End Sub
 

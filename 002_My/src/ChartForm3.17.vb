@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class ChartForm3
                                 Dim TOT As Integer
                                 ReDim B(5000, 5000)
                                 If AppUtilities.ColumnCount = 1 Then
-                                    Statistics.gwq(UCase(SortBox.Text), factor, rawMatrix, B)
+                                    Statistics.LoadWeightMatrix(UCase(SortBox.Text), factor, rawMatrix, B)
                                     AppUtilities.CommandText = EnvironmentProbe.dgh(-354084320)
                                     Dim dt As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                                     TOT = dt.Rows.Count
@@ -192,8 +192,8 @@ Partial Friend NotInheritable Class ChartForm3
                                     Next
                                     Dim A(TOT, TOT) As Double
                                     Dim BB(TOT, TOT) As Double
-                                    Statistics.gwq(UCase(SortBox.Text), factor, rawMatrix, A)
-                                    Statistics.gwq(factor, rawMatrix, A, BB, resultMatrix)
+                                    Statistics.LoadWeightMatrix(UCase(SortBox.Text), factor, rawMatrix, A)
+                                    Statistics.ComputeScoreMatrix(factor, rawMatrix, A, BB, resultMatrix)
                                     For _rowIndex = 1 To TOT
                                         OUT = String.Empty
                                         For _columnIndex = 1 To TOT

@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class ChartForm3
                     motifr1(EnvironmentProbe.dgh(-354083895)) = no1.Rows(z)(2)
                     motif.Rows.Add(motifr1)
                 Next
-                Statistics.gws(motif)
+                Statistics.FillWorkTable(motif)
                 motif.Dispose()
                 fat = EnvironmentProbe.dgh(-354062544)
                 AppUtilities.RunConditionalUpdate(fat)
@@ -473,7 +473,7 @@ Partial Friend NotInheritable Class ChartForm3
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
             ' The first two characters of the selected entry decide between the inline computation
-            ' and Statistics.gwq.
+            ' and Statistics.LoadWeightMatrix.
             If Microsoft.VisualBasic.Left(SortBox.Text, 2) = EnvironmentProbe.dgh(-354080643) Then
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-354080762)
                 AppUtilities.TotalBytes = 0
@@ -534,15 +534,15 @@ Partial Friend NotInheritable Class ChartForm3
             Else
                 Dim uye As Single
                 Dim pancosadj As Object
-                ' gwq fills plotarisma in place. Its contents are indexed by text id, like pli.
-                Statistics.gwq(UCase(SortBox.Text), uye, pancosadj, plotarisma)
+                ' LoadWeightMatrix fills plotarisma in place. Its contents are indexed by text id, like pli.
+                Statistics.LoadWeightMatrix(UCase(SortBox.Text), uye, pancosadj, plotarisma)
                 Dim planaction As New DataTable
                 planaction.Columns.Add(EnvironmentProbe.dgh(-354134558), System.Type.GetType(EnvironmentProbe.dgh(-354075031)))
                 planaction.Columns.Add(EnvironmentProbe.dgh(-354134538), System.Type.GetType(EnvironmentProbe.dgh(-354075031)))
                 planaction.Columns.Add(EnvironmentProbe.dgh(-354025857), System.Type.GetType(EnvironmentProbe.dgh(-354075104)))
                 For _rowIndex = 1 To arithmoslek
                     For _columnIndex = 1 To arithmoslek
-                        ' Only positive entries from gwq are stored. Zero and negative
+                        ' Only positive entries from LoadWeightMatrix are stored. Zero and negative
                         ' similarities produce no row.
                         If plotarisma(apr(_rowIndex), apr(_columnIndex)) > 0 Then
                             Dim chyurr As DataRow = planaction.NewRow

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class ChartForm3
         Next
         Dim asc As Boolean = False
         AppUtilities.LastErrorCode = 1911
-        Statistics.gwq(somma, prc, nlin, ncol, asc)
+        Statistics.ComputeColumnPercentages(somma, prc, nlin, ncol, asc)
         ' Clone copies the schema without rows. A column's DataType can only be changed while the
         ' table holds no data, so the type change must come before ImportRow.
         dt1 = dt.Clone
@@ -279,7 +279,7 @@ Partial Friend NotInheritable Class ChartForm3
         Next
         standardizza = True
         dimensione = rs.Rows.Count - 1
-        Statistics.gwq(dimensione, dimensione, prc, standardizza)
+        Statistics.StandardiseColumns(dimensione, dimensione, prc, standardizza)
         standardizza = False
         tabella = New DataTable
         tabella.Columns.Add(EnvironmentProbe.dgh(-354134558))
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class ChartForm3
                 tabella.Rows.Add(riga)
             Next
         Next
-        Statistics.gwq(tabella, dimensione + 1, True)
+        Statistics.CopyToWorkTable(tabella, dimensione + 1, True)
         AppUtilities.CommandText = EnvironmentProbe.dgh(-353900175)
         Dati_Nodi = AppUtilities.FillDataTable(AppUtilities.CommandText)
         nn = Dati_Nodi.Rows.Count

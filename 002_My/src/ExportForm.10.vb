@@ -71,23 +71,23 @@ Partial Public NotInheritable Class ExportForm
                 ' fragments. In the Else branch, Fields(1) and Fields(2) distinguish them.
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353528279) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527322) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527535) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527490)
                 Dim part1 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part1)
+                Call Statistics.StripQuotes(part1)
                 Me.DataGridView6.DataSource = part1
 
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353528279) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527322) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527570) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527660)
                 Dim part2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part2)
+                Call Statistics.StripQuotes(part2)
                 Me.DataGridView7.DataSource = part2
             Else
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527621) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527703) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353526875) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353526974)
                 Dim part1 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part1)
+                Call Statistics.StripQuotes(part1)
                 Me.DataGridView6.DataSource = part1
 
 
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527621) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527703) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353526925) + AppUtilities.Labels(3) + EnvironmentProbe.dgh(-353527016)
                 Dim part2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part2)
+                Call Statistics.StripQuotes(part2)
                 Me.DataGridView7.DataSource = part2
             End If
 
@@ -97,23 +97,23 @@ Partial Public NotInheritable Class ExportForm
             If AppUtilities.StateNames(50) = EnvironmentProbe.dgh(-353966340) Then
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353528279) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527322) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527535) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527095)
                 Dim part1 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part1)
+                Call Statistics.StripQuotes(part1)
                 Me.DataGridView6.DataSource = part1
 
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353528279) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527322) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527535) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527490)
                 Dim part2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part2)
+                Call Statistics.StripQuotes(part2)
                 Me.DataGridView7.DataSource = part2
             Else
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527621) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527703) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353527046) + AppUtilities.Fields(1) + EnvironmentProbe.dgh(-353526974)
                 Dim part1 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part1)
+                Call Statistics.StripQuotes(part1)
                 Me.DataGridView6.DataSource = part1
 
 
                 AppUtilities.CommandText = EnvironmentProbe.dgh(-353528196) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527621) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527703) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353527136) + AppUtilities.Fields(2) + EnvironmentProbe.dgh(-353526974)
                 Dim part2 As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                Call Statistics.gwq(part2)
+                Call Statistics.StripQuotes(part2)
                 Me.DataGridView7.DataSource = part2
             End If
 

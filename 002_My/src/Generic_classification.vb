@@ -190,7 +190,7 @@ Partial Friend Class MainForm12
                     Exit Sub
                 End If
             End If
-            Statistics.gwq(_filterText, True)
+            Statistics.RunClusterAnalysis(_filterText, True)
             AppUtilities.Labels(38) = String.Empty
             command = EnvironmentProbe.dgh(-354068779)
             AppUtilities.RunConditionalUpdate(command)
@@ -375,7 +375,7 @@ Partial Friend Class MainForm12
                 AppUtilities.LastError = EnvironmentProbe.dgh(-354029760) & UCase(AppUtilities.DomainName) & EnvironmentProbe.dgh(-353584315)
                 grid = GetSourceGrid()
                 table = TryCast(grid.DataSource, DataTable)
-                Statistics.gwr(table, reportName)
+                Statistics.ShowGridTable(table, reportName)
         End Select
     End Sub
 

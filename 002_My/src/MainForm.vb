@@ -853,7 +853,7 @@ Friend NotInheritable Class MainForm
                 documentWeights.Add(termWeights(position))
                 targetWeights.Add(weights(CInt(termIds(position))))
             Next
-            similarity = Statistics.gwq(documentWeights, targetWeights)
+            similarity = Statistics.CosineSimilarity(documentWeights, targetWeights)
             similarities(index) = similarity
         Next
 
@@ -955,11 +955,11 @@ Friend NotInheritable Class MainForm
         End If
 
         If AlternateRadio.Checked Then
-            Statistics.gwq(matrix, similarity, distance, normalize)
+            Statistics.ComputeColumnSimilarity(matrix, similarity, distance, normalize)
         Else
             AppUtilities.CommandText = EnvironmentProbe.dgh(-354213833)
             Dim reloaded As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-            Statistics.gwq(reloaded, scores, normalize)
+            Statistics.ComputeColumnScores(reloaded, scores, normalize)
         End If
 
         result = New DataTable
@@ -1183,7 +1183,7 @@ Friend NotInheritable Class MainForm
         waitDialog.Refresh()
 
         PrepareCategoryTable()
-        Statistics.gww()
+        Statistics.ComputeWordCooccurrences()
 
         waitDialog.Close()
 
@@ -1417,7 +1417,7 @@ Friend NotInheritable Class MainForm
 
                 normalize = True
                 AppUtilities.LastErrorCode = 1911
-                Statistics.gwq(columnTotals, values, rowCount, lastColumn, normalize)
+                Statistics.ComputeColumnPercentages(columnTotals, values, rowCount, lastColumn, normalize)
 
                 AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-353957533))
                 weighted = New DataTable

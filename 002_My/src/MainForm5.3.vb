@@ -101,7 +101,7 @@ Partial Friend Class MainForm5
             End If
         Else
             ' A WarningCount of 4 takes the symbol path, which computes the matrix through
-            ' Statistics.gwq. Any other value builds the tables from stored word data.
+            ' Statistics.ReadCorrelationMatrix. Any other value builds the tables from stored word data.
             If WarningCount <> 4 Then
                 RunConditionalUpdate(EnvironmentProbe.dgh(-354089534)) : RunConditionalUpdate(EnvironmentProbe.dgh(-354090775))
                 ExecuteNonQuery(EnvironmentProbe.dgh(-354210722)) : ExecuteNonQuery(EnvironmentProbe.dgh(-354209855))
@@ -120,7 +120,7 @@ Partial Friend Class MainForm5
                     If LevelIndex = 5 Then
                         ' buildFlag is True only for this call and is reset straight after. The
                         ' edge table is built only if it is missing.
-                        If TableExists(EnvironmentProbe.dgh(-354068574)) = False Then buildFlag = True : Statistics.gwq(buildFlag) : buildFlag = False
+                        If TableExists(EnvironmentProbe.dgh(-354068574)) = False Then buildFlag = True : Statistics.PrepareCorrelationTable(buildFlag) : buildFlag = False
                     Else
                         RunConditionalUpdate(EnvironmentProbe.dgh(-354068574)) : ExecuteNonQuery(EnvironmentProbe.dgh(-353906374))
                         ' When StateCodes(17) is 12, weight rows are copied as they are. Otherwise
@@ -180,7 +180,7 @@ Partial Friend Class MainForm5
                 RunConditionalUpdate(EnvironmentProbe.dgh(-354017409))
                 ExecuteNonQuery(EnvironmentProbe.dgh(-354217439)) : ExecuteNonQuery(EnvironmentProbe.dgh(-354216559)) : ExecuteNonQuery(EnvironmentProbe.dgh(-354216630))
                 RunConditionalUpdate(EnvironmentProbe.dgh(-354017409))
-                ' When LicenseFlags is 3, a dendrogram dialog or Statistics.gxi runs instead of a
+                ' When LicenseFlags is 3, a dendrogram dialog or Statistics.OpenMap runs instead of a
                 ' file export. The flags are then reset and the method leaves before the save
                 ' dialog. Only the dendrogram branch drops the working tables.
                 If LicenseFlags = 3 Then
@@ -189,7 +189,7 @@ Partial Friend Class MainForm5
                         dendrogram.ShowDialog()
                         RunConditionalUpdate(EnvironmentProbe.dgh(-354089534)) : RunConditionalUpdate(EnvironmentProbe.dgh(-354090775)) : RunConditionalUpdate(EnvironmentProbe.dgh(-354090753)) : RunConditionalUpdate(EnvironmentProbe.dgh(-353901553))
                     Else
-                        Statistics.gxi()
+                        Statistics.OpenMap()
                     End If
                     LicenseFlags = 0 : RetryCount = 0
                     Exit Sub
@@ -227,12 +227,12 @@ Partial Friend Class MainForm5
 
                 ' The source table for the symbol weights is built only when it is missing.
                 If TableExists(EnvironmentProbe.dgh(-354133517)) = False Then
-                    Statistics.gwy()
+                    Statistics.CreateCorrelationTable()
                 End If
                 ' The matrix is sized symbolCount+1 each way. Only indexes 1 to symbolCount are
                 ' read below, so row 0 and column 0 are ignored.
                 Dim matrix(symbolCount, symbolCount) As Double
-                Statistics.gwq(matrix, weights)
+                Statistics.ReadCorrelationMatrix(matrix, weights)
                 sql = EnvironmentProbe.dgh(-354215701)
                 labelTable = FillDataTable(sql)
                 labelCount = labelTable.Rows.Count

@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class MainForm5
                     Next
                 Next
 
-                Statistics.gwt(numTerms, numColumns, dataMatrix, distMatrix)
+                Statistics.ComputeTermDistances(numTerms, numColumns, dataMatrix, distMatrix)
 
                 numNodes = CInt(numTerms)
                 ' Room for every ordered pair of terms. For example, 50 terms give 2500, plus the
@@ -418,10 +418,10 @@ Partial Friend NotInheritable Class MainForm5
 
                 tableName = EnvironmentProbe.dgh(-354133517)
                 If Not AppUtilities.TableExists(tableName) Then
-                    Statistics.gwy()
+                    Statistics.CreateCorrelationTable()
                 End If
                 ReDim distMatrix(numTerms, numTerms)
-                Statistics.gwq(distMatrix, distances)
+                Statistics.ReadCorrelationMatrix(distMatrix, distances)
                 numNodes = CInt(numTerms)
                 numEdges = 0
 
@@ -612,7 +612,7 @@ Partial Friend NotInheritable Class MainForm5
                         End If
                         cutIndex = Int(percent * rowTotal / 100)
                         threshold = values(cutIndex)
-                        threshold = Statistics.gwq(values, 0.7)
+                        threshold = Statistics.Percentile(values, 0.7)
                         sql = EnvironmentProbe.dgh(-354215814) & Str(threshold) & EnvironmentProbe.dgh(-354215063)
                     Else
                         sql = EnvironmentProbe.dgh(-354233865)
@@ -659,7 +659,7 @@ Partial Friend NotInheritable Class MainForm5
 
         If AppUtilities.LicenseFlags = 1 And AppUtilities.LevelIndex = 5 Then
             flag = True
-            Statistics.gwq(flag)
+            Statistics.PrepareCorrelationTable(flag)
             sql = EnvironmentProbe.dgh(-354234141)
             nodesTable = AppUtilities.FillDataTable(sql)
             nodeCount = nodesTable.Rows.Count

@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class MainForm9
             ndoc = AppUtilities.FillDataTable(AppUtilities.CommandText)
             tc = ndoc.Columns.Count - 4
             ReDim w1(_intSetting09)
-            Statistics.gwq(_intSetting09, _intSetting08, w1, twrd, tc)
+            Statistics.ComputeVariableWeights(_intSetting09, _intSetting08, w1, twrd, tc)
             captions = EnvironmentProbe.dgh(-353971539)
             AppUtilities.RunConditionalUpdate(captions)
             captions = EnvironmentProbe.dgh(-353971646)

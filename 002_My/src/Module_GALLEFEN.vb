@@ -423,7 +423,7 @@ Friend Module ReportExporter
         AppUtilities.BulkCopyValue(nodeTable, EnvironmentProbe.dgh(-353850866))
 
         AppUtilities.CommandText = EnvironmentProbe.dgh(-353857136)
-        Statistics.gwr(AppUtilities.FillDataTable(AppUtilities.CommandText))
+        Statistics.CopyToWorkTable(AppUtilities.FillDataTable(AppUtilities.CommandText))
 
         AppUtilities.CommandText = EnvironmentProbe.dgh(-353857314)
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)

@@ -201,7 +201,7 @@ Module ReportExport
             '''  Assegna il contenuto del SELECT ai 3 campi definitivi
             AppUtilities.CommandText = EnvironmentProbe.dgh(-353856687)
             Dim RW As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
-            Statistics.gwr(RW)
+            Statistics.CopyToWorkTable(RW)
 
             AppUtilities.CommandText = EnvironmentProbe.dgh(-353856855)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -429,7 +429,7 @@ Module ReportExport
             AppUtilities.CommandText = EnvironmentProbe.dgh(-353856687)
             Dim TBX As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
 
-            Statistics.gwr(TBX)
+            Statistics.CopyToWorkTable(TBX)
             Riga_Comandi = EnvironmentProbe.dgh(-353857519)
             AppUtilities.RunConditionalUpdate(Riga_Comandi)
 

@@ -157,7 +157,7 @@ Partial Module ReportExporter2
                 AppUtilities.GetColumnCount("velue", AppUtilities.FileIndex)
                 AppUtilities.ApplicationTitle = "KEEP ID;"
             End If
-            Statistics.gwq("velue", wordCounts)
+            Statistics.ComputeColumnTotals("velue", wordCounts)
 
             AppUtilities.CommandText = "RUN;"
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)

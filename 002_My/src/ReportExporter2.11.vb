@@ -638,14 +638,14 @@ Partial Friend Module ReportExporter2
                         End If
 
                         ' weights is allocated with the same upper bound as the matrix columns
-                        ' before gwq receives it.
+                        ' before ComputeVariableWeights receives it.
                         ReDim weights(lastColumn)
 
                         If groupCount < 0 Then
                             groupCount = 2
                         End If
 
-                        Statistics.gwq(lastColumn, itemCount, weights, matrix, groupCount)
+                        Statistics.ComputeVariableWeights(lastColumn, itemCount, weights, matrix, groupCount)
 
                     End If
 

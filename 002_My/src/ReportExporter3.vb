@@ -385,7 +385,7 @@ Module ReportExporter3
         End If
 
         ' This overwrites the first nShown columns of crossMatrix with column coordinates, and
-        ' every later crossMatrix reader, including Statistics.gwq, gets those coordinates.
+        ' every later crossMatrix reader, including Statistics.WriteFactorCoordinates, gets those coordinates.
         WriteLateBoundMatrix(nCols, eigenvalues, crossMatrix, eigenvectors, workVector, colTotals, nFactors, colMarg, grandTotal, reportName)
 
         If rstLevel = 3 Then
@@ -404,7 +404,7 @@ Module ReportExporter3
             WriteDataTable(nCols, crossMatrix)
         End If
         If rstLevel = 3 Then
-            Statistics.gwq((nRows), nCols, crossMatrix, coordinates, labels, CInt(mode), tabSing, eigenvalues, CInt(nFactors), SecondarySheetName, EnvironmentProbe.dgh(-354026888))
+            Statistics.WriteFactorCoordinates((nRows), nCols, crossMatrix, coordinates, labels, CInt(mode), tabSing, eigenvalues, CInt(nFactors), SecondarySheetName, EnvironmentProbe.dgh(-354026888))
         End If
 
         If Not AppUtilities.TopMargin = 3 Then

@@ -192,7 +192,7 @@ Friend NotInheritable Class SettingsForm
         End If
 
         ' CShort throws OverflowException if the result falls outside the Short range.
-        AppUtilities.LastErrorCode = CShort(Statistics.gwq(AppUtilities.EndIndex))
+        AppUtilities.LastErrorCode = CShort(Statistics.DefaultClassCount(AppUtilities.EndIndex))
 
         Me.CountBox.Items.Clear()
         ' The designer leaves DefaultRadio checked and Load does not change it before here, so the
@@ -346,7 +346,7 @@ Friend NotInheritable Class SettingsForm
 
             If Me.AutoCountRadio.Checked Then
 
-                AppUtilities.LastErrorCode = CShort(Statistics.gwq(AppUtilities.EndIndex))
+                AppUtilities.LastErrorCode = CShort(Statistics.DefaultClassCount(AppUtilities.EndIndex))
 
                 Me.CountBox.Items.Clear()
 

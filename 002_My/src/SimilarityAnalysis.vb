@@ -143,7 +143,7 @@ Module SimilarityAnalysis
 
                         Case 5
 
-                            similarity(rowIndex, columnIndex) = similarity(rowIndex, columnIndex) / Statistics.gwq(CInt(frequencies(rowIndex)), CInt(frequencies(columnIndex)))
+                            similarity(rowIndex, columnIndex) = similarity(rowIndex, columnIndex) / Statistics.SmallerOf(CInt(frequencies(rowIndex)), CInt(frequencies(columnIndex)))
 
                         Case 6
 
@@ -572,8 +572,8 @@ Module SimilarityAnalysis
 
         Dim firstMean As Single, secondMean As Single
 
-        firstMean = Statistics.gwq(firstValues)
-        secondMean = Statistics.gwq(secondValues)
+        firstMean = Statistics.AverageOf(firstValues)
+        secondMean = Statistics.AverageOf(secondValues)
 
         ' coordinates is shifted in place, so the caller's configuration holds the shifted values
         ' after this call.

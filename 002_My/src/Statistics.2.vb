@@ -64,7 +64,7 @@ Partial Module Statistics
     ''' <summary>
     ''' Value at fraction share of the sorted values (0.7 gives the 70th percentile).
     ''' </summary>
-    Public Function gwq(ByVal values() As Double, ByVal share As Double) As Double
+    Public Function Percentile(ByVal values() As Double, ByVal share As Double) As Double
         If values Is Nothing OrElse values.Length = 0 Then Return 0
         Dim sorted() As Double = CType(values.Clone(), Double())
         Array.Sort(sorted)
@@ -189,14 +189,14 @@ Partial Module Statistics
     ''' <summary>
     ''' Distances between the term profiles of dataMatrix, as obtain_distance_matrix.
     ''' </summary>
-    Public Sub gwt(ByRef termCount As Long, ByRef columnCount As Long, ByRef dataMatrix(,) As Double, ByRef distMatrix(,) As Double)
+    Public Sub ComputeTermDistances(ByRef termCount As Long, ByRef columnCount As Long, ByRef dataMatrix(,) As Double, ByRef distMatrix(,) As Double)
         obtain_distance_matrix(termCount, columnCount, dataMatrix, distMatrix)
     End Sub
 
     ''' <summary>
     ''' Cosine similarity of two weight vectors of the same length; 0 when either is all zeros.
     ''' </summary>
-    Public Function gwq(ByVal first As List(Of Double), ByVal second As List(Of Double)) As Double
+    Public Function CosineSimilarity(ByVal first As List(Of Double), ByVal second As List(Of Double)) As Double
         Dim dot, firstNorm, secondNorm As Double
         For i As Integer = 0 To Math.Min(first.Count, second.Count) - 1
             dot += first(i) * second(i)
@@ -307,7 +307,7 @@ Partial Module Statistics
         ComputeTableStatistics(totals, matrix, rowCount, columnCount, hasFirstColumn)
     End Sub
 
-    Public Sub gwq(ByRef totals() As Integer, ByRef matrix(,) As Single, ByRef rowCount As Long, ByRef columnCount As Long, ByRef flag As Boolean)
+    Public Sub ComputeColumnPercentages(ByRef totals() As Integer, ByRef matrix(,) As Single, ByRef rowCount As Long, ByRef columnCount As Long, ByRef flag As Boolean)
         Dim rows As Integer = CInt(rowCount)
         Dim columns As Integer = CInt(columnCount)
         ComputeTableStatistics(totals, matrix, rows, columns, flag)
@@ -600,7 +600,7 @@ Partial Module Statistics
         ComputeCommunalities(variableCount, rowCount, scores, matrix, dimensionCount)
     End Sub
 
-    Public Sub gwq(ByRef variableCount As Integer, ByRef textCount As Integer, ByRef variableScores() As Single, ByRef matrix(,) As Single, ByRef dimensionCount As Integer)
+    Public Sub ComputeVariableWeights(ByRef variableCount As Integer, ByRef textCount As Integer, ByRef variableScores() As Single, ByRef matrix(,) As Single, ByRef dimensionCount As Integer)
         ComputeCommunalities(variableCount, textCount, variableScores, matrix, dimensionCount)
     End Sub
 

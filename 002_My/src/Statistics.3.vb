@@ -53,11 +53,11 @@ Partial Module Statistics
         ShowDataTable(table, AppUtilities.DomainName & Trim(countText))
     End Sub
 
-    Public Sub gwq(ByRef table As DataTable, ByRef reportName As String)
+    Public Sub ShowChartTable(ByRef table As DataTable, ByRef reportName As String)
         ShowDataTable(table, reportName)
     End Sub
 
-    Public Sub gwr(ByRef table As DataTable, ByRef reportName As String)
+    Public Sub ShowGridTable(ByRef table As DataTable, ByRef reportName As String)
         ShowDataTable(table, reportName)
     End Sub
 
@@ -82,7 +82,7 @@ Partial Module Statistics
     ''' </summary>
     Public Sub RemoveQuotes(ByRef table As DataTable, ByRef resultText As String)
         If table Is Nothing Then Exit Sub
-        gwq(table)
+        StripQuotes(table)
         resultText = AppUtilities.DataTableToDelimitedText(table, CChar(vbTab))
         ShowDataTable(table, String.Empty)
     End Sub
@@ -99,7 +99,7 @@ Partial Module Statistics
     ''' Takes the double quotes and the outer spaces out of the text cells of the table, for
     ''' showing it in a grid.
     ''' </summary>
-    Public Sub gwq(ByRef table As DataTable)
+    Public Sub StripQuotes(ByRef table As DataTable)
         If table Is Nothing Then Exit Sub
         For Each row As DataRow In table.Rows
             For Each column As DataColumn In table.Columns
@@ -115,7 +115,7 @@ Partial Module Statistics
     ''' the report: one line per column item with its label, its coordinates on the first
     ''' factorCount factors and, for each factor, the eigenvalue from eigenvalues.
     ''' </summary>
-    Public Sub gwq(ByRef rowCount As Integer, ByRef columnCount As Integer, ByRef crossMatrix(,) As Single, ByRef coordinates(,) As Single, ByRef labels() As String, ByVal mode As Integer, ByRef singularValues() As Single, ByRef eigenvalues() As Single, ByVal factorCount As Integer, ByRef sheetName As String, ByVal reportName As String)
+    Public Sub WriteFactorCoordinates(ByRef rowCount As Integer, ByRef columnCount As Integer, ByRef crossMatrix(,) As Single, ByRef coordinates(,) As Single, ByRef labels() As String, ByVal mode As Integer, ByRef singularValues() As Single, ByRef eigenvalues() As Single, ByVal factorCount As Integer, ByRef sheetName As String, ByVal reportName As String)
         Dim table As New DataTable(sheetName)
         Dim i, k As Integer
         table.Columns.Add("Label")
@@ -311,7 +311,7 @@ Partial Module Statistics
     ''' Copies table into the temporary work table that the statements after the call read and
     ''' then drop; its columns are text columns named as in table.
     ''' </summary>
-    Public Sub gwr(ByRef table As DataTable)
+    Public Sub CopyToWorkTable(ByRef table As DataTable)
         If table Is Nothing Then Exit Sub
         Dim tableName As String = EnvironmentProbe.dgh(-353447340)
         AppUtilities.RunConditionalUpdate(tableName)
@@ -324,18 +324,18 @@ Partial Module Statistics
         AppUtilities.BulkCopyValue(table, tableName)
     End Sub
 
-    Public Sub gws(ByRef table As DataTable)
-        gwr(table)
+    Public Sub FillWorkTable(ByRef table As DataTable)
+        CopyToWorkTable(table)
     End Sub
 
-    Public Sub gwq(ByRef table As DataTable, ByVal size As Integer, ByVal replaceTable As Boolean)
-        gwr(table)
+    Public Sub CopyToWorkTable(ByRef table As DataTable, ByVal size As Integer, ByVal replaceTable As Boolean)
+        CopyToWorkTable(table)
     End Sub
 
     ''' <summary>
     ''' Sums the numeric columns 1..FileIndex of the table tableName into counts(1..FileIndex).
     ''' </summary>
-    Public Sub gwq(ByVal tableName As String, ByRef counts() As Integer)
+    Public Sub ComputeColumnTotals(ByVal tableName As String, ByRef counts() As Integer)
         Dim table As DataTable = AppUtilities.FillDataTable("SELECT * FROM [" & Replace(tableName, "]", "]]") & "]")
         Dim lastColumn As Integer = Math.Min(AppUtilities.FileIndex, table.Columns.Count - 1)
         ReDim counts(Math.Max(lastColumn, 0))
@@ -393,7 +393,7 @@ Partial Module Statistics
         Next
     End Sub
 
-    Public Sub gwq(ByRef matrix(,) As Double, ByRef weights(,) As Single)
+    Public Sub ReadCorrelationMatrix(ByRef matrix(,) As Double, ByRef weights(,) As Single)
         LoadCorrelationMatrix(matrix, weights)
     End Sub
 
@@ -435,14 +435,14 @@ Partial Module Statistics
         AppUtilities.BulkCopyValue(pairs, tableName)
     End Sub
 
-    Public Sub gwy()
+    Public Sub CreateCorrelationTable()
         BuildCorrelationTable()
     End Sub
 
     ''' <summary>
     ''' Builds the edge table of the concept network (the correlation table) when it is missing.
     ''' </summary>
-    Public Sub gwq(ByRef build As Boolean)
+    Public Sub PrepareCorrelationTable(ByRef build As Boolean)
         If build Or Not AppUtilities.TableExists(EnvironmentProbe.GetText(-354133517)) Then BuildCorrelationTable()
     End Sub
 
@@ -482,7 +482,7 @@ Partial Module Statistics
         End If
     End Sub
 
-    Public Sub gwq(ByRef measure As String, ByRef scaleFactor As Single, ByRef baseMatrix As Object, ByRef weights(,) As Double)
+    Public Sub LoadWeightMatrix(ByRef measure As String, ByRef scaleFactor As Single, ByRef baseMatrix As Object, ByRef weights(,) As Double)
         Dim raw(,) As Double = Nothing
         LoadWeightMatrix(measure, scaleFactor, raw, weights)
         baseMatrix = raw
@@ -504,7 +504,7 @@ Partial Module Statistics
         Next
     End Sub
 
-    Public Sub gwq(ByRef scaleFactor As Single, ByRef baseMatrix As Object, ByRef weights(,) As Double, ByRef result(,) As Double, ByRef scores(,) As Double)
+    Public Sub ComputeScoreMatrix(ByRef scaleFactor As Single, ByRef baseMatrix As Object, ByRef weights(,) As Double, ByRef result(,) As Double, ByRef scores(,) As Double)
         Dim raw(,) As Double = TryCast(baseMatrix, Double(,))
         ComputeScoreMatrix(scaleFactor, raw, weights, result, scores)
     End Sub
@@ -565,7 +565,7 @@ Partial Module Statistics
         Next
     End Sub
 
-    Public Sub gwq(ByRef table As DataTable, ByRef similarity(,) As Double, ByRef distance(,) As Double, ByRef normalise As Boolean)
+    Public Sub ComputeColumnSimilarity(ByRef table As DataTable, ByRef similarity(,) As Double, ByRef distance(,) As Double, ByRef normalise As Boolean)
         ComputeSimilarityMatrix(table, similarity, distance, normalise)
     End Sub
 
@@ -573,7 +573,7 @@ Partial Module Statistics
     ''' Score of each data column 1..n of the table, into scores(0..n - 1): its total, or with
     ''' normalise set its share of the table's total.
     ''' </summary>
-    Public Sub gwq(ByRef table As DataTable, ByRef scores() As Double, ByRef normalise As Boolean)
+    Public Sub ComputeColumnScores(ByRef table As DataTable, ByRef scores() As Double, ByRef normalise As Boolean)
         Dim n As Integer = table.Columns.Count - 1
         If scores Is Nothing OrElse UBound(scores) < n - 1 Then ReDim scores(Math.Max(n - 1, 0))
         Dim grandTotal As Double = 0
@@ -595,7 +595,7 @@ Partial Module Statistics
     ''' Standardises the columns 0..columnCount of matrix(0..rowCount, column), already centred
     ''' by the caller, to unit standard deviation when standardise is set.
     ''' </summary>
-    Public Sub gwq(ByRef rowCount As Integer, ByRef columnCount As Integer, ByRef matrix(,) As Single, ByRef standardise As Boolean)
+    Public Sub StandardiseColumns(ByRef rowCount As Integer, ByRef columnCount As Integer, ByRef matrix(,) As Single, ByRef standardise As Boolean)
         If Not standardise Then Exit Sub
         For j As Integer = 0 To columnCount
             Dim total As Double = 0
@@ -636,16 +636,16 @@ Partial Module Statistics
     ''' <summary>
     ''' Number of classes proposed for itemCount items (Sturges' rule: 1 + log2 of the count).
     ''' </summary>
-    Public Function gwq(ByVal itemCount As Short) As Integer
+    Public Function DefaultClassCount(ByVal itemCount As Short) As Integer
         If itemCount < 1 Then Return 1
         Return CInt(Math.Ceiling(1 + Math.Log(itemCount, 2)))
     End Function
 
-    Public Function gwq(ByVal first As Integer, ByVal second As Integer) As Integer
+    Public Function SmallerOf(ByVal first As Integer, ByVal second As Integer) As Integer
         Return Math.Min(first, second)
     End Function
 
-    Public Function gwq(ByVal values() As Double) As Double
+    Public Function AverageOf(ByVal values() As Double) As Double
         Return Mean(values)
     End Function
 

@@ -124,7 +124,7 @@ Partial Module Statistics
         BuildCooccurrenceTable()
     End Sub
 
-    Public Sub gww()
+    Public Sub ComputeWordCooccurrences()
         BuildCooccurrenceTable()
     End Sub
 
@@ -268,14 +268,14 @@ Partial Module Statistics
         If showResult And AppUtilities.ColumnCount <> 99 Then RunAnalysis()
     End Sub
 
-    Public Sub gwq(ByRef resultKey As String, ByVal showResult As Boolean)
+    Public Sub RunClusterAnalysis(ByRef resultKey As String, ByVal showResult As Boolean)
         RunAnalysis(resultKey, showResult)
     End Sub
 
     ''' <summary>
     ''' Opens the map of the selection.
     ''' </summary>
-    Public Sub gxi()
+    Public Sub OpenMap()
         Dim map As New ChartForm
         map.ShowDialog()
     End Sub
