@@ -24,12 +24,12 @@ Partial Module AppUtilities
       Dim estens As String = gag(13) & " (*.txt)|*.txt"
       pt = PickFile(descr, estens)
       If pt = "" Then
-         MsgBox(gag(4), 0 + 0)
+         MsgBox(gag(4), MsgBoxStyle.OkOnly)
          Return False
       End If
       ' The path must end with gag(12), compared over its last 15 characters.
       If Right(pt, 15) <> gag(12) Then
-         MsgBox(gag(17), 0 + 0)
+         MsgBox(gag(17), MsgBoxStyle.OkOnly)
          Return False
       End If
       Dim obFileInfo As New System.IO.FileInfo(pt)

@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class ChartForm2
                         ' DefaultButton2 makes No the default button. No (7) exits and leaves
                         ' every table in place.
                         answer = MsgBox(AppUtilities.Messages(293) & EnvironmentProbe.GetString(-354033414) & AppUtilities.Messages(626) & Str(AppUtilities.FileIndex) & AppUtilities.Messages(127), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
-                        If answer = 7 Then GoTo 0
+                        If answer = MsgBoxResult.No Then GoTo 0
                         ' This is reached only after Yes. The -354366199 table goes to
                         ' RunConditionalUpdate before ResetAndClose, and then the method exits.
                         tableName = EnvironmentProbe.GetString(-354366199)
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class ChartForm2
                         ' YesNoCancel. The box therefore offers Yes (6), No (7) and Cancel (2),
                         ' and Cancel leaves the method without any changes.
                         answer = MsgBox(AppUtilities.Messages(1211) & Str(AppUtilities.FileIndex) & EnvironmentProbe.GetString(-354417851) & AppUtilities.Messages(207) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(572), MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore)
-                        If answer = 2 Then GoTo 0
+                        If answer = MsgBoxResult.Cancel Then GoTo 0
                     Else
                         answer = MsgBox(AppUtilities.Messages(1211) & Str(AppUtilities.FileIndex) & EnvironmentProbe.GetString(-354417851) & AppUtilities.Messages(207) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(572), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
                     End If
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class ChartForm2
                     AppUtilities.RunConditionalUpdate(tableName)
                     ' Yes (6) selects the build path (1). Any other answer selects the delete path
                     ' (3).
-                    If answer = 6 Then
+                    If answer = MsgBoxResult.Yes Then
                         AppUtilities.LastErrorCode = 1
                     Else
                         AppUtilities.LastErrorCode = 3
@@ -641,7 +641,7 @@ Partial Friend NotInheritable Class ChartForm2
                     ElseIf AppUtilities.LastErrorCode = 3 Then
                         answer = MsgBox(AppUtilities.Messages(293) & EnvironmentProbe.GetString(-354033414) & AppUtilities.Messages(626) & Str(AppUtilities.FileIndex) & AppUtilities.Messages(127), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
                         ' No (7) exits, and nothing is deleted.
-                        If answer = 7 Then GoTo 0
+                        If answer = MsgBoxResult.No Then GoTo 0
                         AppUtilities.LastErrorCode = 3
 
                         ResetAndClose()
@@ -673,13 +673,13 @@ Partial Friend NotInheritable Class ChartForm2
                         ' Style 1 + 2 = 3 gives Yes/No/Cancel here as well. Cancel (2) exits, and
                         ' any other answer falls through to the 6/other test below.
                         answer = MsgBox(AppUtilities.Messages(1184) & Str(AppUtilities.FileIndex) & EnvironmentProbe.GetString(-354417851) & AppUtilities.Messages(273) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(11), MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question)
-                        If answer = 2 Then GoTo 0
+                        If answer = MsgBoxResult.Cancel Then GoTo 0
                     Else
                         answer = MsgBox(AppUtilities.Messages(1184) & Str(AppUtilities.FileIndex) & EnvironmentProbe.GetString(-354417851) & AppUtilities.Messages(273) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(11), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
 
                     End If
 
-                    If answer = 6 Then
+                    If answer = MsgBoxResult.Yes Then
                         AppUtilities.LastErrorCode = 1
                     Else
                         AppUtilities.LastErrorCode = 3
@@ -702,7 +702,7 @@ Partial Friend NotInheritable Class ChartForm2
                     If hasColumn = 1 Then
                         answer = MsgBox(AppUtilities.Messages(1133) & EnvironmentProbe.GetString(-354026867) & AppUtilities.Messages(1209), MsgBoxStyle.YesNo + MsgBoxStyle.Question)
                         ' Yes (6) runs three commands before the build, and No sets proceed to 0.
-                        If answer = 6 Then
+                        If answer = MsgBoxResult.Yes Then
                             AppUtilities.CommandText = EnvironmentProbe.GetString(-354417073)
                             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                             AppUtilities.CommandText = EnvironmentProbe.GetString(-354417128)

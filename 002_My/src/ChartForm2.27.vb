@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class ChartForm2
         If GetRichTextBox().Visible = True Then
             Dim rp As Short = MsgBox(AppUtilities.Messages(1206), _
               MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-            If rp = 6 Then
+            If rp = MsgBoxResult.Yes Then
 
                 Dim saveDlg As New SaveFileDialog : saveDlg.FileName = EnvironmentProbe.dgh(-354046449)
                 saveDlg.Filter = _

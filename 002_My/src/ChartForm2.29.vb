@@ -239,7 +239,7 @@ Partial Friend NotInheritable Class ChartForm2
         answer = MsgBox(EnvironmentProbe.GetString(-354164728) & Labels(2) & EnvironmentProbe.GetString(-354163729), vbYesNo, EnvironmentProbe.GetString(-354033533))
         ' 7 is the vbNo result. Choosing No keeps the grid and returns to grid view without
         ' running the analysis.
-        If answer = 7 Then
+        If answer = MsgBoxResult.No Then
             ResetGridCellColors(Me, New System.EventArgs())
             DataGridView1.Refresh()
             GridViewRadio.Checked = True

@@ -152,7 +152,7 @@ Partial Friend Class ChartForm3
             '
             'fewer than 3 cannot be analyzed
             If ek < 3 Then
-                MsgBox(AppUtilities.Messages(344), 48, EnvironmentProbe.GetString(-354033533))
+                MsgBox(AppUtilities.Messages(344), MsgBoxStyle.Exclamation, EnvironmentProbe.GetString(-354033533))
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             Else
                 AppUtilities.Labels(8) = _pointLabels(e.SubmenuIndex)
@@ -164,7 +164,7 @@ Partial Friend Class ChartForm3
             AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
             Dim ekx As Int32 = AppUtilities.FileSizeBytes
             If ekx >= 20 Then
-                MsgBox(AppUtilities.Messages(528) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(430) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(827), 48)
+                MsgBox(AppUtilities.Messages(528) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(430) & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(827), MsgBoxStyle.Exclamation)
                 System.Windows.Forms.Cursor.Current = Cursors.Default
                 Exit Sub
             End If
@@ -191,7 +191,7 @@ Partial Friend Class ChartForm3
         If AppUtilities.Labels(5) = String.Empty Then Exit Sub
         '
         If AppUtilities.Labels(4) = EnvironmentProbe.GetString(-354030486) Then
-            MsgBox(AppUtilities.Messages(788), 0)
+            MsgBox(AppUtilities.Messages(788), MsgBoxStyle.OkOnly)
             Exit Sub
         End If
         '
@@ -199,7 +199,7 @@ Partial Friend Class ChartForm3
         AppUtilities.FileSizeBytes = 0
         AppUtilities.CountRows(AppUtilities.CommandText, AppUtilities.FileSizeBytes)
         If AppUtilities.FileSizeBytes < 4 Then
-            MsgBox(AppUtilities.Messages(788) & EnvironmentProbe.GetString(-354086126), 48)
+            MsgBox(AppUtilities.Messages(788) & EnvironmentProbe.GetString(-354086126), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         '
@@ -208,9 +208,9 @@ Partial Friend Class ChartForm3
         Dim po As Int16
         po = MsgBox(AppUtilities.Messages(1356) & EnvironmentProbe.GetString(-354032587) & AppUtilities.Messages(625) & EnvironmentProbe.GetString(-354032587) &
                     UCase(Trim(AppUtilities.Labels(5))) & EnvironmentProbe.GetString(-354086098) & LCase(AppUtilities.Messages(725)) & EnvironmentProbe.GetString(-354032587) &
-                    UCase(_selectedName) & EnvironmentProbe.GetString(-354086093), 36, EnvironmentProbe.GetString(-354033533))
+                    UCase(_selectedName) & EnvironmentProbe.GetString(-354086093), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, EnvironmentProbe.GetString(-354033533))
         '
-        If po = 6 Then
+        If po = MsgBoxResult.Yes Then
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             AppUtilities.CommandText = EnvironmentProbe.GetString(-354086202) & _selectedName & EnvironmentProbe.GetString(-354086145) & AppUtilities.Labels(5) & EnvironmentProbe.GetString(-354029258)
             '
@@ -409,12 +409,12 @@ Partial Friend Class ChartForm3
                 MsgBox(AppUtilities.Messages(959) & EnvironmentProbe.GetString(-354044420) & UCase(AppUtilities.Messages(322)) & EnvironmentProbe.GetString(-354081327) _
                     & Str(AppUtilities.StateCodes(48)) & EnvironmentProbe.GetString(-354037057) & Microsoft.VisualBasic.Left(AppUtilities.Messages(630), Microsoft.VisualBasic.Len(AppUtilities.Messages(630)) - 1) & EnvironmentProbe.GetString(-354085260) & Str(ck) & EnvironmentProbe.GetString(-354028804) & AppUtilities.Messages(601) _
                     & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(598) & EnvironmentProbe.GetString(-354085249) & Str(ck - _matchCount) _
-                    & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(597) & EnvironmentProbe.GetString(-354085260) & Str(_matchCount), 64, EnvironmentProbe.GetString(-354033533))
+                    & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(597) & EnvironmentProbe.GetString(-354085260) & Str(_matchCount), MsgBoxStyle.Information, EnvironmentProbe.GetString(-354033533))
             Else
                 MsgBox(AppUtilities.Messages(959) & EnvironmentProbe.GetString(-354044420) & UCase(AppUtilities.Messages(322)) & EnvironmentProbe.GetString(-354081327) _
                    & Str(AppUtilities.StateCodes(48)) & EnvironmentProbe.GetString(-354037057) & Microsoft.VisualBasic.Left(AppUtilities.Messages(630), Microsoft.VisualBasic.Len(AppUtilities.Messages(630)) - 1) & EnvironmentProbe.GetString(-354085260) & Str(ck) & EnvironmentProbe.GetString(-354028804) & AppUtilities.Messages(601) _
                    & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(598) & EnvironmentProbe.GetString(-354085249) & Str(ck - _matchCount) _
-                   & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(597) & EnvironmentProbe.GetString(-354085260) & Str(_matchCount) & EnvironmentProbe.GetString(-354037057) & UCase(AppUtilities.Messages(640)), 64, EnvironmentProbe.GetString(-354033533))
+                   & EnvironmentProbe.GetString(-354037057) & AppUtilities.Messages(597) & EnvironmentProbe.GetString(-354085260) & Str(_matchCount) & EnvironmentProbe.GetString(-354037057) & UCase(AppUtilities.Messages(640)), MsgBoxStyle.Information, EnvironmentProbe.GetString(-354033533))
                 AppUtilities.LastErrorCode = 855
                 Exit Sub
             End If

@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class ChartForm3
                         Dim s2 As String = AppUtilities.Messages(1556)
                         Dim s3 As String = AppUtilities.Messages(1557)
                         Dim answer As Integer = MsgBox(UCase(s1) & EnvironmentProbe.dgh(-354037057) & UCase(s2) & EnvironmentProbe.dgh(-354037057) & UCase(s3) & EnvironmentProbe.dgh(-354037057) & AppUtilities.Messages(1190), MsgBoxStyle.YesNo, EnvironmentProbe.dgh(-354033533))
-                        If answer = 7 Then Exit Sub
+                        If answer = MsgBoxResult.No Then Exit Sub
                         Dim B(5000, 5000) As Double
                         file_save_dialog.FileName = EnvironmentProbe.dgh(-354084234) & UCase(SortBox.Text) & EnvironmentProbe.dgh(-354084349)
                         file_save_dialog.Filter = EnvironmentProbe.dgh(-354084530)
@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class ChartForm3
         My.Forms.SimilarityForm().Hide()
         Dim msg1 As String = AppUtilities.Messages(1356) & EnvironmentProbe.dgh(-354041185) & UCase(AppUtilities.Labels(8)) & EnvironmentProbe.dgh(-354083468) & AppUtilities.Messages(1357)
         Dim answer As Integer = MsgBox(msg1, MsgBoxStyle.YesNo, EnvironmentProbe.dgh(-354033533))
-        If answer = 7 Then Exit Sub
+        If answer = MsgBoxResult.No Then Exit Sub
         If AppUtilities.LevelIndex = 1 Then
             AppUtilities.CommandText = EnvironmentProbe.dgh(-354083458) & AppUtilities.Labels(8) & EnvironmentProbe.dgh(-354061197)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
@@ -272,7 +272,7 @@ Partial Friend NotInheritable Class ChartForm3
         My.Forms.SimilarityForm().Hide()
         Dim msg1 As String = AppUtilities.Messages(1456) & EnvironmentProbe.dgh(-354041185) & UCase(AppUtilities.Labels(8)) & EnvironmentProbe.dgh(-354083468)
         Dim answer As Integer = MsgBox(msg1, MsgBoxStyle.YesNo, EnvironmentProbe.dgh(-354033533))
-        If answer = 7 Then Exit Sub
+        If answer = MsgBoxResult.No Then Exit Sub
         If AppUtilities.LevelIndex = 1 Then
             AppUtilities.CommandText = EnvironmentProbe.dgh(-354083771) & AppUtilities.Labels(8) & EnvironmentProbe.dgh(-354061197)
             AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)

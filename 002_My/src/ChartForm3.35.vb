@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ChartForm3
         ' than Yes (6) exits before anything is changed.
         If ari = 1 And DeleteButton.Enabled = True Then
             risposta = MsgBox(AppUtilities.Messages(983) + Chr(10) + AppUtilities.Messages(1210), MsgBoxStyle.Question + MsgBoxStyle.YesNo, Chr(10) + "GALLEFEN")
-            If Not risposta = 6 Then
+            If Not risposta = MsgBoxResult.Yes Then
                 Exit Sub
             End If
         End If
@@ -403,7 +403,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             ' A Yes answer drops three tables per row, all named after the ID_ROW value held in
             ' Labels(10).
-            If risposta = 6 Then
+            If risposta = MsgBoxResult.Yes Then
                 For _rowIndex = 1 To CInt(s2)
                     AppUtilities.Labels(10) = dt2.Rows(_rowIndex - 1)(0)
 

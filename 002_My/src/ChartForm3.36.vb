@@ -591,12 +591,12 @@ Partial Friend NotInheritable Class ChartForm3
             If AppUtilities.IsLoggedIn = True Then
                 ' 36 means Yes/No buttons with a question icon, and a result of 6 means Yes. A
                 ' user who is not logged in is treated as having answered Yes.
-                z = MsgBox(AppUtilities.Messages(1417), 36)
+                z = MsgBox(AppUtilities.Messages(1417), MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
             Else
                 z = MsgBoxResult.Yes
             End If
 
-            If z = 6 Then
+            If z = MsgBoxResult.Yes Then
                 AppUtilities.Labels(1) = "CLOSE"
                 Cursor.Current = Cursors.Default
 
@@ -678,14 +678,14 @@ Partial Friend NotInheritable Class ChartForm3
 
                     lastV = dgPROVA.Rows(Last).Item(0)
                     If lastV <> "TOD" Then
-                        z = MsgBox(AppUtilities.Messages(297) & " '" & AppUtilities.Messages(1086) & "' 'MAIN' ?  SURE TO CONFIRM?", 4)
+                        z = MsgBox(AppUtilities.Messages(297) & " '" & AppUtilities.Messages(1086) & "' 'MAIN' ?  SURE TO CONFIRM?", MsgBoxStyle.YesNo)
                     Else
-                        z = MsgBox(AppUtilities.Messages(297), 4, AppUtilities.Messages(446))
+                        z = MsgBox(AppUtilities.Messages(297), MsgBoxStyle.YesNo, AppUtilities.Messages(446))
                     End If
 
 
                     ' 7 means No. Answering No leaves the data unprepared and keeps the form open.
-                    If z = 7 Then Return
+                    If z = MsgBoxResult.No Then Return
 
                 End If
 
@@ -708,9 +708,9 @@ Partial Friend NotInheritable Class ChartForm3
 
                 ' Adding 256 makes the second button, No, the default. The file index is shown in
                 ' the prompt.
-                z = MsgBox(AppUtilities.Messages(293) & " " & AppUtilities.Messages(1424) & Str(AppUtilities.FileIndex) & AppUtilities.Messages(1415), 36 + 256)
+                z = MsgBox(AppUtilities.Messages(293) & " " & AppUtilities.Messages(1424) & Str(AppUtilities.FileIndex) & AppUtilities.Messages(1415), MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2)
 
-                If z = 7 Then
+                If z = MsgBoxResult.No Then
                     AppUtilities.ConnectFailureCode = 0
                     Return
 

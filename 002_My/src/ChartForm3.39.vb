@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class ChartForm3
         If DataGrid.Visible And cerca = EnvironmentProbe.GetText(-354112766) Then
             If FontBox.Text = ActionCaption And MeasureComboBox.Text <> AppUtilities.Messages(1309) Then
                 result = MsgBox(EnvironmentProbe.GetText(-354135026) & AppUtilities.Labels(2) & EnvironmentProbe.GetText(-354134025), MsgBoxStyle.YesNo, EnvironmentProbe.GetText(-354033533))
-                If result = 7 Then
+                If result = MsgBoxResult.No Then
                     messaggio = True
                     Exit Sub
                 End If

@@ -125,8 +125,7 @@ Module ClassificationReport
                 Dim answer As Int16 = MsgBox(EnvironmentProbe.dgh(-354032687), MsgBoxStyle.Question + MsgBoxStyle.YesNo)
 
                 Dim maal_sum_n, tot_var_n1, tot_var_n2, maal_mean, tot_var_mean, load_val As Double
-                ' 6 is the Yes result of MsgBox.
-                If answer = 6 Then
+                If answer = MsgBoxResult.Yes Then
                     ReDim cen_dev(cls), near_dev(cls), sep_index(cls), ref_com(elm)
 
                     '***** Calculation of overall homogeneity index

@@ -40,7 +40,7 @@ Partial Public NotInheritable Class ExportForm
                 If AppUtilities.Labels(4) = String.Empty Then AppUtilities.Labels(4) = selectedWord
                 If AppUtilities.ColumnCount = 2 Then
                     answer = MsgBox(EnvironmentProbe.dgh(-353515275) + UCase(AppUtilities.Labels(4)) + EnvironmentProbe.dgh(-353515336) + upperWord + EnvironmentProbe.dgh(-354207273), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
-                    If answer = 6 Then
+                    If answer = MsgBoxResult.Yes Then
                         _reportTitle = UCase(AppUtilities.Labels(4)) + EnvironmentProbe.dgh(-354029368) + upperWord + EnvironmentProbe.dgh(-353515441)
                         '-------------------------------------------------------------------------------
                         wordA = UCase(AppUtilities.Labels(4))
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class ExportForm
                     End If
                 Else
                     answer = MsgBox(AppUtilities.Messages(1207) + EnvironmentProbe.dgh(-354026867) + AppUtilities.Messages(507) + EnvironmentProbe.dgh(-354109888) + UCase(AppUtilities.Labels(4)) + EnvironmentProbe.dgh(-354109868) + AppUtilities.Messages(1254) + EnvironmentProbe.dgh(-354109888) + upperWord + EnvironmentProbe.dgh(-354109868) + AppUtilities.Messages(969), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
-                    If answer = 6 Then
+                    If answer = MsgBoxResult.Yes Then
                         Windows.Forms.Cursor.Current = Cursors.WaitCursor
                         trimmedWord = UCase(Trim(upperWord))
                         '---------------
@@ -321,10 +321,10 @@ Partial Public NotInheritable Class ExportForm
                             answer = MsgBox(AppUtilities.Messages(1207) + EnvironmentProbe.dgh(-354026867) + AppUtilities.Messages(507) + EnvironmentProbe.dgh(-353513699) + UCase(AppUtilities.Labels(4)) + EnvironmentProbe.dgh(-353513693) + firstList + EnvironmentProbe.dgh(-353513788) + secondList + EnvironmentProbe.dgh(-353513673) + AppUtilities.Messages(969), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
                     End Select
                 Else
-                    answer = 6
+                    answer = MsgBoxResult.Yes
                 End If
                 '-------------------------------------------------------------------------------
-                If answer = 6 Then
+                If answer = MsgBoxResult.Yes Then
                     Windows.Forms.Cursor.Current = Cursors.WaitCursor
                     'PAROLA A
                     wordA = AppUtilities.Labels(4)

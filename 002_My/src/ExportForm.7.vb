@@ -424,8 +424,8 @@ Partial Public NotInheritable Class ExportForm
                 Else
                     ' Style 36 is Question (32) plus YesNo (4). A result of 7 means No, which
                     ' leaves the form open.
-                    Dim cs As Integer = MsgBox(AppUtilities.Messages(805) & Str(AppUtilities.FileIndex) & EnvironmentProbe.dgh(-353518299) & AppUtilities.Messages(1399) & Str(AppUtilities.RetryCount) & EnvironmentProbe.dgh(-353518286), 36)
-                    If cs = 7 Then Exit Sub
+                    Dim cs As Integer = MsgBox(AppUtilities.Messages(805) & Str(AppUtilities.FileIndex) & EnvironmentProbe.dgh(-353518299) & AppUtilities.Messages(1399) & Str(AppUtilities.RetryCount) & EnvironmentProbe.dgh(-353518286), MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
+                    If cs = MsgBoxResult.No Then Exit Sub
                     AppUtilities.Labels(12) = EnvironmentProbe.dgh(-353940119)
                     Me.Close()
                 End If

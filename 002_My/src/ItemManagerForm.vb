@@ -34,7 +34,7 @@ Friend NotInheritable Class ItemManagerForm
 
             risposta = MsgBox(AppUtilities.Messages(1354) & "" & nomeTabella & "" & AppUtilities.Messages(1339) & StrDup(24, Chr(32)) & AppUtilities.Messages(1355), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
 
-            If risposta = 6 Then
+            If risposta = MsgBoxResult.Yes Then
                 AppUtilities.CommandText = ""
                 AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
                 AppUtilities.CommandText = "" & nomeTabella & ""
@@ -538,7 +538,7 @@ Friend NotInheritable Class ItemManagerForm
             risposta = MsgBox(AppUtilities.Messages(298) & StrDup(6, Chr(32)) & UCase(Strings.Right(AppUtilities.Labels(3), Len(AppUtilities.Labels(3)) - 3)) & StrDup(9, Chr(32)) & Trim(AppUtilities.Messages(276)) & StrDup(6, Chr(32)) & UCase(TargetNameBox.Text) & StrDup(22, Chr(32)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
         End If
 
-        If risposta = 7 Then
+        If risposta = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -681,7 +681,7 @@ Friend NotInheritable Class ItemManagerForm
 
         risposta = MsgBox(AppUtilities.Messages(298) & StrDup(6, Chr(32)) & strCheck & StrDup(9, Chr(32)) & Trim(AppUtilities.Messages(276)) & StrDup(6, Chr(32)) & UCase(SourceNameBox.Text) & StrDup(6, Chr(32)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
 
-        If risposta = 7 Then
+        If risposta = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -734,7 +734,7 @@ Friend NotInheritable Class ItemManagerForm
 
             risposta = MsgBox(AppUtilities.Messages(1197) & categoria1 & "" & categoria2 & "", MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
 
-            If risposta = 7 Then
+            If risposta = MsgBoxResult.No Then
                 AppUtilities.IsLocked = False
                 AppUtilities.Labels(2) = String.Empty
                 AppUtilities.Labels(3) = String.Empty

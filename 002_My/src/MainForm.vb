@@ -219,7 +219,7 @@ Friend NotInheritable Class MainForm
                     AppUtilities.SecondaryText = EnvironmentProbe.dgh(-354203438)
                     If AppUtilities.TableExists(AppUtilities.SecondaryText) Then
                         Dim reply As Short = CShort(MsgBox("WHEN IT IS ACTIVATED, THE DOCUMENT-TERM MATRIX CAN PARTIALLY USE THIS CUSTOM DICTIONARY?" & vbNewLine & "              TO ACTIVATE IT, A MORPHOLOGICAL SECTION OF CODE IS REQUIRED.                          WANT GO ON?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, EnvironmentProbe.dgh(-354033533)))
-                        If reply = 7 Then
+                        If reply = MsgBoxResult.No Then
                             DictionaryLookup.Text = ""
                             Exit Sub
                         End If
@@ -339,7 +339,7 @@ Friend NotInheritable Class MainForm
                 Else
                     answer = CShort(MsgBox("Would you you continue analysing the found lexicon-table associated to [ " & Str(paragraphs) & " ] web paragraphs? ", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, EnvironmentProbe.dgh(-354033533)))
                 End If
-                If answer <> 6 Then Exit Sub
+                If answer <> MsgBoxResult.Yes Then Exit Sub
 
                 ScoreTrackBar.Palette.Scheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
                 StatusBox.Text = ""
@@ -566,7 +566,7 @@ Friend NotInheritable Class MainForm
             minimum = CInt(stats.Rows(0)(1))
             If minimum < 50 And termCount < 5 Then
                 Dim answer As Short = CShort(MsgBox(EnvironmentProbe.dgh(-354206767) & Str(termCount) & EnvironmentProbe.dgh(-354206733), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, EnvironmentProbe.dgh(-354033533)))
-                If answer <> 6 Then
+                If answer <> MsgBoxResult.Yes Then
                     AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354067471))
                     AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354067562))
                     AppUtilities.LastErrorCode = 1541
@@ -669,7 +669,7 @@ Friend NotInheritable Class MainForm
             minimum = CInt(stats.Rows(0)(1))
             If minimum < 50 And termCount < 5 Then
                 Dim answer As Short = CShort(MsgBox(EnvironmentProbe.dgh(-354206767) & Str(termCount) & EnvironmentProbe.dgh(-354206733), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, EnvironmentProbe.dgh(-354033533)))
-                If answer <> 6 Then
+                If answer <> MsgBoxResult.Yes Then
                     AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354067471))
                     AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354067562))
                     AppUtilities.LastErrorCode = 1541

@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class MainForm10
                             MsgBox("" & Str(totalRows) & "" & AppUtilities.Messages(313) & "", MsgBoxStyle.OkOnly)
                         Else
                             answer = CShort(MsgBox("" & Str(totalRows) & "", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, ""))
-                            If Not answer = 6 Then
+                            If Not answer = MsgBoxResult.Yes Then
                                 Exit Sub
                             End If
                         End If

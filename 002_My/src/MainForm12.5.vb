@@ -249,7 +249,7 @@ Partial Friend NotInheritable Class MainForm12
 
                     ' 6 is MsgBoxResult.Yes. Any other answer clears Labels(2) and returns to
                     ' RadioButton3.
-                    If _dialogResult <> 6 Then
+                    If _dialogResult <> MsgBoxResult.Yes Then
 
                         SelectionControl.Enabled = False
                         RadioButton3.Checked = True

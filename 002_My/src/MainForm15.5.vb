@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class MainForm15
                 Dim nT As Short = MsgBox("The original matrix contains " & Str(lngT) & " cases with words occurring " & Str(tDOCS_S_VALUE.Value) & " times or more.  " & vbLf & "The " &
                                          "operations on tables could take a long time. " & vbLf & vbLf & "If you wish to interrupt the search you may now stop the procedure choosing ""No""" & vbLf & vbLf & "       Do you wish to generate the tables ?        ", MsgBoxStyle.YesNo + MsgBoxStyle.Information)
                 ' 6 is the Yes result; any other answer ends the handler here.
-                If nT <> 6 Then Exit Sub
+                If nT <> MsgBoxResult.Yes Then Exit Sub
 
                 Dim saveFileDialog1 As New SaveFileDialog
                 ' Shifted by one so that label k lines up with matrix row k; slot 0 stays empty.

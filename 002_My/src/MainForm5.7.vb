@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class MainForm5
             ' MsgBox returns a MsgBoxResult, where 7 is No. DefaultButton2 makes No the default,
             ' so pressing Enter cancels the export.
             FRMT = MsgBox(AppUtilities.Messages(1612) + EnvironmentProbe.GetString(-354026867) + AppUtilities.Messages(1613) + EnvironmentProbe.GetString(-354026867) + AppUtilities.Messages(1614) + EnvironmentProbe.GetString(-354037057) + AppUtilities.Messages(1615), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
-            If FRMT = 7 Then Exit Sub ' NO
+            If FRMT = MsgBoxResult.No Then Exit Sub ' NO
             ' VB bounds are upper indexes, so these arrays hold 0..100000 and 0..50. Index 0 is
             ' never initialised below. The cap at 47 keeps rows within 1..100000.
             Dim PAROLE(100000) As String, VALORI1(100000) As Single, VALORI2(100000) As Single

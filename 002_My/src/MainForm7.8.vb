@@ -265,7 +265,7 @@ QueryReady:
         Dim answer As Integer = MsgBox(UCase(firstMessage) + EnvironmentProbe.dgh(-354037057) + UCase(secondMessage) + EnvironmentProbe.dgh(-354037057) + AppUtilities.Messages(1190), MsgBoxStyle.DefaultButton2 +
                                     MsgBoxStyle.YesNo)
 
-        If answer = 7 Then Exit Sub       'No
+        If answer = MsgBoxResult.No Then Exit Sub       'No
 
         AppUtilities.RunConditionalUpdate(EnvironmentProbe.dgh(-354196474))
 

@@ -13,11 +13,11 @@ Partial Friend NotInheritable Class ModeSelectDialog
     Private Sub Label101_KeyDown(sender As Object, e As KeyEventArgs)
         Dim KeyCode As Short = e.KeyCode
         Dim shift As Short = e.KeyData \ &H10000
-        If KeyCode = 38 Then
+        If KeyCode = Keys.Up Then
             KeyCode = 0
 
             Return
-        ElseIf KeyCode = 40 Then
+        ElseIf KeyCode = Keys.Down Then
             KeyCode = 0
 
             Return
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class ModeSelectDialog
         ' A count of 1 refuses the mode: the dialog stays open and neither RetryCount nor
         ' LastErrorCode changes.
         If AppUtilities.TotalBytes = 1 Then
-            MsgBox("Identikit have not been performed on tagged text" + Chr(13) + "Tagged text cannot be used.", 0)
+            MsgBox("Identikit have not been performed on tagged text" + Chr(13) + "Tagged text cannot be used.", MsgBoxStyle.OkOnly)
             Return
         End If
         AppUtilities.RetryCount = CInt(ValuePicker.Value)
