@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class ChartForm2
                     ' needs at least Count-1 rows, or Rows() throws. Two equal terms throw
                     ' DuplicateNameException, and a DBNull term fails in CType.
                     For columnIndex = 1 To suffixTable.Columns.Count - 1
-                        suffixTable.Columns(CInt(columnIndex)).ColumnName = CType(termsTable.Rows(CInt(columnIndex - 1))(1), String)
+                        suffixTable.Columns(columnIndex).ColumnName = CType(termsTable.Rows(columnIndex - 1)(1), String)
                     Next
 
                     tableName = EnvironmentProbe.GetString(-354131716)

@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class ChartForm2
         tableLabel = EnvironmentProbe.GetString(-354341860)
         ' This creates the table that BulkCopyValue fills next. Its columns are the renamed
         ' gridTable columns, so the renaming above must finish first.
-        CommandText = EnvironmentProbe.GetString(-354025770) & CStr(tableLabel) & updateText
+        CommandText = EnvironmentProbe.GetString(-354025770) & tableLabel & updateText
         ExecuteNonQuery(CommandText)
         BulkCopyValue(gridTable, tableLabel)
         answer = MsgBox(EnvironmentProbe.GetString(-354164728) & Labels(2) & EnvironmentProbe.GetString(-354163729), vbYesNo, EnvironmentProbe.GetString(-354033533))

@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class ChartForm3
                                             If copyBack(0) Then
                                                 codeRow(0) = callArgs(0)
                                             End If
-                                            Dim position As Integer = CInt(InStr(searchStart, searchText, CStr(delimiter & codeValue & EnvironmentProbe.GetString(-354032587))))
+                                            Dim position As Integer = InStr(searchStart, searchText, CStr(delimiter & codeValue & EnvironmentProbe.GetString(-354032587)))
                                             If position > 0 Then
                                                 Dim markStart As String = EnvironmentProbe.GetString(-354110160)
                                                 textLine = Strings.Left(textLine, position - 1) & markStart & _
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class ChartForm3
                                             If copyBack(0) Then
                                                 codeRow(0) = callArgs(0)
                                             End If
-                                            Dim position As Integer = CInt(InStr(searchStart, searchText, CStr(delimiter & codeValue & EnvironmentProbe.GetString(-354032587))))
+                                            Dim position As Integer = InStr(searchStart, searchText, CStr(delimiter & codeValue & EnvironmentProbe.GetString(-354032587)))
                                             If position > 0 Then
                                                 Dim markStart As String = EnvironmentProbe.GetString(-354110160)
                                                 textLine = Strings.Left(textLine, position - 1) & markStart & _

@@ -322,7 +322,7 @@ Partial Friend NotInheritable Class ChartForm3
 
             For _rowIndex = 0 To valuesTable.Rows.Count - 1 Step 1
                 ' Offset by one so the first value lands in slot 1.
-                SubmenuTitles(_rowIndex + 1) = CStr(Trim(valuesTable.Rows(_rowIndex).Item(0)))
+                SubmenuTitles(_rowIndex + 1) = Trim(valuesTable.Rows(_rowIndex).Item(0))
                 _footerText = _footerText + EnvironmentProbe.DecodeText(-354044570) + SubmenuTitles(_rowIndex + 1)
             Next
             PrimaryChart.PeUserInterface.Menu.CustomMenuText(1) = _footerText

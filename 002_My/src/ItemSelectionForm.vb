@@ -147,13 +147,13 @@ Friend Class ItemSelectionForm
         conta = 0
         ' The counter tracks the position of the current item in the list.
         For Each item As ListViewItem In LeftListView.Items
-            If LeftListView.Items.Item(CInt(conta)).Checked = True Then BlueListBox.Items.Add(LeftListView.Items.Item(CInt(conta)).Text)
+            If LeftListView.Items.Item(conta).Checked = True Then BlueListBox.Items.Add(LeftListView.Items.Item(conta).Text)
             conta = conta + 1
         Next
 
         conta = 0
         For Each item As ListViewItem In RightListView.Items
-            If RightListView.Items.Item(CInt(conta)).Checked = True Then RedListBox.Items.Add(RightListView.Items.Item(CInt(conta)).Text)
+            If RightListView.Items.Item(conta).Checked = True Then RedListBox.Items.Add(RightListView.Items.Item(conta).Text)
             conta = conta + 1
         Next
 

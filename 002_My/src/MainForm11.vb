@@ -266,7 +266,7 @@ Partial Friend NotInheritable Class MainForm11
         For i = 0 To Me.ResultList.Items.Count - 1
             ' A WEIGHT OF 25 WITH A DIVISOR OF 200 BECOMES "12.50%". VAL READS ONLY THE LEADING
             ' NUMBER, AND A DIVISOR OF ZERO RAISES NO ERROR HERE.
-            Me.ResultList.Items.Item(i).SubItems(1).Text = Format(CDbl(Val(Me.ResultList.Items.Item(i).SubItems(1).Text) / Freq_parole * 100), "0.00") & "%"
+            Me.ResultList.Items.Item(i).SubItems(1).Text = Format(Val(Me.ResultList.Items.Item(i).SubItems(1).Text) / Freq_parole * 100, "0.00") & "%"
         Next i
         Me.ResultList.Refresh()
         Me.ResultList.Columns(0).Text = String.Empty
