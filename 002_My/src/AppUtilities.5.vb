@@ -81,8 +81,7 @@ Partial Module AppUtilities
       If ksys = 0 Then Return False
       ' Columns.Add throws if the caller's table already has a column with this name.
       table.Columns.Add(cd(5))
-      Dim filepath As String = pt
-      ws = New StreamReader(filepath, System.Text.Encoding.GetEncoding(1252))
+      ws = New StreamReader(pt, System.Text.Encoding.GetEncoding(1252))
       iam = 0
       Do
 

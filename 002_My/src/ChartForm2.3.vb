@@ -273,9 +273,7 @@ Partial Friend NotInheritable Class ChartForm2
 
         dataGridView = AppUtilities.FillDataTable(sql_lsa)
 
-        Dim cnt1 As Integer = dataGridView.Rows.Count
-
-        imax = cnt1
+        imax = dataGridView.Rows.Count
 
         Dim cpp As Integer = cns - 1
 

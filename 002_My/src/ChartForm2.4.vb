@@ -265,8 +265,7 @@ Partial Class ChartForm2
             jretr = 0
             instinst = "menu_language.xml"
 
-            Dim ikk As Boolean = AppUtilities.TableExists(instinst)  'verifica se esiste
-            If ikk = True Then
+            If AppUtilities.TableExists(instinst) Then  'verifica se esiste
                 jretr = 1
             End If
 
@@ -386,8 +385,7 @@ Partial Class ChartForm2
 
             If AppUtilities.IsDirty = False Then   '------------------- ITA con forme
                 ii = 0
-                Dim jik As Boolean = AppUtilities.TableExists(_filePaths(1))
-                If jik = True Then
+                If AppUtilities.TableExists(_filePaths(1)) Then
                     ii = 1
                 End If
 
@@ -548,8 +546,7 @@ Partial Class ChartForm2
                 Else
                     menuFlag = 0
                     instinst = ("Use menuLanguage")
-                    Dim ikm As Boolean = AppUtilities.TableExists(instinst)  'verifica se esiste
-                    If ikm = True Then
+                    If AppUtilities.TableExists(instinst) Then  'verifica se esiste
                         menuFlag = 1
                     End If
 
@@ -663,8 +660,7 @@ Partial Class ChartForm2
 
                     instinst = "menu_language.xml"
 
-                    Dim ikn As Boolean = AppUtilities.TableExists(instinst)  'verifica se esiste
-                    If ikn = True Then
+                    If AppUtilities.TableExists(instinst) Then  'verifica se esiste
                         menuFlag = 1
                     End If
                     UpdateButtonStates()
@@ -695,8 +691,7 @@ Partial Class ChartForm2
 
                     menuFlag = 0
                     instinst = "menu_language.xml"
-                    Dim ikp As Boolean = AppUtilities.TableExists(instinst)
-                    If ikp = True Then
+                    If AppUtilities.TableExists(instinst) Then
                         menuFlag = 1
                     End If
                     UpdateButtonStates()
@@ -1104,8 +1099,7 @@ Partial Class ChartForm2
 
             menuFlag = 0
             instinst = "menu_language.xml"
-            Dim ikq As Boolean = AppUtilities.TableExists(instinst)
-            If ikq = True Then
+            If AppUtilities.TableExists(instinst) Then
                 menuFlag = 1
             End If
             UpdateButtonStates()

@@ -390,8 +390,7 @@ Public NotInheritable Class EntryListForm
                 Me.ContentPanel.Visible = False
                 EntryGrid.Visible = False
                 Me.MainTabControl.Visible = False
-                Dim percorsoFilecuefileW As String = percorsoFilecuefile
-                AppUtilities.DeleteFileIfExists(percorsoFilecuefileW)
+                AppUtilities.DeleteFileIfExists(percorsoFilecuefile)
                 Exit Sub
             End If
             Me.MainTabControl.Visible = True
@@ -459,8 +458,7 @@ Public NotInheritable Class EntryListForm
             For Each fi In files
                 path = targetDir & "\" & fi.Name
                 If IO.File.Exists(path) Then
-                    Dim as2 As String = path
-                    AppUtilities.DeleteFileIfExists(as2)
+                    AppUtilities.DeleteFileIfExists(path)
                 End If
             Next
         Catch ex As Exception

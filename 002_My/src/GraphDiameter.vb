@@ -30,8 +30,7 @@ Public NotInheritable Class GraphDiameter
         For iele As Integer = 0 To vertexCount - 1
             maxEcc = Math.Max(maxEcc, Eccentricity(iele))
         Next
-        Dim result As Integer = maxEcc
-        Return result
+        Return maxEcc
     End Function
 
     Private Function Eccentricity(ByVal u As Integer) As Integer

@@ -296,8 +296,7 @@ Partial Friend NotInheritable Class MainForm13
         Next
         ' TrimEnd removes the line break added after the last line, and any trailing blanks of
         ' that line.
-        Dim result As String = sb.ToString().TrimEnd()
-        Return result
+        Return sb.ToString().TrimEnd()
     End Function
     Private Sub OnExitClick(sender As Object, e As EventArgs) Handles RefreshButton.Click
         Me.Close()

@@ -529,8 +529,7 @@ Partial Friend NotInheritable Class MainForm7
 
                     Dim dt As New System.Data.DataTable()
                     dt.Columns.Add(EnvironmentProbe.GetString(-354079288))
-                    Dim fileText As String = fileName
-                    Dim streamReader3 As New System.IO.StreamReader(fileText, System.Text.Encoding.GetEncoding(1252))
+                    Dim streamReader3 As New System.IO.StreamReader(fileName, System.Text.Encoding.GetEncoding(1252))
                     Dim rowCount As Long = 0L
                     Dim rowText As String
                     Dim newRow As DataRow

@@ -353,8 +353,7 @@ Partial Friend Class MainForm9
     End Function
 
     Private Shared Function VectorNorm(Input As Integer()) As Double
-        Dim l As Double = Math.Sqrt(DotProduct(Input, Input))
-        Return l
+        Return Math.Sqrt(DotProduct(Input, Input))
     End Function
 
 

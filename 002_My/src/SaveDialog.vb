@@ -417,8 +417,7 @@ Public NotInheritable Class SaveDialog
             Dim PUNTUAZIONEPERERROREPIU1 As String = bih.eii + AppUtilities.PendingText + bih.eie
             result = PUNTUAZIONEPERERROREPIU1
         Else
-            Dim stringavuota As String = String.Empty
-            result = stringavuota
+            result = String.Empty
         End If
         Return result
     End Function

@@ -150,9 +150,7 @@ Public NotInheritable Class SwedishStemmer : Inherits WordBreaker
 
         ' Only rest is ever shortened, so the part before the region start always survives
         ' unchanged.
-        Dim stemmedWord As String = first + rest
-
-        Return stemmedWord
+        Return first + rest
     End Function
 
     ''' <summary>
