@@ -1,7 +1,7 @@
 Namespace My
 <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
-Friend Module SettingsAccessor
+Friend Module MySettingsProperty
 
     <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
     Friend ReadOnly Property Settings() As Global.My.MySettings
