@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class ChartForm3
         Return table.ToString() & "." & key.ToString()
     End Function
 
-    ' The names and SQL texts of LoadGrid2 (ChartForm3.40.vb). Each constant holds its own name,
+    ' The names and SQL texts of LoadGrid2 (ChartForm3.ConceptSentencesGrid.vb). Each constant holds its own name,
     ' so different names stay different and no text is decoded.
     Private Const rs_Concepts As String = "rs_Concepts"
     Private Const rs_Sentences As String = "rs_Sentences"

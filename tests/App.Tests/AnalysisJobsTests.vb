@@ -29,7 +29,7 @@ Public Class AnalysisJobsTests
         Return Math.Sqrt((points(i)(0) - points(j)(0)) ^ 2 + (points(i)(1) - points(j)(1)) ^ 2)
     End Function
 
-    ' ChartForm3.55: the proximity records of four words go to the clustering library; ItemTable
+    ' ChartForm3.DocumentFrequencyAndDendrogram: the proximity records of four words go to the clustering library; ItemTable
     ' takes its nodes and saves the tree as nested lists, in the file and in ExportBuffer.
     <Fact>
     Public Sub DendrogramOfFourWordsIsSavedAsNestedLists()
@@ -123,7 +123,7 @@ Public Class AnalysisJobsTests
         Assert.Equal(5.0, Gap(positions, 1, 2), 2)
     End Sub
 
-    ' MainForm6.5: k-means reads the units that ReportExporter2.RunClustering writes to its data
+    ' MainForm6.BarChartAndClustering: k-means reads the units that ReportExporter2.RunClustering writes to its data
     ' file and gives back the centres of two plain groups.
     <Fact>
     Public Sub KMeansFindsTheCentresOfTwoGroups()
@@ -324,7 +324,7 @@ Public Class AnalysisJobsTests
         Assert.Equal(0.5, sign * Eigenvectors(3, 3), 5)
     End Sub
 
-    ' ChartForm3.15's components: the 12 by 12 matrix with 2 on the diagonal and 1 beside it,
+    ' ChartForm3.PrimaryChartMenu's components: the 12 by 12 matrix with 2 on the diagonal and 1 beside it,
     ' packed by rows; its two leading values are 2 + 2 cos(k pi / 13), and the first vector is
     ' sin(j pi / 13), normed.
     <Fact>

@@ -1,5 +1,5 @@
 ' MainForm9, the workspace of an analysis's results, opened as its callers open it (ProgramRun):
-' ChartForm3 (ChartForm3.51.vb, .39.vb) and MainForm12 (MainForm12.7.vb) run the analysis, set
+' ChartForm3 (ChartForm3.AnalysisAndRecodeButtons.vb, .39.vb) and MainForm12 (MainForm12.WorkspaceAnalysis.vb) run the analysis, set
 ' IsSorted False and show it with ShowDialog, from a handler that runs only while IsTrialMode is
 ' True. Each control that starts a job is clicked in turn; the messages it shows are answered as a
 ' user would. What the steps before a job leave (the grid's table, the lists' items, a button

@@ -2,9 +2,9 @@ Partial Friend NotInheritable Class ChartForm4
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Runs the analysis named by the sender's Text. The gallery (ChartForm4.13.vb:151, 180, 193,
+    ''' Runs the analysis named by the sender's Text. The gallery (ChartForm4.GalleryMenu.vb:151, 180, 193,
     ''' 219, 229, 236) puts Messages(672), 1149, 1247 or 1360 on SettingToggle before the call;
-    ''' these are the analyses that OnRunClick (ChartForm4.10.vb:7) picks from AnalysisComboBox,
+    ''' these are the analyses that OnRunClick (ChartForm4.CommandButtons.vb:7) picks from AnalysisComboBox,
     ''' so the choice goes into that list and OnRunClick runs it, as OnComputeClick does.
     ''' </summary>
     Private Sub Options_Dialog(ByVal sender As Object, ByVal e As EventArgs)
@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class ChartForm4
 
     ''' <summary>
     ''' Rebuilds the split table for the normal (not read-only) maps: RenderChart
-    ''' (ChartForm4.7.vb:83) and BuildGraph (ChartForm4.8.vb:256) call it where the read-only path
+    ''' (ChartForm4.CorrespondenceMap.vb:83) and BuildGraph (ChartForm4.FactorScatterGraph.vb:256) call it where the read-only path
     ''' drops and refills the same table. The table is dropped and filled again with the two
     ''' columns the read-only path writes, from the query that IsLocked and the variables-in-lines
     ''' table pick (the same choice BuildGraph makes for its counts and ChartForm2.BuildChart

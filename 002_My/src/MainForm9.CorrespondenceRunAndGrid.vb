@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class MainForm9
         AppUtilities.IsReadOnly = True
         ' Val gives 0 when the text does not start with a number.
         AppUtilities.StateCounts(16) = Val(StyleCombo.Text)
-        ' Labels(12) and IsReadOnly are set only while the icw dialog is open and are reset when
+        ' Labels(12) and IsReadOnly are set only while the ExportForm dialog is open and are reset when
         ' it closes.
         AppUtilities.Labels(12) = "ELIMINANULL"
         My.Forms.ExportForm.ShowDialog()

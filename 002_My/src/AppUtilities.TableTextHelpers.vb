@@ -9,7 +9,7 @@ Partial Module AppUtilities
     Public IsWordTable As Boolean
     ''' <summary>
     ''' Whether the filter dialog (My.Forms.FilterDialog, now TableExportForm) shows a
-    ''' count box. Set beside TopMargin before the dialog opens (ChartForm3.47.vb:20, 28); the
+    ''' count box. Set beside TopMargin before the dialog opens (ChartForm3.FiltersAndAnalysisGrids.vb:20, 28); the
     ''' dialog has no count box, so nothing reads it.
     ''' </summary>
     Public ShowCountBox As Boolean

@@ -3,9 +3,9 @@ Partial Friend NotInheritable Class ChartForm3
 
     ''' <summary>
     ''' Enables the delete and confirm commands only while the results table exists: the state
-    ''' ExportReportClick leaves them in (ChartForm3.35.vb:607-617) and OpenHiddenDialog checks
-    ''' with the same table (ChartForm3.33.vb:424). RefreshItems calls it before and after the
-    ''' chart reload (ChartForm3.36.vb:323, 345), so the buttons follow the table.
+    ''' ExportReportClick leaves them in (ChartForm3.CoExistenceTables.vb:607-617) and OpenHiddenDialog checks
+    ''' with the same table (ChartForm3.ClassificationGrids.vb:424). RefreshItems calls it before and after the
+    ''' chart reload (ChartForm3.SearchReportAndCosine.vb:323, 345), so the buttons follow the table.
     ''' </summary>
     Private Sub UpdateCommandState(ByVal sender As Object, ByVal e As EventArgs)
         If AppUtilities.TableExists(logs(9, 15)) = False Then
@@ -18,10 +18,10 @@ Partial Friend NotInheritable Class ChartForm3
     End Sub
 
     ''' <summary>
-    ''' Gallery item 10 at level 1 (ChartForm3.53.vb:121) first draws the selection map through
+    ''' Gallery item 10 at level 1 (ChartForm3.GallerySelection.vb:121) first draws the selection map through
     ''' HandleCommandClick (FormatBox set to Messages(1309), which runs LoadChartData4), then
     ''' calls this. When the map is shown the grid is hidden and the chart area shown, as the
-    ''' same gallery does after LoadChartData3 (ChartForm3.53.vb:48-50). When HandleCommandClick
+    ''' same gallery does after LoadChartData3 (ChartForm3.GallerySelection.vb:48-50). When HandleCommandClick
     ''' stopped early the view is left as it is.
     ''' </summary>
     Private Sub OnCheckDocumentsClick(ByVal sender As Object, ByVal e As EventArgs)

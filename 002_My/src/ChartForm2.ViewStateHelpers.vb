@@ -5,9 +5,9 @@ Partial Friend NotInheritable Class ChartForm2
 
     ''' <summary>
     ''' Sets the commands for an accepted selection. Every caller has just set TimestampBuffer(13)
-    ''' to 3 (ChartForm2.10.vb:404/511, ChartForm2.2.vb:281, ChartForm2_Graphs.vb:232); in that
+    ''' to 3 (ChartForm2.CooccurrenceClusters.vb:404/511, ChartForm2.WordMatrixAnalysis.vb:281, ChartForm2_Graphs.vb:232); in that
     ''' state the selection command Button8 is off and the table command on, as OnSubmitClick
-    ''' (ChartForm2.3.vb:139) and OnCommandClicked (ChartForm2.25.vb:25) set them. The callers
+    ''' (ChartForm2.CorrespondenceAnalysis.vb:139) and OnCommandClicked (ChartForm2.CommandsAndCsvExport.vb:25) set them. The callers
     ''' disable Button4, Button10 or PrimaryButton2 themselves afterwards.
     ''' </summary>
     Private Sub UpdateMenuState()
@@ -16,10 +16,10 @@ Partial Friend NotInheritable Class ChartForm2
     End Sub
 
     ''' <summary>
-    ''' Called once per form by RenderChart (ChartForm2.16.vb:352) when the Messages(1223) view
+    ''' Called once per form by RenderChart (ChartForm2.WeightedWordMap.vb:352) when the Messages(1223) view
     ''' plots more than 20 labelled points. RenderChart sets no zooming, so the map gets the
     ''' framed zoom and the horizontal scroll zoom that the other word maps set on GraphSheet
-    ''' (LoadChartData, ChartForm2.12.vb:194/231; BuildChart, ChartForm2.17.vb:298/309).
+    ''' (LoadChartData, ChartForm2.FactorScatterMap.vb:194/231; BuildChart, ChartForm2.GroupSubsetsMap.vb:298/309).
     ''' </summary>
     Private Sub InitializeChartExtras()
         GetGraphSheet().PeUserInterface.Allow.Zooming = AllowZooming.HorzAndVert
@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' Puts the analysis list back on its first entry and selects the grid view, the way the
     ''' analysis runs end (ChartForm2_Graphs.vb:271-277): IsTrialMode is False while the list
     ''' and the radio buttons change, so their handlers stay quiet. Called by RefreshView and
-    ''' BuildDataTables (ChartForm2.19.vb:27, 31, 54, 360, 364) once the dictionary tables are
+    ''' BuildDataTables (ChartForm2.DictionaryCodification.vb:27, 31, 54, 360, 364) once the dictionary tables are
     ''' rebuilt and the wait panel is gone.
     ''' </summary>
     Private Sub ResetAnalysisView()
@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class ChartForm2
     ''' <summary>
     ''' The selection state left by the analysis runs: TimestampBuffer(13) is 3 once the user has
     ''' accepted the selection (RunAnalysis, ChartForm2_Graphs.vb:232) and 0 otherwise. It is
-    ''' handed back through state and as the result; ExportButtonClick (ChartForm2.20.vb:370,
+    ''' handed back through state and as the result; ExportButtonClick (ChartForm2.ResultsExport.vb:370,
     ''' 528) runs the analysis again only when it is 0.
     ''' </summary>
     Private Function CheckSelection(ByRef state As Integer) As Integer
@@ -56,9 +56,9 @@ Partial Friend NotInheritable Class ChartForm2
     End Function
 
     ''' <summary>
-    ''' Readies the export of the transition matrix (ExportMatrix, ChartForm2.6.vb:156). Button17
+    ''' Readies the export of the transition matrix (ExportMatrix, ChartForm2.SequencesAndTransitions.vb:156). Button17
     ''' stays off while the options form is open; ExportMatrix enables it again on each of its
-    ''' exits (ChartForm2.6.vb:179, 291, 422). The four format choices of the options form are
+    ''' exits (ChartForm2.SequencesAndTransitions.vb:179, 291, 422). The four format choices of the options form are
     ''' labelled with the extensions ExportMatrix writes for RetryCount 1 to 4.
     ''' </summary>
     Private Sub PrepareExport()

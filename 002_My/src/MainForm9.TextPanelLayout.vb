@@ -4,9 +4,9 @@ Partial Friend NotInheritable Class MainForm9
     ''' <summary>
     ''' Lays the window out again after the text strip opens or closes, the help picture changes
     ''' or the window is resized (ExpandTextPanel, CollapseTextPanel, ToggleHelpImage and
-    ''' OnResizeRefresh, MainForm9.11.vb). Written on the model of MainForm7's ArrangeLayout
-    ''' (MainForm7.3.vb:449), which MainForm7's identical code calls at the same points
-    ''' (MainForm7.8.vb:577, MainForm7.9.vb:9): between 500 and 1300 pixels of width the text strip
+    ''' OnResizeRefresh, MainForm9.SummaryViewsAndFilters.vb). Written on the model of MainForm7's ArrangeLayout
+    ''' (MainForm7.LoadAndClose.vb:449), which MainForm7's identical code calls at the same points
+    ''' (MainForm7.ResultsAndTextExport.vb:577, MainForm7.PanelAndOptions.vb:9): between 500 and 1300 pixels of width the text strip
     ''' is closed and emptied, and the panels go 10 pixels under the tool strips, which the text
     ''' strip pushes down while it is open. The distances between the panels are the designer's.
     ''' </summary>
