@@ -5,10 +5,9 @@ Partial Friend NotInheritable Class MainForm7
     '====================================================================================================================================
 
     ''' <summary>
-    ''' Bound to both Load and KeyUp, so this whole body runs again each time a key is released
-    ''' while the form has focus, not only once on opening.
+    ''' Runs once, when the form is loaded on opening.
     ''' </summary>
-    Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.KeyUp, MyBase.Load
+    Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call VerifyLicenseState()
         Dim tipText, tableName As String
         ' The ForeColor settings further down are skipped when IsAnimated, so they do not override

@@ -254,4 +254,21 @@ Public Class MainForm7Tests
                    End Sub)
     End Sub
 
+    ' A key released while the form has focus (its KeyUp, raised as the form raises it) leaves the
+    ' loaded form as it is: the Load does not run again.
+    <Fact>
+    Public Sub KeyReleasedOnTheFormLeavesItAsLoaded()
+        Dim answers As New Answers()
+        OnUiThread(Sub()
+                       Dim answerer As Timer = StartAnswering(answers)
+                       Dim form As MainForm7 = OpenForm(answers)
+                       Dim columns As Integer = form.MainGrid.ColumnCount
+                       Dim released As Outcome = Run(answers, Sub() GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {New KeyEventArgs(Keys.A)}))
+                       Assert.Null(released.Thrown)
+                       Assert.Equal(columns, form.MainGrid.ColumnCount)
+                       Assert.True(form.Visible)
+                       answerer.Dispose()
+                   End Sub)
+    End Sub
+
 End Class
