@@ -30,7 +30,7 @@ Partial Public NotInheritable Class ChartForm
         If UCase(AppUtilities.StateNames(2)) = UCase(AppUtilities.Messages(785)) Then
             ' This query yields a single row. Column 0 is the COUNT and the later columns are the
             ' averages that get plotted.
-            AppUtilities.CommandText = "select COUNT(*) AS RIPETIZIONI_PAROLE, AVG(CHI2_selfreference) AS SELFREFERENCE,  AVG(CHI2_confidence) AS CONFIDENCE, AVG(CHI2_surprise) AS SURPRISE FROM TABELLA_" & vocabolario & " ORDER BY CHI_SQUARE DESC"
+            AppUtilities.CommandText = "select COUNT(*) AS RIPETIZIONI_PAROLE, AVG(CHI2_selfreference) AS SELFREFERENCE,  AVG(CHI2_confidence) AS CONFIDENCE, AVG(CHI2_surprise) AS SURPRISE FROM TABELLA_" & vocabolario
         Else
             AppUtilities.CommandText = "select ( select COUNT(*) AS RIPETIZIONI_PAROLE from   TABELLA_" & vocabolario & " ORDER BY CHI_SQUARE DESC"
         End If
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class ChartForm
         vocabolario = AppUtilities.Labels(7)
 
 
-        AppUtilities.CommandText = "select COUNT(*) AS RIPETIZIONI_PAROLE, AVG(CHI2_selfreference) AS SELFREFERENCE,  AVG(CHI2_confidence) AS CONFIDENCE, AVG(CHI2_surprise) AS SURPRISE FROM TABELLA_" & vocabolario & " ORDER BY CHI_SQUARE DESC"
+        AppUtilities.CommandText = "select COUNT(*) AS RIPETIZIONI_PAROLE, AVG(CHI2_selfreference) AS SELFREFERENCE,  AVG(CHI2_confidence) AS CONFIDENCE, AVG(CHI2_surprise) AS SURPRISE FROM TABELLA_" & vocabolario
 
 
         DatoAttuale = AppUtilities.FillDataTable(AppUtilities.CommandText)
