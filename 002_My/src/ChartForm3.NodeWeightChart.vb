@@ -4,10 +4,9 @@ Partial Friend NotInheritable Class ChartForm3
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This handles Me.Resize, so the whole setup below runs again every time the form is resized,
-    ''' including when it maximizes itself further down.
+    ''' The level 5 setup, run once by the Load handler (OnFormLoad).
     ''' </summary>
-    Private Sub HandleFormLoad() Handles Me.Resize
+    Private Sub HandleFormLoad()
 
         HeaderMenu.Items(1).Enabled = False
 
@@ -171,7 +170,7 @@ Partial Friend NotInheritable Class ChartForm3
         SecondaryChart.Visible = False
         PrimaryChart.Visible = False
         SecondaryChart.Visible = False
-        ' Clears the previous run's data and image, since this runs again on every resize.
+        ' Clears the previous run's data and image, since other commands call it again.
         SecondaryChart.PeFunction.Reinitialize()
         SecondaryChart.PeFunction.ReinitializeResetImage()
         SecondaryChart.PeFunction.Reset()

@@ -1,21 +1,24 @@
 ' The multi-level results window (ChartForm3) and the chart window it and the other result forms
-' open (ChartForm). Both are made through their Resize handlers, which ask the database for the
-' level's tables while InitializeComponent sizes the window: the database server is not on this
-' machine, so making either is as far as a job of theirs goes here (ProgramRun).
+' open (ChartForm). ChartForm3 sets up its level when it loads. ChartForm is made through its Resize
+' handler, which asks the database for the level's tables while InitializeComponent sizes the
+' window: the database server is not on this machine, so making it is as far as a job of its goes
+' here (ProgramRun).
 Public Class ChartForm3Tests
 
-    ' Forms › ChartForm3: the window asks for the level's working tables while it is made.
+    ' Forms › ChartForm3: the window opens. Its level 5 setup runs from its Load at level 5 only,
+    ' not on each resize (InitializeComponent sizes the window while it is made).
     <Fact>
-    Public Sub ChartForm3FromTheFormsMenuReachesTheDatabase()
+    Public Sub ChartForm3FromTheFormsMenuOpens()
         Dim failure As Exception = Nothing
-        Dim shown As Boolean = True
+        Dim shown As Boolean = False
         OnUiThread(Sub()
                        StartProgram()
                        failure = Record.Exception(Sub() Click(Global.My.MyProject.Forms.MainWindow.ChartForm3MenuItem))
-                       shown = Application.OpenForms.OfType(Of ChartForm3)().Any()
+                       shown = Application.OpenForms.OfType(Of ChartForm3)().Any(Function(f) f.Visible)
                    End Sub)
-        Assert.True(ReachedDatabase(failure), If(failure Is Nothing, "no error", failure.ToString()))
-        Assert.False(shown)
+        Assert.True(failure Is Nothing, If(failure Is Nothing, "no error", failure.ToString()))
+        Assert.True(shown)
+        Assert.Empty(Failures)
     End Sub
 
     ' MainForm15 (Forms › MainForm15) opens ChartForm on a click in the first column of its
