@@ -647,6 +647,7 @@ Partial Friend NotInheritable Class ChartForm3
                         AppUtilities.ConnectFailureCode = 88
                         AppUtilities.LastErrorCode = 0
                         ShowKeywordMap()
+                        AppUtilities.ConnectFailureCode = 0
                     Else
                         Exit Sub
                     End If
