@@ -29,8 +29,8 @@ Partial Class ChartForm3
                 If AppUtilities.StateCounts(1) < 1 Then AppUtilities.StateCounts(1) = AppUtilities.StateCodes(1) : AppUtilities.StateCounts(2) = AppUtilities.StateCodes(2)
                 AppUtilities.StateNames(1) = NextButton2.Text : AppUtilities.StateNames(2) = PreviousButton.Text
                 AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-354080545)
-            ' Needs a current row; its first cell goes into Labels(4).
-            Case = 3 : AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-354082927) : AppUtilities.Labels(4) = ResultsGrid.CurrentRow.Cells(0).Value.ToString
+            ' The current row's first cell goes into Labels(4); with no current row (an empty grid) it is empty.
+            Case = 3 : AppUtilities.Labels(12) = EnvironmentProbe.DecodeString(-354082927) : AppUtilities.Labels(4) = If(ResultsGrid.CurrentRow Is Nothing, String.Empty, Convert.ToString(ResultsGrid.CurrentRow.Cells(0).Value))
         End Select
 
         '=========================================================================================
