@@ -184,9 +184,9 @@ Public NotInheritable Class EntryListForm
                 If test_esist Then 'se exist
                     If Microsoft.VisualBasic.Right(AppUtilities.OutputPath2, 4) = ".txt" Then
                         ReportExporter2.ShowSummaryView()
-                        AppUtilities.ConnStringPrefix = "Mdb"
-                        AppUtilities.ConnStringMiddle = "SOFTWARE\Dictionaries"
-                        AppUtilities.ConnStringSuffix = AppUtilities.OutputPath2
+                        AppUtilities.ConnStringPrefix = "Server="
+                        AppUtilities.ConnStringMiddle = My.Settings.DatabaseServer
+                        AppUtilities.ConnStringSuffix = "; Integrated Security = True"
                         AppUtilities.Connection = New System.Data.SqlClient.SqlConnection(AppUtilities.ConnStringPrefix & AppUtilities.ConnStringMiddle & AppUtilities.ConnStringSuffix)
 
                         ' In debug mode the archive must contain the table "utf8". Otherwise the

@@ -1,4 +1,4 @@
-' The option dialogs and small forms that the main window's Forms menu opens (ProgramRun): each is
+﻿' The option dialogs and small forms that the main window's Forms menu opens (ProgramRun): each is
 ' opened from its menu item as the user opens it, and the user's choices are made once it is shown,
 ' in its own message loop. The database server is not on this machine, so their Loads stop at the
 ' first query, reported by the main window (a SqlException); nothing else may be reported.
@@ -149,6 +149,36 @@ Public Class DialogsTests
             Assert.Equal("Corpus|" & corpus, listed)
             Assert.Equal("Corpus", relisted)
             Assert.Contains("Corpus" & corpus, File.ReadAllLines(saved))
+        Finally
+            If File.Exists(archives) Then File.Delete(archives)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' Opening a listed archive from the list's menu goes on to the database, which stops it. The
+    ' menu's captions come from the language file, which is not here (each is " "): the removal's
+    ' caption is told apart, as the language file tells it, so the opening's caption is its own.
+    <Fact>
+    Public Sub OpeningAListedArchiveGoesOnToTheDatabase()
+        Dim archives As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "CUES_LMDB.txt")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "tdlg_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim corpus As String = Path.Combine(folder, "Corpus.txt")
+        Dim opened As Outcome = Nothing
+        Try
+            File.WriteAllText(corpus, "")
+            File.WriteAllText(archives, "Corpus.txt" & vbTab & corpus & vbCrLf)
+            OnUiThread(Sub()
+                                 StartProgram()
+                                 AppUtilities.Messages(1715) = "1715"
+                                 Dim list As EntryListForm = Global.My.MyProject.Forms.EntryListForm
+                                 Dim answers As New Answers()
+                                 OpenFromFormsMenu(Global.My.MyProject.Forms.MainWindow.EntryListFormMenuItem, list, answers, Sub()
+                                                                                                                 opened = Run(answers, Sub() GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list.GridContextMenu, {New ToolStripItemClickedEventArgs(list.GridContextMenu.Items(0))}))
+                                                                                                                 If Not list.IsDisposed Then list.Close()
+                                                                                                             End Sub)
+                             End Sub)
+            Assert.True(ReachedDatabase(opened.Thrown), If(opened.Thrown Is Nothing, "nothing thrown", opened.Thrown.ToString()))
         Finally
             If File.Exists(archives) Then File.Delete(archives)
             Directory.Delete(folder, True)
