@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class WordEmbeddingTrainer
     End Sub
 
     Private Sub RemapToNewLabels(ByVal TargetFile As String)
-        ' --- stores the words and their normalized vectors in arrays
+        ' --- stores the words and their normalized vectors in arrays and in TargetFile
         Dim WordArray As Single(,)
         Dim wl As String()
 
@@ -92,6 +92,19 @@ Partial Friend NotInheritable Class WordEmbeddingTrainer
 
             b += 1
         Next
+
+        ' --- writes the words and their normalized vectors to TargetFile, in the layout of
+        ' SaveWordVectors that WordVectors.Load reads
+        Using writer As New BinaryWriter(File.Open(TargetFile, FileMode.Create))
+            writer.Write(wl.Length)
+            writer.Write(50)
+            For b = 0 To wl.Length - 1
+                writer.Write(wl(b))
+                For c As Integer = 0 To 49
+                    writer.Write(WordArray(b, c))
+                Next
+            Next
+        End Using
     End Sub
 
     Private Sub Normalize(ByVal vector As Single())
