@@ -135,7 +135,7 @@ Partial Public NotInheritable Class ExportForm
                 CategoryCombo.Refresh() : MainTabs.TabPages.Item(0).Text = UCase(AppUtilities.Messages(1479))
                 MainTabs.TabPages.Item(1).Text = AppUtilities.Messages(807) : MainTabs.SelectedIndex = 0
                 If AppUtilities.IsDirty = True Then
-                    If MainTabs.TabPages.Count = 2 Then MainTabs.TabPages.Add(MainTabs.TabPages.Item(3))
+                    If MainTabs.TabPages.Count = 2 Then MainTabs.TabPages.Add(ThirdPage)
                     MainTabs.TabPages.Item(2).Text = AppUtilities.Messages(1360)
                 Else
                     If MainTabs.TabPages.Count = 3 Then MainTabs.TabPages.Remove(MainTabs.TabPages.Item(2))
