@@ -8,7 +8,7 @@ Partial Public NotInheritable Class ExportForm
     ''' buttons, tabs, category choices and queries. Width ladders and grid sizes are taken after
     ''' scaling, so step order matters.
     ''' </summary>
-    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.FormClosing, MyBase.Load
+    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call AppUtilities.ApplyTheme(Me)
         MainTabs.Top = StripMENU.Height : Me.Icon = My.Forms.MainForm.Icon : Me.BackColor = System.Drawing.ColorTranslator.FromOle(RGB(236, 233, 216))
         Dim Massimo_SchermoX, Massimo_SchermoY As Integer
