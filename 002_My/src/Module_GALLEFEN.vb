@@ -88,8 +88,8 @@ End Module
 
 
 ''' <summary>
-''' Requires at least one item and one positive relation. With empty tables, the final row reads in
-''' WriteGraphFile index a row that does not exist.
+''' Requires at least one item. With an empty item table, the final node row read in
+''' WriteGraphFile indexes a row that does not exist.
 ''' </summary>
 Friend Module ReportExporter
 #Region "Functions"

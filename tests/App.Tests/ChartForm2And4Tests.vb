@@ -184,9 +184,8 @@ Public Class ChartForm2And4Tests
         Assert.True(mainShown)
     End Sub
 
-    ' ChartForm2's sentence search (OnSubmitClick) opens ExportForm with the settings below. Its
-    ' closing runs its Load again, which the database stops, so it could not be closed here as a
-    ' modal window: it is shown modeless and disposed at the end. The ranking table is written
+    ' ChartForm2's sentence search (OnSubmitClick) opens ExportForm with the settings below. It is
+    ' shown modeless, so that its jobs are pressed in turn. The ranking table is written
     ' from WordGrid, which the database has not filled: an empty table with its title. The
     ' statistics grids are bound (RefreshGrids) behind queries that the database refuses: they get
     ' tables as the database would give them, then are sized as RefreshGrids does next.

@@ -1,4 +1,4 @@
-﻿' The option dialogs and small forms that the main window's Forms menu opens (ProgramRun): each is
+' The option dialogs and small forms that the main window's Forms menu opens (ProgramRun): each is
 ' opened from its menu item as the user opens it, and the user's choices are made once it is shown,
 ' in its own message loop. The database server is not on this machine, so their Loads stop at the
 ' first query, reported by the main window (a SqlException); nothing else may be reported.

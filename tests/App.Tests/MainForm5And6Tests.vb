@@ -115,16 +115,14 @@ Public Class MainForm5And6Tests
         Dim exportTab As Integer = -1
         answers.Other = Function(f As Form)
                             If TypeOf f Is ExportForm Then
-                                ' Opened from here the export window can't be closed while it keeps
-                                ' this mode (ExportForm sets it up again as it closes, on tabs it
-                                ' removed): once its load's messages are answered, the mode is cleared.
+                                ' Once its load's messages are answered, the export window is closed
+                                ' in its mode, as the user closes it.
                                 answers.Keep.Add(f)
                                 Dim waiter As New Timer() With {.Interval = 100}
                                 AddHandler waiter.Tick, Sub()
                                                             If Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Visible AndAlso Not answers.Keep.Contains(o)) Then Return
                                                             waiter.Dispose()
                                                             exportTab = CType(f, ExportForm).MainTabs.SelectedIndex
-                                                            AppUtilities.Labels(12) = ""
                                                             f.Close()
                                                         End Sub
                                 waiter.Start()
