@@ -66,7 +66,7 @@ Public NotInheritable Class KMedoidsClusterer
     ''' <returns> the indices of clusters. </returns>
     Public Function Cluster() As Integer()
         ' Fixed limits: at most 100 passes, stopping once sse changes by less than 0.0001.
-        Me.Optimize(Me.points, Me.clusterCount, 100, 0.0001)
+        Me.Optimize(Me.ComputeDistanceMatrix(Me.points, DistanceMetric.Euclidean), Me.clusterCount, 100, 0.0001)
         Return Me.Labels
     End Function
 

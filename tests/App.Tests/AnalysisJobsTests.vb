@@ -151,7 +151,7 @@ Public Class AnalysisJobsTests
         Assert.Equal(31 / 3, ClusterMeans(3 - low, 2), 9)
     End Sub
 
-    ' K-medoids on the distance matrix of two plain groups puts each group in a cluster of its own.
+    ' K-medoids on the feature rows of two plain groups puts each group in a cluster of its own.
     <Fact>
     Public Sub KMedoidsSeparatesTwoGroups()
         Dim points()() As Double = {New Double() {0, 0}, New Double() {0, 1}, New Double() {1, 0},
@@ -159,7 +159,7 @@ Public Class AnalysisJobsTests
         Dim distances()() As Double = New KMedoidsClusterer(points, 2).ComputeDistanceMatrix(points, DistanceMetric.Euclidean)
         Assert.Equal(Math.Sqrt(200), distances(0)(3), 12)
 
-        Dim labels() As Integer = New KMedoidsClusterer(distances, 2).Cluster()
+        Dim labels() As Integer = New KMedoidsClusterer(points, 2).Cluster()
         Assert.Equal(labels(0), labels(1))
         Assert.Equal(labels(0), labels(2))
         Assert.NotEqual(labels(0), labels(3))
@@ -173,8 +173,7 @@ Public Class AnalysisJobsTests
     <Fact>
     Public Sub KMedoidsSplitsFourUnitsOnALineInTwoPairs()
         Dim points()() As Double = {New Double() {0}, New Double() {1}, New Double() {10}, New Double() {11}}
-        Dim distances()() As Double = New KMedoidsClusterer(points, 2).ComputeDistanceMatrix(points, DistanceMetric.Euclidean)
-        Dim labels() As Integer = New KMedoidsClusterer(distances, 2).Cluster()
+        Dim labels() As Integer = New KMedoidsClusterer(points, 2).Cluster()
         Assert.Equal(labels(0), labels(1))
         Assert.Equal(labels(2), labels(3))
         Assert.NotEqual(labels(0), labels(2))
