@@ -344,11 +344,11 @@ Partial Module AppUtilities
 
             ExportBuffer = "<x:DataF>Nothing:String</x:DataF>"
 
-            ' The last row is written after the loop with a different closing tag. After the For,
+            ' The last row is added after the loop with a different closing tag. After the For,
             ' temp_Counter equals Rows.Count - 1 when there are rows. With zero
-            ' rows the loop is skipped and no row is written.
+            ' rows the loop is skipped and no row is added.
             For temp_Counter = 0 To dt.Rows.Count - 2
-                ' Only columns 0 and 1 are exported. Column 0 is lower-cased, and Str gives
+                ' Only columns 0 and 1 go into the text. Column 0 is lower-cased, and Str gives
                 ' non-negative numbers a leading space, so 5 becomes " 5".
                 ExportBuffer += "<Cell>" & LCase(dt.Rows(temp_Counter)(0)) & Chr(34) & "<x:Disble_Cell>" & Str(dt.Rows(temp_Counter)(1)) & "</x:Cell>" & vbCrLf
             Next ' temp_Counter
@@ -366,17 +366,15 @@ Partial Module AppUtilities
             Try
 
                 Dim fichierExport = fichiersauvegarde.FileName
-                ' The writer below opens in append mode, so an existing file must be deleted first
-                ' or the new content would be added after the old.
                 DeleteFileIfExists(fichierExport)
 
-                Dim FILE_TRACE As New StreamWriter(fichiersauvegarde.FileName, True)
-                Using FILE_TRACE
-                    FILE_TRACE.WriteLine(strSQL)
-                    FILE_TRACE.Close()
+                Dim mistake As String = String.Empty
+                If WriteWorksheetFile(fichiersauvegarde.FileName, dt, Sub_Name, mistake) Then
                     Cursor.Current = Cursors.Default
                     Process.Start(fichiersauvegarde.FileName)
-                End Using
+                Else
+                    MessageBox.Show(mistake)
+                End If
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -453,18 +451,16 @@ Partial Module AppUtilities
                 Dim fichierExport = fichiersauvegarde.FileName
                 DeleteFileIfExists(fichierExport)
 
-                Dim FILE_TRACE As New StreamWriter(fichiersauvegarde.FileName, True)
-
-                Using FILE_TRACE
-
-                    FILE_TRACE.WriteLine(strSQL)
-                    FILE_TRACE.Close()
+                Dim mistake As String = String.Empty
+                If WriteWorksheetFile(fichiersauvegarde.FileName, dt, Sub_Name, mistake) Then
 
                     Cursor.Current = Cursors.Default
 
                     Process.Start(fichiersauvegarde.FileName)
 
-                End Using
+                Else
+                    MessageBox.Show(mistake)
+                End If
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
