@@ -87,7 +87,7 @@ Partial Friend NotInheritable Class MainForm13
         PrintButton.Enabled = False
         ImportButton.Enabled = False
         DisabledRadio.Checked = True
-        Dim strText_fixed_length As String
+        Dim strText_fixed_length As String = String.Empty
         Dim strTotal_FILE_PATH As String
         Dim strVariable As String
         '
@@ -393,8 +393,8 @@ Partial Friend NotInheritable Class MainForm13
         If AutoSaveCheck.Checked = True Then   ' sostituisce tutte le stringhe uguali trovate in TEXT
             ' Count -1 replaces every occurrence: binary compare matches case exactly, text
             ' compare ignores it. Both terms are trimmed.
-            NotesBox.Rtf = Replace(NotesBox.Rtf, Trim(SearchBox.Text), Trim(FilterBox.Text), 1, -1, vbBinaryCompare)
-        Else : NotesBox.Rtf = Replace(NotesBox.Rtf, Trim(SearchBox.Text), Trim(FilterBox.Text), 1, -1, vbTextCompare)
+            NotesBox.Text = Replace(NotesBox.Text, Trim(SearchBox.Text), Trim(FilterBox.Text), 1, -1, vbBinaryCompare)
+        Else : NotesBox.Text = Replace(NotesBox.Text, Trim(SearchBox.Text), Trim(FilterBox.Text), 1, -1, vbTextCompare)
         End If
         _isLoaded = True
         Cursor.Current = Cursors.Default

@@ -308,7 +308,7 @@ Public Class MainForms10To16Tests
         Assert.Contains("beta", group)
         Assert.Equal(grids(0), grids(2))
         Assert.InRange(found(0), 0, found(1) - 1)
-        Assert.Equal("ALPHA" & vbLf & "beta" & vbLf & "omega" & vbLf & "alfa" & vbLf & "beta" & vbLf & "omega" & vbLf & "alfa" & vbLf & "beta" & vbLf & "omega" & vbLf & "delta", Assert.Single(edited))
+        Assert.Equal("ALPHA" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "alfa" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "alfa" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "delta", Assert.Single(edited))
         ' Not found (zebra), replaced, the table's name refused, the counts exported, the help file missing.
         Assert.Equal({AppUtilities.Messages(2226), AppUtilities.Messages(1709), "1", AppUtilities.Messages(1709), "1"}, shown)
         Dim sheets As String() = Nothing
@@ -374,6 +374,50 @@ Public Class MainForms10To16Tests
         ' Written, exported, the help file missing.
         Assert.Equal(3, shown.Count)
         Assert.True(closed)
+    End Sub
+
+    ' MainForm13 as MainForm3 opens it, with a text that has the word "par": replace changes that
+    ' word in the text and nothing else. A Word document that neither reader can read is reported,
+    ' and no text is counted. (The file dialog's filter comes from the language file, which is not
+    ' here: none is given.)
+    <Fact>
+    Public Sub MainForm13ReplacesInTheTextAndReportsAWordDocumentItCantRead()
+        Dim document As String = Path.Combine(Folder, "notes.doc")
+        File.WriteAllText(document, "not a Word document")
+        Dim answers As New Answers()
+        answers.Files.Enqueue(document)
+        Dim before As String = Nothing
+        Dim edited As String = Nothing
+        Dim thrown As String = Nothing
+        Dim counted As String() = Nothing
+        Dim opened As MainForm13 = Nothing
+        OnUiThread(Sub()
+                       RunOnShown(Of MainForm13)(Sub(window)
+                                                     ' MainForm3.RunWaitingOperation
+                                                     AppUtilities.ExportBuffer = "par one" & vbCrLf & "par two"
+                                                     AppUtilities.IsTrialMode = False
+                                                     AppUtilities.IsAdvanced = True
+                                                     Dim resultsForm As New MainForm13
+                                                     resultsForm.WindowState = FormWindowState.Minimized
+                                                     resultsForm.ShowDialog()
+                                                 End Sub, answers,
+                                                 Sub(form)
+                                                     opened = form
+                                                     before = form.NotesBox.Text
+                                                     form.SearchBox.Text = "par"
+                                                     form.FilterBox.Text = "per"
+                                                     Click(form.RemoveButton)
+                                                     edited = form.NotesBox.Text
+                                                     AppUtilities.Messages(228) = String.Empty
+                                                     thrown = ErrorOf(Sub() Click(form.DeleteButton))
+                                                     counted = RowsOf(form.HistoryGrid)
+                                                     Click(form.RefreshButton)
+                                                 End Sub)
+                       Pump(5, Function() opened.IsDisposed)
+                   End Sub)
+        Assert.Equal(before.Replace("par", "per"), edited)
+        Assert.Equal("", thrown)
+        Assert.Empty(counted)
     End Sub
 
     ' MainForm13 as MainForm7 opens it, once the program's setup has set the number of rows and no
