@@ -133,10 +133,11 @@ Public NotInheritable Class EntryListForm
                 Dim MS As IO.StreamReader
                 MS = New IO.StreamReader(PercorsoFilecuefile)
                 Dim line_number As Integer = 0
-                Dim line_index As Integer = 0
+                Dim line_index As Integer = -1
                 While MS.Peek <> -1
                     Line = MS.ReadLine()
-                    If Microsoft.VisualBasic.Left(Line, Len(Testo)) = Testo Then
+                    ' The list shows a percent sign as X, so the raw line is compared as shown.
+                    If Microsoft.VisualBasic.Left(Line.Replace("%", "X"), Len(Testo)) = Testo Then
                         line_index = line_number
                         Exit While
                     End If
@@ -148,8 +149,8 @@ Public NotInheritable Class EntryListForm
                 MS.Dispose()
                 Dim lines As New List(Of String)(IO.File.ReadAllLines(PercorsoFilecuefile))
                 ' line_number counts every raw line, including blank ones, so it lines up with the
-                ' index into ReadAllLines.
-                lines.RemoveAt(line_index)
+                ' index into ReadAllLines. A name that matches no line removes none.
+                If line_index >= 0 Then lines.RemoveAt(line_index)
                 IO.File.WriteAllLines(PercorsoFilecuefile, lines.ToArray)
                 EntryGrid.Rows.Remove(EntryGrid.CurrentRow)
                 ' The reload rebuilds the grid from the rewritten file. If no entries remain, the
