@@ -214,19 +214,6 @@ Partial Friend NotInheritable Class MainForm12
 
         nc = 0
 
-        If InputLength = 5 Then
-            Select Case FileTypeCode
-                Case 1
-                    DataGridView1.Columns(0).HeaderCell.Value = Messages(889) & Labels(3) & Messages(875)
-                Case 2
-                    DataGridView1.Columns(0).HeaderCell.Value = Messages(890) & Labels(3) & Messages(875)
-                Case 3
-                    DataGridView1.Columns(0).HeaderCell.Value = Messages(891) & Labels(3) & Messages(875)
-                Case 4
-                    DataGridView1.Columns(0).HeaderCell.Value = Messages(892) & Labels(3) & Messages(875)
-            End Select
-        End If
-
         sc_nu = Messages(882)
         RunConditionalUpdate(sc_nu)
 
@@ -241,6 +228,18 @@ Partial Friend NotInheritable Class MainForm12
         Next nc
         DataGridView1.Columns(0).Frozen = True
         ColorizeCellsByZScore(DataGridView1)
+        If InputLength = 5 Then
+            Select Case FileTypeCode
+                Case 1
+                    DataGridView1.Columns(0).HeaderCell.Value = Messages(889) & Labels(3) & Messages(875)
+                Case 2
+                    DataGridView1.Columns(0).HeaderCell.Value = Messages(890) & Labels(3) & Messages(875)
+                Case 3
+                    DataGridView1.Columns(0).HeaderCell.Value = Messages(891) & Labels(3) & Messages(875)
+                Case 4
+                    DataGridView1.Columns(0).HeaderCell.Value = Messages(892) & Labels(3) & Messages(875)
+            End Select
+        End If
         DataGridView1.Visible = True
         DataGridView1.Refresh()
     End Sub
