@@ -537,7 +537,7 @@ Partial Public NotInheritable Class ExportForm
 
                 Case EnvironmentProbe.GetString(-353957923)
                     If AppUtilities.StateCounts(15) = 1 Then
-                        Dim DT0 As New DataTable : DT0 = TryCast(dgv_cont_xls_semplice.DataSource, DataTable)
+                        Dim DT0 As New DataTable : DT0 = TryCast(DataGridView1.DataSource, DataTable)
 
                         Dim saveDlg0 As New SaveFileDialog
                         saveDlg0.Filter = EnvironmentProbe.GetString(-354069714)
@@ -564,7 +564,7 @@ Partial Public NotInheritable Class ExportForm
                         ' ends here.
                         If AppUtilities.StateNames(49) = EnvironmentProbe.GetString(-353978182) Then Exit Select
 
-                        Dim DT1 As New DataTable : DT1 = TryCast(dgv_cont_xls_semplice.DataSource, DataTable)
+                        Dim DT1 As New DataTable : DT1 = TryCast(DataGridView8.DataSource, DataTable)
 
                         Dim saveDlg1 As New SaveFileDialog
                         saveDlg1.Filter = EnvironmentProbe.GetString(-354069714)
@@ -582,8 +582,8 @@ Partial Public NotInheritable Class ExportForm
                         End If
                     Else
                         ' Two files follow, and each dialog can be cancelled on its own.
-                        Dim DT0 As New DataTable : DT0 = TryCast(dgv_contextualizz.DataSource, DataTable)
-                        Dim DT1 As New DataTable : DT1 = TryCast(dgv_cont_sintetica.DataSource, DataTable)
+                        Dim DT0 As New DataTable : DT0 = TryCast(DataGridView6.DataSource, DataTable)
+                        Dim DT1 As New DataTable : DT1 = TryCast(DataGridView7.DataSource, DataTable)
 
                         Dim saveDlg0 As New SaveFileDialog
                         saveDlg0.Filter = EnvironmentProbe.GetString(-354069714)
