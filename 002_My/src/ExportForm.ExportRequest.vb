@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ExportForm
             If tb_contextualizz.SelectedIndex = 1 Then
                 ' The New DataTable is replaced at once by the cast result. DT0 is Nothing when
                 ' the grid's DataSource is not a DataTable.
-                Dim DT0 As New DataTable : DT0 = TryCast(dgv_cont_xls_semplice.DataSource, DataTable)
+                Dim DT0 As New DataTable : DT0 = TryCast(DataGridView1.DataSource, DataTable)
                 Dim saveDlg4 As New SaveFileDialog
                 saveDlg4.Filter = EnvironmentProbe.GetString(-354069714)
                 saveDlg4.Title = EnvironmentProbe.GetString(-354069819)
@@ -45,7 +45,7 @@ Partial Public NotInheritable Class ExportForm
 
             Else
                 If AppUtilities.RedValue = 1 Then
-                    Dim DT0 As New DataTable : DT0 = TryCast(dgv_contextualizz.DataSource, DataTable)
+                    Dim DT0 As New DataTable : DT0 = TryCast(DataGridView6.DataSource, DataTable)
 
                     ' TryCast returns the grid's own bound table, so these renames also change the
                     ' live grid's columns. They happen before the dialog and stay in place even if
@@ -75,8 +75,8 @@ Partial Public NotInheritable Class ExportForm
                 Else
                     ' Two independent exports follow. Cancelling the first dialog does not skip
                     ' the second, so the user may save either table, both or neither.
-                    Dim DT0 As New DataTable : DT0 = TryCast(dgv_contextualizz.DataSource, DataTable)
-                    Dim DT1 As New DataTable : DT1 = TryCast(dgv_cont_sintetica.DataSource, DataTable)
+                    Dim DT0 As New DataTable : DT0 = TryCast(DataGridView6.DataSource, DataTable)
+                    Dim DT1 As New DataTable : DT1 = TryCast(DataGridView7.DataSource, DataTable)
 
                     Dim saveDlg0 As New SaveFileDialog
                     saveDlg0.Filter = EnvironmentProbe.GetString(-354069714)
