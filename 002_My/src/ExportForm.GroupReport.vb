@@ -306,10 +306,10 @@ Partial Public NotInheritable Class ExportForm
                                 AppUtilities.CommandText = EnvironmentProbe.GetString(-354393416) + codice + EnvironmentProbe.GetString(-354029474)
                             End If
                             dsbiel2 = AppUtilities.FillDataTable(AppUtilities.CommandText)
-                            ' The group value is column 1 of the last row returned, so this query
-                            ' has to return at least one row.
+                            ' The group value is column 1 of the last row returned; a group with
+                            ' no row leaves it unset, as a missing table does.
                             ultima_riga = dsbiel2.Rows.Count - 1
-                            valore_gruppo = dsbiel2.Rows(CInt(ultima_riga)).Item(1)
+                            If ultima_riga >= 0 Then valore_gruppo = dsbiel2.Rows(CInt(ultima_riga)).Item(1)
                         End If
                         fileReader5.WriteLine(EnvironmentProbe.GetString(-354110589))
                         fileReader5.WriteLine(EnvironmentProbe.GetString(-353528559))
@@ -757,7 +757,7 @@ Partial Public NotInheritable Class ExportForm
                             End If
                             dsbiel2 = AppUtilities.FillDataTable(AppUtilities.CommandText)
                             ultima_riga = dsbiel2.Rows.Count - 1
-                            valore_gruppo = dsbiel2.Rows(CInt(ultima_riga)).Item(1)
+                            If ultima_riga >= 0 Then valore_gruppo = dsbiel2.Rows(CInt(ultima_riga)).Item(1)
                         End If
                         argomenti = New Object() {valore_gruppo}
                         copia_indietro = New Boolean() {True}
