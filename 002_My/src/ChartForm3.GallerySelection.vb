@@ -176,10 +176,8 @@ Partial Friend NotInheritable Class ChartForm3
                         HelpBrowser.Visible = False
                         LoadTableGrid()
                     ElseIf e.Item.Index = 6 Then
-                        ' HandleCommandClick sees FormatBox as it currently reads. The new text is
-                        ' written only after the call returns.
-                        HandleCommandClick(FormatBox, New System.EventArgs)
                         FormatBox.Text = UCase(EnvironmentProbe.GetString(-354060913))
+                        HandleCommandClick(FormatBox, New System.EventArgs)
                     ElseIf e.Item.Index = 7 Then
                         OnSearchClick(Nothing, Nothing)
                     ElseIf e.Item.Index = 8 Then
