@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class ChartForm3
         ReDim app3(50)
 
         _rowIndex = 0
-        Do
+        Do Until _rowIndex = defaultValue
             _rowIndex = _rowIndex + 1
             ' A row whose name is empty keeps zero values in all three arrays for that slot.
             If RowsNumber.Rows(_rowIndex - 1).Item(1) <> String.Empty Then
@@ -199,7 +199,6 @@ Partial Friend NotInheritable Class ChartForm3
                 app3(_rowIndex) = RowsNumber.Rows(_rowIndex - 1).Item(2) * 100   ' SOURCES!!!!!!!!!
 
             End If
-            If _rowIndex = defaultValue Then Exit Do
         Loop
 
         SecondaryChart.PeData.Subsets = 3
@@ -414,8 +413,8 @@ Partial Friend NotInheritable Class ChartForm3
 
         ResultsGrid.Cursor = Cursors.Hand
 
-        ' This needs at least one row; with an empty table CurrentRow is Nothing.
-        _selectedName = ResultsGrid.CurrentRow.Cells(0).Value.ToString
+        ' With an empty table CurrentRow is Nothing and no table is named.
+        _selectedName = If(ResultsGrid.CurrentRow Is Nothing, String.Empty, ResultsGrid.CurrentRow.Cells(0).Value.ToString)
 
 
     End Sub
