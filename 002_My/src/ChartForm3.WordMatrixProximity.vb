@@ -266,15 +266,15 @@ Partial Friend NotInheritable Class ChartForm3
                 ' This scales each row to unit length. A row of 3 and 4 has norma 25, so it
                 ' becomes 0.6 and 0.8. An all-zero row gives 0/0, which is NaN in Single.
                 prc(_rowIndex, _columnIndex) = prc(_rowIndex, _columnIndex) / Math.Sqrt(norma(_rowIndex))
-                ' media collects column sums of the scaled values and is never divided by the row
-                ' count, so the next loop subtracts the column total. For example, 0.6 and 0.8 in
-                ' one column sum to 1.4 and become -0.8 and -0.6.
+                ' media collects column sums of the scaled values; the next loop divides each by
+                ' the row count and subtracts that mean. For example, 0.6 and 0.8 in one column
+                ' have mean 0.7 and become -0.1 and 0.1.
                 media(_columnIndex) += prc(_rowIndex, _columnIndex)
             Next
         Next
         For _rowIndex = 0 To rs.Rows.Count - 1
             For _columnIndex = 0 To rs.Rows.Count - 1
-                prc(_rowIndex, _columnIndex) = prc(_rowIndex, _columnIndex) - media(_columnIndex)
+                prc(_rowIndex, _columnIndex) = prc(_rowIndex, _columnIndex) - media(_columnIndex) / rs.Rows.Count
             Next
         Next
         standardizza = True
