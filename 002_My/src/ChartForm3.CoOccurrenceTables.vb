@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class ChartForm3
                         ' The vocabulary grid is reloaded only when the dialog leaves
                         ' LastErrorCode at 622.
                         If AppUtilities.LastErrorCode = 622 Then
-                            AppUtilities.CommandText = "SELECT VOCABULAR FROM VOCABULAR"
+                            AppUtilities.CommandText = EnvironmentProbe.dgh(-354086550)
                             Dim mytable As DataTable = AppUtilities.FillDataTable(AppUtilities.CommandText)
                             ' The grid must be unbound before Rows.Clear, because DataGridView
                             ' does not allow clearing rows while a data source is bound.
