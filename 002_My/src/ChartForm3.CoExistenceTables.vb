@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class ChartForm3
         If AppUtilities.Labels(1) = "pre" Then
             AppUtilities.CommandText = "update tabCoStat set frequenze = 0 where frequenze < 5"
         Else
-            AppUtilities.CommandText = "delete * from tabCoStat where frequenze < 20"
+            AppUtilities.CommandText = "delete from tabCoStat where frequenze < 20"
         End If
         AppUtilities.ExecuteNonQuery(AppUtilities.CommandText)
 
