@@ -3,7 +3,7 @@ Imports Gigasoft.ProEssentials.Enums
 Partial Public NotInheritable Class ChartForm
 	Inherits Form
 
-	Private Sub BuildComparisonChart() Handles MyBase.Load
+	Private Sub BuildComparisonChart()
 		FirstButton.Visible = False
 		SecondButton.Visible = False
 		ExportButton.Visible = False
@@ -188,9 +188,9 @@ Partial Public NotInheritable Class ChartForm
 
 
 	''' <summary>
-	''' This runs on every resize, so both queries run again each time the window changes size.
+	''' Its mode's load (RefreshView) and the second button build this chart, running both queries.
 	''' </summary>
-	Private Sub BuildPieChart() Handles Me.Resize
+	Private Sub BuildPieChart()
 		ExportButton.Visible = False
 		Dim K As Integer
 		Dim K2 As Integer

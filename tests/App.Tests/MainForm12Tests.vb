@@ -91,7 +91,6 @@ Public Class MainForm12Tests
 
                            jobs("Button23 categories table") = Run(answers, Sub() Click(form.Button23))
                            form.DataGridView1.DataSource = table
-                           jobs("Button20 charts of the table") = Run(answers, Sub() Click(form.Button20))
                            Run(answers, Sub() Click(form.RadioButton1))
                            form.DataGridView1.ClearSelection()
                            For r As Integer = 0 To 2
@@ -153,6 +152,7 @@ Public Class MainForm12Tests
                            multiSelect.Add(form.DataGridView1.MultiSelect And form.Button22.Enabled)
                            jobs("RadioButton2 one row") = Run(answers, Sub() Click(form.RadioButton2))
                            multiSelect.Add(form.DataGridView1.MultiSelect Or form.Button22.Enabled)
+                           jobs("Button20 charts of the table") = Run(answers, Sub() Click(form.Button20))
 
                            ' Words typed in: the mode is chosen first (its reset needs the database).
                            Run(answers, Sub() Click(form.RadioButton4))
@@ -182,6 +182,8 @@ Public Class MainForm12Tests
         ' Several rows of the table can be chosen, with the button that charts them; then one.
         Assert.Equal({True, False}, multiSelect)
         Assert.Single(jobs("RadioButton1 several rows").Shown)
+        ' The charts of the table open in their window.
+        Assert.Equal({"ChartForm: 3D Maps View"}, jobs("Button20 charts of the table").Shown)
         ' Typing words makes the count button ready (enabled, gold).
         Assert.True(submitReady)
         Assert.IsType(Of MissingMemberException)(jobs("Button17 count the typed words").Thrown)

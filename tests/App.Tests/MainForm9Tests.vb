@@ -58,6 +58,8 @@ Public Class MainForm9Tests
                         Assert.True(form.DataGrid.Visible)
                         Assert.False(form.SurfaceChart.Visible)
                         Assert.True(form.btn_importa_corpus.Enabled)
+                        ' New item: the chart window opens.
+                        Assert.Equal({"ChartForm: 3D Maps View"}, See(answers, Sub() Click(form.RemoveButton)))
                         ' Similarity report: worked out from the grid's columns, up to its file
                         ' dialog, whose filter is a hidden text.
                         Dim counts As New DataTable()
@@ -102,7 +104,6 @@ Public Class MainForm9Tests
                             Job("CountWordsButton", Sub() Click(form.CountWordsButton)),
                             Job("IndicatorsButton", Sub() Click(form.IndicatorsButton)),
                             Job("btnViewResults", Sub() Click(form.btnViewResults)),
-                            Job("RemoveButton", Sub() Click(form.RemoveButton)),
                             Job("ExportButton", Sub() Click(form.ExportButton)),
                             Job("ChiSquareExportButton", Sub() Click(form.ChiSquareExportButton)),
                             Job("StyleCombo", Sub() Choose(form.StyleCombo, "1")),
