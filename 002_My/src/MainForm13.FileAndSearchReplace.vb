@@ -312,7 +312,7 @@ Partial Friend NotInheritable Class MainForm13
 #End Region
 #Region "SEARCH REPLACE"
     Private Sub OnFindNextClick(sender As Object, e As EventArgs) Handles DownButton.Click   '   cerca la prossima parola nel testo
-        ' Find returns -1 when nothing is found, so the next search starts again from position 1.
+        ' Find returns -1 when nothing is found, so the next search starts again from position 0.
         _focusIndex = NotesBox.Find(AppUtilities.Labels(10), _focusIndex + 1, RichTextBoxFinds.MatchCase)
         NotesBox.Focus() : NotesBox.ScrollToCaret()
     End Sub
@@ -321,8 +321,8 @@ Partial Friend NotInheritable Class MainForm13
         If HistoryGrid.RowCount < 1 Then Exit Sub      ' 1 rigo  almeno
         If SearchBox.Text = String.Empty Then Exit Sub      '  nessuna stringa da cercare
         ' After an earlier match the search continues from it instead of restarting.
-        If _focusIndex > 1 Then Call FindNextMatch(Me, New EventArgs) : Exit Sub
-        _focusIndex = 0
+        If _focusIndex > -1 Then Call FindNextMatch(Me, New EventArgs) : Exit Sub
+        _focusIndex = -1
         ' The checkbox selects a case-sensitive search; unchecked, only whole words are matched,
         ' without regard to case.
         If AutoSaveCheck.Checked = True Then

@@ -455,7 +455,7 @@ Partial Friend Class MainForm13
 
         Else
 
-            _focusIndex = 0
+            _focusIndex = -1
             _insertPending = False
             Dim voce As String = HistoryGrid.CurrentRow.Cells(0).Value.ToString()
             AppUtilities.Labels(10) = voce

@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class MainForm13
     Dim _baseLimit As Integer
     Dim _currentRow As Integer
     Dim _itemNames() As String
-    Private _focusIndex As Integer = 0
+    Private _focusIndex As Integer = -1
 
     ''' <summary>
     ''' False is also the default for Boolean; the initializer only makes the starting state

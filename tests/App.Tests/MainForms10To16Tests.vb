@@ -263,6 +263,11 @@ Public Class MainForms10To16Tests
                                                      grids.Add(RowsOf(form.HistoryGrid))
                                                      form.DisabledRadio.PerformClick()
                                                      grids.Add(RowsOf(form.HistoryGrid))
+                                                     form.SearchBox.Text = "alfa"
+                                                     Click(form.FindButton)
+                                                     found.Add(CInt(focus.GetValue(form)))
+                                                     Click(form.FindButton)
+                                                     found.Add(CInt(focus.GetValue(form)))
                                                      form.SearchBox.Text = "zebra"
                                                      Click(form.FindButton)
                                                      form.SearchBox.Text = "beta"
@@ -307,7 +312,10 @@ Public Class MainForms10To16Tests
         Assert.EndsWith("gamma=3", group)
         Assert.Contains("beta", group)
         Assert.Equal(grids(0), grids(2))
-        Assert.InRange(found(0), 0, found(1) - 1)
+        ' The word at the very start is found there, and then further on.
+        Assert.Equal(0, found(0))
+        Assert.InRange(found(1), 1, text.Length)
+        Assert.InRange(found(2), 0, found(3) - 1)
         Assert.Equal("ALPHA" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "alfa" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "alfa" & vbCrLf & "beta" & vbCrLf & "omega" & vbCrLf & "delta", Assert.Single(edited))
         ' Not found (zebra), replaced, the table's name refused, the counts exported, the help file missing.
         Assert.Equal({AppUtilities.Messages(2226), AppUtilities.Messages(1709), "1", AppUtilities.Messages(1709), "1"}, shown)
